@@ -1,0 +1,54 @@
+Partial Class FrmProgram
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents CmbYAxis As ComboBox
+    Public WithEvents CmbXAxis As ComboBox
+    Public WithEvents GbxFile As GroupBox
+    Public WithEvents GbxEdit As GroupBox
+    Public WithEvents GbxRun As GroupBox
+    Public WithEvents PnlMode As Panel
+    Public WithEvents LblYAxis As Label
+    Public WithEvents LblXAxisLabel As Label
+    Public WithEvents LblXAxis As Label
+    Public WithEvents PicEndPY As Panel
+    Public WithEvents LblDspEndPYTitle As Label
+    Public WithEvents LblDspEndPY As Label
+    Public WithEvents PicEndPX As Panel
+    Public WithEvents LblDspEndPX As Label
+    Public WithEvents LblDspEndPXTitle As Label
+    Public WithEvents PicTimerY As Panel
+    Public WithEvents LblDspTimer3Y As Label
+    Public WithEvents LblDspTimer2Y As Label
+    Public WithEvents LblDspTimer1Y As Label
+    Public WithEvents LblDspTimerYTitle As Label
+    Public WithEvents PicTimerX As Panel
+    Public WithEvents LblDspTimer3X As Label
+    Public WithEvents LblDspTimer2X As Label
+    Public WithEvents LblDspTimer1X As Label
+    Public WithEvents LblDspTimerXTitle As Label
+    Public WithEvents PicSpeedY As Panel
+    Public WithEvents LblDspSpeed4Y As Label
+    Public WithEvents LblDspSpeed3Y As Label
+    Public WithEvents LblDspSpeed2Y As Label
+    Public WithEvents LblDspSpeed1Y As Label
+    Public WithEvents LblDspSpeedYTitle As Label
+    Public WithEvents PicSpeedX As Panel
+    Public WithEvents LblDspSpeed4X As Label
+    Public WithEvents LblDspSpeed3X As Label
+    Public WithEvents LblDspSpeed2X As Label
+    Public WithEvents LblDspSpeedXTitle As Label
+    Public WithEvents LblDspSpeed1X As Label
+    Friend WithEvents ChkModeEdit As CheckBox
+    Friend WithEvents ChkModeRun As CheckBox
+    Friend WithEvents CmsProgram As ContextMenuStrip
+    Friend WithEvents TsmiCut As ToolStripMenuItem
+    Friend WithEvents TsmiCopy As ToolStripMenuItem
+    Friend WithEvents TsmiPaste As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As ToolStripSeparator
+    Friend WithEvents TsmiUndo As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As ToolStripSeparator
+    Friend WithEvents TsmiDelete As ToolStripMenuItem
+    Friend WithEvents TsmiInsert As ToolStripMenuItem
+    Friend WithEvents BtnRunRun As ButtonEx.ButtonEx
+    Friend WithEvents BtnRunPause As ButtonEx.ButtonEx
+End Class
