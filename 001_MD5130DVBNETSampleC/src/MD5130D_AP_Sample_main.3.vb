@@ -5,7 +5,6 @@ Imports System.Management
 Partial Public Class MD5130D_AP_Sample_main
     Inherits System.Windows.Forms.Form
 
-    Public Property ThreadEnd As Boolean = False
 
     ''' <summary>
     ''' A bound of 50 gives 51 slots, indexed 0 to 50.

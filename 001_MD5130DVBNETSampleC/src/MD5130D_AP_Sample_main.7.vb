@@ -6,11 +6,6 @@ Imports System.Timers
 Partial Public Class MD5130D_AP_Sample_main
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' Both limits fit in Int32, and CheckMovingPulseValue accepts each limit itself as valid.
-    ''' </summary>
-    Public Const CmdMovingPulseMinValue As Int64 = -2147483646
-    Public Const CmdMovingPulseMaxValue As Int64 = 2147483646
     ' パルスモーメンタリ コマンドの範囲
 
     ' 下位コントローラーからのレスポンス

@@ -97,9 +97,9 @@ Public Class MD5230D_AP_Sample_main
             ''  失敗の場合 1001:駆動できない
             ''  NGの場合 9999（未定義の命令です。）
 
-            If MD5230D_VbStrings.Mid(Data, 5, 1) = CmdXAxis Then
+            If MD5130D_VbStrings.Mid(Data, 5, 1) = CmdXAxis Then
                 ''００：正常終了
-                RPos = MD5230D_VbStrings.Right(Data, 2)
+                RPos = MD5130D_VbStrings.Right(Data, 2)
                 If RPos = "00" Then
                     Me.Txt_SLP_PositionX.Enabled = True
                     Console.WriteLine("正常応答が返ってきた。:" & Data)
@@ -107,9 +107,9 @@ Public Class MD5230D_AP_Sample_main
                     Me.Txt_SLP_PositionX.Enabled = True
                     Console.WriteLine("エラー応答が返ってきた。:" & Data)
                 End If
-            ElseIf MD5230D_VbStrings.Mid(Data, 5, 1) = CmdYAxis Then
+            ElseIf MD5130D_VbStrings.Mid(Data, 5, 1) = CmdYAxis Then
                 ''００：正常終了
-                RPos = MD5230D_VbStrings.Right(Data, 2)
+                RPos = MD5130D_VbStrings.Right(Data, 2)
                 If RPos = "00" Then
                     Me.Txt_SLP_PositionY.Enabled = True
                     Console.WriteLine("正常応答が返ってきた。:" & Data)
@@ -169,7 +169,7 @@ Public Class MD5230D_AP_Sample_main
 
             '受信データ解釈:ヘッダで実施
             '1:3 の３文字はヘッダ
-            CommName = MD5230D_VbStrings.Mid(Command, 1, 3)
+            CommName = MD5130D_VbStrings.Mid(Command, 1, 3)
             ' Replies are dispatched by their first three characters; any other header is dropped.
             Select Case CommName
                 ' DataReceived runs off the UI thread, so the handlers, which touch controls, are
@@ -191,7 +191,7 @@ Public Class MD5230D_AP_Sample_main
 #Region "初期化関数"
     ':::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::
     Private Sub InitializeForm()
-        Dim p As New MD5230D_ComPort
+        Dim p As New MD5130D_ComPort
         Dim prc As ManagementObject
         Dim name As String
         Dim ix, i As Integer
@@ -207,7 +207,7 @@ Public Class MD5230D_AP_Sample_main
             Loop Until ix > UnitMax
             Me.ThreadEnd = False
 
-            gPrcSrc = MD5230D_ComPort.GetComNames()
+            gPrcSrc = MD5130D_ComPort.GetComNames()
             i = 1
             For Each prc In gPrcSrc
 
@@ -215,7 +215,7 @@ Public Class MD5230D_AP_Sample_main
                 npos = name.IndexOf(ComName)
                 If npos > -1 Then
                     '名前からＩＤを取得する。
-                    UName = MD5230D_VbStrings.Mid(MD5230D_VbStrings.Mid(name, 1, name.Length - 1), name.IndexOf("COM", 68) + 1)
+                    UName = MD5130D_VbStrings.Mid(MD5130D_VbStrings.Mid(name, 1, name.Length - 1), name.IndexOf("COM", 68) + 1)
                     gUnit(i).ComNo = UName
                     gUnit(i).gSerialPort = New SerialPort(UName)  ' メモリ確保処理。　型名に NEW つける
                     If i = 1 Then '最初はデバイス１対象
@@ -327,7 +327,7 @@ Public Class MD5230D_AP_Sample_main
     ''-------------------------------
     Private Sub Btn_Read_RLP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Read_RLP.Click
 
-        Dim g As New MD5230D_ComPort
+        Dim g As New MD5130D_ComPort
         Dim Unit As Integer = 1
 
         If gUnit(Unit).gSerialPort Is Nothing Then
@@ -357,7 +357,7 @@ Public Class MD5230D_AP_Sample_main
     ''-------------------------------
     Private Sub Btn_Wrt_SLP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Wrt_SLP.Click
         Dim Command As String
-        Dim g As New MD5230D_ComPort
+        Dim g As New MD5130D_ComPort
         Dim Dataz1 As Long = 0
         Dim Datay1 As Long = 0
         Dim Unit As Integer = 1

@@ -143,7 +143,7 @@ Public Class MD5230D_AP_Sample_main
     Public Const CmdTypeCNT As String = "41"                                    '連続運転
     Public Const CmdTypeHOM As String = "44"                                    '原点出し動作
 
-    Private mFrmVersion As MD5230D_Version_Information
+    Private mFrmVersion As MD5130D_Version_Information
 
 #Region "コンストラクタ・メイン処理"
 
@@ -382,7 +382,7 @@ Public Class MD5230D_AP_Sample_main
     Private Sub InitializeForm()
 
         Dim COMText As String
-        Dim MD5230D_Driver As New MD5230D_ComPort
+        Dim MD5230D_Driver As New MD5130D_ComPort
         Dim UnitTblNo As Integer = 0
 
         Dim Obj As Management.ManagementObject
@@ -410,7 +410,7 @@ Public Class MD5230D_AP_Sample_main
             ''パソコンにインストールされているシリアルポート名(パス)を配列で取得する(ハードウェアはPC接続時)
             ''COMポートを表示
             ''==============================================================
-            Me.gPrcSrc = MD5230D_ComPort.GetComNames
+            Me.gPrcSrc = MD5130D_ComPort.GetComNames
 
             ' Units are numbered in the order matching devices are enumerated. Matches beyond
             ' UnitMax are ignored.
@@ -425,7 +425,7 @@ Public Class MD5230D_AP_Sample_main
                     ' index 68 and "COM" at 69. Mid from position 70 of the text without ")" gives
                     ' "COM3". This holds only while ComName starts the Name and is followed by "
                     ' (".
-                    COMText = MD5230D_VbStrings.Mid(MD5230D_VbStrings.Mid(DeviceName, 1, DeviceName.Length - 1), DeviceName.IndexOf("COM", 68) + 1)
+                    COMText = MD5130D_VbStrings.Mid(MD5130D_VbStrings.Mid(DeviceName, 1, DeviceName.Length - 1), DeviceName.IndexOf("COM", 68) + 1)
 
                     Me.gUnit(UnitTblNo).ComNo = COMText
                     Me.gUnit(UnitTblNo).gSerialPort = New SerialPort(COMText)
@@ -519,7 +519,7 @@ Public Class MD5230D_AP_Sample_main
             ' Keeps a single version window. A new one is made only when none exists or the last
             ' one was closed.
             If (mFrmVersion Is Nothing) OrElse (mFrmVersion.IsDisposed = True) Then
-                mFrmVersion = New MD5230D_Version_Information
+                mFrmVersion = New MD5130D_Version_Information
                 mFrmVersion.Show()
             Else
                 mFrmVersion.Focus()
@@ -610,7 +610,7 @@ Public Class MD5230D_AP_Sample_main
 
     Private Sub Timer_Screen_No_1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer_Screen_No_1.Tick
 
-        Dim MD5230D_Driver As New MD5230D_ComPort
+        Dim MD5230D_Driver As New MD5130D_ComPort
         Dim UnitTblNo As Integer = 0
 
         Try
@@ -644,7 +644,7 @@ Public Class MD5230D_AP_Sample_main
             UnitTblNo = 1
             ' The first three characters select the handler. Replies with other prefixes are
             ' dropped.
-            ResCmd = MD5230D_VbStrings.Mid(Command, 1, 3)
+            ResCmd = MD5130D_VbStrings.Mid(Command, 1, 3)
 
             Select Case ResCmd
                 Case "RVR"
@@ -754,11 +754,11 @@ Public Class MD5230D_AP_Sample_main
             ' Mid is one-based. Character 5 is the X letter and 7 its drive flag; character 21 is
             ' the Y letter and 23 its flag. Another letter there, or a shorter reply, leaves that
             ' axis's indicator as it was.
-            If MD5230D_VbStrings.Mid(Data, 5, 1) = CmdXAxis Then
+            If MD5130D_VbStrings.Mid(Data, 5, 1) = CmdXAxis Then
                 Show_Screen_DriveStatusX(Data)
             End If
 
-            If MD5230D_VbStrings.Mid(Data, 21, 1) = CmdYAxis Then
+            If MD5130D_VbStrings.Mid(Data, 21, 1) = CmdYAxis Then
                 Show_Screen_DriveStatusY(Data)
             End If
 
@@ -772,7 +772,7 @@ Public Class MD5230D_AP_Sample_main
         Try
             ' "1" means the axis is driving. DriveStatusX then blocks typing in Txt_INC_X and the
             ' X start button until a later RDR reports any other value.
-            If MD5230D_VbStrings.Mid(Data, 7, 1) = "1" Then
+            If MD5130D_VbStrings.Mid(Data, 7, 1) = "1" Then
                 Me.gUnit(1).DriveStatusX = True
                 Me.Lbl_DriveXRed.Visible = True
                 Me.Lbl_DriveXGray.Visible = False
@@ -791,7 +791,7 @@ Public Class MD5230D_AP_Sample_main
     Private Sub Show_Screen_DriveStatusY(ByVal Data As String)
 
         Try
-            If MD5230D_VbStrings.Mid(Data, 23, 1) = "1" Then
+            If MD5130D_VbStrings.Mid(Data, 23, 1) = "1" Then
                 Me.gUnit(1).DriveStatusY = True
                 Me.Lbl_DriveYRed.Visible = True
                 Me.Lbl_DriveYGray.Visible = False
@@ -819,20 +819,20 @@ Public Class MD5230D_AP_Sample_main
             ' Character 5 names the axis. The box disabled when the move was sent is enabled again
             ' on any reply for that axis. The last two characters are the response code. "00"
             ' leaves the status label as the start button cleared it.
-            If MD5230D_VbStrings.Mid(Data, 5, 1) = CmdXAxis Then
+            If MD5130D_VbStrings.Mid(Data, 5, 1) = CmdXAxis Then
                 Txt_INC_X.Enabled = True
 
-                CheckCode = MD5230D_VbStrings.Right(Data, 2)
+                CheckCode = MD5130D_VbStrings.Right(Data, 2)
                 If CheckCode = "00" Then
                     Exit Sub
                 Else
                     'エラー
                     CMD_DriveStatusX_ErrorMSG(CheckCode)
                 End If
-            ElseIf MD5230D_VbStrings.Mid(Data, 5, 1) = CmdYAxis Then
+            ElseIf MD5130D_VbStrings.Mid(Data, 5, 1) = CmdYAxis Then
                 Txt_INC_Y.Enabled = True
 
-                CheckCode = MD5230D_VbStrings.Right(Data, 2)
+                CheckCode = MD5130D_VbStrings.Right(Data, 2)
                 If CheckCode = "00" Then
                     Exit Sub
                 Else
@@ -855,20 +855,20 @@ Public Class MD5230D_AP_Sample_main
         Dim CheckCode As String
 
         Try
-            If MD5230D_VbStrings.Mid(Data, 5, 1) = CmdXAxis Then
+            If MD5130D_VbStrings.Mid(Data, 5, 1) = CmdXAxis Then
                 Txt_INC_X.Enabled = True
 
-                CheckCode = MD5230D_VbStrings.Right(Data, 2)
+                CheckCode = MD5130D_VbStrings.Right(Data, 2)
                 If CheckCode = "00" Then
                     Exit Sub
                 Else
                     'エラー
                     CMD_DriveStatusX_ErrorMSG(CheckCode)
                 End If
-            ElseIf MD5230D_VbStrings.Mid(Data, 5, 1) = CmdYAxis Then
+            ElseIf MD5130D_VbStrings.Mid(Data, 5, 1) = CmdYAxis Then
                 Txt_INC_Y.Enabled = True
 
-                CheckCode = MD5230D_VbStrings.Right(Data, 2)
+                CheckCode = MD5130D_VbStrings.Right(Data, 2)
                 If CheckCode = "00" Then
                     Exit Sub
                 Else
@@ -1012,7 +1012,7 @@ Public Class MD5230D_AP_Sample_main
 
                                 End Select
                             Next ClipText_Idx
-                            If MD5230D_VbStrings.Right(ClipFil, 1) = "." Then ClipFil &= "0"            'ClipFil最終行に"."があった場合、末尾に"0"を追加
+                            If MD5130D_VbStrings.Right(ClipFil, 1) = "." Then ClipFil &= "0"            'ClipFil最終行に"."があった場合、末尾に"0"を追加
                             Txt_INC_X.Text = ClipFil                                 'Ver.0.30	'文字を整形したClipFilをテキストボックスに表示
                         End If
                     Case System.Windows.Forms.Keys.C                               '押下されているのがCキーなら
@@ -1120,7 +1120,7 @@ Public Class MD5230D_AP_Sample_main
 
                                 End Select
                             Next ClipText_Idx
-                            If MD5230D_VbStrings.Right(ClipFil, 1) = "." Then ClipFil &= "0"            'ClipFil最終行に"."があった場合、末尾に"0"を追加
+                            If MD5130D_VbStrings.Right(ClipFil, 1) = "." Then ClipFil &= "0"            'ClipFil最終行に"."があった場合、末尾に"0"を追加
                             Txt_INC_Y.Text = ClipFil                                 'Ver.0.30	'文字を整形したClipFilをテキストボックスに表示
                         End If
                     Case System.Windows.Forms.Keys.C                               '押下されているのがCキーなら
@@ -1182,7 +1182,7 @@ Public Class MD5230D_AP_Sample_main
 
     '--------------------------------- 駆動開始・停止ボタン ---------------------------------
     Private Sub Btn_Start_INC_X_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Start_INC_X.Click
-        Dim MD5230D_Driver As New MD5230D_ComPort
+        Dim MD5230D_Driver As New MD5130D_ComPort
         Dim UnitTblNo As Integer = 1
         Dim SendCommand As String
 
@@ -1218,7 +1218,7 @@ Public Class MD5230D_AP_Sample_main
     End Sub
 
     Private Sub Btn_Start_INC_Y_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Start_INC_Y.Click
-        Dim MD5230D_Driver As New MD5230D_ComPort
+        Dim MD5230D_Driver As New MD5130D_ComPort
         Dim UnitTblNo As Integer = 1
         Dim SendCommand As String
 
@@ -1251,7 +1251,7 @@ Public Class MD5230D_AP_Sample_main
     End Sub
 
     Private Sub Btn_Stop_SST_Screen_No1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Stop_SST_Screen_No1.Click
-        Dim MD5230D_Driver As New MD5230D_ComPort
+        Dim MD5230D_Driver As New MD5130D_ComPort
         Dim UnitTblNo As Integer = 1
 
         If Me.gUnit(UnitTblNo).gSerialPort Is Nothing Then Exit Sub

@@ -291,8 +291,8 @@ Partial Public Class MD5230D_AP_Sample_main
             ' The character at position 5 of the reply picks the axis, and the last two characters
             ' hold the error code, where "00" means success. A reply with any other axis character
             ' is ignored.
-            If MD5230D_VbStrings.Mid(Data, 5, 1) = "X" Then
-                Dim ErrCode As String = MD5230D_VbStrings.Right(Data, 2)
+            If MD5130D_VbStrings.Mid(Data, 5, 1) = "X" Then
+                Dim ErrCode As String = MD5130D_VbStrings.Right(Data, 2)
 
                 If ErrCode = "00" Then
                     ' The box is enabled again on success and on failure, so the user can always
@@ -302,8 +302,8 @@ Partial Public Class MD5230D_AP_Sample_main
                     Txt_ABS_X.Enabled = True
                     CMD_DriveStatusX_ErrorMSG(ErrCode)
                 End If
-            ElseIf MD5230D_VbStrings.Mid(Data, 5, 1) = "Y" Then
-                Dim ErrCode As String = MD5230D_VbStrings.Right(Data, 2)
+            ElseIf MD5130D_VbStrings.Mid(Data, 5, 1) = "Y" Then
+                Dim ErrCode As String = MD5130D_VbStrings.Right(Data, 2)
 
                 If ErrCode = "00" Then
                     Txt_ABS_Y.Enabled = True
@@ -329,8 +329,8 @@ Partial Public Class MD5230D_AP_Sample_main
 
         Try
 
-            If MD5230D_VbStrings.Mid(Data, 5, 1) = "X" Then
-                Dim ErrCode As String = MD5230D_VbStrings.Right(Data, 2)
+            If MD5130D_VbStrings.Mid(Data, 5, 1) = "X" Then
+                Dim ErrCode As String = MD5130D_VbStrings.Right(Data, 2)
 
                 If ErrCode = "00" Then
                     Txt_INC_X.Enabled = True
@@ -338,8 +338,8 @@ Partial Public Class MD5230D_AP_Sample_main
                     Txt_INC_X.Enabled = True
                     CMD_DriveStatusX_ErrorMSG(ErrCode)
                 End If
-            ElseIf MD5230D_VbStrings.Mid(Data, 5, 1) = "Y" Then
-                Dim ErrCode As String = MD5230D_VbStrings.Right(Data, 2)
+            ElseIf MD5130D_VbStrings.Mid(Data, 5, 1) = "Y" Then
+                Dim ErrCode As String = MD5130D_VbStrings.Right(Data, 2)
 
                 If ErrCode = "00" Then
                     Txt_INC_Y.Enabled = True
@@ -369,8 +369,8 @@ Partial Public Class MD5230D_AP_Sample_main
 
         Try
 
-            If MD5230D_VbStrings.Mid(Data, 5, 1) = "X" Then
-                Dim ErrCode As String = MD5230D_VbStrings.Right(Data, 2)
+            If MD5130D_VbStrings.Mid(Data, 5, 1) = "X" Then
+                Dim ErrCode As String = MD5130D_VbStrings.Right(Data, 2)
 
                 If ErrCode = "00" Then
                     Txt_ABS_X.Enabled = True
@@ -378,8 +378,8 @@ Partial Public Class MD5230D_AP_Sample_main
                 Else
                     CMD_DriveStatusX_ErrorMSG(ErrCode)
                 End If
-            ElseIf MD5230D_VbStrings.Mid(Data, 5, 1) = "Y" Then
-                Dim ErrCode As String = MD5230D_VbStrings.Right(Data, 2)
+            ElseIf MD5130D_VbStrings.Mid(Data, 5, 1) = "Y" Then
+                Dim ErrCode As String = MD5130D_VbStrings.Right(Data, 2)
 
                 If ErrCode = "00" Then
                     Txt_ABS_Y.Enabled = True
@@ -405,8 +405,8 @@ Partial Public Class MD5230D_AP_Sample_main
 
         Try
 
-            If MD5230D_VbStrings.Mid(Data, 5, 1) = "X" Then
-                Dim ErrCode As String = MD5230D_VbStrings.Right(Data, 2)
+            If MD5130D_VbStrings.Mid(Data, 5, 1) = "X" Then
+                Dim ErrCode As String = MD5130D_VbStrings.Right(Data, 2)
 
                 If (ErrCode = "00") Then
                     ''エラーコード00の場合は正常終了または中断。(Endイベント受信時に処理する)
@@ -418,8 +418,8 @@ Partial Public Class MD5230D_AP_Sample_main
                     Me.Btn_Start_CNTm_X.Enabled = True
                     CMD_DriveStatusX_ErrorMSG(ErrCode)
                 End If
-            ElseIf MD5230D_VbStrings.Mid(Data, 5, 1) = "Y" Then
-                Dim ErrCode As String = MD5230D_VbStrings.Right(Data, 2)
+            ElseIf MD5130D_VbStrings.Mid(Data, 5, 1) = "Y" Then
+                Dim ErrCode As String = MD5130D_VbStrings.Right(Data, 2)
 
                 If (ErrCode = "00") Then
                     ''エラーコード00の場合は正常終了または中断。(Endイベント受信時に処理する)
@@ -450,16 +450,16 @@ Partial Public Class MD5230D_AP_Sample_main
 
         Try
 
-            If MD5230D_VbStrings.Mid(Data, 5, 1) = "X" Then
-                Dim ErrCode As String = MD5230D_VbStrings.Right(Data, 2)
+            If MD5130D_VbStrings.Mid(Data, 5, 1) = "X" Then
+                Dim ErrCode As String = MD5130D_VbStrings.Right(Data, 2)
 
                 If ErrCode = "00" Then
                     Exit Sub
                 Else
                     CMD_DriveStatusX_ErrorMSG(ErrCode)
                 End If
-            ElseIf MD5230D_VbStrings.Mid(Data, 5, 1) = "Y" Then
-                Dim ErrCode As String = MD5230D_VbStrings.Right(Data, 2)
+            ElseIf MD5130D_VbStrings.Mid(Data, 5, 1) = "Y" Then
+                Dim ErrCode As String = MD5130D_VbStrings.Right(Data, 2)
 
                 If ErrCode = "00" Then
                     Exit Sub
@@ -486,7 +486,7 @@ Partial Public Class MD5230D_AP_Sample_main
 
             ' This reply has no axis character, so an error is shown on both the X and Y status
             ' areas.
-            Dim ErrCode As String = MD5230D_VbStrings.Right(Data, 2)
+            Dim ErrCode As String = MD5130D_VbStrings.Right(Data, 2)
             ' STAT = "IODR 91 00" の末尾のエラーコードを見る。
 
             If ErrCode = "00" Then
@@ -517,8 +517,8 @@ Partial Public Class MD5230D_AP_Sample_main
 
         Try
 
-            If MD5230D_VbStrings.Mid(Data, 5, 1) = "X" Then
-                Dim ErrCode As String = MD5230D_VbStrings.Right(Data, 2)
+            If MD5130D_VbStrings.Mid(Data, 5, 1) = "X" Then
+                Dim ErrCode As String = MD5130D_VbStrings.Right(Data, 2)
 
                 If ErrCode = "00" Then
                     Exit Sub
@@ -526,8 +526,8 @@ Partial Public Class MD5230D_AP_Sample_main
                     CMD_DriveStatusX_ErrorMSG(ErrCode)
 
                 End If
-            ElseIf MD5230D_VbStrings.Mid(Data, 5, 1) = "Y" Then
-                Dim ErrCode As String = MD5230D_VbStrings.Right(Data, 2)
+            ElseIf MD5130D_VbStrings.Mid(Data, 5, 1) = "Y" Then
+                Dim ErrCode As String = MD5130D_VbStrings.Right(Data, 2)
 
                 If ErrCode = "00" Then
                     Exit Sub
@@ -557,8 +557,8 @@ Partial Public Class MD5230D_AP_Sample_main
 
         Try
 
-            If MD5230D_VbStrings.Mid(Data, 5, 1) = "X" Then
-                ErrCode = MD5230D_VbStrings.Right(Data, 2)
+            If MD5130D_VbStrings.Mid(Data, 5, 1) = "X" Then
+                ErrCode = MD5130D_VbStrings.Right(Data, 2)
 
                 If (ErrCode = "00") Then
                     gUnit(UnitNo).SpeedEditFlag = False
@@ -568,8 +568,8 @@ Partial Public Class MD5230D_AP_Sample_main
                     CMD_DriveStatusX_ErrorMSG(ErrCode)
 
                 End If
-            ElseIf MD5230D_VbStrings.Mid(Data, 5, 1) = "Y" Then
-                ErrCode = MD5230D_VbStrings.Right(Data, 2)
+            ElseIf MD5130D_VbStrings.Mid(Data, 5, 1) = "Y" Then
+                ErrCode = MD5130D_VbStrings.Right(Data, 2)
 
                 If (ErrCode = "00") Then
                     gUnit(UnitNo).SpeedEditFlagY = False
@@ -599,9 +599,9 @@ Partial Public Class MD5230D_AP_Sample_main
 
         Try
 
-            If MD5230D_VbStrings.Mid(Data, 5, 1) = "X" Then
+            If MD5130D_VbStrings.Mid(Data, 5, 1) = "X" Then
 
-                Dim ErrCode As String = MD5230D_VbStrings.Right(Data, 2)
+                Dim ErrCode As String = MD5130D_VbStrings.Right(Data, 2)
 
                 If (ErrCode = "00") Then
                     Exit Sub
@@ -609,9 +609,9 @@ Partial Public Class MD5230D_AP_Sample_main
                     CMD_DriveStatusX_ErrorMSG(ErrCode)
 
                 End If
-            ElseIf MD5230D_VbStrings.Mid(Data, 5, 1) = "Y" Then
+            ElseIf MD5130D_VbStrings.Mid(Data, 5, 1) = "Y" Then
 
-                Dim ErrCode As String = MD5230D_VbStrings.Right(Data, 2)
+                Dim ErrCode As String = MD5130D_VbStrings.Right(Data, 2)
 
                 If (ErrCode = "00") Then
                     Exit Sub

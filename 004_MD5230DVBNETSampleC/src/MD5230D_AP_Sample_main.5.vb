@@ -16,18 +16,13 @@ Partial Public Class MD5230D_AP_Sample_main
     '/*	      	変　数												        */
     '/*------------------------------------------------------------------*/
 
-    ''' <summary>
-    ''' Set True to make the reader loop in StartOnDataReceivedDev1 stop. The loop sets it back to
-    ''' False whenever it exits.
-    ''' </summary>
-    Public Property ThreadEnd As Boolean
 
     '/*------------------------------------------------------------------*/
     '/*	      	初期処理								　		        */
     '/*------------------------------------------------------------------*/
     Private Sub InitializeForm()
 
-        Dim MyCom As New MD5230D_ComPort
+        Dim MyCom As New MD5130D_ComPort
         Dim Cnt As Integer = 0
         Dim WorkCom As String = ""
 
@@ -56,7 +51,7 @@ Partial Public Class MD5230D_AP_Sample_main
 
 
             'MD5230Dの入っているCOMポートを取り出し、Classを生成 
-            gPrcSrc = MD5230D_ComPort.GetComNames()
+            gPrcSrc = MD5130D_ComPort.GetComNames()
 
             Cnt = 1
 
@@ -67,8 +62,8 @@ Partial Public Class MD5230D_AP_Sample_main
                 If Process("Name").ToString.IndexOf(ComName) > -1 Then
 
                     'COM名を取得
-                    WorkCom = MD5230D_VbStrings.Mid(Process("Name").ToString, 1, Process("Name").ToString.Length - 1)
-                    WorkCom = MD5230D_VbStrings.Mid(WorkCom, Process("Name").ToString.IndexOf("COM", 68) + 1)  '文字列からCOMxx部分を取り出し
+                    WorkCom = MD5130D_VbStrings.Mid(Process("Name").ToString, 1, Process("Name").ToString.Length - 1)
+                    WorkCom = MD5130D_VbStrings.Mid(WorkCom, Process("Name").ToString.IndexOf("COM", 68) + 1)  '文字列からCOMxx部分を取り出し
 
                     'ユニットのCOM番号設定
                     gUnit(Cnt).ComNo = WorkCom
@@ -140,7 +135,7 @@ Partial Public Class MD5230D_AP_Sample_main
             ' A closed version window is disposed, so a new one is made. An open one is only
             ' brought to the front.
             If (mFrmVersion Is Nothing) OrElse (mFrmVersion.IsDisposed = True) Then
-                mFrmVersion = New MD5230D_Version_Information()
+                mFrmVersion = New MD5130D_Version_Information()
                 mFrmVersion.Show()
             Else
                 mFrmVersion.Focus()
@@ -241,7 +236,7 @@ Partial Public Class MD5230D_AP_Sample_main
     ''' their first three characters, not by their order.
     ''' </summary>
     Private Sub Timer_Screen_No_1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer_Screen_No_1.Tick
-        Dim MyCom As New MD5230D_ComPort
+        Dim MyCom As New MD5130D_ComPort
 
         Try
             Dim ID As Integer = 1
@@ -282,7 +277,7 @@ Partial Public Class MD5230D_AP_Sample_main
 
             ' Each reply starts with the three-letter name of the command it answers. Prefixes not
             ' listed below are ignored.
-            CtrlCmd = MD5230D_VbStrings.Mid(Command, 1, 3)
+            CtrlCmd = MD5130D_VbStrings.Mid(Command, 1, 3)
 
             Select Case CtrlCmd
                 Case "RVR"
@@ -542,11 +537,11 @@ Partial Public Class MD5230D_AP_Sample_main
             ' The RDR reply has fixed 1-based positions: "X" at 5 with its status at 7, and "Y" at
             ' 21 with its status at 23. An axis whose letter is not at its position keeps its
             ' previous lamp.
-            If MD5230D_VbStrings.Mid(Data, 5, 1) = "X" Then
+            If MD5130D_VbStrings.Mid(Data, 5, 1) = "X" Then
                 Call Show_Screen_DriveStatusX(Data)
             End If
 
-            If MD5230D_VbStrings.Mid(Data, 21, 1) = "Y" Then
+            If MD5130D_VbStrings.Mid(Data, 21, 1) = "Y" Then
                 Call Show_Screen_DriveStatusY(Data)
             End If
 
@@ -559,7 +554,7 @@ Partial Public Class MD5230D_AP_Sample_main
         Try
             ' "1" means the axis is driving. Any other character counts as stopped. Exactly one of
             ' the red and gray lamps is visible.
-            If MD5230D_VbStrings.Mid(Data, 7, 1) = "1" Then
+            If MD5130D_VbStrings.Mid(Data, 7, 1) = "1" Then
                 gUnit(1).DriveStatus = True
                 Lbl_DriveXRed.Visible = True
                 Lbl_DriveXGray.Visible = False
@@ -582,7 +577,7 @@ Partial Public Class MD5230D_AP_Sample_main
     Private Sub Show_Screen_DriveStatusY(ByVal Data As String)
 
         Try
-            If MD5230D_VbStrings.Mid(Data, 23, 1) = "1" Then
+            If MD5130D_VbStrings.Mid(Data, 23, 1) = "1" Then
                 gUnit(1).DriveStatusY = True
                 Lbl_DriveYRed.Visible = True
                 Lbl_DriveYGray.Visible = False

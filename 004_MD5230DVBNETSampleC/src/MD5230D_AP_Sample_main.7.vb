@@ -15,7 +15,7 @@ Partial Public Class MD5230D_AP_Sample_main
         Dim DriveCh As Integer = 0
         Dim rVal As Long = 0
 
-        Dim gComDev As New MD5230D_ComPort
+        Dim gComDev As New MD5130D_ComPort
 
         Lab_UnitStatus_X.Text = ""
 
@@ -74,7 +74,7 @@ Partial Public Class MD5230D_AP_Sample_main
         Dim DriveCh As Integer = 0
         Dim rVal As Long = 0
 
-        Dim gComDev As New MD5230D_ComPort
+        Dim gComDev As New MD5130D_ComPort
 
         Lab_UnitStatus_X.Text = ""
 
@@ -121,7 +121,7 @@ Partial Public Class MD5230D_AP_Sample_main
         Dim DriveCh As Integer = 0
         Dim rVal As Long = 0
 
-        Dim gComDev As New MD5230D_ComPort
+        Dim gComDev As New MD5130D_ComPort
 
         DriveCh = e_MD5230A_Screen_No.Screen_No_1
 
@@ -173,7 +173,7 @@ Partial Public Class MD5230D_AP_Sample_main
         Dim Cmd_Data As String
 
         ' Command Instance
-        Dim gComDev As New MD5230D_ComPort
+        Dim gComDev As New MD5130D_ComPort
         Dim DriveCh As Integer = 0
 
         DriveCh = e_MD5230A_Screen_No.Screen_No_1
@@ -223,7 +223,7 @@ Partial Public Class MD5230D_AP_Sample_main
     End Sub
 
     Private Sub Chk_MotorFree_X_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Chk_MotorFree_X.CheckedChanged
-        Dim gComDev As New MD5230D_ComPort
+        Dim gComDev As New MD5130D_ComPort
         Dim DriveCh As Integer
         Dim Cmd_Data As String
 
@@ -344,7 +344,7 @@ Partial Public Class MD5230D_AP_Sample_main
         Dim com_no As Integer = 0
         Dim Rcvdata As Long = 0
         Dim Drive_Status As Long = 0
-        Dim gComDev As New MD5230D_ComPort
+        Dim gComDev As New MD5130D_ComPort
         Dim Clp_Str As String = ""
         Dim i As Integer
         Dim Clp_Data As String = ""
@@ -418,7 +418,7 @@ Partial Public Class MD5230D_AP_Sample_main
 
                         ' Appends "0" when the filtered text ends with ".", so it never ends in a
                         ' bare decimal point.
-                        If MD5230D_VbStrings.Right(Clp_Str, 1) = "." Then
+                        If MD5130D_VbStrings.Right(Clp_Str, 1) = "." Then
                             Clp_Str = Clp_Str + "0"
                         End If
 
@@ -599,7 +599,7 @@ Partial Public Class MD5230D_AP_Sample_main
                             '------------------------------------------------------
                         Next i
 
-                        If MD5230D_VbStrings.Right(Clp_Str, 1) = "." Then
+                        If MD5130D_VbStrings.Right(Clp_Str, 1) = "." Then
                             Clp_Str = Clp_Str + "0"
                         End If
 

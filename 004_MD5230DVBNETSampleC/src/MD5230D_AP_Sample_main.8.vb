@@ -105,6 +105,11 @@ Partial Public Class MD5230D_AP_Sample_main
     End Enum
 #End Region
 
+    ' Screen numbers that index gUnit; screen 1 is the one X/Y unit.
+    Enum e_MD5230A_Screen_No
+        Screen_No_1 = 1
+    End Enum
+
 #Region "SPD Y Control"
     '-----------------------------------------------------------------
     'Sub ProcedureName:Txt_SPD_Y_KeyDown
@@ -167,7 +172,7 @@ Partial Public Class MD5230D_AP_Sample_main
                                 Exit For
                             End If
                         Next
-                        If MD5230D_VbStrings.Right(tempData, 1) = "." Then
+                        If MD5130D_VbStrings.Right(tempData, 1) = "." Then
                             tempData = tempData & "0"
                         End If
 
@@ -305,7 +310,7 @@ Partial Public Class MD5230D_AP_Sample_main
     Private Sub Btn_Start_ABS_Y_Click(sender As System.Object, e As System.EventArgs) Handles Btn_Start_ABS_Y.Click
         Dim CMD As String
         Dim formatedText As String
-        Dim Command As New MD5230D_ComPort
+        Dim Command As New MD5130D_ComPort
         Const UnitNo As Integer = 1
         Lab_UnitStatus_Y.Text = ""
         ' The status and the soft-limit flag are cleared before the busy check. They are reset
@@ -360,7 +365,7 @@ Partial Public Class MD5230D_AP_Sample_main
     Private Sub Btn_Start_INC_Y_Click(sender As System.Object, e As System.EventArgs) Handles Btn_Start_INC_Y.Click
         Dim CMD As String
         Dim formatedText As String
-        Dim Command As New MD5230D_ComPort
+        Dim Command As New MD5130D_ComPort
         Const UnitNo As Integer = 1
         Lab_UnitStatus_Y.Text = ""
         gSLMT_FlagY = False
@@ -406,7 +411,7 @@ Partial Public Class MD5230D_AP_Sample_main
     'Outputs          :なし
     '-----------------------------------------------------------------
     Private Sub Btn_Start_CNTm_Y_Click(sender As System.Object, e As System.EventArgs) Handles Btn_Start_CNTm_Y.Click
-        Dim Command As New MD5230D_ComPort
+        Dim Command As New MD5130D_ComPort
         Const UnitNo As Integer = 1
         Lab_UnitStatus_Y.Text = ""
         gSLMT_FlagY = False
@@ -446,7 +451,7 @@ Partial Public Class MD5230D_AP_Sample_main
     'Outputs          :なし
     '-----------------------------------------------------------------
     Private Sub Btn_Start_CNTp_Y_Click(sender As System.Object, e As System.EventArgs) Handles Btn_Start_CNTp_Y.Click
-        Dim Command As New MD5230D_ComPort
+        Dim Command As New MD5130D_ComPort
         Const UnitNo As Integer = 1
         Lab_UnitStatus_Y.Text = ""
         gSLMT_FlagY = False
@@ -485,7 +490,7 @@ Partial Public Class MD5230D_AP_Sample_main
     'Outputs          :なし
     '-----------------------------------------------------------------
     Private Sub Btn_Start_HOM_Y_Click(sender As System.Object, e As System.EventArgs) Handles Btn_Start_HOM_Y.Click
-        Dim Command As New MD5230D_ComPort
+        Dim Command As New MD5130D_ComPort
         Const UnitNo As Integer = 1
         Lab_UnitStatus_Y.Text = ""
         gSLMT_FlagY = False
@@ -526,7 +531,7 @@ Partial Public Class MD5230D_AP_Sample_main
     'Outputs          :なし
     '-----------------------------------------------------------------
     Private Sub Btn_Stop_SST_Y_Click(sender As System.Object, e As System.EventArgs) Handles Btn_Stop_SST_Y.Click
-        Dim Command As New MD5230D_ComPort
+        Dim Command As New MD5130D_ComPort
         Const UnitNo As Integer = 1
         ' SST is sent only while DriveStatusY is True. With the axis idle the click does nothing,
         ' and the direction buttons stay as they are.
@@ -570,7 +575,7 @@ Partial Public Class MD5230D_AP_Sample_main
     Private Sub Btn_Set_SPD_Y_Click(sender As System.Object, e As System.EventArgs) Handles Btn_Set_SPD_Y.Click
         Dim CMD As String
         Dim formatedText As String
-        Dim Command As New MD5230D_ComPort
+        Dim Command As New MD5130D_ComPort
         Const UnitNo As Integer = 1
         If Txt_SPD_Y.Text = "" Then
             Exit Sub
@@ -614,7 +619,7 @@ Partial Public Class MD5230D_AP_Sample_main
     'Outputs          :なし
     '-----------------------------------------------------------------
     Private Sub Chk_MotorFree_Y_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles Chk_MotorFree_Y.CheckedChanged
-        Dim Command As New MD5230D_ComPort
+        Dim Command As New MD5130D_ComPort
         Const UnitNo As Integer = 1
         ' Setting Chk_MotorFree_Y.Checked from code raises this handler again. Every branch below
         ' stores the same value in MotorFreeActiveY before it changes Checked, so the repeat call
@@ -668,7 +673,7 @@ Partial Public Class MD5230D_AP_Sample_main
     'Outputs          :なし
     '-----------------------------------------------------------------
     Private Sub Btn_Start_RST_Click(sender As System.Object, e As System.EventArgs) Handles Btn_Start_RST.Click
-        Dim Command As New MD5230D_ComPort
+        Dim Command As New MD5130D_ComPort
         Const UnitNo As Integer = 1
         ' One RST serves both axes, so both status labels are cleared. This happens before the
         ' port check, so they are cleared even when nothing is sent.

@@ -164,7 +164,7 @@ Partial Public Class MD5230D_AP_Sample_main
 
 #End Region
 
-    Private mFrmVersion As MD5230D_Version_Information
+    Private mFrmVersion As MD5130D_Version_Information
 
     'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
     <System.Diagnostics.DebuggerNonUserCode()> _

@@ -80,7 +80,7 @@ Partial Public Class MD5230D_AP_Sample_main
     '------------------------------------------------------------------------------
     Private Sub Txt_ABS_X_KeyDown(sender As Object, e As KeyEventArgs) Handles Txt_ABS_X.KeyDown
         Dim Buff_dbl As Double = 0
-        Dim comport As New MD5230D_ComPort
+        Dim comport As New MD5130D_ComPort
         Dim intLoop As Integer
         Dim sngBuff As Double = 0
         Try
@@ -148,7 +148,7 @@ Partial Public Class MD5230D_AP_Sample_main
                         Next
 
                         '最終チェック
-                        If MD5230D_VbStrings.Right(strText, 1) = "." Then
+                        If MD5130D_VbStrings.Right(strText, 1) = "." Then
                             '小数点で終わっていれば'0'を付加
                             strText = strText & "0"
                         End If
@@ -326,7 +326,7 @@ Partial Public Class MD5230D_AP_Sample_main
                         Next
 
                         '最終チェック
-                        If MD5230D_VbStrings.Right(strText, 1) = "." Then
+                        If MD5130D_VbStrings.Right(strText, 1) = "." Then
                             '小数点で終わっていれば'0'を付加
                             strText = strText & "0"
                         End If
@@ -493,7 +493,7 @@ Partial Public Class MD5230D_AP_Sample_main
                         Next
 
                         '最終チェック
-                        If MD5230D_VbStrings.Right(strText, 1) = "." Then
+                        If MD5130D_VbStrings.Right(strText, 1) = "." Then
                             '小数点で終わっていれば'0'を付加
                             strText = strText & "0"
                         End If
@@ -649,7 +649,7 @@ Partial Public Class MD5230D_AP_Sample_main
     Private Sub Btn_Start_ABS_X_Click(sender As Object, e As EventArgs) Handles Btn_Start_ABS_X.Click
 
         Dim SendData As String
-        Dim comport As New MD5230D_ComPort
+        Dim comport As New MD5130D_ComPort
 
         ' The status text and soft-limit flag are cleared before the busy check, so a rejected
         ' click still clears them.
@@ -701,7 +701,7 @@ Partial Public Class MD5230D_AP_Sample_main
     Private Sub Btn_Start_INC_X_Click(sender As Object, e As EventArgs) Handles Btn_Start_INC_X.Click
 
         Dim SendData As String
-        Dim comport As New MD5230D_ComPort
+        Dim comport As New MD5130D_ComPort
 
         Lab_UnitStatus_X.Text = ""                                  '前の応答を消す
         gSLMT_Flag = False
@@ -745,7 +745,7 @@ Partial Public Class MD5230D_AP_Sample_main
 
     Private Sub Btn_Start_CNTm_X_Click(sender As Object, e As EventArgs) Handles Btn_Start_CNTm_X.Click
 
-        Dim comport As New MD5230D_ComPort
+        Dim comport As New MD5130D_ComPort
 
         Lab_UnitStatus_X.Text = ""                                  '前の応答を消す
         gSLMT_Flag = False

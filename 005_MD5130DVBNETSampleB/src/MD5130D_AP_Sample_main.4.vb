@@ -1,7 +1,6 @@
 Partial Public Class MD5130D_AP_Sample_main
     Inherits System.Windows.Forms.Form
 
-    Public Property ThreadEnd As Boolean = False
 
     ''' <summary>
     ''' Holds indices 0 through 50, which is 51 slots. It is left empty here, and its contents come

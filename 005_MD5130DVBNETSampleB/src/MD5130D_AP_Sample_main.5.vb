@@ -16,8 +16,6 @@ Partial Public Class MD5130D_AP_Sample_main
 
 #End Region
 
-    'スレッド制御
-    Public Property ThreadEnd As Boolean
 
 #Region "スレッド"
 

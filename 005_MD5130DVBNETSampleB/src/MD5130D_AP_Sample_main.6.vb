@@ -3,12 +3,6 @@ Option Explicit On
 Partial Public Class MD5130D_AP_Sample_main
 	Inherits System.Windows.Forms.Form
 	
-	''' <summary>
-	''' Custom numeric format with digit grouping and no decimals, e.g. 1234567 shows as "1,234,567"
-	''' under a culture that groups with commas.
-	''' </summary>
-	Public Const FormattingConst As String = _
-										"#,0"
 	
 	'****************************************************************
 	'   Comando

@@ -18,7 +18,6 @@ Partial Public Class MD5130D_AP_Sample_main
 
     End Sub
 
-    Private _ThreadEnd As Boolean = False
 
     ''' <summary>
     ''' VB array bounds are inclusive, so this has 51 slots, indexes 0 to 50.
