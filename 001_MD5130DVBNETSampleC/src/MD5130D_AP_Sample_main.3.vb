@@ -167,9 +167,9 @@ Partial Public Class MD5130D_AP_Sample_main
             ' ports are closed.
             ThreadEnd = True
             Me.Timer_Screen_No_1.Enabled = False
-            ' The loop ends only when ThreadEnd is set back to False. DoEvents keeps the message
-            ' queue pumping during the wait, so queued handlers can still run.
-            While (True)
+            ' The loop ends when the reader loop sets ThreadEnd back to False; that loop only runs
+            ' on an open port. DoEvents keeps the message queue pumping during the wait.
+            While gUnit(1).gSerialPort IsNot Nothing AndAlso gUnit(1).gSerialPort.IsOpen
                 Application.DoEvents()
                 Thread.Sleep(10)
                 Application.DoEvents()
