@@ -46,7 +46,6 @@ import time
 import tty
 
 HERE = os.path.dirname(os.path.abspath(__file__))
-DEFAULT_NAME = "NOVA electronics MD Series USB to RS232C Converter Virtual COM Port"
 PNP_FILE = "pnp-devices.txt"
 
 
@@ -495,7 +494,7 @@ def main():
     parser.add_argument("--port", default="COM5", help="port name linked in the folder (default COM5)")
     parser.add_argument("--dir", default=".", help="folder of the COMn link and pnp-devices.txt (default .)")
     parser.add_argument("--axes", type=int, choices=(1, 2), default=1)
-    parser.add_argument("--name", default=DEFAULT_NAME, help="the converter's Plug and Play name")
+    parser.add_argument("--name", required=True, help="the converter's Plug and Play name (the program's ComName)")
     parser.add_argument("--id", default="01", help="unit id (two characters)")
     parser.add_argument("--unit-name", default=None, help="unit name in RVR")
     parser.add_argument("--version", default=None, help="firmware version in RVR")

@@ -8,6 +8,8 @@ Imports Xunit
 Public Class UpdaterTests
 
     Private Shared ReadOnly ControllerScript As String = Path.GetFullPath(Path.Combine(GetType(UpdaterTests).Assembly.Location, "..", "..", "..", "..", "..", "..", "stubs", "controller", "controller.py"))
+    ' The converter name the updater looks for (its own constant).
+    Private Shared ReadOnly ConverterName As String = CStr(GetType(MDFWUpdate.MDUpdaterIF).GetField("novaName", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing))
     Private ExitCode As Integer
 
     Public Sub New()
@@ -32,7 +34,7 @@ Public Class UpdaterTests
         File.WriteAllLines(Path.Combine(folder, "OTHER.mot"), MotLines())
         Dim board As Process = Nothing
         If options IsNot Nothing Then
-            board = Process.Start(New ProcessStartInfo("python3", $"""{ControllerScript}"" --port COM7 --board BOARD1 {options}") With {.WorkingDirectory = folder, .UseShellExecute = False})
+            board = Process.Start(New ProcessStartInfo("python3", $"""{ControllerScript}"" --port COM7 --name ""{ConverterName}"" --board BOARD1 {options}") With {.WorkingDirectory = folder, .UseShellExecute = False})
             Dim started = Stopwatch.StartNew()
             Do Until File.Exists(Path.Combine(folder, "pnp-devices.txt")) OrElse started.ElapsedMilliseconds > 10000
                 Threading.Thread.Sleep(50)
