@@ -205,13 +205,13 @@ Partial Public Class MD5230D_AP_Sample_main
                 Return
             End If
 
-            ' Waits until ThreadEnd is cleared elsewhere. DoEvents on each side of the 10 ms sleep
-            ' keeps the form pumping messages while closing waits.
+            ' Waits until the reader loop, which only runs on an open port, clears ThreadEnd.
+            ' DoEvents around the 10 ms sleep keeps the form pumping messages while closing waits.
             Do
                 Application.DoEvents()
                 System.Threading.Thread.Sleep(10)
                 Application.DoEvents()
-            Loop While ThreadEnd
+            Loop While ThreadEnd AndAlso gUnit(1).gSerialPort.IsOpen
 
             ' Ports are closed only after the wait, and only where one was created.
             For i = 1 To 1

@@ -174,10 +174,9 @@ Partial Public Class MD5130D_AP_Sample_main
                 Exit Sub
             End If
 
-            ' This loop ends only when something else sets ThreadEnd back to False. The DoEvents
-            ' calls keep the UI thread pumping messages during the wait. If ThreadEnd is never
-            ' cleared, the form never finishes closing.
-            Do While True
+            ' Ends when the reader loop sets ThreadEnd back to False; that loop only runs on an open
+            ' port. The DoEvents calls keep the UI thread pumping messages during the wait.
+            Do While gUnit(index).gSerialPort.IsOpen
                 Application.DoEvents()
                 System.Threading.Thread.Sleep(10)
                 Application.DoEvents()
