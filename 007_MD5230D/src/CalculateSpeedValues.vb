@@ -3,11 +3,11 @@ Option Explicit On
 
 Public Class CalculateSpeedValues
     ''' <summary>
-    ''' Selects which value Calculate produces, as a CalculateSpeedEnum value.
+    ''' Selects which value Calculate produces, as a SharedEnum.CalculateSpeed value.
     ''' </summary>
     Private _mCalculateMode As Short
     ''' <summary>
-    ''' Selects which inputs the formulas use, as a CalculateSpeedModeEnum value.
+    ''' Selects which inputs the formulas use, as a SharedEnum.SpeedMode value.
     ''' </summary>
     Private _mCalculateSpeedMode As Short
     Private _mStartSpeed As Integer
@@ -27,7 +27,7 @@ Public Class CalculateSpeedValues
     Private Const mAccelerationRateMaxValue As Integer = 536870911
     Private Const mAccelerationIncreaseMaxValue As Integer = 1073741823
     ''' <summary>
-    ''' StartSpeed results are kept within 10 through 500000, although the ACCELERATION_TIME path
+    ''' StartSpeed results are kept within 10 through 500000, although the Trapezoid1 path
     ''' applies only the lower bound.
     ''' </summary>
     Private Const mStartSpeedMinValue As Integer = 10
@@ -130,21 +130,21 @@ Public Class CalculateSpeedValues
         Try
             ' An unmatched CalculateMode leaves the function's default return value of 0.
             Select Case CalculateMode
-                Case CalculateSpeedEnum.ACCELERATION_RATE
+                Case SharedEnum.CalculateSpeed.AccelerationRate
                     Calculate = GetAcceretationRate()
-                Case CalculateSpeedEnum.DECELERATION_RATE
+                Case SharedEnum.CalculateSpeed.DecelerationRate
                     Calculate = GetDeceretationRate()
-                Case CalculateSpeedEnum.ACCELERATION_INCREASE
+                Case SharedEnum.CalculateSpeed.AccelerationIncrease
                     Calculate = GetAcceretationIncrease()
-                Case CalculateSpeedEnum.DECELERATION_INCREASE
+                Case SharedEnum.CalculateSpeed.DecelerationIncrease
                     Calculate = GetDeceretationIncrease()
-                Case CalculateSpeedEnum.START_SPEED
+                Case SharedEnum.CalculateSpeed.StartSpeed
                     Calculate = GetStartSpeedCalculate()
-                Case CalculateSpeedEnum.DECELERATION_TIME
+                Case SharedEnum.CalculateSpeed.CheckDecelerationRate
                     Calculate = CheckDecelerationTime()
-                Case CalculateSpeedEnum.MIN_ACCELERATION_TIME
+                Case SharedEnum.CalculateSpeed.CheckAccelerationTime
                     Calculate = CheckMinimumAcccelerationTime()
-                Case CalculateSpeedEnum.MIN_DECELERATION_TIME
+                Case SharedEnum.CalculateSpeed.CheckDecelerationTime
                     Calculate = CheckMinimumDeccelerationTime()
             End Select
         Catch ex As Exception
@@ -166,9 +166,9 @@ Public Class CalculateSpeedValues
         Try
             Dim Values As Double
             Select Case CalculateSpeedMode
-                Case CalculateSpeedModeEnum.DRIVE_SPEED
+                Case SharedEnum.SpeedMode.Constant
                     Values = mAccelerationMinValue
-                Case CalculateSpeedModeEnum.ACCELERATION_TIME
+                Case SharedEnum.SpeedMode.Trapezoid1
                     ' AccelerationTime is in milliseconds. The "/" operator divides in Double, so
                     ' 200 / 1000 is 0.2 and is not truncated. For example, DriveSpeed 10000 and
                     ' 200 ms give 50000. A time of 0 gives infinity, which clamps to the maximum.
@@ -181,7 +181,7 @@ Public Class CalculateSpeedValues
                         Case Values >= mAccelerationRateMaxValue
                             Values = mAccelerationRateMaxValue
                     End Select
-                Case CalculateSpeedModeEnum.START_SPEED, CalculateSpeedModeEnum.START_AND_DRIVE_SPEED
+                Case SharedEnum.SpeedMode.Trapezoid2, SharedEnum.SpeedMode.Trapezoid3
                     ' CDbl makes the subtraction run in Double. A span of zero or less clamps to
                     ' the minimum of 1.
                     Values = (CDbl(DriveSpeed) - StartSpeed) / (AccelerationTime / 1000)
@@ -191,7 +191,7 @@ Public Class CalculateSpeedValues
                         Case Values >= mAccelerationRateMaxValue
                             Values = mAccelerationRateMaxValue
                     End Select
-                Case CalculateSpeedModeEnum.ACCELERATION_INCREASE, CalculateSpeedModeEnum.DECELERATION_INCREASE
+                Case SharedEnum.SpeedMode.SCurve1, SharedEnum.SpeedMode.SCurve2
                     ' In the increase modes the rate is pinned at its maximum.
                     Values = mAccelerationRateMaxValue
             End Select
@@ -214,9 +214,9 @@ Public Class CalculateSpeedValues
         Try
             Dim Values As Double
             Select Case CalculateSpeedMode
-                Case CalculateSpeedModeEnum.DRIVE_SPEED, CalculateSpeedModeEnum.ACCELERATION_TIME, CalculateSpeedModeEnum.START_SPEED, CalculateSpeedModeEnum.ACCELERATION_INCREASE, CalculateSpeedModeEnum.DECELERATION_INCREASE
+                Case SharedEnum.SpeedMode.Constant, SharedEnum.SpeedMode.Trapezoid1, SharedEnum.SpeedMode.Trapezoid2, SharedEnum.SpeedMode.SCurve1, SharedEnum.SpeedMode.SCurve2
                     Values = mAccelerationMinValue
-                Case CalculateSpeedModeEnum.START_AND_DRIVE_SPEED
+                Case SharedEnum.SpeedMode.Trapezoid3
                     ' Uses DecelerationTime, not AccelerationTime. Every other mode yields the
                     ' minimum of 1.
                     Values = (CDbl(DriveSpeed) - StartSpeed) / (DecelerationTime / 1000)
@@ -244,10 +244,10 @@ Public Class CalculateSpeedValues
         Try
             Dim Values As Double
             Select Case CalculateSpeedMode
-                Case CalculateSpeedModeEnum.DRIVE_SPEED, CalculateSpeedModeEnum.ACCELERATION_TIME, CalculateSpeedModeEnum.START_SPEED, _
-                    CalculateSpeedModeEnum.START_AND_DRIVE_SPEED
+                Case SharedEnum.SpeedMode.Constant, SharedEnum.SpeedMode.Trapezoid1, SharedEnum.SpeedMode.Trapezoid2, _
+                    SharedEnum.SpeedMode.Trapezoid3
                     Values = mAccelerationMinValue
-                Case CalculateSpeedModeEnum.ACCELERATION_INCREASE
+                Case SharedEnum.SpeedMode.SCurve1
                     ' Jerk value 4 * DriveSpeed / t², with t in seconds. For example, DriveSpeed
                     ' 10000 and 200 ms give 40000 / 0.04 = 1000000. The 4.0 literal keeps the
                     ' product in Double, so large speeds cannot overflow Integer.
@@ -258,7 +258,7 @@ Public Class CalculateSpeedValues
                         Case Values >= mAccelerationIncreaseMaxValue
                             Values = mAccelerationIncreaseMaxValue
                     End Select
-                Case CalculateSpeedModeEnum.DECELERATION_INCREASE
+                Case SharedEnum.SpeedMode.SCurve2
                     ' Same form, using the speed span DriveSpeed - StartSpeed instead of
                     ' DriveSpeed. A drive speed below the start speed gives a negative value,
                     ' which clamps to 1.
@@ -288,9 +288,9 @@ Public Class CalculateSpeedValues
         Try
             Dim Values As Double
             Select Case CalculateSpeedMode
-                Case CalculateSpeedModeEnum.DRIVE_SPEED, CalculateSpeedModeEnum.ACCELERATION_TIME, CalculateSpeedModeEnum.START_SPEED, CalculateSpeedModeEnum.START_AND_DRIVE_SPEED
+                Case SharedEnum.SpeedMode.Constant, SharedEnum.SpeedMode.Trapezoid1, SharedEnum.SpeedMode.Trapezoid2, SharedEnum.SpeedMode.Trapezoid3
                     Values = mAccelerationMinValue
-                Case CalculateSpeedModeEnum.ACCELERATION_INCREASE
+                Case SharedEnum.SpeedMode.SCurve1
                     ' Same as the acceleration increase, but divides by DecelerationTime.
                     Values = Math.Round((4.0 * DriveSpeed) / (DecelerationTime / 1000) ^ 2, MidpointRounding.AwayFromZero)
                     Select Case True
@@ -299,7 +299,7 @@ Public Class CalculateSpeedValues
                         Case Values >= mAccelerationIncreaseMaxValue
                             Values = mAccelerationIncreaseMaxValue
                     End Select
-                Case CalculateSpeedModeEnum.DECELERATION_INCREASE
+                Case SharedEnum.SpeedMode.SCurve2
                     Values = Math.Round((4.0 * (CDbl(DriveSpeed) - StartSpeed)) / (DecelerationTime / 1000) ^ 2, MidpointRounding.AwayFromZero)
                     Select Case True
                         Case Values <= mAccelerationMinValue
@@ -325,9 +325,9 @@ Public Class CalculateSpeedValues
             Dim Values As Double
             ' A mode not listed leaves Values at 0, so 0 is returned.
             Select Case CalculateSpeedMode
-                Case CalculateSpeedModeEnum.DRIVE_SPEED
+                Case SharedEnum.SpeedMode.Constant
                     Values = DriveSpeed
-                Case CalculateSpeedModeEnum.ACCELERATION_TIME
+                Case SharedEnum.SpeedMode.Trapezoid1
                     ' Uses whatever AccelerationRate was last stored, so the rate must be
                     ' calculated first. For example, a rate of 50000 gives a square root of 223.6,
                     ' which rounds to 224. Only a lower bound is applied here.
@@ -338,9 +338,9 @@ Public Class CalculateSpeedValues
                         Case Else
 
                     End Select
-                Case CalculateSpeedModeEnum.START_SPEED, CalculateSpeedModeEnum.DECELERATION_INCREASE, CalculateSpeedModeEnum.START_AND_DRIVE_SPEED
+                Case SharedEnum.SpeedMode.Trapezoid2, SharedEnum.SpeedMode.SCurve2, SharedEnum.SpeedMode.Trapezoid3
                     Values = StartSpeed
-                Case CalculateSpeedModeEnum.ACCELERATION_INCREASE
+                Case SharedEnum.SpeedMode.SCurve1
                     ' For example, an AccelerationIncrease of 1000000 has a square root of 1000,
                     ' and dividing by 10 gives 100. The result is clamped to 10 through 500000.
                     Values = Math.Round(Math.Sqrt(AccelerationIncrease) / 10, MidpointRounding.AwayFromZero)
@@ -367,7 +367,7 @@ Public Class CalculateSpeedValues
         Dim Values As Integer = 1
         Try
             Select Case CalculateSpeedMode
-                Case CalculateSpeedModeEnum.START_AND_DRIVE_SPEED
+                Case SharedEnum.SpeedMode.Trapezoid3
                     ' The deceleration setting passes (1) only when it is no more than the
                     ' acceleration rate scaled by DriveSpeed / 8000000 and rounded half away from
                     ' zero. For example, AccelerationRate 50000 and DriveSpeed 10000 give 62.5,
@@ -377,7 +377,7 @@ Public Class CalculateSpeedValues
                     Else
                         Values = 0
                     End If
-                Case CalculateSpeedModeEnum.DRIVE_SPEED, CalculateSpeedModeEnum.ACCELERATION_TIME, CalculateSpeedModeEnum.START_SPEED, CalculateSpeedModeEnum.ACCELERATION_INCREASE, CalculateSpeedModeEnum.DECELERATION_INCREASE
+                Case SharedEnum.SpeedMode.Constant, SharedEnum.SpeedMode.Trapezoid1, SharedEnum.SpeedMode.Trapezoid2, SharedEnum.SpeedMode.SCurve1, SharedEnum.SpeedMode.SCurve2
                     Values = 0
             End Select
         Catch ex As Exception
@@ -395,14 +395,14 @@ Public Class CalculateSpeedValues
         Dim ValueReturn As Integer = AccelerationTime
         Try
             Select Case CalculateSpeedMode
-                Case CalculateSpeedModeEnum.ACCELERATION_TIME, CalculateSpeedModeEnum.START_SPEED, CalculateSpeedModeEnum.START_AND_DRIVE_SPEED
+                Case SharedEnum.SpeedMode.Trapezoid1, SharedEnum.SpeedMode.Trapezoid2, SharedEnum.SpeedMode.Trapezoid3
                     ' Relies on AccelerationRate already holding the clamped result of the
                     ' ACCELERATION_RATE calculation. Only a rate clamped to the minimum triggers
                     ' the search.
                     If AccelerationRate = mAccelerationMinValue Then
                         ValueReturn = CheckMinimumAcccelerationTimeLow()
                     End If
-                Case CalculateSpeedModeEnum.ACCELERATION_INCREASE, CalculateSpeedModeEnum.DECELERATION_INCREASE
+                Case SharedEnum.SpeedMode.SCurve1, SharedEnum.SpeedMode.SCurve2
                     If AccelerationRate = mAccelerationMinValue Then
                         ValueReturn = CheckMinimumAcccelerationTimeLow()
                     End If
@@ -427,7 +427,7 @@ Public Class CalculateSpeedValues
         Try
             Dim Values As Double
             Select Case CalculateSpeedMode
-                Case CalculateSpeedModeEnum.ACCELERATION_INCREASE
+                Case SharedEnum.SpeedMode.SCurve1
                     For i As Integer = 0 To 10000 Step 1
                         ' Lengthens the time 1 ms at a time, starting from the current value (i =
                         ' 0), until the increase fits under the maximum. If no time within 10000
@@ -438,7 +438,7 @@ Public Class CalculateSpeedValues
                             Exit For
                         End If
                     Next
-                Case CalculateSpeedModeEnum.DECELERATION_INCREASE
+                Case SharedEnum.SpeedMode.SCurve2
                     For i As Integer = 0 To 10000 Step 1
                         Values = Math.Round(((4.0 * DriveSpeed) - StartSpeed) / ((AccelerationTime / 1000) + (i / 1000)) ^ 2, MidpointRounding.AwayFromZero)
                         If Values <= mAccelerationIncreaseMaxValue Then
@@ -463,7 +463,7 @@ Public Class CalculateSpeedValues
         Try
             Dim Values As Double
             Select Case CalculateSpeedMode
-                Case CalculateSpeedModeEnum.ACCELERATION_TIME
+                Case SharedEnum.SpeedMode.Trapezoid1
                     For i As Integer = 0 To 10000 Step 1
                         ' Shortens the time 1 ms at a time until the rate reaches the minimum of
                         ' 1. For example, DriveSpeed 1 and 2000 ms give 0.5, and i = 1000 gives
@@ -475,7 +475,7 @@ Public Class CalculateSpeedValues
                             Exit For
                         End If
                     Next
-                Case CalculateSpeedModeEnum.START_SPEED, CalculateSpeedModeEnum.START_AND_DRIVE_SPEED
+                Case SharedEnum.SpeedMode.Trapezoid2, SharedEnum.SpeedMode.Trapezoid3
                     For i As Integer = 0 To 10000 Step 1
                         Values = (CDbl(DriveSpeed) - StartSpeed) / ((AccelerationTime - i) / 1000)
                         If Values >= mAccelerationMinValue Then
@@ -483,7 +483,7 @@ Public Class CalculateSpeedValues
                             Exit For
                         End If
                     Next
-                Case CalculateSpeedModeEnum.ACCELERATION_INCREASE
+                Case SharedEnum.SpeedMode.SCurve1
                     For i As Integer = 0 To 10000 Step 1
                         Values = Math.Round((4.0 * DriveSpeed) / ((AccelerationTime - i) / 1000) ^ 2, MidpointRounding.AwayFromZero)
                         If Values >= mAccelerationMinValue Then
@@ -491,7 +491,7 @@ Public Class CalculateSpeedValues
                             Exit For
                         End If
                     Next
-                Case CalculateSpeedModeEnum.DECELERATION_INCREASE
+                Case SharedEnum.SpeedMode.SCurve2
                     For i As Integer = 0 To 10000 Step 1
                         Values = Math.Round(((4.0 * DriveSpeed) - StartSpeed) / ((AccelerationTime - i) / 1000) ^ 2, MidpointRounding.AwayFromZero)
                         If Values >= mAccelerationMinValue Then
@@ -515,7 +515,7 @@ Public Class CalculateSpeedValues
         Dim ValueReturn As Integer = DecelerationTime
         Try
             Select Case CalculateSpeedMode
-                Case CalculateSpeedModeEnum.START_AND_DRIVE_SPEED
+                Case SharedEnum.SpeedMode.Trapezoid3
                     ' Relies on DecelerationRate already holding the clamped result of the
                     ' DECELERATION_RATE calculation.
                     If DecelerationRate = mAccelerationMinValue Then
@@ -537,7 +537,7 @@ Public Class CalculateSpeedValues
         Try
             Dim Values As Double
             Select CalculateSpeedMode
-                Case CalculateSpeedModeEnum.START_AND_DRIVE_SPEED
+                Case SharedEnum.SpeedMode.Trapezoid3
                     For i As Integer = 0 To 10000 Step 1
                         Values = (CDbl(DriveSpeed) - StartSpeed) / ((DecelerationTime - i) / 1000)
                         If Values >= mAccelerationMinValue Then

@@ -210,7 +210,7 @@ Public Class CheckItem
             ' the caller must run a numeric check first. The limits are the Int32 range,
             ' inclusive.
             If Double.Parse(Value) < -2147483648.0R Or Double.Parse(Value) > 2147483647.0R Then
-                Err = ErrorLists.InputDataOutOfRange503
+                Err = SharedEnum.InputStatus.RangeError
             End If
 
         Catch ex As Exception
@@ -240,9 +240,9 @@ Public Class CheckItem
             ' other than 1 gives 507.
             If Double.Parse(Value) < RangeFrom Or Double.Parse(Value) > RangeTo Then
                 If Mode = 1 Then
-                    Err = ErrorLists.InputDataOutOfRange503
+                    Err = SharedEnum.InputStatus.RangeError
                 Else
-                    Err = ErrorLists.InputDataOutOfRange507
+                    Err = SharedEnum.InputStatus.RangeError2
                 End If
             End If
 
@@ -271,7 +271,7 @@ Public Class CheckItem
 
             ' Zero and MaxValue both pass; negative values give 509.
             If Double.Parse(Value) < 0.0R Or Double.Parse(Value) > MaxValue Then
-                Err = ErrorLists.InputDataOutOfRange509
+                Err = SharedEnum.InputStatus.RangeError3
             End If
 
         Catch ex As Exception
@@ -299,7 +299,7 @@ Public Class CheckItem
             ' Integer.Parse throws on decimals such as "1.0", so only whole line numbers 1 to 1000
             ' are accepted.
             If Integer.Parse(Value) < 1 Or Integer.Parse(Value) > 1000 Then
-                Err = ErrorLists.InputDataOutOfRange503
+                Err = SharedEnum.InputStatus.RangeError
             End If
 
         Catch ex As Exception
@@ -353,7 +353,7 @@ Public Class CheckItem
             ' Exact match only. An empty or Nothing Value gives 505.
             If Me.Value = "+" OrElse Me.Value = "-" Then
             Else
-                Err = ErrorLists.InputDataOutOfRange505
+                Err = SharedEnum.InputStatus.DirectionError
             End If
 
         Catch ex As Exception
@@ -473,7 +473,7 @@ Public Class CheckItem
             ' Integer.Parse throws on fractions or values beyond Int32. 1 to 65535 inclusive pass.
             If Integer.Parse(Value) >= 1 AndAlso Integer.Parse(Value) <= 65535 Then
             Else
-                Err = ErrorLists.InputDataOutOfRange503
+                Err = SharedEnum.InputStatus.RangeError
             End If
 
         Catch ex As Exception
@@ -869,9 +869,9 @@ Public Class CheckItem
             ' returns 0 even when the value is out of range.
             If Double.Parse(Value) < 1 OrElse Double.Parse(Value) > 255 Then
                 If Mode = 1 Then
-                    Err = ErrorLists.InputDataOutOfRange503
+                    Err = SharedEnum.InputStatus.RangeError
                 ElseIf Mode = 2 Then
-                    Err = ErrorLists.InputDataOutOfRange507
+                    Err = SharedEnum.InputStatus.RangeError2
                 End If
             End If
 
@@ -900,9 +900,9 @@ Public Class CheckItem
             ' Same rules as CheckInputItemRpt with range 1 to 65535.
             If Double.Parse(Value) < 1 OrElse Double.Parse(Value) > 65535 Then
                 If Mode = 1 Then
-                    Err = ErrorLists.InputDataOutOfRange503
+                    Err = SharedEnum.InputStatus.RangeError
                 ElseIf Mode = 2 Then
-                    Err = ErrorLists.InputDataOutOfRange507
+                    Err = SharedEnum.InputStatus.RangeError2
                 End If
             End If
 
@@ -931,9 +931,9 @@ Public Class CheckItem
             ' Same rules as CheckInputItemRpt with range 1 to 500000.
             If Double.Parse(Value) < 1 OrElse Double.Parse(Value) > 500000 Then
                 If Mode = 1 Then
-                    Err = ErrorLists.InputDataOutOfRange503
+                    Err = SharedEnum.InputStatus.RangeError
                 ElseIf Mode = 2 Then
-                    Err = ErrorLists.InputDataOutOfRange507
+                    Err = SharedEnum.InputStatus.RangeError2
                 End If
             End If
 
@@ -963,9 +963,9 @@ Public Class CheckItem
             ' or 2 returns 0 when out of range.
             If Integer.Parse(Value) < 1 Or Integer.Parse(Value) > 4 Then
                 If Mode = 1 Then
-                    Err = ErrorLists.InputDataOutOfRange503
+                    Err = SharedEnum.InputStatus.RangeError
                 ElseIf Mode = 2 Then
-                    Err = ErrorLists.InputDataOutOfRange507
+                    Err = SharedEnum.InputStatus.RangeError2
                 End If
             End If
 

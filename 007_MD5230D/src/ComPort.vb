@@ -160,6 +160,12 @@ Public Class ComPort
             Throw
         End Try
     End Function
+    ''' <summary>
+    ''' 通信データのクリア：受信済みで読まれていないデータを捨てる
+    ''' </summary>
+    Public Sub Clear()
+        If gSerialPort IsNot Nothing AndAlso gSerialPort.IsOpen Then gSerialPort.DiscardInBuffer()
+    End Sub
 #Region "Configuration_SendCommand周り"
     ''' <summary>
     ''' 引数のコントロールエレメント指定でそのユニットの機種名に相当する数値を返す
@@ -224,8 +230,8 @@ Public Class ComPort
         Try
             Dim k As Integer = 0
             While k <= gUnit.Length - 1
-                If UnitId = gUnit(k).Id() Then
-                    result = gUnit(k).Version()
+                If UnitId = gUnit(k).Id Then
+                    result = gUnit(k).Version
                     Exit While
                 End If
                 k = k + 1
@@ -244,23 +250,23 @@ Public Class ComPort
     Public Shared Function GetUnitAxis(ByVal UnitId As String) As Integer
         Dim result As Integer
         Try
-            result = DeviceAxisEnum.OtherMode
+            result = SharedEnum.Axis.One
 
             If UnitId = "" Then
-                result = DeviceAxisEnum.Dual
+                result = SharedEnum.Axis.Two
             Else
                 For i As Integer = 0 To gUnit.Length - 1
                     ' A UnitId shorter than two characters makes Substring throw. The exception is
-                    ' swallowed and OtherMode is returned.
+                    ' swallowed and Axis.One is returned.
                     If gUnit(i).Id = UnitId.Substring(0, 2) Then 'それがあるユニットならば
                         result = CInt(gUnit(i).Axis)
                         Exit For
                     End If
                 Next
-                ' A matching unit whose Axis converts to 0 is reported as Dual, the same as an
+                ' A matching unit whose Axis converts to 0 is reported as Axis.Two, the same as an
                 ' empty UnitId.
                 If result = 0 Then
-                    result = DeviceAxisEnum.Dual
+                    result = SharedEnum.Axis.Two
                 End If
             End If
         Catch ex0 As UnauthorizedAccessException
@@ -708,37 +714,37 @@ Public Class ComPort
         Try
             ' A Mode not listed here returns False.
             Select Case Mode
-                Case SubMode.Connect
+                Case ActionContition.Connect
                     If gConnectFlg = True Then '接続されている時だけ（電源ON ==　ON）
                         result = True
                     End If
-                Case SubMode.JogFeed
+                Case ActionContition.ConnectNoPrgm
                     '接続されている時、かつプログラム実行処理中でない時
                     If gConnectFlg = True AndAlso gProgramExecFlg = False Then
                         result = True
                     End If
-                Case SubMode.RunMode
+                Case ActionContition.ConnectNoPrgmNoDrive
                     'gRtnDriveResponseで送信コマンドを特定　⇒　Driveコマンド完了で制御解除しているEndステートを制御
                     If gConnectFlg = True AndAlso gDriveFlg = False AndAlso gProgramExecFlg = False Then
                         result = True
                     End If
-                Case SubMode.StopMode
+                Case ActionContition.ConnectNoPrgmDrive
                     '動作中　⇒　STOP有効にする
                     If gConnectFlg = True AndAlso gDriveFlg = True AndAlso gProgramExecFlg = False Then
                         result = True
                     Else
                         result = False
                     End If
-                Case SubMode.ProgramMode
+                Case ActionContition.ConnectPrgm
                     If gConnectFlg = True AndAlso gProgramExecFlg = True Then
                         result = True
                     End If
-                Case SubMode.ProgramStopMode
+                Case ActionContition.ConnectPrgmNoDrive
                     '動作中　⇒　STOP有効にする
                     If gConnectFlg = True AndAlso gDriveFlg = False AndAlso gProgramExecFlg = True Then
                         result = True
                     End If
-                Case SubMode.ProgramDriveStop
+                Case ActionContition.ConnectPrgmDrive
                 Case 20
                     '切断されている時
                     If gConnectFlg = False Then

@@ -169,11 +169,11 @@ Public Class FileAccess
         Dim FileName As String
 
         Try
-            ' Any mode other than MD51Mode uses the OperationMD52 folder.
-            If Globals.gExecMode = ExecMode.MD51Mode Then
-                OperationDir = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\Example Devices\OperationMD51\"
+            ' Any mode other than AnAxis uses the OperationMD52 folder.
+            If Globals.gExecMode = SharedEnum.ExecMode.AnAxis Then
+                OperationDir = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\Sample Devices\OperationMD51\"
             Else
-                OperationDir = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\Example Devices\OperationMD52\"
+                OperationDir = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\Sample Devices\OperationMD52\"
             End If
 
             If (Directory.Exists(OperationDir)) Then
@@ -319,7 +319,7 @@ Public Class FileAccess
                                 ' culture with "." as decimal separator, "0010.50" becomes "10.5".
                                 ' Text that fails the check is written as entered.
                                 CheckItem.Value = curValue
-                                If CheckItem.CheckInputItemMandatoryNumeric("") = ValidationStatusCode.NoError Then
+                                If CheckItem.CheckInputItemMandatoryNumeric("") = SharedEnum.InputStatus.Ok Then
                                     OutStr = Port.GetPositionPulseValue("X", Double.Parse(curValue).ToString())
                                 Else
                                     OutStr = curValue
@@ -342,7 +342,7 @@ Public Class FileAccess
                                         ' The check runs on the converted text, not on the input.
                                         ' If it fails, OutStr stays "" and the DATA field is
                                         ' written empty.
-                                        If CheckItem.CheckInputItemMandatoryNumeric("") = ValidationStatusCode.NoError Then
+                                        If CheckItem.CheckInputItemMandatoryNumeric("") = SharedEnum.InputStatus.Ok Then
                                             OutStr = workStr & AfterComma
                                         End If
                                     Else
@@ -652,7 +652,7 @@ Public Class FileAccess
                                     "POS", "LNI", "CEN", "CCW", "CWI", "WTP"
 
                                 CheckItem.Value = curValue
-                                If CheckItem.CheckInputItemMandatoryNumeric("") = ValidationStatusCode.NoError Then
+                                If CheckItem.CheckInputItemMandatoryNumeric("") = SharedEnum.InputStatus.Ok Then
                                     OutStr = Port.GetPositionPulseValue("Y", Double.Parse(curValue).ToString())
                                 Else
                                     OutStr = curValue
@@ -667,7 +667,7 @@ Public Class FileAccess
                                         workStr = Port.GetPositionPulseValue("Y", Double.Parse(curValue.Substring(0, HitIndex)).ToString())
                                         AfterComma = curValue.Substring(HitIndex)
                                         CheckItem.Value = workStr
-                                        If CheckItem.CheckInputItemMandatoryNumeric("") = ValidationStatusCode.NoError Then
+                                        If CheckItem.CheckInputItemMandatoryNumeric("") = SharedEnum.InputStatus.Ok Then
                                             OutStr = workStr & AfterComma
                                         End If
                                     Else

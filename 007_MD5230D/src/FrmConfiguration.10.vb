@@ -51,9 +51,9 @@ Partial Public Class FrmConfiguration
                 MakeCommand()
 
                 '■ データの転送
-                Globals.gResponseMode = ResMode.Resp_ACK
+                Globals.gResponseMode = SharedEnum.Response.ConfigurationSet
                 '送信コマンドの送信
-                Globals.gExecMode = ComPort.ExecMode.Exec_Single
+                Globals.gExecMode = SharedEnum.ExecMode.AnAxis
 
 
                 ' The main timer is stopped and given its longest interval, and the data-received
@@ -94,7 +94,7 @@ Partial Public Class FrmConfiguration
                     Console.WriteLine("[SetSaveParameters]Send:" & Globals.gConfigurationCommands(0))
                 Else
                     Ret = 1
-                    Globals.gResponseMode = ResMode.IDLE
+                    Globals.gResponseMode = SharedEnum.Response.None
                     Console.WriteLine("コンフィグレーション送信失敗 ::" & System.Reflection.MethodBase.GetCurrentMethod().Name)
                 End If
             Else
@@ -106,7 +106,7 @@ Partial Public Class FrmConfiguration
             End If
             ' This is reached after a send, after a failed send, and after the action-condition
             ' check fails. From here on, the steps run even when Ret is already 1.
-            Globals.gResponseMode = ResMode.IDLE
+            Globals.gResponseMode = SharedEnum.Response.None
             '速度値の更新
             KeepConfigurationValue()
             'コンフィグレーション値を画面に表示
@@ -135,7 +135,7 @@ Partial Public Class FrmConfiguration
             mfrmJogStatus.SetUseFieldsThreadDetail(mfrmJogStatus.TmrMain, True)
             mfrmJogStatus.SetTmrMainInterval(mfrmJogStatus.SendTimerBaseInterval)
             mfrmJogStatus.ReStartCommandRpocTimer()
-            Globals.gResponseMode = ResMode.IDLE
+            Globals.gResponseMode = SharedEnum.Response.None
             ' Throw rethrows with the original stack. The cleanup is the same as in the general
             ' Catch below.
             Throw
@@ -148,7 +148,7 @@ Partial Public Class FrmConfiguration
             mfrmJogStatus.SetUseFieldsThreadDetail(mfrmJogStatus.TmrMain, True)
             mfrmJogStatus.SetTmrMainInterval(mfrmJogStatus.SendTimerBaseInterval)
             mfrmJogStatus.ReStartCommandRpocTimer()
-            Globals.gResponseMode = ResMode.IDLE
+            Globals.gResponseMode = SharedEnum.Response.None
             Throw
         Finally
             ' The Finally block always sets the return value, so every Exit Function above still
@@ -194,7 +194,7 @@ Partial Public Class FrmConfiguration
                 Globals.gOperationManagement.FileOpenFolder = FileName.Substring(0, FileName.LastIndexOf("\"))
 
                 'ファイルに書き込む
-                If Globals.gExecMode = ComPort.ExecMode.Pulse_EndCommad_Y Then
+                If Globals.gExecMode = SharedEnum.ExecMode.TwoAxes Then
                     '速度によらない項目は、Xファイル先頭に入れる書き込む
                     FL.SaveConfigurationFileY(FileName)
                     '00.05.12
@@ -364,8 +364,8 @@ Partial Public Class FrmConfiguration
 
             TxtPrmPulseScaleNumerationX.Text = PulseScaleNumeration
             TxtPrmPulseScaleDenominationX.Text = PulseScaleDenomination
-            SetTextBoxFormat(ComPort.AxisMode.ModePulse, TxtPrmPulseScaleNumerationX)
-            SetTextBoxFormat(ComPort.AxisMode.ModePulse, TxtPrmPulseScaleDenominationX)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtPrmPulseScaleNumerationX)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtPrmPulseScaleDenominationX)
 
             ' Invalidate followed by Update repaints at once instead of waiting for the next
             ' message loop pass.
@@ -401,8 +401,8 @@ Partial Public Class FrmConfiguration
 
             TxtPrmPulseScaleNumerationY.Text = PulseScaleNumeration
             TxtPrmPulseScaleDenominationY.Text = PulseScaleDenomination
-            SetTextBoxFormat(ComPort.AxisMode.ModePulse, TxtPrmPulseScaleNumerationY)
-            SetTextBoxFormat(ComPort.AxisMode.ModePulse, TxtPrmPulseScaleDenominationY)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtPrmPulseScaleNumerationY)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtPrmPulseScaleDenominationY)
 
             TxtPrmPulseScaleNumerationY.Invalidate()
             TxtPrmPulseScaleDenominationY.Invalidate()
@@ -443,8 +443,8 @@ Partial Public Class FrmConfiguration
 
             TxtPrmEncoderScaleNumerationX.Text = EncoderScaleNumeration
             TxtPrmEncoderScaleDenominationX.Text = EncoderScaleDenomination
-            SetTextBoxFormat(ComPort.AxisMode.ModePulse, TxtPrmEncoderScaleNumerationX)
-            SetTextBoxFormat(ComPort.AxisMode.ModePulse, TxtPrmEncoderScaleDenominationX)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtPrmEncoderScaleNumerationX)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtPrmEncoderScaleDenominationX)
 
             TxtPrmEncoderScaleNumerationX.Invalidate()
             TxtPrmEncoderScaleDenominationX.Invalidate()
@@ -472,8 +472,8 @@ Partial Public Class FrmConfiguration
 
             TxtPrmEncoderScaleNumerationY.Text = EncoderScaleNumeration
             TxtPrmEncoderScaleDenominationY.Text = EncoderScaleDenomination
-            SetTextBoxFormat(ComPort.AxisMode.ModePulse, TxtPrmEncoderScaleNumerationY)
-            SetTextBoxFormat(ComPort.AxisMode.ModePulse, TxtPrmEncoderScaleDenominationY)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtPrmEncoderScaleNumerationY)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtPrmEncoderScaleDenominationY)
 
             TxtPrmEncoderScaleNumerationY.Invalidate()
             TxtPrmEncoderScaleDenominationY.Invalidate()

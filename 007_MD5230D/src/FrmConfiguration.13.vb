@@ -182,9 +182,9 @@ Partial Public Class FrmConfiguration
             MakeCommandSplitPulseX()
             MakeCommandSetX("COMP")
 
-            ' The Y list is rebuilt only in Both mode. In any other mode gConfigurationCommandsY
+            ' The Y list is rebuilt only in TwoAxes mode. In any other mode gConfigurationCommandsY
             ' is left as it was.
-            If Globals.gExecMode = SharedEnum.ExecMode.Both Then
+            If Globals.gExecMode = SharedEnum.ExecMode.TwoAxes Then
                 ' The Y commands reuse the same counter, so it must be reset here. Otherwise the Y
                 ' list would start at the end index of the X list.
                 mCommandCount = 0

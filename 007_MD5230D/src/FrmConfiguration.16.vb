@@ -408,7 +408,7 @@ Partial Public Class FrmConfiguration
             ' In PilotModel execution mode this routine queues nothing for Y and leaves
             ' mCommandCount unchanged. The X split routine has no such check and always queues its
             ' twelve entries.
-            If gExecMode <> SharedEnum.ExecutionMode.PilotModel Then
+            If gExecMode <> SharedEnum.ExecMode.AnAxis Then
                 mCommand.Mode = "SET"
                 mCommand.Command = "SP"
                 mCommand.Axis1 = "Y"

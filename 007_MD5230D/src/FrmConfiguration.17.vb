@@ -8,7 +8,7 @@ Partial Public Class FrmConfiguration
     Function SetSpeedValues() As Integer
         ' One calculator instance serves all eight presets, so any property a block does not set
         ' again keeps the value left by the previous preset. Returns 0 when every preset passes
-        ' the CALC_MODE_X check and ExecResults.NG if any preset fails; exceptions are logged and
+        ' the CheckDecelerationRate check and ReturnCode.NG if any preset fails; exceptions are logged and
         ' rethrown.
         Dim calc As New CalculateSpeedValues()
         Dim MyCmbitem As MyComboBoxItem
@@ -31,14 +31,14 @@ Partial Public Class FrmConfiguration
                 ' and 6 from the start speed box. Any other id leaves StartSpeed as it was before
                 ' this preset.
                 Select Case MyCmbitem.Id
-                    Case CONFIG_SPEED_MODE_1, CONFIG_SPEED_MODE_2, CONFIG_SPEED_MODE_5
+                    Case SharedEnum.SpeedMode.Constant, SharedEnum.SpeedMode.Trapezoid1, SharedEnum.SpeedMode.SCurve1
                         .StartSpeed = SetNullToZero(TxtDsd1DriveSpeedX.Text)             '駆動速度
-                    Case CONFIG_SPEED_MODE_3, CONFIG_SPEED_MODE_4, CONFIG_SPEED_MODE_6
+                    Case SharedEnum.SpeedMode.Trapezoid2, SharedEnum.SpeedMode.Trapezoid3, SharedEnum.SpeedMode.SCurve2
                         .StartSpeed = SetNullToZero(TxtDsd1StartSpeedX.Text)             '開始速度
                 End Select
 
                 '加速度変化
-                .CalculateMode = CalculateValueMode.DSD_ACCELERATION_RATE_X
+                .CalculateMode = SharedEnum.CalculateSpeed.AccelerationRate
                 ' When this runs, AccelerationRate and AccelerationIncrease still hold whatever
                 ' the calculator had before this preset. For presets 2 to 4 and all Y presets,
                 ' that is the previous preset's results.
@@ -48,24 +48,24 @@ Partial Public Class FrmConfiguration
                 ' then the check. A step moved earlier would read the previous preset's values.
                 .AccelerationRate = mDsd1AccelerationRateX
                 '減速度変化
-                .CalculateMode = CalculateValueMode.DSD_DECELERATION_RATE_X
+                .CalculateMode = SharedEnum.CalculateSpeed.DecelerationRate
                 ' The deceleration rate result is only stored in the field; no calculator property
                 ' is set from it.
                 mDsd1DecelerationRateX = (.Calculate())
                 '加速度変化量
-                .CalculateMode = CalculateValueMode.DSD_ACCELERATION_INCREASE_X
+                .CalculateMode = SharedEnum.CalculateSpeed.AccelerationIncrease
                 mDsd1AccelerationIncreaseX = (.Calculate())
                 .AccelerationIncrease = mDsd1AccelerationIncreaseX
                 '開始速度
-                .CalculateMode = CalculateValueMode.DSD_START_SPEED_X
+                .CalculateMode = SharedEnum.CalculateSpeed.StartSpeed
                 mDsd1StartSpeedX = (.Calculate())
                 .StartSpeed = mDsd1StartSpeedX
                 '立上時間
-                .CalculateMode = CalculateValueMode.DSD_ACCELERATION_TIME_X
+                .CalculateMode = SharedEnum.CalculateSpeed.CheckAccelerationTime
                 mDsd1AccelerationTimeX = .Calculate()
                 ' In mode 1 the calculated rise time is stored, but the box is neither compared
                 ' nor rewritten.
-                If .CalculateSpeedMode <> CONFIG_SPEED_MODE_1 Then
+                If .CalculateSpeedMode <> SharedEnum.SpeedMode.Constant Then
                     ' Commas are stripped because the box is rewritten below as "#,##0", and
                     ' Int32.Parse with default styles rejects group separators. For example, 1500
                     ' is shown as "1,500" and must read back as 1500. An empty box is not guarded
@@ -73,7 +73,7 @@ Partial Public Class FrmConfiguration
                     If Int32.Parse(TxtDsd1AccelerationTimeX.Text.Replace(",", "")) <> mDsd1AccelerationTimeX Then
                         ' The message names the axis and preset through the ...MsgX prefix plus
                         ' the shared label text, and gives the new value in ms.
-                        SetCalculateInformation(mMessage.GetMessage(MessageNumber.MST24420511, PoPUpJpnEngNameTable.ConfigSpeedMode1DsdTimeMsgX & LabelSpdSpeed1AccelerationTime.Text, mDsd1AccelerationTimeX.ToString() & "ms"))
+                        SetCalculateInformation(mMessage.GetMessage(SharedEnum.InputStatus.RoundNumber, PoPUpJpnEngNameTable.ConfigSpeedMode1DsdTimeMsgX & LabelSpdSpeed1AccelerationTime.Text, mDsd1AccelerationTimeX.ToString() & "ms"))
                         ' The box is overwritten with the calculated value only after the change
                         ' has been reported, so the message and the box show the same number.
                         TxtDsd1AccelerationTimeX.Text = mDsd1AccelerationTimeX.ToString("#,##0")
@@ -81,29 +81,29 @@ Partial Public Class FrmConfiguration
                 End If
 
                 '立下時間
-                .CalculateMode = CalculateValueMode.DSD_DECELERATION_TIME_X
+                .CalculateMode = SharedEnum.CalculateSpeed.CheckDecelerationTime
                 mDsd1DecelerationTimeX = .Calculate()
                 ' For preset 1 of X, the fall time is compared in every mode, but only when the
                 ' box is not empty.
                 If TxtDsd1DecelerationTimeX.Text <> "" Then
                     If Int32.Parse(TxtDsd1DecelerationTimeX.Text.Replace(",", "")) <> mDsd1DecelerationTimeX Then
-                        SetCalculateInformation(mMessage.GetMessage(MessageNumber.MST24420511, PoPUpJpnEngNameTable.ConfigSpeedMode1DsdTimeMsgX & LabelSpdSpeed1DecelerationTime.Text, mDsd1DecelerationTimeX.ToString() & "ms"))
+                        SetCalculateInformation(mMessage.GetMessage(SharedEnum.InputStatus.RoundNumber, PoPUpJpnEngNameTable.ConfigSpeedMode1DsdTimeMsgX & LabelSpdSpeed1DecelerationTime.Text, mDsd1DecelerationTimeX.ToString() & "ms"))
                         TxtDsd1DecelerationTimeX.Text = mDsd1DecelerationTimeX.ToString("#,##0")
                     End If
 
                 End If
                 '速度計算モード
-                .CalculateMode = CalculateValueMode.CALC_MODE_X
+                .CalculateMode = SharedEnum.CalculateSpeed.CheckDecelerationRate
                 ' A failed check does not stop the remaining presets. Each failing preset shows
                 ' its own message box and moves focus, so focus ends on the last failing preset's
                 ' fall-time box. Once result is NG it is never reset.
-                If .Calculate() = CalcResult.Error Then
-                    mMessage.ShowMessageBox(MstConst.MessageNumber.MST24420512, "", "")
+                If .Calculate() = SharedEnum.ReturnCode.NG Then
+                    mMessage.ShowMessageBox(SharedEnum.InputStatus.SmallDecelTime, "", "")
                     ' The speed tab is selected before Focus because a box on an unselected tab
                     ' page is not visible and cannot take focus.
                     Me.TabConfig.SelectedIndex = ConfigTab.SPEED
                     TxtDsd1DecelerationTimeX.Focus()
-                    result = ExecResults.NG
+                    result = SharedEnum.ReturnCode.NG
                 End If
 
                 ' Each block reloads rise time, fall time, mode and drive speed, so these never
@@ -115,59 +115,59 @@ Partial Public Class FrmConfiguration
                 .CalculateSpeedMode = MyCmbitem.Id                                  '速度設定モード
                 .DriveSpeed = SetNullToZero(TxtDsd2DriveSpeedX.Text)                '駆動速度
                 Select Case MyCmbitem.Id
-                    Case CONFIG_SPEED_MODE_1, CONFIG_SPEED_MODE_2, CONFIG_SPEED_MODE_5
+                    Case SharedEnum.SpeedMode.Constant, SharedEnum.SpeedMode.Trapezoid1, SharedEnum.SpeedMode.SCurve1
                         .StartSpeed = SetNullToZero(TxtDsd2DriveSpeedX.Text)            '駆動速度
-                    Case CONFIG_SPEED_MODE_3, CONFIG_SPEED_MODE_4, CONFIG_SPEED_MODE_6
+                    Case SharedEnum.SpeedMode.Trapezoid2, SharedEnum.SpeedMode.Trapezoid3, SharedEnum.SpeedMode.SCurve2
                         .StartSpeed = SetNullToZero(TxtDsd2StartSpeedX.Text)            '開始速度
                 End Select
 
                 '加速度変化
-                .CalculateMode = CalculateValueMode.DSD_ACCELERATION_RATE_X
+                .CalculateMode = SharedEnum.CalculateSpeed.AccelerationRate
                 mDsd2AccelerationRateX = .Calculate()
                 .AccelerationRate = mDsd2AccelerationRateX
                 '減速度変化
-                .CalculateMode = CalculateValueMode.DSD_DECELERATION_RATE_X
+                .CalculateMode = SharedEnum.CalculateSpeed.DecelerationRate
                 mDsd2DecelerationRateX = .Calculate()
                 '加速度変化量
-                .CalculateMode = CalculateValueMode.DSD_ACCELERATION_INCREASE_X
+                .CalculateMode = SharedEnum.CalculateSpeed.AccelerationIncrease
                 mDsd2AccelerationIncreaseX = .Calculate()
                 .AccelerationIncrease = mDsd2AccelerationIncreaseX
                 '開始速度
-                .CalculateMode = CalculateValueMode.DSD_START_SPEED_X
+                .CalculateMode = SharedEnum.CalculateSpeed.StartSpeed
                 mDsd2StartSpeedX = .Calculate()
                 .StartSpeed = mDsd2StartSpeedX
                 '立上時間
-                .CalculateMode = CalculateValueMode.DSD_ACCELERATION_TIME_X
+                .CalculateMode = SharedEnum.CalculateSpeed.CheckAccelerationTime
                 mDsd2AccelerationTimeX = .Calculate()
-                If .CalculateSpeedMode <> CONFIG_SPEED_MODE_1 Then
+                If .CalculateSpeedMode <> SharedEnum.SpeedMode.Constant Then
                     If Int32.Parse(TxtDsd2AccelerationTimeX.Text.Replace(",", "")) <> mDsd2AccelerationTimeX Then
-                        SetCalculateInformation(mMessage.GetMessage(MessageNumber.MST24420511, PoPUpJpnEngNameTable.ConfigSpeedMode2DsdTimeMsgX & LabelSpdSpeed2AccelerationTime.Text, mDsd2AccelerationTimeX.ToString() & "ms"))
+                        SetCalculateInformation(mMessage.GetMessage(SharedEnum.InputStatus.RoundNumber, PoPUpJpnEngNameTable.ConfigSpeedMode2DsdTimeMsgX & LabelSpdSpeed2AccelerationTime.Text, mDsd2AccelerationTimeX.ToString() & "ms"))
                         TxtDsd2AccelerationTimeX.Text = mDsd2AccelerationTimeX.ToString("#,##0")
                     End If
                 End If
 
                 '立下時間
-                .CalculateMode = CalculateValueMode.DSD_DECELERATION_TIME_X
+                .CalculateMode = SharedEnum.CalculateSpeed.CheckDecelerationTime
                 mDsd2DecelerationTimeX = .Calculate()
                 ' For presets 2 to 4, the fall time is compared and rewritten only in mode 4, and
                 ' only when the box is filled.
-                If .CalculateSpeedMode = CONFIG_SPEED_MODE_4 Then
+                If .CalculateSpeedMode = SharedEnum.SpeedMode.Trapezoid3 Then
                     If TxtDsd2DecelerationTimeX.Text <> "" Then
                         If Int32.Parse(TxtDsd2DecelerationTimeX.Text.Replace(",", "")) <> mDsd2DecelerationTimeX Then
-                            SetCalculateInformation(mMessage.GetMessage(MessageNumber.MST24420511, PoPUpJpnEngNameTable.ConfigSpeedMode2DsdTimeMsgX & LabelSpdSpeed2DecelerationTime.Text, mDsd2DecelerationTimeX.ToString() & "ms"))
+                            SetCalculateInformation(mMessage.GetMessage(SharedEnum.InputStatus.RoundNumber, PoPUpJpnEngNameTable.ConfigSpeedMode2DsdTimeMsgX & LabelSpdSpeed2DecelerationTime.Text, mDsd2DecelerationTimeX.ToString() & "ms"))
                             TxtDsd2DecelerationTimeX.Text = mDsd2DecelerationTimeX.ToString("#,##0")
                         End If
                     End If
                 End If
                 '速度計算モード
-                .CalculateMode = CalculateValueMode.CALC_MODE_X
-                ' Any CalcResult.Error from this check marks the whole call NG, but later presets
+                .CalculateMode = SharedEnum.CalculateSpeed.CheckDecelerationRate
+                ' Any SharedEnum.ReturnCode.NG from this check marks the whole call NG, but later presets
                 ' are still calculated and may rewrite their boxes.
-                If .Calculate = CalcResult.Error Then
-                    mMessage.ShowMessageBox(MstConst.MessageNumber.MST24420512, "", "")
+                If .Calculate = SharedEnum.ReturnCode.NG Then
+                    mMessage.ShowMessageBox(SharedEnum.InputStatus.SmallDecelTime, "", "")
                     Me.TabConfig.SelectedIndex = ConfigTab.SPEED
                     TxtDsd2DecelerationTimeX.Focus()
-                    result = ExecResults.NG
+                    result = SharedEnum.ReturnCode.NG
                 End If
 
                 .AccelerationTime = SetNullToZero(TxtDsd3AccelerationTimeX.Text)    '立上時間
@@ -176,57 +176,57 @@ Partial Public Class FrmConfiguration
                 .CalculateSpeedMode = MyCmbitem.Id                                  '速度設定モード
                 .DriveSpeed = SetNullToZero(TxtDsd3DriveSpeedX.Text)                '駆動速度
                 Select Case MyCmbitem.Id
-                    Case CONFIG_SPEED_MODE_1, CONFIG_SPEED_MODE_2, CONFIG_SPEED_MODE_5
+                    Case SharedEnum.SpeedMode.Constant, SharedEnum.SpeedMode.Trapezoid1, SharedEnum.SpeedMode.SCurve1
                         .StartSpeed = SetNullToZero(TxtDsd3DriveSpeedX.Text)            '駆動速度
-                    Case CONFIG_SPEED_MODE_3, CONFIG_SPEED_MODE_4, CONFIG_SPEED_MODE_6
+                    Case SharedEnum.SpeedMode.Trapezoid2, SharedEnum.SpeedMode.Trapezoid3, SharedEnum.SpeedMode.SCurve2
                         .StartSpeed = SetNullToZero(TxtDsd3StartSpeedX.Text)            '開始速度
                 End Select
                 '加速度変化
-                .CalculateMode = CalculateValueMode.DSD_ACCELERATION_RATE_X
+                .CalculateMode = SharedEnum.CalculateSpeed.AccelerationRate
                 mDsd3AccelerationRateX = .Calculate()
                 .AccelerationRate = mDsd3AccelerationRateX
                 '減速度変化
-                .CalculateMode = CalculateValueMode.DSD_DECELERATION_RATE_X
+                .CalculateMode = SharedEnum.CalculateSpeed.DecelerationRate
                 mDsd3DecelerationRateX = CType(.Calculate(), Integer)
                 '加速度変化量
-                .CalculateMode = CalculateValueMode.DSD_ACCELERATION_INCREASE_X
+                .CalculateMode = SharedEnum.CalculateSpeed.AccelerationIncrease
                 mDsd3AccelerationIncreaseX = CType(.Calculate(), Integer)
                 .AccelerationIncrease = mDsd3AccelerationIncreaseX
                 '開始速度
-                .CalculateMode = CalculateValueMode.DSD_START_SPEED_X
+                .CalculateMode = SharedEnum.CalculateSpeed.StartSpeed
                 mDsd3StartSpeedX = .Calculate
                 .StartSpeed = mDsd3StartSpeedX
                 '立上時間
-                .CalculateMode = CalculateValueMode.DSD_ACCELERATION_TIME_X
+                .CalculateMode = SharedEnum.CalculateSpeed.CheckAccelerationTime
                 mDsd3AccelerationTimeX = .Calculate()
-                If .CalculateSpeedMode <> CONFIG_SPEED_MODE_1 Then
+                If .CalculateSpeedMode <> SharedEnum.SpeedMode.Constant Then
 
                     If Int32.Parse(TxtDsd3AccelerationTimeX.Text.Replace(",", "")) <> mDsd3AccelerationTimeX Then
-                        SetCalculateInformation(mMessage.GetMessage(MessageNumber.MST24420511, PoPUpJpnEngNameTable.ConfigSpeedMode3DsdTimeMsgX & LabelSpdSpeed3AccelerationTime.Text, mDsd3AccelerationTimeX.ToString() & "ms"))
+                        SetCalculateInformation(mMessage.GetMessage(SharedEnum.InputStatus.RoundNumber, PoPUpJpnEngNameTable.ConfigSpeedMode3DsdTimeMsgX & LabelSpdSpeed3AccelerationTime.Text, mDsd3AccelerationTimeX.ToString() & "ms"))
                         TxtDsd3AccelerationTimeX.Text = mDsd3AccelerationTimeX.ToString("#,##0")
                     End If
 
                 End If
 
                 '立下時間
-                .CalculateMode = CalculateValueMode.DSD_DECELERATION_TIME_X
+                .CalculateMode = SharedEnum.CalculateSpeed.CheckDecelerationTime
                 mDsd3DecelerationTimeX = .Calculate()
-                If .CalculateSpeedMode = CONFIG_SPEED_MODE_4 Then
+                If .CalculateSpeedMode = SharedEnum.SpeedMode.Trapezoid3 Then
                     If TxtDsd3DecelerationTimeX.Text <> "" Then
                         If Int32.Parse(TxtDsd3DecelerationTimeX.Text.Replace(",", "")) <> mDsd3DecelerationTimeX Then
-                            SetCalculateInformation(mMessage.GetMessage(MessageNumber.MST24420511, PoPUpJpnEngNameTable.ConfigSpeedMode3DsdTimeMsgX & LabelSpdSpeed3DecelerationTime.Text, mDsd3DecelerationTimeX.ToString() & "ms"))
+                            SetCalculateInformation(mMessage.GetMessage(SharedEnum.InputStatus.RoundNumber, PoPUpJpnEngNameTable.ConfigSpeedMode3DsdTimeMsgX & LabelSpdSpeed3DecelerationTime.Text, mDsd3DecelerationTimeX.ToString() & "ms"))
                             TxtDsd3DecelerationTimeX.Text = mDsd3DecelerationTimeX.ToString("#,##0")
                         End If
                     End If
                 End If
 
                 '速度計算モード
-                .CalculateMode = CalculateValueMode.CALC_MODE_X
-                If .Calculate = CalcResult.Error Then
-                    mMessage.ShowMessageBox(MstConst.MessageNumber.MST24420512, "", "")
+                .CalculateMode = SharedEnum.CalculateSpeed.CheckDecelerationRate
+                If .Calculate = SharedEnum.ReturnCode.NG Then
+                    mMessage.ShowMessageBox(SharedEnum.InputStatus.SmallDecelTime, "", "")
                     Me.TabConfig.SelectedIndex = ConfigTab.SPEED
                     TxtDsd3DecelerationTimeX.Focus()
-                    result = ExecResults.NG
+                    result = SharedEnum.ReturnCode.NG
                 End If
 
                 ' StartSpeed is loaded from this preset's start speed box before the Select. So an
@@ -239,123 +239,123 @@ Partial Public Class FrmConfiguration
                 .CalculateSpeedMode = MyCmbitem.Id                                  '速度設定モード
                 .DriveSpeed = SetNullToZero(TxtDsd4DriveSpeedX.Text)                '駆動速度
                 Select Case MyCmbitem.Id
-                    Case CONFIG_SPEED_MODE_1, CONFIG_SPEED_MODE_2, CONFIG_SPEED_MODE_5
+                    Case SharedEnum.SpeedMode.Constant, SharedEnum.SpeedMode.Trapezoid1, SharedEnum.SpeedMode.SCurve1
                         .StartSpeed = SetNullToZero(TxtDsd4DriveSpeedX.Text)            '駆動速度
-                    Case CONFIG_SPEED_MODE_3, CONFIG_SPEED_MODE_4, CONFIG_SPEED_MODE_6
+                    Case SharedEnum.SpeedMode.Trapezoid2, SharedEnum.SpeedMode.Trapezoid3, SharedEnum.SpeedMode.SCurve2
                         .StartSpeed = SetNullToZero(TxtDsd4StartSpeedX.Text)            '開始速度
                 End Select
 
                 '加速度変化
-                .CalculateMode = CalculateValueMode.DSD_ACCELERATION_RATE_X
+                .CalculateMode = SharedEnum.CalculateSpeed.AccelerationRate
                 mDsd4AccelerationRateX = .Calculate()
                 .AccelerationRate = mDsd4AccelerationRateX
                 '減速度変化
-                .CalculateMode = CalculateValueMode.DSD_DECELERATION_RATE_X
+                .CalculateMode = SharedEnum.CalculateSpeed.DecelerationRate
                 mDsd4DecelerationRateX = CType(.Calculate(), Integer)
                 '加速度変化量
-                .CalculateMode = CalculateValueMode.DSD_ACCELERATION_INCREASE_X
+                .CalculateMode = SharedEnum.CalculateSpeed.AccelerationIncrease
                 mDsd4AccelerationIncreaseX = CType(.Calculate(), Integer)
                 .AccelerationIncrease = mDsd4AccelerationIncreaseX
                 '開始速度
-                .CalculateMode = CalculateValueMode.DSD_START_SPEED_X
+                .CalculateMode = SharedEnum.CalculateSpeed.StartSpeed
                 mDsd4StartSpeedX = .Calculate
                 .StartSpeed = mDsd4StartSpeedX
                 '立上時間
-                .CalculateMode = CalculateValueMode.DSD_ACCELERATION_TIME_X
+                .CalculateMode = SharedEnum.CalculateSpeed.CheckAccelerationTime
                 mDsd4AccelerationTimeX = .Calculate()
-                If .CalculateSpeedMode <> CONFIG_SPEED_MODE_1 Then
+                If .CalculateSpeedMode <> SharedEnum.SpeedMode.Constant Then
 
                     If Int32.Parse(TxtDsd4AccelerationTimeX.Text.Replace(",", "")) <> mDsd4AccelerationTimeX Then
-                        SetCalculateInformation(mMessage.GetMessage(MessageNumber.MST24420511, PoPUpJpnEngNameTable.ConfigSpeedMode4DsdTimeMsgX & LabelSpdSpeed4AccelerationTime.Text, mDsd4AccelerationTimeX.ToString() & "ms"))
+                        SetCalculateInformation(mMessage.GetMessage(SharedEnum.InputStatus.RoundNumber, PoPUpJpnEngNameTable.ConfigSpeedMode4DsdTimeMsgX & LabelSpdSpeed4AccelerationTime.Text, mDsd4AccelerationTimeX.ToString() & "ms"))
                         TxtDsd4AccelerationTimeX.Text = mDsd4AccelerationTimeX.ToString("#,##0")
                     End If
 
                 End If
 
                 '立下時間
-                .CalculateMode = CalculateValueMode.DSD_DECELERATION_TIME_X
+                .CalculateMode = SharedEnum.CalculateSpeed.CheckDecelerationTime
                 mDsd4DecelerationTimeX = .Calculate()
-                If .CalculateSpeedMode = CONFIG_SPEED_MODE_4 Then
+                If .CalculateSpeedMode = SharedEnum.SpeedMode.Trapezoid3 Then
                     If TxtDsd4DecelerationTimeX.Text <> "" Then
                         If Int32.Parse(TxtDsd4DecelerationTimeX.Text.Replace(",", "")) <> mDsd4DecelerationTimeX Then
-                            SetCalculateInformation(mMessage.GetMessage(MessageNumber.MST24420511, PoPUpJpnEngNameTable.ConfigSpeedMode4DsdTimeMsgX & LabelSpdSpeed4DecelerationTime.Text, mDsd4DecelerationTimeX.ToString() & "ms"))
+                            SetCalculateInformation(mMessage.GetMessage(SharedEnum.InputStatus.RoundNumber, PoPUpJpnEngNameTable.ConfigSpeedMode4DsdTimeMsgX & LabelSpdSpeed4DecelerationTime.Text, mDsd4DecelerationTimeX.ToString() & "ms"))
                             TxtDsd4DecelerationTimeX.Text = mDsd4DecelerationTimeX.ToString("#,##0")
                         End If
                     End If
                 End If
 
                 '速度計算モード
-                .CalculateMode = CalculateValueMode.CALC_MODE_X
-                If .Calculate = CalcResult.Error Then
-                    mMessage.ShowMessageBox(MstConst.MessageNumber.MST24420512, "", "")
+                .CalculateMode = SharedEnum.CalculateSpeed.CheckDecelerationRate
+                If .Calculate = SharedEnum.ReturnCode.NG Then
+                    mMessage.ShowMessageBox(SharedEnum.InputStatus.SmallDecelTime, "", "")
                     Me.TabConfig.SelectedIndex = ConfigTab.SPEED
                     TxtDsd4DecelerationTimeX.Focus()
-                    result = ExecResults.NG
+                    result = SharedEnum.ReturnCode.NG
                 End If
 
                 ' Y presets run only in XY mode. They reuse the _X calculation modes and the same
                 ' LabelSpdSpeedN labels as X. Only the stored fields, the boxes and the ...MsgY
                 ' prefix tell them apart.
-                If gExecMode = MstConst.ExecMode.XY Then
+                If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                     .AccelerationTime = SetNullToZero(TxtDsd1AccelerationTimeY.Text)    '立上時間
                     .DecelerationTime = SetNullToZero(TxtDsd1DecelerationTimeY.Text)    '立下時間
                     MyCmbitem = CmbDsd1ModeY.SelectedItem
                     .CalculateSpeedMode = MyCmbitem.Id                                  '速度設定モード
                     .DriveSpeed = SetNullToZero(TxtDsd1DriveSpeedY.Text)                '駆動速度
                     Select Case MyCmbitem.Id
-                        Case CONFIG_SPEED_MODE_1, CONFIG_SPEED_MODE_2, CONFIG_SPEED_MODE_5
+                        Case SharedEnum.SpeedMode.Constant, SharedEnum.SpeedMode.Trapezoid1, SharedEnum.SpeedMode.SCurve1
                             .StartSpeed = SetNullToZero(TxtDsd1DriveSpeedY.Text)            '駆動速度
-                        Case CONFIG_SPEED_MODE_3, CONFIG_SPEED_MODE_4, CONFIG_SPEED_MODE_6
+                        Case SharedEnum.SpeedMode.Trapezoid2, SharedEnum.SpeedMode.Trapezoid3, SharedEnum.SpeedMode.SCurve2
                             .StartSpeed = SetNullToZero(TxtDsd1StartSpeedY.Text)            '開始速度
                     End Select
                     '加速度変化
-                    .CalculateMode = CalculateValueMode.DSD_ACCELERATION_RATE_X
+                    .CalculateMode = SharedEnum.CalculateSpeed.AccelerationRate
                     mDsd1AccelerationRateY = .Calculate()
                     .AccelerationRate = mDsd1AccelerationRateY
                     '減速度変化
-                    .CalculateMode = CalculateValueMode.DSD_DECELERATION_RATE_X
+                    .CalculateMode = SharedEnum.CalculateSpeed.DecelerationRate
                     mDsd1DecelerationRateY = CType(.Calculate(), Integer)
                     '加速度変化量
-                    .CalculateMode = CalculateValueMode.DSD_ACCELERATION_INCREASE_X
+                    .CalculateMode = SharedEnum.CalculateSpeed.AccelerationIncrease
                     mDsd1AccelerationIncreaseY = CType(.Calculate(), Integer)
                     .AccelerationIncrease = mDsd1AccelerationIncreaseY
                     '開始速度
-                    .CalculateMode = CalculateValueMode.DSD_START_SPEED_X
+                    .CalculateMode = SharedEnum.CalculateSpeed.StartSpeed
                     mDsd1startSpeedY = .Calculate
                     .StartSpeed = mDsd1startSpeedY
                     '立上時間
-                    .CalculateMode = CalculateValueMode.DSD_ACCELERATION_TIME_X
+                    .CalculateMode = SharedEnum.CalculateSpeed.CheckAccelerationTime
                     mDsd1AccelerationTimeY = .Calculate()
-                    If .CalculateSpeedMode <> CONFIG_SPEED_MODE_1 Then
+                    If .CalculateSpeedMode <> SharedEnum.SpeedMode.Constant Then
                         ' In any mode but 1, an empty rise-time box makes Int32.Parse throw, and
                         ' the exception leaves through the Catch.
                         If Int32.Parse(TxtDsd1AccelerationTimeY.Text.Replace(",", "")) <> mDsd1AccelerationTimeY Then
-                            SetCalculateInformation(mMessage.GetMessage(MessageNumber.MST24420511, PoPUpJpnEngNameTable.ConfigSpeedMode1DsdTimeMsgY & LabelSpdSpeed1AccelerationTime.Text, mDsd1AccelerationTimeY.ToString() & "ms"))
+                            SetCalculateInformation(mMessage.GetMessage(SharedEnum.InputStatus.RoundNumber, PoPUpJpnEngNameTable.ConfigSpeedMode1DsdTimeMsgY & LabelSpdSpeed1AccelerationTime.Text, mDsd1AccelerationTimeY.ToString() & "ms"))
                             TxtDsd1AccelerationTimeY.Text = mDsd1AccelerationTimeY.ToString("#,##0")
                         End If
                     End If
 
                     '立下時間
-                    .CalculateMode = CalculateValueMode.DSD_DECELERATION_TIME_X
+                    .CalculateMode = SharedEnum.CalculateSpeed.CheckDecelerationTime
                     mDsd1DecelerationTimeY = .Calculate()
                     ' Unlike the X presets, the Y fall-time comparison has no empty-box check. In
                     ' mode 4 an empty box makes Int32.Parse throw.
-                    If .CalculateSpeedMode = CONFIG_SPEED_MODE_4 Then
+                    If .CalculateSpeedMode = SharedEnum.SpeedMode.Trapezoid3 Then
                         If Int32.Parse(TxtDsd1DecelerationTimeY.Text.Replace(",", "")) <> mDsd1DecelerationTimeY Then
-                            SetCalculateInformation(mMessage.GetMessage(MessageNumber.MST24420511, PoPUpJpnEngNameTable.ConfigSpeedMode1DsdTimeMsgY & LabelSpdSpeed1DecelerationTime.Text, mDsd1DecelerationTimeY.ToString() & "ms"))
+                            SetCalculateInformation(mMessage.GetMessage(SharedEnum.InputStatus.RoundNumber, PoPUpJpnEngNameTable.ConfigSpeedMode1DsdTimeMsgY & LabelSpdSpeed1DecelerationTime.Text, mDsd1DecelerationTimeY.ToString() & "ms"))
                             TxtDsd1DecelerationTimeY.Text = mDsd1DecelerationTimeY.ToString("#,##0")
                         End If
                     End If
 
                     '速度計算モード
-                    .CalculateMode = CalculateValueMode.CALC_MODE_X
-                    If .Calculate = CalcResult.Error Then
-                        mMessage.ShowMessageBox(MstConst.MessageNumber.MST24420512, "", "")
+                    .CalculateMode = SharedEnum.CalculateSpeed.CheckDecelerationRate
+                    If .Calculate = SharedEnum.ReturnCode.NG Then
+                        mMessage.ShowMessageBox(SharedEnum.InputStatus.SmallDecelTime, "", "")
                         Me.TabConfig.SelectedIndex = ConfigTab.SPEED
                         ' Focus goes to the Y preset's fall-time box so the user lands on the axis
                         ' that failed.
                         TxtDsd1DecelerationTimeY.Focus()
-                        result = ExecResults.NG
+                        result = SharedEnum.ReturnCode.NG
                     End If
 
                     .AccelerationTime = SetNullToZero(TxtDsd2AccelerationTimeY.Text)    '立上時間
@@ -364,54 +364,54 @@ Partial Public Class FrmConfiguration
                     .CalculateSpeedMode = MyCmbitem.Id                                  '速度設定モード
                     .DriveSpeed = SetNullToZero(TxtDsd2DriveSpeedY.Text)                '駆動速度
                     Select Case MyCmbitem.Id
-                        Case CONFIG_SPEED_MODE_1, CONFIG_SPEED_MODE_2, CONFIG_SPEED_MODE_5
+                        Case SharedEnum.SpeedMode.Constant, SharedEnum.SpeedMode.Trapezoid1, SharedEnum.SpeedMode.SCurve1
                             .StartSpeed = SetNullToZero(TxtDsd2DriveSpeedY.Text)            '駆動速度
-                        Case CONFIG_SPEED_MODE_3, CONFIG_SPEED_MODE_4, CONFIG_SPEED_MODE_6
+                        Case SharedEnum.SpeedMode.Trapezoid2, SharedEnum.SpeedMode.Trapezoid3, SharedEnum.SpeedMode.SCurve2
                             .StartSpeed = SetNullToZero(TxtDsd2StartSpeedY.Text)            '開始速度
                     End Select
 
                     '加速度変化
-                    .CalculateMode = CalculateValueMode.DSD_ACCELERATION_RATE_X
+                    .CalculateMode = SharedEnum.CalculateSpeed.AccelerationRate
                     mDsd2AccelerationRateY = .Calculate()
                     .AccelerationRate = mDsd2AccelerationRateY
                     '減速度変化
-                    .CalculateMode = CalculateValueMode.DSD_DECELERATION_RATE_X
+                    .CalculateMode = SharedEnum.CalculateSpeed.DecelerationRate
                     mDsd2DecelerationRateY = CType(.Calculate(), Integer)
                     '加速度変化量
-                    .CalculateMode = CalculateValueMode.DSD_ACCELERATION_INCREASE_X
+                    .CalculateMode = SharedEnum.CalculateSpeed.AccelerationIncrease
                     mDsd2AccelerationIncreaseY = CType(.Calculate(), Integer)
                     .AccelerationIncrease = mDsd2AccelerationIncreaseY
                     '開始速度
-                    .CalculateMode = CalculateValueMode.DSD_START_SPEED_X
+                    .CalculateMode = SharedEnum.CalculateSpeed.StartSpeed
                     mDsd2StartSpeedY = .Calculate
                     .StartSpeed = mDsd2StartSpeedY
                     '立上時間
-                    .CalculateMode = CalculateValueMode.DSD_ACCELERATION_TIME_X
+                    .CalculateMode = SharedEnum.CalculateSpeed.CheckAccelerationTime
                     mDsd2AccelerationTimeY = .Calculate()
-                    If .CalculateSpeedMode <> CONFIG_SPEED_MODE_1 Then
+                    If .CalculateSpeedMode <> SharedEnum.SpeedMode.Constant Then
                         If Int32.Parse(TxtDsd2AccelerationTimeY.Text.Replace(",", "")) <> mDsd2AccelerationTimeY Then
-                            SetCalculateInformation(mMessage.GetMessage(MessageNumber.MST24420511, PoPUpJpnEngNameTable.ConfigSpeedMode2DsdTimeMsgY & LabelSpdSpeed2AccelerationTime.Text, mDsd2AccelerationTimeY.ToString() & "ms"))
+                            SetCalculateInformation(mMessage.GetMessage(SharedEnum.InputStatus.RoundNumber, PoPUpJpnEngNameTable.ConfigSpeedMode2DsdTimeMsgY & LabelSpdSpeed2AccelerationTime.Text, mDsd2AccelerationTimeY.ToString() & "ms"))
                             TxtDsd2AccelerationTimeY.Text = mDsd2AccelerationTimeY.ToString("#,##0")
                         End If
                     End If
 
                     '立下時間
-                    .CalculateMode = CalculateValueMode.DSD_DECELERATION_TIME_X
+                    .CalculateMode = SharedEnum.CalculateSpeed.CheckDecelerationTime
                     mDsd2DecelerationTimeY = .Calculate()
-                    If .CalculateSpeedMode = CONFIG_SPEED_MODE_4 Then
+                    If .CalculateSpeedMode = SharedEnum.SpeedMode.Trapezoid3 Then
                         If Int32.Parse(TxtDsd2DecelerationTimeY.Text.Replace(",", "")) <> mDsd2DecelerationTimeY Then
-                            SetCalculateInformation(mMessage.GetMessage(MessageNumber.MST24420511, PoPUpJpnEngNameTable.ConfigSpeedMode2DsdTimeMsgY & LabelSpdSpeed2DecelerationTime.Text, mDsd2DecelerationTimeY.ToString() & "ms"))
+                            SetCalculateInformation(mMessage.GetMessage(SharedEnum.InputStatus.RoundNumber, PoPUpJpnEngNameTable.ConfigSpeedMode2DsdTimeMsgY & LabelSpdSpeed2DecelerationTime.Text, mDsd2DecelerationTimeY.ToString() & "ms"))
                             TxtDsd2DecelerationTimeY.Text = mDsd2DecelerationTimeY.ToString("#,##0")
                         End If
                     End If
 
                     '速度計算モード
-                    .CalculateMode = CalculateValueMode.CALC_MODE_X
-                    If .Calculate = CalcResult.Error Then
-                        mMessage.ShowMessageBox(MstConst.MessageNumber.MST24420512, "", "")
+                    .CalculateMode = SharedEnum.CalculateSpeed.CheckDecelerationRate
+                    If .Calculate = SharedEnum.ReturnCode.NG Then
+                        mMessage.ShowMessageBox(SharedEnum.InputStatus.SmallDecelTime, "", "")
                         Me.TabConfig.SelectedIndex = ConfigTab.SPEED
                         TxtDsd2DecelerationTimeY.Focus()
-                        result = ExecResults.NG
+                        result = SharedEnum.ReturnCode.NG
                     End If
 
                     .AccelerationTime = SetNullToZero(TxtDsd3AccelerationTimeY.Text)    '立上時間
@@ -420,54 +420,54 @@ Partial Public Class FrmConfiguration
                     .CalculateSpeedMode = MyCmbitem.Id                                  '速度設定モード
                     .DriveSpeed = SetNullToZero(TxtDsd3DriveSpeedY.Text)                '駆動速度
                     Select Case MyCmbitem.Id
-                        Case CONFIG_SPEED_MODE_1, CONFIG_SPEED_MODE_2, CONFIG_SPEED_MODE_5
+                        Case SharedEnum.SpeedMode.Constant, SharedEnum.SpeedMode.Trapezoid1, SharedEnum.SpeedMode.SCurve1
                             .StartSpeed = SetNullToZero(TxtDsd3DriveSpeedY.Text)            '駆動速度
-                        Case CONFIG_SPEED_MODE_3, CONFIG_SPEED_MODE_4, CONFIG_SPEED_MODE_6
+                        Case SharedEnum.SpeedMode.Trapezoid2, SharedEnum.SpeedMode.Trapezoid3, SharedEnum.SpeedMode.SCurve2
                             .StartSpeed = SetNullToZero(TxtDsd3StartSpeedY.Text)            '開始速度
                     End Select
                     '加速度変化
-                    .CalculateMode = CalculateValueMode.DSD_ACCELERATION_RATE_X
+                    .CalculateMode = SharedEnum.CalculateSpeed.AccelerationRate
                     mDsd3AccelerationRateY = .Calculate()
                     .AccelerationRate = mDsd3AccelerationRateY
                     '減速度変化
-                    .CalculateMode = CalculateValueMode.DSD_DECELERATION_RATE_X
+                    .CalculateMode = SharedEnum.CalculateSpeed.DecelerationRate
                     mDsd3DecelerationRateY = CType(.Calculate(), Integer)
                     '加速度変化量
-                    .CalculateMode = CalculateValueMode.DSD_ACCELERATION_INCREASE_X
+                    .CalculateMode = SharedEnum.CalculateSpeed.AccelerationIncrease
                     mDsd3AccelerationIncreaseY = CType(.Calculate(), Integer)
                     .AccelerationIncrease = mDsd3AccelerationIncreaseY
                     '開始速度
-                    .CalculateMode = CalculateValueMode.DSD_START_SPEED_X
+                    .CalculateMode = SharedEnum.CalculateSpeed.StartSpeed
                     mDsd3StartSpeedY = .Calculate
                     .StartSpeed = mDsd3StartSpeedY
                     '立上時間
-                    .CalculateMode = CalculateValueMode.DSD_ACCELERATION_TIME_X
+                    .CalculateMode = SharedEnum.CalculateSpeed.CheckAccelerationTime
                     mDsd3AccelerationTimeY = .Calculate()
-                    If .CalculateSpeedMode <> CONFIG_SPEED_MODE_1 Then
+                    If .CalculateSpeedMode <> SharedEnum.SpeedMode.Constant Then
                         If Int32.Parse(TxtDsd3AccelerationTimeY.Text.Replace(",", "")) <> mDsd3AccelerationTimeY Then
-                            SetCalculateInformation(mMessage.GetMessage(MessageNumber.MST24420511, PoPUpJpnEngNameTable.ConfigSpeedMode3DsdTimeMsgY & LabelSpdSpeed3AccelerationTime.Text, mDsd3AccelerationTimeY.ToString() & "ms"))
+                            SetCalculateInformation(mMessage.GetMessage(SharedEnum.InputStatus.RoundNumber, PoPUpJpnEngNameTable.ConfigSpeedMode3DsdTimeMsgY & LabelSpdSpeed3AccelerationTime.Text, mDsd3AccelerationTimeY.ToString() & "ms"))
                             TxtDsd3AccelerationTimeY.Text = mDsd3AccelerationTimeY.ToString("#,##0")
                         End If
                     End If
 
 
                     '立下時間
-                    .CalculateMode = CalculateValueMode.DSD_DECELERATION_TIME_X
+                    .CalculateMode = SharedEnum.CalculateSpeed.CheckDecelerationTime
                     mDsd3DecelerationTimeY = .Calculate()
-                    If .CalculateSpeedMode = CONFIG_SPEED_MODE_4 Then
+                    If .CalculateSpeedMode = SharedEnum.SpeedMode.Trapezoid3 Then
                         If Int32.Parse(TxtDsd3DecelerationTimeY.Text.Replace(",", "")) <> mDsd3DecelerationTimeY Then
-                            SetCalculateInformation(mMessage.GetMessage(MessageNumber.MST24420511, PoPUpJpnEngNameTable.ConfigSpeedMode3DsdTimeMsgY & LabelSpdSpeed3DecelerationTime.Text, mDsd3DecelerationTimeY.ToString() & "ms"))
+                            SetCalculateInformation(mMessage.GetMessage(SharedEnum.InputStatus.RoundNumber, PoPUpJpnEngNameTable.ConfigSpeedMode3DsdTimeMsgY & LabelSpdSpeed3DecelerationTime.Text, mDsd3DecelerationTimeY.ToString() & "ms"))
                             TxtDsd3DecelerationTimeY.Text = mDsd3DecelerationTimeY.ToString("#,##0")
                         End If
                     End If
 
                     '速度計算モード
-                    .CalculateMode = CalculateValueMode.CALC_MODE_X
-                    If .Calculate = CalcResult.Error Then
-                        mMessage.ShowMessageBox(MstConst.MessageNumber.MST24420512, "", "")
+                    .CalculateMode = SharedEnum.CalculateSpeed.CheckDecelerationRate
+                    If .Calculate = SharedEnum.ReturnCode.NG Then
+                        mMessage.ShowMessageBox(SharedEnum.InputStatus.SmallDecelTime, "", "")
                         Me.TabConfig.SelectedIndex = ConfigTab.SPEED
                         TxtDsd3DecelerationTimeY.Focus()
-                        result = ExecResults.NG
+                        result = SharedEnum.ReturnCode.NG
                     End If
 
                     ' As for preset 4 of X, StartSpeed is first taken from the start speed box, so
@@ -479,53 +479,53 @@ Partial Public Class FrmConfiguration
                     .CalculateSpeedMode = MyCmbitem.Id                                  '速度設定モード
                     .DriveSpeed = SetNullToZero(TxtDsd4DriveSpeedY.Text)                '駆動速度
                     Select Case MyCmbitem.Id
-                        Case CONFIG_SPEED_MODE_1, CONFIG_SPEED_MODE_2, CONFIG_SPEED_MODE_5
+                        Case SharedEnum.SpeedMode.Constant, SharedEnum.SpeedMode.Trapezoid1, SharedEnum.SpeedMode.SCurve1
                             .StartSpeed = SetNullToZero(TxtDsd4DriveSpeedY.Text)            '駆動速度
-                        Case CONFIG_SPEED_MODE_3, CONFIG_SPEED_MODE_4, CONFIG_SPEED_MODE_6
+                        Case SharedEnum.SpeedMode.Trapezoid2, SharedEnum.SpeedMode.Trapezoid3, SharedEnum.SpeedMode.SCurve2
                             .StartSpeed = SetNullToZero(TxtDsd4StartSpeedY.Text)            '開始速度
                     End Select
                     '加速度変化
-                    .CalculateMode = CalculateValueMode.DSD_ACCELERATION_RATE_X
+                    .CalculateMode = SharedEnum.CalculateSpeed.AccelerationRate
                     mDsd4AccelerationRateY = .Calculate()
                     .AccelerationRate = mDsd4AccelerationRateY
                     '減速度変化
-                    .CalculateMode = CalculateValueMode.DSD_DECELERATION_RATE_X
+                    .CalculateMode = SharedEnum.CalculateSpeed.DecelerationRate
                     mDsd4DecelerationRateY = CType(.Calculate(), Integer)
                     '加速度変化量
-                    .CalculateMode = CalculateValueMode.DSD_ACCELERATION_INCREASE_X
+                    .CalculateMode = SharedEnum.CalculateSpeed.AccelerationIncrease
                     mDsd4AccelerationIncreaseY = CType(.Calculate(), Integer)
                     .AccelerationIncrease = mDsd4AccelerationIncreaseY
                     '開始速度
-                    .CalculateMode = CalculateValueMode.DSD_START_SPEED_X
+                    .CalculateMode = SharedEnum.CalculateSpeed.StartSpeed
                     mDsd4StartSpeedY = .Calculate
                     .StartSpeed = mDsd4StartSpeedY
                     '立上時間
-                    .CalculateMode = CalculateValueMode.DSD_ACCELERATION_TIME_X
+                    .CalculateMode = SharedEnum.CalculateSpeed.CheckAccelerationTime
                     mDsd4AccelerationTimeY = .Calculate()
-                    If .CalculateSpeedMode <> CONFIG_SPEED_MODE_1 Then
+                    If .CalculateSpeedMode <> SharedEnum.SpeedMode.Constant Then
                         If Int32.Parse(TxtDsd4AccelerationTimeY.Text.Replace(",", "")) <> mDsd4AccelerationTimeY Then
-                            SetCalculateInformation(mMessage.GetMessage(MessageNumber.MST24420511, PoPUpJpnEngNameTable.ConfigSpeedMode4DsdTimeMsgY & LabelSpdSpeed4AccelerationTime.Text, mDsd4AccelerationTimeY.ToString() & "ms"))
+                            SetCalculateInformation(mMessage.GetMessage(SharedEnum.InputStatus.RoundNumber, PoPUpJpnEngNameTable.ConfigSpeedMode4DsdTimeMsgY & LabelSpdSpeed4AccelerationTime.Text, mDsd4AccelerationTimeY.ToString() & "ms"))
                             TxtDsd4AccelerationTimeY.Text = mDsd4AccelerationTimeY.ToString("#,##0")
                         End If
                     End If
 
                     '立下時間
-                    .CalculateMode = CalculateValueMode.DSD_DECELERATION_TIME_X
+                    .CalculateMode = SharedEnum.CalculateSpeed.CheckDecelerationTime
                     mDsd4DecelerationTimeY = .Calculate()
-                    If .CalculateSpeedMode = CONFIG_SPEED_MODE_4 Then
+                    If .CalculateSpeedMode = SharedEnum.SpeedMode.Trapezoid3 Then
                         If Int32.Parse(TxtDsd4DecelerationTimeY.Text.Replace(",", "")) <> mDsd4DecelerationTimeY Then
-                            SetCalculateInformation(mMessage.GetMessage(MessageNumber.MST24420511, PoPUpJpnEngNameTable.ConfigSpeedMode4DsdTimeMsgY & LabelSpdSpeed4DecelerationTime.Text, mDsd4DecelerationTimeY.ToString() & "ms"))
+                            SetCalculateInformation(mMessage.GetMessage(SharedEnum.InputStatus.RoundNumber, PoPUpJpnEngNameTable.ConfigSpeedMode4DsdTimeMsgY & LabelSpdSpeed4DecelerationTime.Text, mDsd4DecelerationTimeY.ToString() & "ms"))
                             TxtDsd4DecelerationTimeY.Text = mDsd4DecelerationTimeY.ToString("#,##0")
                         End If
                     End If
 
                     '速度計算モード
-                    .CalculateMode = CalculateValueMode.CALC_MODE_X
-                    If .Calculate = CalcResult.Error Then
-                        mMessage.ShowMessageBox(MstConst.MessageNumber.MST24420512, "", "")
+                    .CalculateMode = SharedEnum.CalculateSpeed.CheckDecelerationRate
+                    If .Calculate = SharedEnum.ReturnCode.NG Then
+                        mMessage.ShowMessageBox(SharedEnum.InputStatus.SmallDecelTime, "", "")
                         Me.TabConfig.SelectedIndex = ConfigTab.SPEED
                         TxtDsd4DecelerationTimeY.Focus()
-                        result = ExecResults.NG
+                        result = SharedEnum.ReturnCode.NG
                     End If
                 End If
 

@@ -120,7 +120,7 @@ Partial Public Class FrmConfiguration
                         ' When CheckActionConditions returns False, the changes are only written
                         ' to files. When it returns True, SetSaveParameters also sends them to the
                         ' device.
-                        If Not ComPort.CheckActionConditions(CommunicationModeDefine.eCommunicationModeNormal) Then
+                        If Not ComPort.CheckActionConditions(SharedEnum.ActionContition.Connect) Then
 
                             FrmYesNoCancelMsg.MessageText = PoPUpJpnEngNameTable.GetPopUpMsg(819)         ' コンフィグレーションデータの変更を保存しますか
                             '表示
@@ -131,11 +131,11 @@ Partial Public Class FrmConfiguration
                                 e.Cancel = True
                                 Exit Sub
                             ElseIf FrmYesNoCancelMsg.PushButton = PopUpButtonDefine.PushButtonYes Then
-                                ' While the program window is visible in ColluminateMode, saving
+                                ' While the program window is visible in Run mode, saving
                                 ' is refused. Continue Do then asks the same question again
                                 ' instead of closing.
                                 If mFrmJogStatus.PFrmProgram.Visible = True Then
-                                    If mFrmJogStatus.PFrmProgram.OperationMode = COperationMode.ColluminateMode Then
+                                    If mFrmJogStatus.PFrmProgram.OperationMode = SharedEnum.ProgramMode.Run Then
                                         Dim msg As String
                                         msg = PoPUpJpnEngNameTable.GetPopUpMsg(833)                 ' 現在開いているマルチアクシスプログラムに指令を行ってから保存して下さい
                                         MessageBox.Show(msg, gApplicationNameShort, MessageBoxButtons.OK, MessageBoxIcon.None)
@@ -171,7 +171,7 @@ Partial Public Class FrmConfiguration
 
 
                                 If mFrmJogStatus.PFrmProgram.Visible = True Then
-                                    If mFrmJogStatus.PFrmProgram.OperationMode = COperationMode.ColluminateMode Then
+                                    If mFrmJogStatus.PFrmProgram.OperationMode = SharedEnum.ProgramMode.Run Then
                                         Dim msg As String
                                         msg = PoPUpJpnEngNameTable.GetPopUpMsg(800)                 ' 現在開いているマルチアクシスプログラムに指令を行ってから原点復帰を行って下さい
                                         MessageBox.Show(msg, gApplicationNameShort, MessageBoxButtons.OK, MessageBoxIcon.None)

@@ -102,13 +102,13 @@ Partial Public Class FrmConfiguration
 #Region "JPN Language"
 
     ''' <summary>
-    ''' Replaces the caption, fonts and texts of every tab with Japanese when GBR_ENG is True.
+    ''' Replaces the caption, fonts and texts of every tab with Japanese when Language is Jpn_Language.
     ''' Labels are only overwritten here; this method never restores English text.
     ''' </summary>
     Public Sub FrmConfiguration_Jpn_Language()
 
-        ' The Japanese texts are applied when GBR_ENG is True, not when it is False.
-        If (True = GBR_ENG) Then
+        ' The Japanese texts are applied only when Language is Jpn_Language.
+        If (Language = Jpn_Language) Then
 
             '------------------------------------------------------------
             '	日　本　語
@@ -397,7 +397,7 @@ Partial Public Class FrmConfiguration
             '----------------------------------------------------
             '	英　語
             '----------------------------------------------------
-            If (True = GBR_ENG) Then
+            If (Language = Jpn_Language) Then
                 GroupBox_UnitNameCaution.Visible = True
                 PicSplitPulseJpn.Visible = False
                 PicSplitPulse.Visible = True

@@ -16,6 +16,17 @@ Partial Public Class FrmConfiguration
         Gotfocus = 1
         Lostfocus
     End Enum
+    ''' <summary>
+    ''' The speed setting modes counted from 0, one below the combo Id (SharedEnum.SpeedMode).
+    ''' </summary>
+    Private Enum enumSpeedMode
+        e_ConstantSpeed = 0
+        e_Trapezoid1
+        e_Trapezoid2
+        e_Trapezoid3
+        e_Curve1
+        e_Curve2
+    End Enum
     Private Delegate Sub DelegateConfigProgramDisplay()
     Private Delegate Function DelegateStringSend(ByVal Port As SerialportEx, ByVal TxCommandData As String) As Boolean
 
@@ -27,7 +38,7 @@ Partial Public Class FrmConfiguration
             PicSpeedMode.Visible = True
             ' Both language branches must list the same modes, or one language would hide a
             ' diagram the other shows.
-            If gIsJpn = True Then
+            If Language = Jpn_Language Then
                 ' The selection number runs one above enumSpeedMode: a selection of 1 is compared
                 ' as 0, 2 as 1.
                 ArrImageNumber = SelectSpeedMode - 1

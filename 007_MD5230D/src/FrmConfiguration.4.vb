@@ -284,12 +284,12 @@ Partial Public Class FrmConfiguration
             ' fields unchanged.
             Dim mcbi As MyComboBoxItem = DirectCast(CmbDsd1ModeX.SelectedItem, MyComboBoxItem)
             Dim modeX As Short = Short.Parse(mcbi.Id)
-            ' The combo Id is one higher than the Enmmodep value it selects, so Id "1" picks the
+            ' The combo Id is one higher than the enumSpeedMode value it selects, so Id "1" picks the
             ' member with value 0 and Id "4" the member with value 3. An Id that maps to no listed
             ' member falls through every Case and leaves all four fields as they were.
-            Select Case CType((modeX - 1), Enmmodep)
+            Select Case CType((modeX - 1), enumSpeedMode)
                 ' Only drive speed can be edited; start speed and both times are locked.
-                Case Enmmodep.mod1
+                Case enumSpeedMode.e_ConstantSpeed
                     SetTextBoxDisable(TxtDsd1StartSpeedX)
                     SetTextBoxEnable(TxtDsd1DriveSpeedX)
                     SetTextBoxDisable(TxtDsd1AccelerationTimeX)
@@ -297,7 +297,7 @@ Partial Public Class FrmConfiguration
                     Exit Select
                 ' Drive speed and acceleration time are editable; start speed and deceleration
                 ' time are locked.
-                Case Enmmodep.mod2, Enmmodep.mod5
+                Case enumSpeedMode.e_Trapezoid1, enumSpeedMode.e_Curve1
                     SetTextBoxDisable(TxtDsd1StartSpeedX)
                     SetTextBoxEnable(TxtDsd1DriveSpeedX)
                     SetTextBoxEnable(TxtDsd1AccelerationTimeX)
@@ -305,7 +305,7 @@ Partial Public Class FrmConfiguration
                     Exit Select
                 ' Start speed, drive speed and acceleration time are editable; deceleration time
                 ' stays locked.
-                Case Enmmodep.mod3, Enmmodep.mod6
+                Case enumSpeedMode.e_Trapezoid2, enumSpeedMode.e_Curve2
                     SetTextBoxEnable(TxtDsd1StartSpeedX)
                     SetTextBoxEnable(TxtDsd1DriveSpeedX)
                     SetTextBoxEnable(TxtDsd1AccelerationTimeX)
@@ -313,7 +313,7 @@ Partial Public Class FrmConfiguration
                     Exit Select
                 ' This is the only mode in which deceleration time can be edited; all four fields
                 ' are open.
-                Case Enmmodep.mod4
+                Case enumSpeedMode.e_Trapezoid3
                     SetTextBoxEnable(TxtDsd1StartSpeedX)
                     SetTextBoxEnable(TxtDsd1DriveSpeedX)
                     SetTextBoxEnable(TxtDsd1AccelerationTimeX)
@@ -333,27 +333,27 @@ Partial Public Class FrmConfiguration
         Try
             Dim mcbi As MyComboBoxItem = DirectCast(CmbDsd2ModeX.SelectedItem, MyComboBoxItem)
             Dim modeX As Short = Short.Parse(mcbi.Id)
-            ' Id minus 1 selects the Enmmodep member, as in SetSpeed1XEnable.
-            Select Case CType((modeX - 1), Enmmodep)
-                Case Enmmodep.mod1
+            ' Id minus 1 selects the enumSpeedMode member, as in SetSpeed1XEnable.
+            Select Case CType((modeX - 1), enumSpeedMode)
+                Case enumSpeedMode.e_ConstantSpeed
                     SetTextBoxDisable(TxtDsd2StartSpeedX)
                     SetTextBoxEnable(TxtDsd2DriveSpeedX)
                     SetTextBoxDisable(TxtDsd2AccelerationTimeX)
                     SetTextBoxDisable(TxtDsd2DecelerationTimeX)
                     Exit Select
-                Case Enmmodep.mod2, Enmmodep.mod5
+                Case enumSpeedMode.e_Trapezoid1, enumSpeedMode.e_Curve1
                     SetTextBoxDisable(TxtDsd2StartSpeedX)
                     SetTextBoxEnable(TxtDsd2DriveSpeedX)
                     SetTextBoxEnable(TxtDsd2AccelerationTimeX)
                     SetTextBoxDisable(TxtDsd2DecelerationTimeX)
                     Exit Select
-                Case Enmmodep.mod3, Enmmodep.mod6
+                Case enumSpeedMode.e_Trapezoid2, enumSpeedMode.e_Curve2
                     SetTextBoxEnable(TxtDsd2StartSpeedX)
                     SetTextBoxEnable(TxtDsd2DriveSpeedX)
                     SetTextBoxEnable(TxtDsd2AccelerationTimeX)
                     SetTextBoxDisable(TxtDsd2DecelerationTimeX)
                     Exit Select
-                Case Enmmodep.mod4
+                Case enumSpeedMode.e_Trapezoid3
                     SetTextBoxEnable(TxtDsd2StartSpeedX)
                     SetTextBoxEnable(TxtDsd2DriveSpeedX)
                     SetTextBoxEnable(TxtDsd2AccelerationTimeX)
@@ -374,27 +374,27 @@ Partial Public Class FrmConfiguration
         Try
             Dim mcbi As MyComboBoxItem = DirectCast(CmbDsd3ModeX.SelectedItem, MyComboBoxItem)
             Dim modeX As Short = Short.Parse(mcbi.Id)
-            ' Id minus 1 selects the Enmmodep member, as in SetSpeed1XEnable.
-            Select Case CType((modeX - 1), Enmmodep)
-                Case Enmmodep.mod1
+            ' Id minus 1 selects the enumSpeedMode member, as in SetSpeed1XEnable.
+            Select Case CType((modeX - 1), enumSpeedMode)
+                Case enumSpeedMode.e_ConstantSpeed
                     SetTextBoxDisable(TxtDsd3StartSpeedX)
                     SetTextBoxEnable(TxtDsd3DriveSpeedX)
                     SetTextBoxDisable(TxtDsd3AccelerationTimeX)
                     SetTextBoxDisable(TxtDsd3DecelerationTimeX)
                     Exit Select
-                Case Enmmodep.mod2, Enmmodep.mod5
+                Case enumSpeedMode.e_Trapezoid1, enumSpeedMode.e_Curve1
                     SetTextBoxDisable(TxtDsd3StartSpeedX)
                     SetTextBoxEnable(TxtDsd3DriveSpeedX)
                     SetTextBoxEnable(TxtDsd3AccelerationTimeX)
                     SetTextBoxDisable(TxtDsd3DecelerationTimeX)
                     Exit Select
-                Case Enmmodep.mod3, Enmmodep.mod6
+                Case enumSpeedMode.e_Trapezoid2, enumSpeedMode.e_Curve2
                     SetTextBoxEnable(TxtDsd3StartSpeedX)
                     SetTextBoxEnable(TxtDsd3DriveSpeedX)
                     SetTextBoxEnable(TxtDsd3AccelerationTimeX)
                     SetTextBoxDisable(TxtDsd3DecelerationTimeX)
                     Exit Select
-                Case Enmmodep.mod4
+                Case enumSpeedMode.e_Trapezoid3
                     SetTextBoxEnable(TxtDsd3StartSpeedX)
                     SetTextBoxEnable(TxtDsd3DriveSpeedX)
                     SetTextBoxEnable(TxtDsd3AccelerationTimeX)
@@ -416,27 +416,27 @@ Partial Public Class FrmConfiguration
         Try
             Dim mcbi As MyComboBoxItem = DirectCast(CmbDsd4ModeX.SelectedItem, MyComboBoxItem)
             Dim modeX As Short = Short.Parse(mcbi.Id)
-            ' Id minus 1 selects the Enmmodep member, as in SetSpeed1XEnable.
-            Select Case CType((modeX - 1), Enmmodep)
-                Case Enmmodep.mod1
+            ' Id minus 1 selects the enumSpeedMode member, as in SetSpeed1XEnable.
+            Select Case CType((modeX - 1), enumSpeedMode)
+                Case enumSpeedMode.e_ConstantSpeed
                     SetTextBoxDisable(TxtDsd4StartSpeedX)
                     SetTextBoxEnable(TxtDsd4DriveSpeedX)
                     SetTextBoxDisable(TxtDsd4AccelerationTimeX)
                     SetTextBoxDisable(TxtDsd4DecelerationTimeX)
                     Exit Select
-                Case Enmmodep.mod2, Enmmodep.mod5
+                Case enumSpeedMode.e_Trapezoid1, enumSpeedMode.e_Curve1
                     SetTextBoxDisable(TxtDsd4StartSpeedX)
                     SetTextBoxEnable(TxtDsd4DriveSpeedX)
                     SetTextBoxEnable(TxtDsd4AccelerationTimeX)
                     SetTextBoxDisable(TxtDsd4DecelerationTimeX)
                     Exit Select
-                Case Enmmodep.mod3, Enmmodep.mod6
+                Case enumSpeedMode.e_Trapezoid2, enumSpeedMode.e_Curve2
                     SetTextBoxEnable(TxtDsd4StartSpeedX)
                     SetTextBoxEnable(TxtDsd4DriveSpeedX)
                     SetTextBoxEnable(TxtDsd4AccelerationTimeX)
                     SetTextBoxDisable(TxtDsd4DecelerationTimeX)
                     Exit Select
-                Case Enmmodep.mod4
+                Case enumSpeedMode.e_Trapezoid3
                     SetTextBoxEnable(TxtDsd4StartSpeedX)
                     SetTextBoxEnable(TxtDsd4DriveSpeedX)
                     SetTextBoxEnable(TxtDsd4AccelerationTimeX)

@@ -64,8 +64,8 @@ Public Class FrmEncoderScaleCalculation
         Btn_X_EncoderScaleSet.Enabled = False
         Btn_Y_EncoderScaleSet.Enabled = False
 
-        ' In eModeX only the X axis applies, so the whole Y group is disabled.
-        If gExecMode = ExecMode.eModeX Then
+        ' In AnAxis mode only the X axis applies, so the whole Y group is disabled.
+        If gExecMode = SharedEnum.ExecMode.AnAxis Then
             Gbx_EncoderScaleY.Enabled = False
         End If
 
@@ -74,8 +74,8 @@ Public Class FrmEncoderScaleCalculation
         Txt_EncoderScale_CountX.Text = gOperationManagement.EncoderScaleCountX
         Txt_EncoderScale_StepX.Text = gStep_FixedValue.ToString
 
-        ' Y inputs are filled only in eModeY. Otherwise the Y count and step boxes stay empty.
-        If gExecMode = ExecMode.eModeY Then
+        ' Y inputs are filled only in TwoAxes mode. Otherwise the Y count and step boxes stay empty.
+        If gExecMode = SharedEnum.ExecMode.TwoAxes Then
             Txt_EncoderScale_CountY.Text = gOperationManagement.EncoderScaleCountY
             Txt_EncoderScale_StepY.Text = gStep_FixedValue.ToString
         End If
@@ -454,6 +454,20 @@ Public Class FrmEncoderScaleCalculation
 
     End Sub
 
+    ''' <summary>
+    ''' Writes the calculated X-axis encoder scale and its count into the configuration form.
+    ''' </summary>
+    Private Sub Btn_X_EncoderScaleSet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        mFrmConfiguration.Invoke(New DelegateEncoderScale(AddressOf mFrmConfiguration.EncoderScaleToolSetX), Txt_EncoderScaleNumerationX.Text, Txt_EncoderScaleDenominationX.Text, Txt_EncoderScale_CountX.Text)
+    End Sub
+
+    ''' <summary>
+    ''' Writes the calculated Y-axis encoder scale and its count into the configuration form.
+    ''' </summary>
+    Private Sub Btn_Y_EncoderScaleSet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        mFrmConfiguration.Invoke(New DelegateEncoderScale(AddressOf mFrmConfiguration.EncoderScaleToolSetY), Txt_EncoderScaleNumerationY.Text, Txt_EncoderScaleDenominationY.Text, Txt_EncoderScale_CountY.Text)
+    End Sub
+
     Private Sub BtnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnClose.Click
 
         ' FormClosing clears the same reference again when Close runs. Both assignments are
@@ -470,7 +484,7 @@ Public Class FrmEncoderScaleCalculation
     Public Sub StepResolution_Display()
 
         Lbl_EStepResolutionX.Text = ModStepResolution(ModStepResolutionX).ToString
-        If gExecMode = ExecMode.eModeY Then
+        If gExecMode = SharedEnum.ExecMode.TwoAxes Then
             Lbl_EStepResolutionY.Text = ModStepResolution(ModStepResolutionY).ToString
         End If
 
@@ -499,11 +513,11 @@ Public Class FrmEncoderScaleCalculation
 #Region "Frm Language"
 
     ''' <summary>
-    ''' Runs only when gLanguageJpn is True. Otherwise the English designer text stays as is.
+    ''' Runs only when Language is Jpn_Language. Otherwise the English designer text stays as is.
     ''' </summary>
     Public Sub FrmPulseEncoderScaleCalculation_Jpn_Language()
 
-        If gLanguageJpn = True Then
+        If Language = Jpn_Language Then
 
             Me.Text = "エンコーダ スケール算出ツール"
 

@@ -151,7 +151,7 @@ Partial Public Class FrmIoSignalStatus
     ''' <summary>コンストラクタ</summary>
     Public Sub New()
         ' Zero is only a starting value here. Load runs InitializeForm, which sets every signal
-        ' property to SharedEnum.Stats.OFF.
+        ' property to SharedEnum.Signal.Off.
         Me._SignalOut0X = 0
         Me._SignalOut1X = 0
         Me._SignalOut0Y = 0
@@ -210,9 +210,9 @@ Partial Public Class FrmIoSignalStatus
             Me.mMainTimer = Nothing
             Me.mMainTimerDelegate = Nothing
 
-            ' This check must match the one in Shown, because mMainTimerY exists only in mode2 and
+            ' This check must match the one in Shown, because mMainTimerY exists only in TwoAxes and
             ' is Nothing otherwise.
-            If Globals.gExecMode = SharedEnum.ExecMode.mode2 Then
+            If Globals.gExecMode = SharedEnum.ExecMode.TwoAxes Then
                 'Y軸
                 Me.mMainTimerY.Change(System.Threading.Timeout.Infinite, System.Threading.Timeout.Infinite)
                 Me.mMainTimerY.Dispose()
@@ -263,12 +263,12 @@ Partial Public Class FrmIoSignalStatus
             ' ms. The timers start in Shown, after Load has reset the signal properties.
             mMainTimer = New System.Threading.Timer(mMainTimerDelegate, Nothing, 0, 50)
 
-            If Globals.gExecMode = SharedEnum.ExecMode.mode2 Then
+            If Globals.gExecMode = SharedEnum.ExecMode.TwoAxes Then
                 'Y軸
                 'デリゲート
                 mMainTimerDelegateY = New System.Threading.TimerCallback(AddressOf mMainTimerY_Elapsed)
                 ' The Y axis polls on its own timer with the same 50 ms period. It is created only
-                ' in mode2, which matches the disposal in FormClosing.
+                ' in TwoAxes, which matches the disposal in FormClosing.
                 mMainTimerY = New System.Threading.Timer(mMainTimerDelegateY, Nothing, 0, 50)
             End If
 
@@ -302,10 +302,10 @@ Partial Public Class FrmIoSignalStatus
         Dim ret, InputMonConditions As Boolean
 
         'Connect Condition
-        InputMonConditions = ComPort.CheckActionConditions(SharedEnum.ActionType.Connect)
+        InputMonConditions = ComPort.CheckActionConditions(SharedEnum.ActionContition.Connect)
         If InputMonConditions = True Then
             'Target Init Condition
-            InputMonConditions = ComPort.CheckActionConditions(SharedEnum.ActionType.Init)
+            InputMonConditions = ComPort.CheckActionConditions(SharedEnum.ActionContition.ConnectNoPrgm)
             If InputMonConditions = False Then Return
         Else
             Return
@@ -319,7 +319,7 @@ Partial Public Class FrmIoSignalStatus
             ' parameter is "01 0", otherwise "01 1". The parameter is the output number, a space,
             ' then the on/off digit. SignalOut0X is not changed here, so repeated clicks send the
             ' same value until the property is updated elsewhere.
-            If SignalOut0X <> SharedEnum.Stats.OFF Then
+            If SignalOut0X <> SharedEnum.Signal.Off Then
                 CmdVal.NoParam1 = "01 0" '-NO-,ON/OFF
             Else
                 CmdVal.NoParam1 = "01 1" '-NO-,ON/OFF
@@ -355,10 +355,10 @@ Partial Public Class FrmIoSignalStatus
         Dim ret, InputMonConditions As Boolean
 
         'Connect Condition
-        InputMonConditions = ComPort.CheckActionConditions(SharedEnum.ActionType.Connect)
+        InputMonConditions = ComPort.CheckActionConditions(SharedEnum.ActionContition.Connect)
         If InputMonConditions = True Then
             'Target Init Condition
-            InputMonConditions = ComPort.CheckActionConditions(SharedEnum.ActionType.Init)
+            InputMonConditions = ComPort.CheckActionConditions(SharedEnum.ActionContition.ConnectNoPrgm)
             If InputMonConditions = False Then Return
         Else
             Return
@@ -369,7 +369,7 @@ Partial Public Class FrmIoSignalStatus
             CmdVal.Command = "OUT" '-コマンド-
             CmdVal.Axis1 = "X"     '軸
             ' If SignalOut1X is not OFF this sends "02 0", otherwise "02 1".
-            If SignalOut1X <> SharedEnum.Stats.OFF Then
+            If SignalOut1X <> SharedEnum.Signal.Off Then
                 CmdVal.NoParam1 = "02 0" '-NO-,ON/OFF
             Else
                 CmdVal.NoParam1 = "02 1" '-NO-,ON/OFF
@@ -397,17 +397,17 @@ Partial Public Class FrmIoSignalStatus
     '-------------------------------------------------------------------------------
     Private Sub BtnOut0Y_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnOut0Y.Click
         ' Toggles Y output 1. This one checks Connect and InitTarget rather than Init. It makes no
-        ' mode check of its own, so in mode1 it depends on the enable state set in InitializeForm.
+        ' mode check of its own, so in AnAxis it depends on the enable state set in InitializeForm.
         Dim cmd As String
         Dim comm As ICreateCommandCommunication
         Dim CmdVal As SharedEnum.CommandValues
         Dim ret, InputMonConditions As Boolean
 
         'Connect Condition
-        InputMonConditions = ComPort.CheckActionConditions(SharedEnum.ActionType.Connect)
+        InputMonConditions = ComPort.CheckActionConditions(SharedEnum.ActionContition.Connect)
         If InputMonConditions = True Then
             'Target Init Condition
-            InputMonConditions = ComPort.CheckActionConditions(SharedEnum.ActionType.InitTarget)
+            InputMonConditions = ComPort.CheckActionConditions(SharedEnum.ActionContition.ConnectNoPrgm)
             If InputMonConditions = False Then Return
         Else
             Return
@@ -419,7 +419,7 @@ Partial Public Class FrmIoSignalStatus
             CmdVal.Axis1 = "Y"     '軸
             ' Y outputs use the numbers 11 and 12 with Axis1 "Y". If SignalOut0Y is not OFF this
             ' sends "11 0", otherwise "11 1".
-            If SignalOut0Y <> SharedEnum.Stats.OFF Then
+            If SignalOut0Y <> SharedEnum.Signal.Off Then
                 CmdVal.NoParam1 = "11 0" '-NO-,ON/OFF
             Else
                 CmdVal.NoParam1 = "11 1" '-NO-,ON/OFF
@@ -453,10 +453,10 @@ Partial Public Class FrmIoSignalStatus
         Dim ret, InputMonConditions As Boolean
 
         'Connect Condition
-        InputMonConditions = ComPort.CheckActionConditions(SharedEnum.ActionType.Connect)
+        InputMonConditions = ComPort.CheckActionConditions(SharedEnum.ActionContition.Connect)
         If InputMonConditions = True Then
             'Target Init Condition
-            InputMonConditions = ComPort.CheckActionConditions(SharedEnum.ActionType.InitTarget)
+            InputMonConditions = ComPort.CheckActionConditions(SharedEnum.ActionContition.ConnectNoPrgm)
             If InputMonConditions = False Then Return
         Else
             Return
@@ -467,7 +467,7 @@ Partial Public Class FrmIoSignalStatus
             CmdVal.Command = "OUT" '-コマンド-
             CmdVal.Axis1 = "Y"     '軸
             ' If SignalOut1Y is not OFF this sends "12 0", otherwise "12 1".
-            If SignalOut1Y <> SharedEnum.Stats.OFF Then
+            If SignalOut1Y <> SharedEnum.Signal.Off Then
                 CmdVal.NoParam1 = "12 0" '-NO-,ON/OFF
             Else
                 CmdVal.NoParam1 = "12 1" '-NO-,ON/OFF
@@ -501,10 +501,10 @@ Partial Public Class FrmIoSignalStatus
         Dim ret, InputMonConditions As Boolean
 
         'Connect Condition
-        InputMonConditions = ComPort.CheckActionConditions(SharedEnum.ActionType.Connect)
+        InputMonConditions = ComPort.CheckActionConditions(SharedEnum.ActionContition.Connect)
         If InputMonConditions = True Then
             'Target Init Condition
-            InputMonConditions = ComPort.CheckActionConditions(SharedEnum.ActionType.InitTarget)
+            InputMonConditions = ComPort.CheckActionConditions(SharedEnum.ActionContition.ConnectNoPrgm)
             If InputMonConditions = False Then Return
         Else
             Return
@@ -516,7 +516,7 @@ Partial Public Class FrmIoSignalStatus
             CmdVal.Axis1 = "X"     '軸
             ' Drive and error-reset signals use the numbers 21 to 24. If SignalDriveX is not OFF
             ' this sends "21 0" on axis X, otherwise "21 1".
-            If SignalDriveX <> SharedEnum.Stats.OFF Then
+            If SignalDriveX <> SharedEnum.Signal.Off Then
                 CmdVal.NoParam1 = "21 0" '-NO-,ON/OFF
             Else
                 CmdVal.NoParam1 = "21 1" '-NO-,ON/OFF
@@ -550,10 +550,10 @@ Partial Public Class FrmIoSignalStatus
         Dim ret, InputMonConditions As Boolean
 
         'Connect Condition
-        InputMonConditions = ComPort.CheckActionConditions(SharedEnum.ActionType.Connect)
+        InputMonConditions = ComPort.CheckActionConditions(SharedEnum.ActionContition.Connect)
         If InputMonConditions = True Then
             'Target Init Condition
-            InputMonConditions = ComPort.CheckActionConditions(SharedEnum.ActionType.InitTarget)
+            InputMonConditions = ComPort.CheckActionConditions(SharedEnum.ActionContition.ConnectNoPrgm)
             If InputMonConditions = False Then Return
         Else
             Return
@@ -565,7 +565,7 @@ Partial Public Class FrmIoSignalStatus
             CmdVal.Command = "OUT" '-コマンド-
             CmdVal.Axis1 = "X"     '軸
             ' If SignalErrorX is not OFF this sends "22 0", otherwise "22 1".
-            If SignalErrorX <> SharedEnum.Stats.OFF Then
+            If SignalErrorX <> SharedEnum.Signal.Off Then
                 CmdVal.NoParam1 = "22 0" '-NO-,ON/OFF
             Else
                 CmdVal.NoParam1 = "22 1" '-NO-,ON/OFF
@@ -599,10 +599,10 @@ Partial Public Class FrmIoSignalStatus
         Dim ret, InputMonConditions As Boolean
 
         'Connect Condition
-        InputMonConditions = ComPort.CheckActionConditions(SharedEnum.ActionType.Connect)
+        InputMonConditions = ComPort.CheckActionConditions(SharedEnum.ActionContition.Connect)
         If InputMonConditions = True Then
             'Target Init Condition
-            InputMonConditions = ComPort.CheckActionConditions(SharedEnum.ActionType.InitTarget)
+            InputMonConditions = ComPort.CheckActionConditions(SharedEnum.ActionContition.ConnectNoPrgm)
             If InputMonConditions = False Then Return
         Else
             Return
@@ -613,7 +613,7 @@ Partial Public Class FrmIoSignalStatus
             CmdVal.Command = "OUT" '-コマンド-
             CmdVal.Axis1 = "Y"     '軸
             ' If SignalDriveY is not OFF this sends "23 0" on axis Y, otherwise "23 1".
-            If SignalDriveY <> SharedEnum.Stats.OFF Then
+            If SignalDriveY <> SharedEnum.Signal.Off Then
                 CmdVal.NoParam1 = "23 0" '-NO-,ON/OFF
             Else
                 CmdVal.NoParam1 = "23 1" '-NO-,ON/OFF
@@ -647,10 +647,10 @@ Partial Public Class FrmIoSignalStatus
         Dim ret, InputMonConditions As Boolean
 
         'Connect Condition
-        InputMonConditions = ComPort.CheckActionConditions(SharedEnum.ActionType.Connect)
+        InputMonConditions = ComPort.CheckActionConditions(SharedEnum.ActionContition.Connect)
         If InputMonConditions = True Then
             'Target Init Condition
-            InputMonConditions = ComPort.CheckActionConditions(SharedEnum.ActionType.InitTarget)
+            InputMonConditions = ComPort.CheckActionConditions(SharedEnum.ActionContition.ConnectNoPrgm)
             If InputMonConditions = False Then Return
         Else
             Return
@@ -661,7 +661,7 @@ Partial Public Class FrmIoSignalStatus
             CmdVal.Command = "OUT" '-コマンド-
             CmdVal.Axis1 = "Y"     '軸
             ' If SignalErrorY is not OFF this sends "24 0" on axis Y, otherwise "24 1".
-            If SignalErrorY <> SharedEnum.Stats.OFF Then
+            If SignalErrorY <> SharedEnum.Signal.Off Then
                 CmdVal.NoParam1 = "24 0" '-NO-,ON/OFF
             Else
                 CmdVal.NoParam1 = "24 1" '-NO-,ON/OFF
@@ -695,10 +695,10 @@ Partial Public Class FrmIoSignalStatus
         Dim ret, InputMonConditions As Boolean
 
         'Connect Condition
-        InputMonConditions = ComPort.CheckActionConditions(SharedEnum.ActionType.Connect)
+        InputMonConditions = ComPort.CheckActionConditions(SharedEnum.ActionContition.Connect)
         If InputMonConditions = True Then
             'Target Init Condition
-            InputMonConditions = ComPort.CheckActionConditions(SharedEnum.ActionType.InitTarget)
+            InputMonConditions = ComPort.CheckActionConditions(SharedEnum.ActionContition.ConnectNoPrgm)
             If InputMonConditions = False Then Return
         Else
             Return
@@ -710,7 +710,7 @@ Partial Public Class FrmIoSignalStatus
             ' The power LED command always goes out with Axis1 "X", in either mode.
             CmdVal.Axis1 = "X"     '軸
             ' If SignalPower is not OFF this sends "31 0", otherwise "31 1".
-            If SignalPower <> SharedEnum.Stats.OFF Then
+            If SignalPower <> SharedEnum.Signal.Off Then
                 CmdVal.NoParam1 = "31 0" '-NO-,ON/OFF
             Else
                 CmdVal.NoParam1 = "31 1" '-NO-,ON/OFF
@@ -744,10 +744,10 @@ Partial Public Class FrmIoSignalStatus
         Dim ret, InputMonConditions As Boolean
 
         'Connect Condition
-        InputMonConditions = ComPort.CheckActionConditions(SharedEnum.ActionType.Connect)
+        InputMonConditions = ComPort.CheckActionConditions(SharedEnum.ActionContition.Connect)
         If InputMonConditions = True Then
             'Target Init Condition
-            InputMonConditions = ComPort.CheckActionConditions(SharedEnum.ActionType.InitTarget)
+            InputMonConditions = ComPort.CheckActionConditions(SharedEnum.ActionContition.ConnectNoPrgm)
             If InputMonConditions = False Then Return
         Else
             Return
@@ -758,7 +758,7 @@ Partial Public Class FrmIoSignalStatus
             CmdVal.Command = "OUT" '-コマンド-
             CmdVal.Axis1 = "X"     '軸
             ' If SignalDriveErrorX is not OFF this sends "32 0" on axis X, otherwise "32 1".
-            If SignalDriveErrorX <> SharedEnum.Stats.OFF Then
+            If SignalDriveErrorX <> SharedEnum.Signal.Off Then
                 CmdVal.NoParam1 = "32 0" '-NO-,ON/OFF
             Else
                 CmdVal.NoParam1 = "32 1" '-NO-,ON/OFF
@@ -792,10 +792,10 @@ Partial Public Class FrmIoSignalStatus
         Dim ret, InputMonConditions As Boolean
 
         'Connect Condition
-        InputMonConditions = ComPort.CheckActionConditions(SharedEnum.ActionType.Connect)
+        InputMonConditions = ComPort.CheckActionConditions(SharedEnum.ActionContition.Connect)
         If InputMonConditions = True Then
             'Target Init Condition
-            InputMonConditions = ComPort.CheckActionConditions(SharedEnum.ActionType.InitTarget)
+            InputMonConditions = ComPort.CheckActionConditions(SharedEnum.ActionContition.ConnectNoPrgm)
             If InputMonConditions = False Then Return
         Else
             Return
@@ -807,7 +807,7 @@ Partial Public Class FrmIoSignalStatus
             ' This LED goes out with Axis1 "Y" and number 33. If SignalDriveErrorY is not OFF this
             ' sends "33 0", otherwise "33 1".
             CmdVal.Axis1 = "Y"     '軸
-            If SignalDriveErrorY <> SharedEnum.Stats.OFF Then
+            If SignalDriveErrorY <> SharedEnum.Signal.Off Then
                 CmdVal.NoParam1 = "33 0" '-NO-,ON/OFF
             Else
                 CmdVal.NoParam1 = "33 1" '-NO-,ON/OFF
@@ -849,9 +849,9 @@ Partial Public Class FrmIoSignalStatus
     ''' <summary>各コントロール初期処理</summary>
     Private Sub InitializeForm()
         Try
-            ' Any mode other than mode1 gets True here, while the Y timer is created only in
-            ' mode2.
-            If Globals.gExecMode = SharedEnum.ExecMode.mode1 Then
+            ' Any mode other than AnAxis gets True here, while the Y timer is created only in
+            ' TwoAxes.
+            If Globals.gExecMode = SharedEnum.ExecMode.AnAxis Then
                 SetButtonEnable(False)
             Else
                 SetButtonEnable(True)
@@ -868,17 +868,17 @@ Partial Public Class FrmIoSignalStatus
 
             ' Every cached output starts as OFF, so the first click of each button sends the on
             ' form, for example "01 1" for X output 1.
-            Me.SignalOut0X = SharedEnum.Stats.OFF
-            Me.SignalOut1X = SharedEnum.Stats.OFF
-            Me.SignalDriveX = SharedEnum.Stats.OFF
-            Me.SignalErrorX = SharedEnum.Stats.OFF
-            Me.SignalOut0Y = SharedEnum.Stats.OFF
-            Me.SignalOut1Y = SharedEnum.Stats.OFF
-            Me.SignalDriveY = SharedEnum.Stats.OFF
-            Me.SignalErrorY = SharedEnum.Stats.OFF
-            Me.SignalPower = SharedEnum.Stats.OFF
-            Me.SignalDriveErrorX = SharedEnum.Stats.OFF
-            Me.SignalDriveErrorY = SharedEnum.Stats.OFF
+            Me.SignalOut0X = SharedEnum.Signal.Off
+            Me.SignalOut1X = SharedEnum.Signal.Off
+            Me.SignalDriveX = SharedEnum.Signal.Off
+            Me.SignalErrorX = SharedEnum.Signal.Off
+            Me.SignalOut0Y = SharedEnum.Signal.Off
+            Me.SignalOut1Y = SharedEnum.Signal.Off
+            Me.SignalDriveY = SharedEnum.Signal.Off
+            Me.SignalErrorY = SharedEnum.Signal.Off
+            Me.SignalPower = SharedEnum.Signal.Off
+            Me.SignalDriveErrorX = SharedEnum.Signal.Off
+            Me.SignalDriveErrorY = SharedEnum.Signal.Off
 
         Catch ex As Exception
             Console.WriteLine(ex.Message + " " + Me.GetType.Name + "::" + System.Reflection.MethodInfo.GetCurrentMethod.Name)
@@ -890,9 +890,9 @@ Partial Public Class FrmIoSignalStatus
 
     Private Sub SetLabelForeColor()
         Try
-            ' Only mode1 changes colours. In other modes the designer colours are kept, and a
+            ' Only AnAxis changes colours. In other modes the designer colours are kept, and a
             ' colour changed elsewhere is not put back here.
-            If Globals.gExecMode = SharedEnum.ExecMode.mode1 Then
+            If Globals.gExecMode = SharedEnum.ExecMode.AnAxis Then
                 'Y軸
                 Me.GbxYAxis.ForeColor = Color.Gray
                 Me.GbxInputY.ForeColor = Color.Gray

@@ -1,7 +1,6 @@
 Partial Public Class FrmMDIMain
     Inherits System.Windows.Forms.Form
 
-    Public Declare Sub Sleep Lib "kernel32" Alias "Sleep" (ByVal dwMilliseconds As Long)
 
     Public Const SM_CXICON As Integer = 11
     Public Const SM_CXCURSOR As Integer = 13
@@ -23,7 +22,7 @@ Partial Public Class FrmMDIMain
         Dim objFileAccess As New FileAccess
         Try
             Dim operationInfoSaveFolder As String
-            If gExecMode = ExecModeType.MD51 Then
+            If gExecMode = SharedEnum.ExecMode.AnAxis Then
                 operationInfoSaveFolder = System.Environment.GetFolderPath(System.Environment.SpecialFolder.ApplicationData) & "\Sample Devices\" & "OperationMD51" & "\"
             Else
                 operationInfoSaveFolder = System.Environment.GetFolderPath(System.Environment.SpecialFolder.ApplicationData) & "\Sample Devices\" & "OperationMD52" & "\"
@@ -32,7 +31,7 @@ Partial Public Class FrmMDIMain
             ' ends up under the per-user application data folder as Sample Devices\OperationMD51
             ' or OperationMD52, then "id" plus the unit id plus ".xml".
             If System.IO.Directory.Exists(operationInfoSaveFolder) = True Then Else System.IO.Directory.CreateDirectory(operationInfoSaveFolder)
-            Dim unitIndex As String = GetUnitIdFromIndex(gUnitIndex)
+            Dim unitIndex As String = ComPort.GetUnitIdFromIndex(gUnitIndex)
             Dim operationInfoFilePath As String = operationInfoSaveFolder & "id" & unitIndex & ".xml"
             objFileAccess.SaveOperationInformation(operationInfoFilePath)
             Console.WriteLine("操作情報ファイル保存が完了しました。")
@@ -67,7 +66,7 @@ Partial Public Class FrmMDIMain
             End If
             ' The Y-axis motor-free state blocks closing only in MD52 mode. In MD51 mode only the
             ' X state is checked.
-            If gExecMode = ExecModeType.MD52 Then
+            If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                 If Me.mFrmJogStatus.mJogMotorFreeActiveY = True Then
                     e.Cancel = True
                     Exit Sub
@@ -130,7 +129,7 @@ Partial Public Class FrmMDIMain
                 gSerialPort.Dispose()
                 Me.mFrmProgram.RunModeStatus = 4
                 Me.mFrmProgram.RunModeStatusY = 4
-                Me.mFrmProgram.OperationMode = OperationModeType.eProgramJogMode
+                Me.mFrmProgram.OperationMode = SharedEnum.ProgramMode.Run
             End If
         Catch ex As System.Exception
             Console.WriteLine(ex.Message & " " & Me.GetType.Name & "::" & System.Reflection.MethodInfo.GetCurrentMethod().Name)
@@ -151,7 +150,7 @@ Partial Public Class FrmMDIMain
             If Me.mFrmProgram.Visible = True Then
                 ' Opening is ignored while the program form is in edit mode. A refused save
                 ' confirmation also aborts the open.
-                If Me.mFrmProgram.OperationMode = OperationModeType.ePrgmEditMode Then Exit Sub
+                If Me.mFrmProgram.OperationMode = SharedEnum.ProgramMode.Edit Then Exit Sub
                 If Me.mFrmProgram.Drive_ConfirmProgramSave() Then
                     ShowMinimizedFrmConfiguration(0)
                     System.Windows.Forms.Application.DoEvents()             'パラメータ			の読込が完了する前に他の処理をしないように一旦処理をする
@@ -224,7 +223,7 @@ Partial Public Class FrmMDIMain
                     ' saves.
                     Me.mFrmProgram.FileSave_FixedConfiguration()
                 End If
-                Me.mFrmProgram.FileSave(SaveMode.Over)
+                Me.mFrmProgram.FileSave(SharedEnum.FileSaveMode.Save)
             Else
                 If Not Me.mFrmProgram Is Nothing AndAlso Not Me.mFrmProgram.IsDisposed() Then Else Me.mFrmProgram = New FrmProgram(Me.mFrmJogStatus)
                 Me.mFrmJogStatus.PFrmProgram = Me.mFrmProgram
@@ -237,7 +236,7 @@ Partial Public Class FrmMDIMain
                 If FrmJogStatus.mFrmConfiguration.Visible = True Then
                     Me.mFrmProgram.FileSave_FixedConfiguration()
                 End If
-                Me.mFrmProgram.FileSave(SaveMode.Over)
+                Me.mFrmProgram.FileSave(SharedEnum.FileSaveMode.Save)
             End If
             If FrmJogStatus.mFrmConfiguration.Visible = True Then
                 FrmJogStatus.mFrmConfiguration.Close()
@@ -257,8 +256,8 @@ Partial Public Class FrmMDIMain
                 If FrmJogStatus.mFrmConfiguration.Visible = True Then
                     Me.mFrmProgram.FileSave_FixedConfiguration()
                 End If
-                ' Same flow as overwrite save, using SaveMode.Switch.
-                Me.mFrmProgram.FileSave(SaveMode.Switch)
+                ' Same flow as overwrite save, using SharedEnum.FileSaveMode.SaveAs.
+                Me.mFrmProgram.FileSave(SharedEnum.FileSaveMode.SaveAs)
             Else
                 If Not Me.mFrmProgram Is Nothing AndAlso Not Me.mFrmProgram.IsDisposed() Then Else Me.mFrmProgram = New FrmProgram(Me.mFrmJogStatus)
                 Me.mFrmJogStatus.PFrmProgram = Me.mFrmProgram
@@ -270,7 +269,7 @@ Partial Public Class FrmMDIMain
                 If FrmJogStatus.mFrmConfiguration.Visible = True Then
                     Me.mFrmProgram.FileSave_FixedConfiguration()
                 End If
-                Me.mFrmProgram.FileSave(SaveMode.Switch)
+                Me.mFrmProgram.FileSave(SharedEnum.FileSaveMode.SaveAs)
             End If
             If FrmJogStatus.mFrmConfiguration.Visible = True Then
                 FrmJogStatus.mFrmConfiguration.Close()
@@ -291,9 +290,9 @@ Partial Public Class FrmMDIMain
         ' below need it.
         If mFrmProgram Is Nothing Then mFrmProgram = New FrmProgram(mFrmJogStatus)
 
-        If Not CheckActionConditions(0) Then Exit Sub
+        If Not ComPort.CheckActionConditions(0) Then Exit Sub
         If gResponseMode <> 0 Then Exit Sub
-        If Me.mFrmProgram.OperationMode = OperationModeType.ePrgmEditMode Then Exit Sub
+        If Me.mFrmProgram.OperationMode = SharedEnum.ProgramMode.Edit Then Exit Sub
         '編集モードでプログラムが変更されている場合は更新処理を行う
         If Not mFrmProgram.ConfirmProgramSave() Then Exit Sub
         Try
@@ -326,32 +325,32 @@ Partial Public Class FrmMDIMain
             ' Table rows 0 to 999 are cleared so rows the new upload does not fill show as empty.
             ' The Y columns are cleared only in MD52 mode.
             For commandCount = 0 To 999
-                gPrgmTable(commandCount).Item("Label") = ""
-                gPrgmTable(commandCount).Item("FirmLabel") = ""
-                gPrgmTable(commandCount).Item("LabelRowNo") = ""
-                gPrgmTable(commandCount).Item("JumpLabel") = ""
-                gPrgmTable(commandCount).Item("RowNo") = ""
-                gPrgmTable(commandCount).Item("CmdX") = ""
-                gPrgmTable(commandCount).Item("DataX") = ""
-                gPrgmTable(commandCount).Item("SpeedX") = ""
-                gPrgmTable(commandCount).Item("TimerX") = ""
-                gPrgmTable(commandCount).Item("EndX") = ""
+                gPrgmTable.Rows(commandCount).Item("Label") = ""
+                gPrgmTable.Rows(commandCount).Item("FirmLabel") = ""
+                gPrgmTable.Rows(commandCount).Item("LabelRowNo") = ""
+                gPrgmTable.Rows(commandCount).Item("JumpLabel") = ""
+                gPrgmTable.Rows(commandCount).Item("RowNo") = ""
+                gPrgmTable.Rows(commandCount).Item("CmdX") = ""
+                gPrgmTable.Rows(commandCount).Item("DataX") = ""
+                gPrgmTable.Rows(commandCount).Item("SpeedX") = ""
+                gPrgmTable.Rows(commandCount).Item("TimerX") = ""
+                gPrgmTable.Rows(commandCount).Item("EndX") = ""
             Next
-            If gExecMode = ExecModeType.MD52 Then
+            If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                 For commandCount = 0 To 999
-                    gPrgmTable(commandCount).Item("LabelY") = ""
-                    gPrgmTable(commandCount).Item("FirmLabelY") = ""
-                    gPrgmTable(commandCount).Item("LabelRowNoY") = ""
-                    gPrgmTable(commandCount).Item("JumpLabelY") = ""
-                    gPrgmTable(commandCount).Item("RowNoY") = ""
-                    gPrgmTable(commandCount).Item("CmdY") = ""
-                    gPrgmTable(commandCount).Item("DataY") = ""
-                    gPrgmTable(commandCount).Item("SpeedY") = ""
-                    gPrgmTable(commandCount).Item("TimerY") = ""
-                    gPrgmTable(commandCount).Item("EndY") = ""
+                    gPrgmTable.Rows(commandCount).Item("LabelY") = ""
+                    gPrgmTable.Rows(commandCount).Item("FirmLabelY") = ""
+                    gPrgmTable.Rows(commandCount).Item("LabelRowNoY") = ""
+                    gPrgmTable.Rows(commandCount).Item("JumpLabelY") = ""
+                    gPrgmTable.Rows(commandCount).Item("RowNoY") = ""
+                    gPrgmTable.Rows(commandCount).Item("CmdY") = ""
+                    gPrgmTable.Rows(commandCount).Item("DataY") = ""
+                    gPrgmTable.Rows(commandCount).Item("SpeedY") = ""
+                    gPrgmTable.Rows(commandCount).Item("TimerY") = ""
+                    gPrgmTable.Rows(commandCount).Item("EndY") = ""
                 Next
             End If
-            SendCommand(gSerialPort, beginUploadStr)
+            ComPort.SendCommand(gSerialPort, beginUploadStr)
             Console.WriteLine("X軸 プログラム取得 開始:" & Now & ":" & Now.Millisecond())
             mFrmProgram.ShowProgressDialog()
             mFrmProgram.EditFlg = False
@@ -379,9 +378,9 @@ Partial Public Class FrmMDIMain
 
     Private Sub TsmiUploadConfigurationX_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TsmiUploadConfigurationX.Click
         If mFrmProgram Is Nothing Then mFrmProgram = New FrmProgram(mFrmJogStatus)
-        If Not CheckActionConditions(0) Then Exit Sub
+        If Not ComPort.CheckActionConditions(0) Then Exit Sub
         If gResponseMode <> 0 Then Exit Sub
-        If Me.mFrmProgram.OperationMode = OperationModeType.ePrgmEditMode Then Exit Sub
+        If Me.mFrmProgram.OperationMode = SharedEnum.ProgramMode.Edit Then Exit Sub
         Dim dialogStatus As Integer
         Dim message As String
         If FrmJogStatus.mFrmConfiguration.Visible Then

@@ -10,7 +10,6 @@ Partial Public Class FrmMDIMain
     Inherits System.Windows.Forms.Form
 
     '2022.3.23 added sleep------------------------
-    Public Declare Sub Sleep Lib "kernel32" Alias "Sleep" (ByVal dwMilliseconds As Long)
     '2022.3.23 added sleep------------------------
 
     '    /////<summary>
@@ -74,16 +73,16 @@ Partial Public Class FrmMDIMain
             ' shorter table throws, and the catch then restores the timer, handler and response
             ' mode.
             For i = 0 To 999 'gPrgmTableの行数分ループ
-                gPrgmTable(i)("Label") = ""
-                gPrgmTable(i)("FirmLabel") = ""
-                gPrgmTable(i)("LabelRowNo") = ""
-                gPrgmTable(i)("JumpLabel") = ""
-                gPrgmTable(i)("RowNo") = ""
-                gPrgmTable(i)("CmdX") = ""
-                gPrgmTable(i)("DataX") = ""
-                gPrgmTable(i)("SpeedX") = ""
-                gPrgmTable(i)("TimerX") = ""
-                gPrgmTable(i)("EndX") = ""
+                gPrgmTable.Rows(i)("Label") = ""
+                gPrgmTable.Rows(i)("FirmLabel") = ""
+                gPrgmTable.Rows(i)("LabelRowNo") = ""
+                gPrgmTable.Rows(i)("JumpLabel") = ""
+                gPrgmTable.Rows(i)("RowNo") = ""
+                gPrgmTable.Rows(i)("CmdX") = ""
+                gPrgmTable.Rows(i)("DataX") = ""
+                gPrgmTable.Rows(i)("SpeedX") = ""
+                gPrgmTable.Rows(i)("TimerX") = ""
+                gPrgmTable.Rows(i)("EndX") = ""
             Next
 
             ' The Y columns are cleared only in two-axis mode (gExecMode = 2). In any other mode
@@ -93,16 +92,16 @@ Partial Public Class FrmMDIMain
                 'Y Setting Command清空
                 Dim i2 As Integer
                 For i2 = 0 To 999 'gPrgmTableの行数分ループ
-                    gPrgmTable(i2)("LabelY") = ""
-                    gPrgmTable(i2)("FirmLabelY") = ""
-                    gPrgmTable(i2)("LabelRowNoY") = ""
-                    gPrgmTable(i2)("JumpLabelY") = ""
-                    gPrgmTable(i2)("RowNoY") = ""
-                    gPrgmTable(i2)("CmdY") = ""
-                    gPrgmTable(i2)("DataY") = ""
-                    gPrgmTable(i2)("SpeedY") = ""
-                    gPrgmTable(i2)("TimerY") = ""
-                    gPrgmTable(i2)("EndY") = ""
+                    gPrgmTable.Rows(i2)("LabelY") = ""
+                    gPrgmTable.Rows(i2)("FirmLabelY") = ""
+                    gPrgmTable.Rows(i2)("LabelRowNoY") = ""
+                    gPrgmTable.Rows(i2)("JumpLabelY") = ""
+                    gPrgmTable.Rows(i2)("RowNoY") = ""
+                    gPrgmTable.Rows(i2)("CmdY") = ""
+                    gPrgmTable.Rows(i2)("DataY") = ""
+                    gPrgmTable.Rows(i2)("SpeedY") = ""
+                    gPrgmTable.Rows(i2)("TimerY") = ""
+                    gPrgmTable.Rows(i2)("EndY") = ""
                 Next
             End If
 
@@ -265,7 +264,7 @@ Partial Public Class FrmMDIMain
 
                 'Program Upload
                 'Program Uploadを開始する
-                SendCommand(gSerialPort, gProgramCommandsX(0))
+                ComPort.SendCommand(gSerialPort, gProgramCommandsX(0))
                 Console.WriteLine("X軸 プログラム登録 開始    :" & Now & ":" & Now.Millisecond)
 
                 'セーブを行った場合、プログラム内容が測長単位の整合性をもたないフラグをリセットする

@@ -12,7 +12,6 @@ Partial Public Class FrmMDIMain
     ''' </summary>
     ''' <param name="dwMilliseconds">Sleep時間</param>
     ''' <remarks></remarks>
-    Public Declare Sub Sleep Lib "kernel32" Alias "Sleep" (ByVal dwMilliseconds As Long)
     'VB6にて提供されていたSleepに代わる関数
 
     'ダウンロード開始:X軸ﾖﾐﾀﾞｳﾝﾛｰﾄﾞ:

@@ -336,13 +336,13 @@ Partial Public Class FrmMDIMain
     End Sub
 
     ''' <summary>
-    ''' When gLanguageModeSw is False, the designer captions are replaced with Japanese text and
+    ''' When Language is Jpn_Language, the designer captions are replaced with Japanese text and
     ''' font after the form is shown. Otherwise the designer values stay.
     ''' </summary>
     Private Sub FrmMDIMain_Shown(sender As Object, e As EventArgs) Handles Me.Shown
 
 
-        If gLanguageModeSw = False Then
+        If Language = Jpn_Language Then
             ' Each item gets its own Font instance. An item added to the menus needs its own line
             ' here, or it keeps the designer font.
             Me.MenuStrip.Font = New System.Drawing.Font("メイリオ", 9.0!, System.Drawing.FontStyle.Regular)

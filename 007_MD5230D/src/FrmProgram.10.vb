@@ -313,22 +313,22 @@ Partial Public Class FrmProgram
 
                 ' Only these X columns of row j are overwritten here. The Y columns keep whatever
                 ' they held.
-                gPrgmTable(j)("Label") = Row("Label")
-                gPrgmTable(j)("FirmLabel") = Row("FirmLabel")
-                gPrgmTable(j)("LabelRowNo") = Row("LabelRowNo")
-                gPrgmTable(j)("JumpLabel") = Row("JumpLabel")
+                gPrgmTable.Rows(j)("Label") = Row("Label")
+                gPrgmTable.Rows(j)("FirmLabel") = Row("FirmLabel")
+                gPrgmTable.Rows(j)("LabelRowNo") = Row("LabelRowNo")
+                gPrgmTable.Rows(j)("JumpLabel") = Row("JumpLabel")
 
-                gPrgmTable(j)("RowNo") = Row("RowNo")
+                gPrgmTable.Rows(j)("RowNo") = Row("RowNo")
 
-                gPrgmTable(j)("CmdX") = Row("CmdX")
+                gPrgmTable.Rows(j)("CmdX") = Row("CmdX")
 
-                gPrgmTable(j)("DataX") = Row("DataX")
+                gPrgmTable.Rows(j)("DataX") = Row("DataX")
 
-                gPrgmTable(j)("SpeedX") = Row("SpeedX")
+                gPrgmTable.Rows(j)("SpeedX") = Row("SpeedX")
 
-                gPrgmTable(j)("TimerX") = Row("TimerX")
+                gPrgmTable.Rows(j)("TimerX") = Row("TimerX")
 
-                gPrgmTable(j)("EndX") = Row("EndX")
+                gPrgmTable.Rows(j)("EndX") = Row("EndX")
 
                 j = j + 1
                 FirstLine = FirstLine + 1
@@ -589,22 +589,22 @@ Partial Public Class FrmProgram
 
                 End If
 
-                gPrgmTable(j)("LabelY") = Row("LabelY")
-                gPrgmTable(j)("FirmLabelY") = Row("FirmLabelY")
-                gPrgmTable(j)("LabelRowNoY") = Row("LabelRowNoY")
-                gPrgmTable(j)("JumpLabelY") = Row("JumpLabelY")
+                gPrgmTable.Rows(j)("LabelY") = Row("LabelY")
+                gPrgmTable.Rows(j)("FirmLabelY") = Row("FirmLabelY")
+                gPrgmTable.Rows(j)("LabelRowNoY") = Row("LabelRowNoY")
+                gPrgmTable.Rows(j)("JumpLabelY") = Row("JumpLabelY")
 
-                gPrgmTable(j)("RowNoY") = Row("RowNoY")
+                gPrgmTable.Rows(j)("RowNoY") = Row("RowNoY")
 
-                gPrgmTable(j)("CmdY") = Row("CmdY")
+                gPrgmTable.Rows(j)("CmdY") = Row("CmdY")
 
-                gPrgmTable(j)("DataY") = Row("DataY")
+                gPrgmTable.Rows(j)("DataY") = Row("DataY")
 
-                gPrgmTable(j)("SpeedY") = Row("SpeedY")
+                gPrgmTable.Rows(j)("SpeedY") = Row("SpeedY")
 
-                gPrgmTable(j)("TimerY") = Row("TimerY")
+                gPrgmTable.Rows(j)("TimerY") = Row("TimerY")
 
-                gPrgmTable(j)("EndY") = Row("EndY")
+                gPrgmTable.Rows(j)("EndY") = Row("EndY")
 
 
                 j = j + 1

@@ -203,7 +203,7 @@ Partial Public Class FrmProgram
     Private Function GetInsDelStartCell(ByVal Mode As String) As Integer
         ' In ModeX the range always starts at column 0, whatever Mode says.
         Select Case (gExecMode)
-            Case CDef.ExecMode.ModeX
+            Case SharedEnum.ExecMode.AnAxis
                 Return 0
         End Select
         Select Case (Mode)
@@ -227,7 +227,7 @@ Partial Public Class FrmProgram
         ' In ModeX the range always ends at column 5; otherwise All runs to column 12 and so
         ' includes column 6.
         Select Case (gExecMode)
-            Case CDef.ExecMode.ModeX
+            Case SharedEnum.ExecMode.AnAxis
                 Return 5
         End Select
         Select Case (Mode)
@@ -250,7 +250,7 @@ Partial Public Class FrmProgram
     Private Function GetInsDelSlideEndCol(ByVal Mode As String) As Integer
         ' Outside ModeX, or for any Mode other than All and X, this returns 0, the Integer
         ' default.
-        If (gExecMode = CDef.ExecMode.ModeX) Then
+        If (gExecMode = SharedEnum.ExecMode.AnAxis) Then
             Select Case Mode
                 Case "All"
                     Return 5
@@ -270,7 +270,7 @@ Partial Public Class FrmProgram
     Private Function GetInsDelSlideEndCol(ByVal Mode As String, ByVal Axis As String) As Integer
         ' Outside ModeXY, or when Mode does not cover Axis, this returns 0, and SlideRow then
         ' skips that axis.
-        If (gExecMode = CDef.ExecMode.ModeXY) Then
+        If (gExecMode = SharedEnum.ExecMode.TwoAxes) Then
             If (Axis = "X") Then
                 Select Case Mode
                     Case "All"
@@ -434,7 +434,7 @@ Partial Public Class FrmProgram
                 ClipBoardSubList = Split(RowStr(j), vbTab, , vbBinaryCompare)
                 ClipBoardList.Add(ClipBoardSubList)
             Next
-            If Globals.gExecMode = CDef.ExecMode.ModeX Then
+            If Globals.gExecMode = SharedEnum.ExecMode.AnAxis Then
                 Dim EndColX As Integer = GetInsDelSlideEndCol(Mode)
                 SlideRow(MinIndex, StartCell, ClipBoardList, EndColX)
             Else
@@ -454,7 +454,7 @@ Partial Public Class FrmProgram
                 ' Every row is rechecked, since any row from MinIndex down may have moved. Columns
                 ' 1 and 8 feed the X and Y status, and the Y status is set only in ModeXY.
                 SetDgvCellStatus("X", DgvProgram.Item(1, i).Value, i)
-                If Globals.gExecMode = CDef.ExecMode.ModeXY Then SetDgvCellStatus("Y", DgvProgram.Item(8, i).Value, i)
+                If Globals.gExecMode = SharedEnum.ExecMode.TwoAxes Then SetDgvCellStatus("Y", DgvProgram.Item(8, i).Value, i)
             Next
             ' The copy block is deselected again so it does not stay selected after the shift.
             For i As Integer = MinIndex + RowCount To 999

@@ -2,8 +2,6 @@ Partial Public Class FrmProgram
     Inherits Form
 
 #Region "Declare variables"
-    Public EventCencelFlg As Boolean
-    Public EditFlg As Boolean
 
 #End Region
 

@@ -5,8 +5,6 @@ Partial Public Class FrmProgram
     Inherits System.Windows.Forms.Form
 #Region "Variable"
 
-    Public Property EventCencelFlg As Boolean
-    Public Property EditFlg As Boolean
 #End Region
 #Region "Event Define"
     Private Sub DgvProgram_CellValueChanged(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DgvProgram.CellValueChanged

@@ -53,9 +53,9 @@ Partial Public Class FrmProgram
     Private Function GetDgvRowToArray(ByVal Row As Integer) As String()
         Dim ColumnData As String()
         Try
-            ' Inp mode stores 7 columns per row. The other mode stores 14 columns, covering both X
+            ' AnAxis mode stores 7 columns per row. The other mode stores 14 columns, covering both X
             ' and Y.
-            If gExecMode = ExecModes.Inp Then
+            If gExecMode = SharedEnum.ExecMode.AnAxis Then
                 ' With Option Strict Off, each cell value is converted to String implicitly. An
                 ' empty cell stays Nothing.
                 ColumnData = New String() {DgvProgram.Item(0, Row).Value, _
@@ -111,12 +111,12 @@ Partial Public Class FrmProgram
             Dim MsgValue As String = ""
             Dim DataText As String = ""
 
-            ' The order matters: interpolation pairing (Pos mode only), then single-cell items,
+            ' The order matters: interpolation pairing (TwoAxes mode only), then single-cell items,
             ' then related items. Each later check runs only if the earlier ones returned 0.
-            If gExecMode = ExecModes.Pos Then
+            If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                 ret = CheckInterpolation()
             Else
-                ' Outside Pos mode there is no pairing check, and the X display format is used.
+                ' Outside TwoAxes mode there is no pairing check, and the X display format is used.
                 ret.No = 0
                 ret.Axis = "X"
             End If
@@ -326,9 +326,9 @@ Partial Public Class FrmProgram
                     Next
                 End If
 
-                ' The Y-side blank-command check applies only in Pos mode, where the grid carries
+                ' The Y-side blank-command check applies only in TwoAxes mode, where the grid carries
                 ' the Y columns 7 to 12.
-                If gExecMode = ExecModes.Pos Then
+                If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                     Data = DgvProgram.Item(8, Row).Value
                     If Data = "" Then
                         For LimitCol = 7 To yLimitStep
@@ -355,13 +355,13 @@ Partial Public Class FrmProgram
                             No = CheckInputItemCommand(Data)
                             Axis = "X"
                         Case 2
-                            myCheckItem.Mode = CheckMode.Region1
+                            myCheckItem.Mode = SharedEnum.RangeErrorMode.Error1
                             myCheckItem.Command = DgvProgram.Item(1, Row).Value
                             myCheckItem.Axis = "X"
                             ' Region1 gives the lower bound and Region2 the upper bound, although
                             ' both come from GetCheckMaxValue.
                             XMinimum = myCheckItem.GetCheckMaxValue()
-                            myCheckItem.Mode = CheckMode.Region2
+                            myCheckItem.Mode = SharedEnum.RangeErrorMode.Error2
                             myCheckItem.Command = DgvProgram.Item(1, Row).Value
                             myCheckItem.Axis = "X"
                             XMaximum = myCheckItem.GetCheckMaxValue()
@@ -389,11 +389,11 @@ Partial Public Class FrmProgram
                             No = CheckInputItemCommand(Data)
                             Axis = "Y"
                         Case 9
-                            myCheckItem.Mode = CheckMode.Region1
+                            myCheckItem.Mode = SharedEnum.RangeErrorMode.Error1
                             myCheckItem.Command = DgvProgram.Item(8, Row).Value
                             myCheckItem.Axis = "Y"
                             YMinimum = myCheckItem.GetCheckMaxValue()
-                            myCheckItem.Mode = CheckMode.Region2
+                            myCheckItem.Mode = SharedEnum.RangeErrorMode.Error2
                             myCheckItem.Command = DgvProgram.Item(8, Row).Value
                             myCheckItem.Axis = "Y"
                             YMaximum = myCheckItem.GetCheckMaxValue()
@@ -482,9 +482,9 @@ Partial Public Class FrmProgram
                 Data = Data.ToUpper
             End If
 
-            ' Inp mode accepts a smaller set. Interpolation commands (ABB, ICB, HMB, LNI, CEN,
+            ' AnAxis mode accepts a smaller set. Interpolation commands (ABB, ICB, HMB, LNI, CEN,
             ' CWI, CCW) and RNY and WTY are accepted only in the other mode.
-            If gExecMode = ExecModes.Inp Then
+            If gExecMode = SharedEnum.ExecMode.AnAxis Then
                 If Data = "ABS" OrElse Data = "INC" OrElse _
                    Data = "ABA" OrElse Data = "ICA" OrElse _
                    Data = "CNT" OrElse Data = "SST" OrElse _

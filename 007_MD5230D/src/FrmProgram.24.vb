@@ -1,8 +1,6 @@
 Partial Public Class FrmProgram
     Inherits Form
 
-    Public Property PFrmJogStatus() As FrmJogStatus
-
     Public Sub ExecuteCommandProgram(ByVal Axis As String)
         Dim mComPort As New ComPort()
         Dim mEndLine As Integer     'プログラムの終端行番

@@ -11,13 +11,13 @@ Partial Public Class FrmProgram
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Applies Japanese captions and fonts only when Language_Option is True. Otherwise every
+    ''' Applies Japanese captions and fonts only when Language is Jpn_Language. Otherwise every
     ''' control keeps the text and font it already has. Each call creates a new Font object for
     ''' every control it changes.
     ''' </summary>
     Public Sub FrmProgram_Jpn_Language()
 
-        If Language_Option = True Then
+        If Language = Jpn_Language Then
             Me.Text = "プログラム"
             LblFileLabel.Font = New Font("MS UI Gothic", 9.0!, Drawing.FontStyle.Bold)
             LblFileLabel.Text = "ファイル名"
@@ -127,22 +127,6 @@ Partial Public Class FrmProgram
     Private Delegate Sub DelegateBtnRunRunBackColor()
     Private Delegate Sub DelegateSetInitParameters()
     Private Delegate Sub DelegateShowHilight(ByVal Value As Integer)
-
-    ''' <summary>
-    ''' Holds one error: the axis, the error number, the grid cell where it was found, and the speed
-    ''' range.
-    ''' </summary>
-    Private Structure ErrorInfo
-        ' エラー情報
-        Dim Axis As String
-        Dim No As Integer
-        ' エラーの場所
-        Dim Row As Integer
-        Dim Col As Integer
-        ' スピードの範囲
-        Dim MaxValue As Double
-        Dim MinValue As Double
-    End Structure
 
     ''' <summary>
     ''' This is a public value type. Reading it from a field or property yields a copy, so changing

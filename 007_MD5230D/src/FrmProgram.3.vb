@@ -6,21 +6,6 @@ Partial Public Class FrmProgram
 #End Region
 
 
-    ''' <summary>
-    ''' Cleared when a user close gets past the save prompt.
-    ''' </summary>
-    Public Property EditFlg As Boolean
-    ''' <summary>
-    ''' Dereferenced without a check whenever OperationMode is 1 or 2. The absolute-position-set
-    ''' buttons on that form are recoloured from here, and its X button is enabled or disabled.
-    ''' </summary>
-    Public Property PFrmJogStatus As FrmJogStatus
-    Public Property OperationMode As Integer
-    ''' <summary>
-    ''' Checked together with OperationMode when the user closes. Only the value 4 with
-    ''' OperationMode 2 allows the close.
-    ''' </summary>
-    Public Property RunModeStatus As Integer
 
     Private Sub SettingDataGridView()
 

@@ -4,17 +4,6 @@ Partial Public Class FrmProgram
     '追加
     '追加－終
 
-    Public Property PFrmJogStatus As FrmJogStatus
-    ''' <summary>
-    ''' Set to -1 when the form closes.
-    ''' </summary>
-    Public Property ProgramPauseLineNoX As Integer      'X プログラムを中断した行位置
-    Public Property ProgramPauseLineNoY As Integer      'Y プログラムを中断した行位置
-
-    Public Property OperationMode As Integer            'プログラムモード識別 0:通常、1:プログラムテスト実行、2:プログラム編集
-    Public Property RunModeStatus As Integer            '実行ステータスX
-    Public Property RunModeStatusY As Integer           '実行ステータスY
-    Public Property EditFlg As Boolean                  'プログラム編集フラグ
     ''' <summary>
     ''' コンフィグパラメータ／プログラムファイル保存確認
     ''' </summary>
@@ -403,7 +392,7 @@ CONFIRM_SAVE:
 
         ' When X is stopped with a program loaded, Run is disabled at once. Otherwise a parallel
         ' drive on X blocks the mode change.
-        If RunModeStatus <> SharedEnum.RunModeStatus.RunStop OrElse gProgramExecFlg = False Then
+        If RunModeStatus <> SharedEnum.RunMode.NoRun OrElse gProgramExecFlg = False Then
             If (gDriveFlgX AndAlso gParallelDriveFlgX) Then
                 ' 並行動作中は、状態を変えない
                 Exit Sub
@@ -416,7 +405,7 @@ CONFIRM_SAVE:
         If gExecMode = 2 Then
             ' In two-axis mode Run is disabled on both paths, unless a Y parallel drive stops the
             ' change.
-            If RunModeStatusY <> SharedEnum.RunModeStatus.RunStop OrElse gProgramExecFlgY = False Then
+            If RunModeStatusY <> SharedEnum.RunMode.NoRun OrElse gProgramExecFlgY = False Then
                 If (gDriveFlgY AndAlso gParallelDriveFlgY) Then
                     ' 並行動作中は、状態を変えない
                     Exit Sub
@@ -465,8 +454,8 @@ CONFIRM_SAVE:
             PFrmJogStatus.FrmSpeed5Edit_Close()
         End If
         'RUNボタン状態
-        If gRunStartBtnFont = True Then
-            ' The caption language follows gRunStartBtnFont, and the Japanese caption gets its own
+        If Language = Jpn_Language Then
+            ' The caption language follows Language, and the Japanese caption gets its own
             ' font.
             BtnRunRun.Font = New System.Drawing.Font("MS UI Gothic", 9, System.Drawing.FontStyle.Regular)
             BtnRunRun.Text = "開始"
@@ -490,13 +479,13 @@ CONFIRM_SAVE:
             SelectProgramMode(1)
 
             'Start、Pause、Step ボタン無効にする
-            If (RunModeStatus = SharedEnum.RunModeStatus.RunStop AndAlso gProgramExecFlg) AndAlso gParallelDriveFlgX Then
+            If (RunModeStatus = SharedEnum.RunMode.NoRun AndAlso gProgramExecFlg) AndAlso gParallelDriveFlgX Then
                 BtnRunRun.Enabled = False
                 BtnRunStep.Enabled = False
                 BtnRunPause.Enabled = False
             End If
             If gExecMode = 2 Then
-                If (RunModeStatusY = SharedEnum.RunModeStatus.RunStop AndAlso gProgramExecFlgY) AndAlso gParallelDriveFlgY Then
+                If (RunModeStatusY = SharedEnum.RunMode.NoRun AndAlso gProgramExecFlgY) AndAlso gParallelDriveFlgY Then
                     BtnRunRun.Enabled = False
                     BtnRunStep.Enabled = False
                     BtnRunPause.Enabled = False
@@ -504,10 +493,10 @@ CONFIRM_SAVE:
             End If
 
             If gExecMode = 1 Then
-                If RunModeStatus = SharedEnum.RunModeStatus.RunStop AndAlso gProgramExecFlg AndAlso gParallelDriveFlgX = False Then
+                If RunModeStatus = SharedEnum.RunMode.NoRun AndAlso gProgramExecFlg AndAlso gParallelDriveFlgX = False Then
                     ' In single-axis mode, a stopped but loaded program that is not in a parallel
                     ' drive is moved to manual jog status with Run and Step disabled.
-                    RunModeStatus = SharedEnum.RunModeStatus.ManualJogMode
+                    RunModeStatus = SharedEnum.RunMode.ManualJogMode
                     BtnRunRun.Enabled = False
                     BtnRunStep.Enabled = False
                     BtnRunStep.ColorMode = 6
@@ -517,7 +506,7 @@ CONFIRM_SAVE:
             Else
                 'YParallelドライブでないのに ステップがXターミネーションされた後、Yステップが終了していないのに量産同期がかかってしまう事があった。
                 'それを回避する為、以下で実行状態を手動ジョグステータスへ変える
-                If (RunModeStatus = SharedEnum.RunModeStatus.RunStop AndAlso RunModeStatusY = SharedEnum.RunModeStatus.RunStop) Then
+                If (RunModeStatus = SharedEnum.RunMode.NoRun AndAlso RunModeStatusY = SharedEnum.RunMode.NoRun) Then
                     'X、Yともプログラム実行中でない場合
                     If (gParallelDriveFlgX = False AndAlso gParallelDriveFlgY = False) Then
                         'どちらもプログラムドライブをしていない
@@ -536,11 +525,11 @@ CONFIRM_SAVE:
 
                 ' Each axis is moved to manual jog status on its own, so one axis can change while
                 ' the other keeps its status.
-                If RunModeStatus = SharedEnum.RunModeStatus.RunStop AndAlso gProgramExecFlg AndAlso gParallelDriveFlgX = False Then
-                    RunModeStatus = SharedEnum.RunModeStatus.ManualJogMode
+                If RunModeStatus = SharedEnum.RunMode.NoRun AndAlso gProgramExecFlg AndAlso gParallelDriveFlgX = False Then
+                    RunModeStatus = SharedEnum.RunMode.ManualJogMode
                 End If
-                If RunModeStatusY = SharedEnum.RunModeStatus.RunStop AndAlso gProgramExecFlgY AndAlso gParallelDriveFlgY = False Then
-                    RunModeStatusY = SharedEnum.RunModeStatus.ManualJogMode
+                If RunModeStatusY = SharedEnum.RunMode.NoRun AndAlso gProgramExecFlgY AndAlso gParallelDriveFlgY = False Then
+                    RunModeStatusY = SharedEnum.RunMode.ManualJogMode
                 End If
             End If
 
@@ -674,7 +663,7 @@ CONFIRM_SAVE:
             PFrmJogStatus.FrmSpeed5Edit_Close()
         End If
         'Testモード  RUNボタン状態
-        If gRunStartBtnFont = True Then
+        If Language = Jpn_Language Then
             BtnRunRun.Font = New System.Drawing.Font("MS UI Gothic", 9, System.Drawing.FontStyle.Regular)
             BtnRunRun.Text = "開始"
         Else
@@ -691,7 +680,7 @@ CONFIRM_SAVE:
             SelectTestProgramMode(1)
 
             'Start、Pause、Step ボタン無効にする
-            If (RunModeStatus = SharedEnum.RunModeStatus.RunStop AndAlso gProgramExecFlg) AndAlso gParallelDriveFlgX Then
+            If (RunModeStatus = SharedEnum.RunMode.NoRun AndAlso gProgramExecFlg) AndAlso gParallelDriveFlgX Then
                 BtnRunRun.Enabled = False
                 BtnRunStep.Enabled = False
                 BtnRunPause.Enabled = False
@@ -699,7 +688,7 @@ CONFIRM_SAVE:
                 BtnRunStop.Enabled = False
             End If
             If gExecMode = 2 Then
-                If (RunModeStatusY = SharedEnum.RunModeStatus.RunStop AndAlso gProgramExecFlgY) AndAlso gParallelDriveFlgY Then
+                If (RunModeStatusY = SharedEnum.RunMode.NoRun AndAlso gProgramExecFlgY) AndAlso gParallelDriveFlgY Then
                     BtnRunRun.Enabled = False
                     BtnRunStep.Enabled = False
                     BtnRunPause.Enabled = False
@@ -708,8 +697,8 @@ CONFIRM_SAVE:
             End If
 
             If gExecMode = 1 Then
-                If (RunModeStatus = SharedEnum.RunModeStatus.RunStop AndAlso gProgramExecFlg AndAlso gParallelDriveFlgX = False) Then
-                    RunModeStatus = SharedEnum.RunModeStatus.ManualJogMode
+                If (RunModeStatus = SharedEnum.RunMode.NoRun AndAlso gProgramExecFlg AndAlso gParallelDriveFlgX = False) Then
+                    RunModeStatus = SharedEnum.RunMode.ManualJogMode
                     BtnRunRun.Enabled = False
                     BtnRunStep.Enabled = False
                     BtnRunStep.ColorMode = 6
@@ -718,7 +707,7 @@ CONFIRM_SAVE:
             Else
                 'YParallelドライブでないのに ステップがXターミネーションされた後、Yステップが終了していないのに量産同期がかかってしまう事があった。
                 'それを回避する為、以下で実行状態を手動ジョグステータスへ変える
-                If (RunModeStatus = SharedEnum.RunModeStatus.RunStop AndAlso RunModeStatusY = SharedEnum.RunModeStatus.RunStop) Then
+                If (RunModeStatus = SharedEnum.RunMode.NoRun AndAlso RunModeStatusY = SharedEnum.RunMode.NoRun) Then
                     'X、Yともプログラム実行中でない場合
                     If (gParallelDriveFlgX = False AndAlso gParallelDriveFlgY = False) Then
                         'どちらもプログラムドライブをしていない
@@ -732,11 +721,11 @@ CONFIRM_SAVE:
                     End If
                 End If
 
-                If (RunModeStatus = SharedEnum.RunModeStatus.RunStop AndAlso gProgramExecFlg AndAlso gParallelDriveFlgX = False) Then
-                    RunModeStatus = SharedEnum.RunModeStatus.ManualJogMode
+                If (RunModeStatus = SharedEnum.RunMode.NoRun AndAlso gProgramExecFlg AndAlso gParallelDriveFlgX = False) Then
+                    RunModeStatus = SharedEnum.RunMode.ManualJogMode
                 End If
-                If (RunModeStatusY = SharedEnum.RunModeStatus.RunStop AndAlso gProgramExecFlgY AndAlso gParallelDriveFlgY = False) Then
-                    RunModeStatusY = SharedEnum.RunModeStatus.ManualJogMode
+                If (RunModeStatusY = SharedEnum.RunMode.NoRun AndAlso gProgramExecFlgY AndAlso gParallelDriveFlgY = False) Then
+                    RunModeStatusY = SharedEnum.RunMode.ManualJogMode
                 End If
             End If
 

@@ -29,7 +29,7 @@ Partial Public Class FrmProgram
         Dim RowIndex As Integer
 
         ' In boot mode a click does nothing and sends nothing.
-        If Me.OperationMode = OperationModeTbl.BootMode Then
+        If Me.OperationMode = SharedEnum.ProgramMode.Boot Then
             Exit Sub
         End If
 
@@ -39,7 +39,7 @@ Partial Public Class FrmProgram
         ' The X error is checked in every mode, but the Y error only when both units are in use.
         ' Any nonempty ErrorID blocks the run.
         If Not PFrmJogStatus.mUnitXErrorTbl.ErrorID = "" Then Exit Sub
-        If gExecMode = ExecModeTbl.UnitXY Then
+        If gExecMode = SharedEnum.ExecMode.TwoAxes Then
             If Not PFrmJogStatus.mUnitYErrorTbl.ErrorID = "" Then
                 Exit Sub
             End If
@@ -48,19 +48,19 @@ Partial Public Class FrmProgram
         Try
             ' The result of GetExecuteProgramCommandAxis is compared only with "X", "Y" and "XY".
             ' An empty result ends the click.
-            If gExecMode = ExecModeTbl.UnitXY Then
+            If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                 Command = GetExecuteProgramCommandAxis()
                 If Command = "" Then Exit Sub
 
                 'I/O Panel [Start]
-                If RunModeStatus = RunModeStatusTbl.ModeStatusStop And RunModeStatusY = RunModeStatusTbl.ModeStatusStop Then
+                If RunModeStatus = SharedEnum.RunMode.NoRun And RunModeStatusY = SharedEnum.RunMode.NoRun Then
                     ' When both axes are stopped and an exec flag is already set, the run is only
                     ' marked locally and no serial command goes out. Both run flags are set even
                     ' if only one exec flag is.
                     If gProgramExecFlg = True Or gProgramExecFlgY = True Then
                         If gParallelDriveFlgX = False And gParallelDriveFlgY = False Then
-                            If gProgramExecFlg = True Then RunModeStatus = RunModeStatusTbl.ModeStatusRun
-                            If gProgramExecFlgY = True Then RunModeStatusY = RunModeStatusTbl.ModeStatusRun
+                            If gProgramExecFlg = True Then RunModeStatus = SharedEnum.RunMode.Run
+                            If gProgramExecFlgY = True Then RunModeStatusY = SharedEnum.RunMode.Run
 
                             gProgramRunFlgX = True
                             gProgramRunFlgY = True
@@ -86,7 +86,7 @@ Partial Public Class FrmProgram
                 ' The conditions below overlap, so the order of the branches matters and the first
                 ' match wins. The caption is compared in English and Japanese, so both captions
                 ' must match whatever sets BtnRunRun.Text.
-                If RunModeStatus = RunModeStatusTbl.ModeStatusStop AndAlso Command = "X" _
+                If RunModeStatus = SharedEnum.RunMode.NoRun AndAlso Command = "X" _
                 AndAlso (Me.BtnRunRun.Text = "Start" OrElse Me.BtnRunRun.Text = "開始") Then
 
                     If mProgramTestModeFlag Then
@@ -107,7 +107,7 @@ Partial Public Class FrmProgram
                         Exit Sub
                     End If
                     mSendData.NoParam1 = SelectedText
-                ElseIf (RunModeStatusY = RunModeStatusTbl.ModeStatusStop And Command = "Y") AndAlso _
+                ElseIf (RunModeStatusY = SharedEnum.RunMode.NoRun And Command = "Y") AndAlso _
                 (Me.BtnRunRun.Text = "Start" OrElse Me.BtnRunRun.Text = "開始") Then
 
                     If mProgramTestModeFlag Then
@@ -125,7 +125,7 @@ Partial Public Class FrmProgram
                         Exit Sub
                     End If
                     mSendData.NoParam1 = SelectedText
-                ElseIf RunModeStatus = RunModeStatusTbl.ModeStatusStop And RunModeStatusY = RunModeStatusTbl.ModeStatusStop _
+                ElseIf RunModeStatus = SharedEnum.RunMode.NoRun And RunModeStatusY = SharedEnum.RunMode.NoRun _
                 AndAlso Command = "XY" _
                 AndAlso (Me.BtnRunRun.Text = "Start" OrElse Me.BtnRunRun.Text = "開始") Then
                     'X＆Y両動作同時動作
@@ -193,7 +193,7 @@ Partial Public Class FrmProgram
                     mSendData.Axis2 = "Y"
                     mSendData.NoParam2 = Me.CmbYAxis.Text
 
-                ElseIf RunModeStatus = RunModeStatusTbl.ModeStatusStop _
+                ElseIf RunModeStatus = SharedEnum.RunMode.NoRun _
                 AndAlso Command = "XY" _
                 AndAlso (Me.BtnRunRun.Text = "Start" OrElse Me.BtnRunRun.Text = "開始") Then
 
@@ -214,7 +214,7 @@ Partial Public Class FrmProgram
                         Exit Sub
                     End If
                     mSendData.NoParam1 = SelectedText
-                ElseIf RunModeStatusY = RunModeStatusTbl.ModeStatusStop _
+                ElseIf RunModeStatusY = SharedEnum.RunMode.NoRun _
                 AndAlso Command = "XY" _
                 AndAlso (Me.BtnRunRun.Text = "Start" OrElse Me.BtnRunRun.Text = "開始") Then
 
@@ -234,7 +234,7 @@ Partial Public Class FrmProgram
                         Exit Sub
                     End If
                     mSendData.NoParam1 = SelectedText
-                ElseIf RunModeStatus = RunModeStatusTbl.ModeStatusStop AndAlso Command = "X" AndAlso (Me.BtnRunRun.Text = "Continue" OrElse Me.BtnRunRun.Text = "続行") Then
+                ElseIf RunModeStatus = SharedEnum.RunMode.NoRun AndAlso Command = "X" AndAlso (Me.BtnRunRun.Text = "Continue" OrElse Me.BtnRunRun.Text = "続行") Then
 
                     ' Continue sends the same start command as Start, but sends it here and
                     ' returns instead of using the shared send.
@@ -260,7 +260,7 @@ Partial Public Class FrmProgram
                     Console.WriteLine("Send:" & mSendCommandCommunication)
 
                     Exit Sub
-                ElseIf RunModeStatusY = RunModeStatusTbl.ModeStatusStop AndAlso Not gProgramExecFlgY AndAlso Command = "Y" AndAlso (Me.BtnRunRun.Text = "Continue" OrElse Me.BtnRunRun.Text = "続行") Then
+                ElseIf RunModeStatusY = SharedEnum.RunMode.NoRun AndAlso Not gProgramExecFlgY AndAlso Command = "Y" AndAlso (Me.BtnRunRun.Text = "Continue" OrElse Me.BtnRunRun.Text = "続行") Then
 
                     ' Unlike the X case, Continue for Y also requires gProgramExecFlgY to be
                     ' False.
@@ -287,8 +287,8 @@ Partial Public Class FrmProgram
                     Console.WriteLine("Send:" & mSendCommandCommunication)
                     Exit Sub
 
-                ElseIf RunModeStatus = RunModeStatusTbl.ModeStatusProgramPause And _
-                    RunModeStatusY = RunModeStatusTbl.ModeStatusStop _
+                ElseIf RunModeStatus = SharedEnum.RunMode.Pause And _
+                    RunModeStatusY = SharedEnum.RunMode.NoRun _
                     AndAlso Not gProgramExecFlgY AndAlso Command = "XY" Then
 
                     ' Two commands go out in order on the same mSendData: resume X, then start Y.
@@ -320,8 +320,8 @@ Partial Public Class FrmProgram
                     mResult = ComPort.SendCommand(gSerialPort, mSendCommandCommunication)
                     Console.WriteLine("Send:" & mSendCommandCommunication)
                     Exit Sub
-                ElseIf RunModeStatus = RunModeStatusTbl.ModeStatusStop And _
-                    RunModeStatusY = RunModeStatusTbl.ModeStatusProgramPause AndAlso Command = "XY" Then
+                ElseIf RunModeStatus = SharedEnum.RunMode.NoRun And _
+                    RunModeStatusY = SharedEnum.RunMode.Pause AndAlso Command = "XY" Then
 
                     ' This mirrors the case above: Y is resumed first, then X is started.
                     mSendData.Axis1 = "Y"
@@ -352,8 +352,8 @@ Partial Public Class FrmProgram
                     mResult = ComPort.SendCommand(gSerialPort, mSendCommandCommunication)
                     Console.WriteLine("Send:" & mSendCommandCommunication)
                     Exit Sub
-                ElseIf RunModeStatus = RunModeStatusTbl.ModeStatusProgramPause _
-                AndAlso RunModeStatusY = RunModeStatusTbl.ModeStatusProgramPause _
+                ElseIf RunModeStatus = SharedEnum.RunMode.Pause _
+                AndAlso RunModeStatusY = SharedEnum.RunMode.Pause _
                 AndAlso Command = "XY" Then
 
                     ' With both axes paused, one PRS carrying both axes resumes them together.
@@ -366,22 +366,22 @@ Partial Public Class FrmProgram
                     Console.WriteLine("Send:" & mSendCommandCommunication)
                     Exit Sub
 
-                ElseIf RunModeStatus = RunModeStatusTbl.ModeStatusProgramPause AndAlso Command = "X" Then
+                ElseIf RunModeStatus = SharedEnum.RunMode.Pause AndAlso Command = "X" Then
 
                     ' The remaining resume cases set up PRS for the paused axis only and fall
                     ' through to the shared send. An axis that is running is left alone.
                     mSendData.Axis1 = "X"
                     mSendData.Command = "PRS"
 
-                ElseIf RunModeStatusY = RunModeStatusTbl.ModeStatusProgramPause AndAlso Command = "Y" Then
+                ElseIf RunModeStatusY = SharedEnum.RunMode.Pause AndAlso Command = "Y" Then
 
                     mSendData.Axis1 = "Y"
                     mSendData.Command = "PRS"
 
-                ElseIf RunModeStatus = RunModeStatusTbl.ModeStatusProgramPause AndAlso RunModeStatusY = RunModeStatusTbl.ModeStatusRun AndAlso Command = "XY" Then
+                ElseIf RunModeStatus = SharedEnum.RunMode.Pause AndAlso RunModeStatusY = SharedEnum.RunMode.Run AndAlso Command = "XY" Then
                     mSendData.Axis1 = "X"
                     mSendData.Command = "PRS"
-                ElseIf RunModeStatus = RunModeStatusTbl.ModeStatusRun AndAlso RunModeStatusY = RunModeStatusTbl.ModeStatusProgramPause AndAlso Command = "XY" Then
+                ElseIf RunModeStatus = SharedEnum.RunMode.Run AndAlso RunModeStatusY = SharedEnum.RunMode.Pause AndAlso Command = "XY" Then
                     mSendData.Axis1 = "Y"
                     mSendData.Command = "PRS"
                 Else                                                                            '運転中（RUN)
@@ -390,8 +390,8 @@ Partial Public Class FrmProgram
                 End If
             Else
                 ' In single-axis mode the same local-only start applies, for X alone.
-                If RunModeStatus = RunModeStatusTbl.ModeStatusStop And gProgramExecFlg = True And gParallelDriveFlgX = False Then
-                    RunModeStatus = RunModeStatusTbl.ModeStatusRun
+                If RunModeStatus = SharedEnum.RunMode.NoRun And gProgramExecFlg = True And gParallelDriveFlgX = False Then
+                    RunModeStatus = SharedEnum.RunMode.Run
                     gProgramRunFlgX = True
                     BtnRunPause.Font = New Font("Verdana", 8.25F, FontStyle.Regular)
                     BtnRunPause.Text = "Pause"
@@ -409,7 +409,7 @@ Partial Public Class FrmProgram
                     Exit Sub
                 End If
                 mSendData.Axis1 = "X"
-                If RunModeStatus = RunModeStatusTbl.ModeStatusStop Then
+                If RunModeStatus = SharedEnum.RunMode.NoRun Then
                     ' This path always sends "PRG STA" and does not consult mProgramTestModeFlag.
                     mSendData.Command = "PRG STA"
                     RowIndex = Me.DgvProgram.CurrentRow.Index
@@ -421,7 +421,7 @@ Partial Public Class FrmProgram
                         Exit Sub
                     End If
                     mSendData.NoParam1 = SelectedText
-                ElseIf RunModeStatus = RunModeStatusTbl.ModeStatusProgramPause Then
+                ElseIf RunModeStatus = SharedEnum.RunMode.Pause Then
                     mSendData.Command = "PRS"
                 Else
                     Exit Sub
@@ -449,9 +449,9 @@ Partial Public Class FrmProgram
     ''' Run turns blue while Step and Pause turn gray. The run paths call this through BeginInvoke.
     ''' </summary>
     Private Sub BackColor_BtnRunRunSetting()
-        BtnRunRun.BackColor = GetUpButtonBackColor(ButtonColorTbl.BlueColor)
-        BtnRunStep.BackColor = GetUpButtonBackColor(ButtonColorTbl.GrayColor)
-        BtnRunPause.BackColor = GetUpButtonBackColor(ButtonColorTbl.GrayColor)
+        BtnRunRun.BackColor = GetUpButtonBackColor(SharedEnum.BtnColorPattern.Blue)
+        BtnRunStep.BackColor = GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
+        BtnRunPause.BackColor = GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
     End Sub
 #End Region
 

@@ -84,7 +84,7 @@ Partial Public Class FrmProgram
                 End If
 
                 Me.BtnRunRun.Enabled = False
-                Me.BtnRunRun.BackColor = GetUpButtonBackColor(Color_button.Program_Run_ON)
+                Me.BtnRunRun.BackColor = GetUpButtonBackColor(SharedEnum.BtnColorPattern.Blue)
 
             Else
                 '画面操作モードの場合
@@ -97,7 +97,7 @@ Partial Public Class FrmProgram
                 End If
                 psecd.Axis1 = "X"
                 Me.BtnRunRun.Enabled = False
-                Me.BtnRunRun.BackColor = GetUpButtonBackColor(Color_button.Program_Run_ON)
+                Me.BtnRunRun.BackColor = GetUpButtonBackColor(SharedEnum.BtnColorPattern.Blue)
                 RunModeStatus = 2
                 gProgramRunFlgX = True
             End If

@@ -9,17 +9,6 @@ Partial Public Class FrmProgram
 
     '行数制限
 
-    ''' <summary>
-    ''' Must be assigned before download or upload is used, because both handlers and their catch
-    ''' blocks call it.
-    ''' </summary>
-    Public Property PFrmJogStatus As FrmJogStatus
-    ''' <summary>
-    ''' 2 enables the cut, copy, paste, undo, delete and insert items. 1 suppresses the context
-    ''' menu.
-    ''' </summary>
-    Public Property OperationMode As Integer
-    Public Property EditFlg As Boolean
 
     '==============================================================================
     '処  理  名: BtnListDownload_Click
@@ -269,26 +258,26 @@ Partial Public Class FrmProgram
 
             'データクリア
             For i As Integer = 0 To 999
-                gPrgmTable(i)("FirmLabel") = ""
-                gPrgmTable(i)("LabelRowNo") = ""
-                gPrgmTable(i)("Label") = ""
-                gPrgmTable(i)("JumpLabel") = ""
-                gPrgmTable(i)("RowNo") = ""
-                gPrgmTable(i)("CmdX") = ""
-                gPrgmTable(i)("DataX") = ""
-                gPrgmTable(i)("SpeedX") = ""
-                gPrgmTable(i)("TimerX") = ""
-                gPrgmTable(i)("EndX") = ""
-                gPrgmTable(i)("LabelY") = ""
-                gPrgmTable(i)("FirmLabelY") = ""
-                gPrgmTable(i)("JumpLabelY") = ""
-                gPrgmTable(i)("LabelRowNoY") = ""
-                gPrgmTable(i)("RowNoY") = ""
-                gPrgmTable(i)("CmdY") = ""
-                gPrgmTable(i)("DataY") = ""
-                gPrgmTable(i)("SpeedY") = ""
-                gPrgmTable(i)("TimerY") = ""
-                gPrgmTable(i)("EndY") = ""
+                gPrgmTable.Rows(i)("FirmLabel") = ""
+                gPrgmTable.Rows(i)("LabelRowNo") = ""
+                gPrgmTable.Rows(i)("Label") = ""
+                gPrgmTable.Rows(i)("JumpLabel") = ""
+                gPrgmTable.Rows(i)("RowNo") = ""
+                gPrgmTable.Rows(i)("CmdX") = ""
+                gPrgmTable.Rows(i)("DataX") = ""
+                gPrgmTable.Rows(i)("SpeedX") = ""
+                gPrgmTable.Rows(i)("TimerX") = ""
+                gPrgmTable.Rows(i)("EndX") = ""
+                gPrgmTable.Rows(i)("LabelY") = ""
+                gPrgmTable.Rows(i)("FirmLabelY") = ""
+                gPrgmTable.Rows(i)("JumpLabelY") = ""
+                gPrgmTable.Rows(i)("LabelRowNoY") = ""
+                gPrgmTable.Rows(i)("RowNoY") = ""
+                gPrgmTable.Rows(i)("CmdY") = ""
+                gPrgmTable.Rows(i)("DataY") = ""
+                gPrgmTable.Rows(i)("SpeedY") = ""
+                gPrgmTable.Rows(i)("TimerY") = ""
+                gPrgmTable.Rows(i)("EndY") = ""
             Next
 
             ComPort.SendCommand(gSerialPort, Command)
@@ -350,7 +339,7 @@ Partial Public Class FrmProgram
             If Drive_ConfirmProgramSave() Then
                 ' The sleeps block the UI thread. The DoEvents calls around them let pending
                 ' window messages, including the minimize, be processed.
-                mFrmMDIMain.ShowMinimizedFrmConfiguration(PGMElements.PrmSubtractted)
+                mFrmMDIMain.ShowMinimizedFrmConfiguration(SharedEnum.ConfigTab.Parameter)
                 Application.DoEvents()
                 Thread.Sleep(300)
                 Application.DoEvents()

@@ -8,24 +8,6 @@ Partial Public Class FrmProgram
     '--- RUN実行時ボタンのテキスト・フォントをSAVE/LOAD
 
     '--- プログラムメモリ情報
-    ''' <summary>
-    ''' プログラムXをSTARTする時の起動番地
-    ''' </summary>
-    ''' <remarks>A軸</remarks>
-    Public Property RunModeStatus As Integer
-    ''' <summary>
-    ''' プログラムYをSTARTする時の起動番地
-    ''' </summary>
-    ''' <remarks>B軸</remarks>
-    Public Property RunModeStatusY As Integer
-    ''' <summary>ジョグ画面のインスタンス</summary>
-    Public Property PFrmJogStatus As FrmJogStatus
-    ''' <summary>
-    ''' 運転モード選択
-    ''' </summary>
-    Public Property OperationMode As Integer
-    '駆動データの編集有無[True:編集あり、False:編集無し]
-    Public Property EditFlg As Boolean
 
     ''' <summary>
     ''' The downloaded Y program commands are handed to the jog screen one at a time.
@@ -74,8 +56,8 @@ Partial Public Class FrmProgram
                     With FrmMessage
                         ' The title is set only in Japanese mode; otherwise the form keeps its own
                         ' Text.
-                        If Globals.gLanguageMode = 0 Then .Text = "プログラム保存の確認"
-                        .MessageText = PoPUpJpnEngNameTable.GetPopUpMsg(cPOPUP_MES_531)
+                        If Globals.Language = Jpn_Language Then .Text = "プログラム保存の確認"
+                        .MessageText = PoPUpJpnEngNameTable.GetPopUpMsg(SharedEnum.InputStatus.ConfirmSaveData)
                         .ShowDialog()
 
                         'ボタン取得 Ｙｅｓ と Ｎｏ は「はい」「いいえ」を表示する場合なので、Ｄ５２３０の画面に置き換える
@@ -119,7 +101,7 @@ Partial Public Class FrmProgram
     ''' <returns>True ファイル保存してよい / False ファイル保存してはならない</returns>
     Public Function Configuration_ConfirmProgramSave() As Boolean
         ' This follows the same flow as ConfirmProgramSave and differs only in message
-        ' cPOPUP_MES_823, so changes to the button handling belong in both.
+        ' SharedEnum.InputStatus.CautionsMessage_823, so changes to the button handling belong in both.
         Dim FrmMessage = New FrmMessage
         Dim ReturnValue As Boolean = False '戻り値
 
@@ -129,8 +111,8 @@ Partial Public Class FrmProgram
                     ReturnValue = False
                     ' カスタム メッセージ ボックスを表示  
                     With FrmMessage
-                        If Globals.gLanguageMode = 0 Then .Text = "プログラム保存の確認"
-                        Dim str As String = PoPUpJpnEngNameTable.GetPopUpMsg(cPOPUP_MES_823)
+                        If Globals.Language = Jpn_Language Then .Text = "プログラム保存の確認"
+                        Dim str As String = PoPUpJpnEngNameTable.GetPopUpMsg(SharedEnum.InputStatus.CautionsMessage_823)
                         .MessageText = str
                         .ShowDialog()
 
@@ -172,8 +154,8 @@ Partial Public Class FrmProgram
 
         ' When neither condition holds, no dialog is shown and False is returned. That is the same
         ' result as button 1 in ConfirmProgramSave, so the caller cannot tell the two apart.
-        If Not (ComPort.CheckActionConditions(ePMES_CHECK_CONDITION.eConfigrationParameter) OrElse
-            ComPort.CheckActionConditions(ePMES_CHECK_CONDITION.eDataTableRelated)) Then
+        If Not (ComPort.CheckActionConditions(SharedEnum.ActionContition.Connect) OrElse
+            ComPort.CheckActionConditions(SharedEnum.ActionContition.NoConnect)) Then
             '読込前の保存確認は行わない
             Return False
         End If
@@ -212,7 +194,7 @@ Partial Public Class FrmProgram
             SetButtonBackColor(OperationMode)
 
             '編集モード時の、表示色を設定
-            If OperationMode = eProgramMode.Edit Then 'eProgramMode==1
+            If OperationMode = SharedEnum.ProgramMode.Run Then 'eProgramMode==1
                 ' Only Edit makes the grid read-only, and every other mode makes it editable.
                 DgvProgram.ReadOnly = True
 
@@ -221,13 +203,13 @@ Partial Public Class FrmProgram
             End If
 
             'D5230では、直接入力が無い(消さない)
-            If OperationMode = eProgramMode.Direct Then
+            If OperationMode = SharedEnum.ProgramMode.Direct Then
                 ' Only Direct changes the axis combos, the run/stop button text and font, and the
                 ' file name box here. Leaving Direct does not reset them in this method.
                 CmbXAxis.Enabled = True
                 CmbYAxis.Enabled = True
-                If Globals.gLanguageMode = 0 Then '日本語の場合
-                    ' The font and caption follow gLanguageMode. A value of 0 gives the Japanese
+                If Globals.Language = Jpn_Language Then '日本語の場合
+                    ' The font and caption follow Language. Jpn_Language gives the Japanese
                     ' caption, and any other value gives the English one.
                     BtnRunStop.Font = New Font("MS UI Gothic", 9, FontStyle.Regular)
                     BtnRunStop.Text = "終了"
@@ -270,7 +252,7 @@ Partial Public Class FrmProgram
             SetButtonBackColor(OperationMode)
 
             '編集モード時の、表示色を設定
-            If OperationMode = eProgramMode.Edit Then 'eProgramMode==1
+            If OperationMode = SharedEnum.ProgramMode.Run Then 'eProgramMode==1
                 DgvProgram.ReadOnly = True
 
             Else 'eProgramMode=2以降、または#Else eProgramMode=0以降
@@ -278,8 +260,8 @@ Partial Public Class FrmProgram
             End If
 
             'D5230では、直接入力が無い(消さない)
-            If OperationMode = eProgramMode.Direct Then
-                If gLanguageMode = 0 Then '日本語の場合
+            If OperationMode = SharedEnum.ProgramMode.Direct Then
+                If Globals.Language = Jpn_Language Then '日本語の場合
                     BtnRunStop.Font = New Font("MS UI Gothic", 9, FontStyle.Regular)
                     BtnRunStop.Text = "終了"
                 Else
@@ -311,14 +293,14 @@ Partial Public Class FrmProgram
             PFrmJogStatus.BtnJogRevolutionRight.Enabled = False
             PFrmJogStatus.ChkJogPositionX.Checked = False
             PFrmJogStatus.mJogPositionEditX = True
-            PFrmJogStatus.PositionEditSelectAxis(cBASE_AXIS_X, eJogPositionEditSelect.edit)
+            PFrmJogStatus.PositionEditSelectAxis(CmdXAxis, eJogPositionEditSelect.edit)
             PFrmJogStatus.ChkJogPositionX.Enabled = False
             PFrmJogStatus.BtnJogPositionSetting.Enabled = False
-            ' Y position editing is reset only in Param exec mode, while X is always reset.
-            If gExecMode = eJobMode.Param Then
+            ' Y position editing is reset only in TwoAxes mode, while X is always reset.
+            If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                 PFrmJogStatus.ChkJogPositionY.Checked = False
                 PFrmJogStatus.mJogPositionEditY = True
-                PFrmJogStatus.PositionEditSelectAxis(cBASE_AXIS_Y, eJogPositionEditSelect.edit)
+                PFrmJogStatus.PositionEditSelectAxis(CmdYAxis, eJogPositionEditSelect.edit)
                 PFrmJogStatus.ChkJogPositionY.Enabled = False
             End If
 

@@ -75,9 +75,9 @@ Partial Public Class FrmPulseScaleCalculation
         Btn_Y_PulseScaleSet.Enabled = False
 
         ''1軸制御 Y軸未設定
-        If (gExecMode = EnumTeldebexService.MeService03) Then
+        If (gExecMode = SharedEnum.ExecMode.AnAxis) Then
             ' In this mode the whole Y group is disabled, and the Y fields below are filled only
-            ' in MeService04.
+            ' in TwoAxes.
             Gbx_PulseScaleY.Enabled = False
         End If
 
@@ -88,7 +88,7 @@ Partial Public Class FrmPulseScaleCalculation
         Txt_PulseScale_PitchX.Text = gOperationManagement.PulseScalePitchX
         Txt_PulseScale_StepX.Text = gStep_FixedValue.ToString()
 
-        If (gExecMode = EnumTeldebexService.MeService04) Then
+        If (gExecMode = SharedEnum.ExecMode.TwoAxes) Then
             Txt_PulseScale_PitchY.Text = gOperationManagement.PulseScalePitchY
             Txt_PulseScale_StepY.Text = gStep_FixedValue.ToString()
         End If
@@ -488,6 +488,21 @@ Partial Public Class FrmPulseScaleCalculation
 
 #End Region
 
+#Region "Btn pulse scale set"
+    ''' <summary>
+    ''' Writes the calculated X-axis pulse scale and its pitch into the configuration form
+    ''' </summary>
+    Private Sub Btn_X_PulseScaleSet_Click(sender As Object, e As EventArgs)
+        mFrmConfiguration.Invoke(New DelegatePulseScale(AddressOf mFrmConfiguration.PulseScaleToolSetX), Txt_PulseScaleNumerationX.Text, Txt_PulseScaleDenominationX.Text, Txt_PulseScale_PitchX.Text)
+    End Sub
+    ''' <summary>
+    ''' Writes the calculated Y-axis pulse scale and its pitch into the configuration form
+    ''' </summary>
+    Private Sub Btn_Y_PulseScaleSet_Click(sender As Object, e As EventArgs)
+        mFrmConfiguration.Invoke(New DelegatePulseScale(AddressOf mFrmConfiguration.PulseScaleToolSetY), Txt_PulseScaleNumerationY.Text, Txt_PulseScaleDenominationY.Text, Txt_PulseScale_PitchY.Text)
+    End Sub
+#End Region
+
 #Region "BtnClose"
 
     ''' <summary>
@@ -511,7 +526,7 @@ Partial Public Class FrmPulseScaleCalculation
         ' The pitch unit label is replaced with the configured position unit; the designer text
         ' "[pulse]" shows only until this runs.
         Lbl_PulseScale_UnitX.Text = "[" + gOperationManagement.PositionUnit + "]"
-        If (gExecMode = EnumTeldebexService.MeService04) Then
+        If (gExecMode = SharedEnum.ExecMode.TwoAxes) Then
             Lbl_PulseScale_UnitY.Text = "[" + gOperationManagement.PositionUnitY + "]"
         End If
     End Sub
@@ -524,8 +539,8 @@ Partial Public Class FrmPulseScaleCalculation
         ' ModStepResolutionX must be a valid index into ModStepResolution (0 to 15).
         Lbl_PStepResolutionX.Text = ModStepResolution(ModStepResolutionX).ToString()
 
-        If gExecMode = EnumTeldebexService.MeService04 Then
-            ' The Y resolution is set only in MeService04; otherwise the label keeps its designer
+        If gExecMode = SharedEnum.ExecMode.TwoAxes Then
+            ' The Y resolution is set only in TwoAxes; otherwise the label keeps its designer
             ' text and the Y calculation has nothing to multiply by.
             Lbl_PStepResolutionY.Text = ModStepResolution(ModStepResolutionY).ToString()
         End If
@@ -561,7 +576,7 @@ Partial Public Class FrmPulseScaleCalculation
 
         ' Only Japanese replaces the designer's English texts and fonts; any other language keeps
         ' them.
-        If gLanguageId = EnumLanguage.Japanese Then
+        If Language = Jpn_Language Then
 
             Me.Text = "パルススケール算出ツール"
 

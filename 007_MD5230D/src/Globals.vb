@@ -989,6 +989,7 @@ Public Class Globals
     Public Shared gArray As ArrayList                   'ログ保存用リスト
     Public Shared gUnit() As SharedEnum.Unit
     Public Shared gUnitIndex As Integer
+    Public Const gUnitNameType02 As String = "^[0-9A-Za-z ]+$"   'ユニット名称（半角英数字）
     Public Shared gConnectFlg As Boolean                '通信が確立している場合にTrue
     Public Shared gDriveFlg As Boolean                  '駆動指令実行中
     ''' <summary>

@@ -164,6 +164,7 @@ Public Class SharedEnum
         StepRun = 2
         Pause = 3
         NoRun = 4
+        ManualJogMode = 5   '手動ジョグ
     End Enum
 
 
@@ -644,8 +645,10 @@ Public Class SharedEnum
 
 #Region "LabelNo　to ProgramMode"
     Public Enum ProgramMode As Short
+        Boot = 0            '起動時
         Run = 1
         Edit = 2
+        Direct = 3          '直接入力
     End Enum
 #End Region
 
@@ -749,6 +752,29 @@ Public Class SharedEnum
 
     End Enum
 
+#End Region
+
+#Region "入力チェック結果"
+    Public Enum CheckNumericValueCode
+        AllInputSuccessful = 9  '変更なし
+    End Enum
+#End Region
+
+#Region "メッセージボタン"
+    ''' <summary>
+    ''' FrmMessage.PushButton: 1 = キャンセル（戻る）, 2 = 保存しない, 3 = 保存する
+    ''' </summary>
+    Public Enum PopUpButtonDefine
+        PushButtonNo = 1
+        PushButtonCancel = 2
+        PushButtonYes = 3
+    End Enum
+#End Region
+
+#Region "ジョグ位置編集"
+    Public Enum eJogPositionEditSelect
+        edit = 1
+    End Enum
 #End Region
 
 #Region "Apply処理"

@@ -179,7 +179,7 @@ Public Class ShowMessage
                 MessageStr = MessageRecord & " (Label:" & Str1 & " )"
             Case 31
                 '-PRGNG-ENP'
-                If PoPUpJpnEngNameTable.popup_Eng_Jud = True Then
+                If Language = Eng_Language Then
                     MessageStr = MessageRecord & "Label:" & Str1 & " Row:" & Str2
                 Else
                     MessageStr = MessageRecord & "Label:" & Str1 & " 行番号:" & Str2
@@ -226,7 +226,7 @@ Public Class ShowMessage
                 MessageStr = MessageRecord & " (Label:" & Str1 & " )"
             Case 31
                 '-PRGNG-ENP'
-                If PoPUpJpnEngNameTable.popup_Eng_Jud = True Then
+                If Language = Eng_Language Then
                     MessageStr = MessageRecord & "Label:" & Str1 & " Row:" & Str2
                 Else
                     MessageStr = MessageRecord & "Label:" & Str1 & " 行番号:" & Str2

@@ -391,6 +391,20 @@ Partial Public Class FrmIoSignalStatus
     End Sub
     ''' ----------------------------------------------------------------------
     ''' <summary>
+    '''     X軸タイマ（スレッドプール）：表示はIoSignalStatusDispXでUIスレッドへ渡す</summary>
+    ''' ----------------------------------------------------------------------
+    Private Sub mMainTimer_Elapsed(ByVal state As Object)
+        IoSignalStatusDispX()
+    End Sub
+    ''' ----------------------------------------------------------------------
+    ''' <summary>
+    '''     Y軸タイマ（スレッドプール）：表示はIoSignalStatusDispYでUIスレッドへ渡す</summary>
+    ''' ----------------------------------------------------------------------
+    Private Sub mMainTimerY_Elapsed(ByVal state As Object)
+        IoSignalStatusDispY()
+    End Sub
+    ''' ----------------------------------------------------------------------
+    ''' <summary>
     '''     信号Status表示 X軸 </summary>
     ''' <param name="Mode">[IN]Showを全表示/一部表示するかの指定</param>
     ''' ----------------------------------------------------------------------
