@@ -44,6 +44,7 @@ Partial Public Class MD5130D_AP_Sample_main
             gUnit(No).SpeedEditFlag = False
             gUnit(No).MotorFreeActive = False
             Chk_MotorFree_Screen_No1.Checked = gUnit(No).MotorFreeActive
+            Chk_MotorFree_Screen_No1.Text = "Free OFF"
 
         Catch ex As System.UnauthorizedAccessException
             Timer_Screen_No_1.Enabled = False

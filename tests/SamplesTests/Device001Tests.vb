@@ -1,0 +1,144 @@
+Imports System.Windows.Forms
+Imports MD5130D_VB_NET_Sample_C
+Imports Xunit
+
+''' <summary>The jobs of the one-axis programs (001, 005, 006 name their controls alike), run against the simulated controller.</summary>
+Public Module OneAxisJobs
+    Public Const Rotating As String = "モータ回転中です。"
+    Public Const ExcitationOff As String = "モータ励磁オフです。"
+    Public Const LimitPlus As String = "＋方向ハードウェアリミット発生"
+
+    ''' <summary>Start: the port is found, RVR shown in the unit's frame (title); the version dialog names the unit; Exit ends.</summary>
+    Public Sub StartVersionExit(title As String, version As ToolStripMenuItem, exitItem As ToolStripMenuItem, app As AppHarness)
+        Assert.True(Shows(app, "Display_screen_No_1", title))
+        app.Ui(Sub() version.PerformClick())
+        Dim dialog = AppHarness.WaitFor(Function() Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "MD5130D_Version_Information" AndAlso f.Visible))
+        Assert.Equal("01: MD5130D", app.Ui(Function() Ctl(dialog, "Screen_No1_Unit_Name").Text))
+        Assert.Equal("1.0.00.00", app.Ui(Function() Ctl(dialog, "Unit1_Version").Text))
+        Assert.True(app.Ends(Sub() exitItem.PerformClick()))
+    End Sub
+
+    ''' <summary>A two-axis unit is refused with the program's message, and its name is not shown.</summary>
+    Public Sub WrongModel(app As AppHarness)
+        Assert.Contains("MD5130D以外のモデルをはずしてください。", app.TakeMessageBox())
+        Assert.Equal("", app.Ui(Function() Ctl(app.MainForm, "Display_screen_No_1").Text))
+    End Sub
+
+    ''' <summary>Set speed, CNT +, the status poll while driving, then Stop.</summary>
+    Public Sub SpeedContinuousStop(app As AppHarness)
+        Assert.True(Shows(app, "Txt_RSD_Screen_No1", "10000"))
+        Type(app, "Txt_RSD_Screen_No1", "20000")
+        Click(app, "Btn_Set_SPD_Screen_No1")
+        Assert.True(Shows(app, "Txt_RSD_Screen_No1", "20000"))
+        Click(app, "Btn_Start_CNTp_Screen_No1")
+        Assert.True(Lit(app, "Lbl_Screen_No1DriveXRed", "Lbl_Screen_No1DriveXGray", True))
+        Assert.True(Lit(app, "Lbl_Screen_No1_CNT_DriveRed", "Lbl_Screen_No1_CNT_DriveGray", True))
+        Assert.True(Shows(app, "Lab_SPG_Screen_No1", "20,000"))
+        Assert.False(app.Ui(Function() Ctl(app.MainForm, "Btn_Start_CNTm_Screen_No1").Enabled))
+        Click(app, "Btn_Stop_SST_Screen_No1")
+        Assert.True(Lit(app, "Lbl_Screen_No1DriveXRed", "Lbl_Screen_No1DriveXGray", False))
+        Assert.True(Lit(app, "Lbl_Screen_No1_CNT_DriveRed", "Lbl_Screen_No1_CNT_DriveGray", False))
+        Assert.True(Shows(app, "Lab_SPG_Screen_No1", "0"))
+        Dim logical = app.Ui(Function() Ctl(app.MainForm, "Lab_RLP_Screen_No1").Text)
+        Assert.NotEqual("0", logical)
+        Assert.True(Shows(app, "Lab_RRP_Screen_No1", logical))
+    End Sub
+
+    Private Sub Idle(app As AppHarness)
+        Assert.True(Lit(app, "Lbl_Screen_No1DriveXRed", "Lbl_Screen_No1DriveXGray", False))
+    End Sub
+
+    ''' <summary>INC, ABS and Home move the axis to the positions shown.</summary>
+    Public Sub MovesAndHome(title As String, app As AppHarness)
+        Assert.True(Shows(app, "Display_screen_No_1", title))
+        Type(app, "Txt_INC_Screen_No1", "500")
+        Click(app, "Btn_Start_INC_Screen_No1")
+        Assert.True(Shows(app, "Lab_RLP_Screen_No1", "500"))
+        Assert.True(Shows(app, "Lab_RRP_Screen_No1", "500"))
+        Idle(app)
+        Type(app, "Txt_ABS_Screen_No1", "-1,200")
+        Click(app, "Btn_Start_ABS_Screen_No1")
+        Assert.True(Shows(app, "Lab_RLP_Screen_No1", "-1,200"))
+        Idle(app)
+        Click(app, "Btn_Start_HOM_Screen_No1")
+        Assert.True(Shows(app, "Lab_RLP_Screen_No1", "0"))
+        Assert.True(Shows(app, "Lab_RRP_Screen_No1", "0"))
+    End Sub
+
+    ''' <summary>Motor free ticks the box (001 shows "Free ON") and the unit refuses moves (0F shown); Reset clears the box (001: "Free OFF") and moves work again.</summary>
+    Public Sub MotorFreeAndReset(title As String, freeOn As String, freeOff As String, app As AppHarness, Optional english As Boolean = False)
+        Assert.True(Shows(app, "Display_screen_No_1", title))
+        Dim box = DirectCast(Ctl(app.MainForm, "Chk_MotorFree_Screen_No1"), CheckBox)
+        app.Ui(Sub() box.Checked = True)
+        Assert.Equal(freeOn, app.Ui(Function() box.Text))
+        Type(app, "Txt_INC_Screen_No1", "100")
+        Click(app, "Btn_Start_INC_Screen_No1")
+        Assert.True(Shows(app, "Lab_UnitStatus_Screen_No1", If(english, "Motor excitation off.", ExcitationOff)))
+        Click(app, "Btn_Start_RST_Screen_No1")
+        Assert.False(app.Ui(Function() box.Checked))
+        Assert.Equal(freeOff, app.Ui(Function() box.Text))
+        Click(app, "Btn_Start_INC_Screen_No1")
+        Assert.True(Shows(app, "Lab_RLP_Screen_No1", "100"))
+    End Sub
+
+    ''' <summary>A move sent while driving shows the unit's "motor rotating" code; reaching the + limit shows its event and lamp.</summary>
+    Public Sub RotatingAndLimit(title As String, app As AppHarness, Optional english As Boolean = False)
+        Assert.True(Shows(app, "Display_screen_No_1", title))
+        Type(app, "Txt_INC_Screen_No1", "100")
+        Click(app, "Btn_Start_CNTp_Screen_No1", "Btn_Start_INC_Screen_No1")
+        Assert.True(Shows(app, "Lab_UnitStatus_Screen_No1", If(english, "Command rejected for stepper rotation.", Rotating)))
+        Assert.True(Shows(app, "Lab_UnitStatus_Screen_No1", If(english, "Hardware limit + error.", LimitPlus)))
+        Assert.True(Lit(app, "Lbl_Screen_No1_HLMTP_DriveRed", "Lbl_Screen_No1_HLMTP_DriveGray", True))
+        Assert.True(Lit(app, "Lbl_Screen_No1_HLMTM_DriveRed", "Lbl_Screen_No1_HLMTM_DriveGray", False))
+        Assert.True(app.Ui(Function() Ctl(app.MainForm, "Btn_Start_CNTm_Screen_No1").Enabled))
+        Assert.True(Shows(app, "Lab_RRP_Screen_No1", "5,000"))
+    End Sub
+End Module
+
+<Collection("Programs")>
+Public Class Device001Tests
+    Private Const Title As String = "01:MD5130D (COM5)"
+
+    <Fact>
+    Public Sub StartShowsUnitVersionAndExits()
+        Using ctl As New SimulatedController(MD5130D_AP_Sample_main.ComName, 1), app As New AppHarness(GetType(MD5130D_AP_Sample_main))
+            Dim form = DirectCast(app.MainForm, MD5130D_AP_Sample_main)
+            StartVersionExit(Title, form.SampleA_TsmiVersion, form.TS_MenuItem_File_Exit, app)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TwoAxisUnitIsRefused()
+        Using ctl As New SimulatedController(MD5130D_AP_Sample_main.ComName, 2), app As New AppHarness(GetType(MD5130D_AP_Sample_main))
+            WrongModel(app)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SetSpeedContinuousMoveAndStop()
+        Using ctl As New SimulatedController(MD5130D_AP_Sample_main.ComName, 1), app As New AppHarness(GetType(MD5130D_AP_Sample_main))
+            SpeedContinuousStop(app)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub IncAbsAndHome()
+        Using ctl As New SimulatedController(MD5130D_AP_Sample_main.ComName, 1, "--speed 200000"), app As New AppHarness(GetType(MD5130D_AP_Sample_main))
+            MovesAndHome(Title, app)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MotorFreeRefusesMovesUntilReset()
+        Using ctl As New SimulatedController(MD5130D_AP_Sample_main.ComName, 1, "--speed 200000"), app As New AppHarness(GetType(MD5130D_AP_Sample_main))
+            MotorFreeAndReset(Title, "Free ON", "Free OFF", app)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MoveWhileDrivingAndLimitShowTheirMessages()
+        Using ctl As New SimulatedController(MD5130D_AP_Sample_main.ComName, 1, "--travel 5000"), app As New AppHarness(GetType(MD5130D_AP_Sample_main))
+            RotatingAndLimit(Title, app)
+        End Using
+    End Sub
+End Class
