@@ -2,6 +2,9 @@ Imports System.Reflection
 Imports System.Threading
 Imports System.Windows.Forms
 
+' The programs share the process's current folder and the one X display: their tests run one at a time.
+<Assembly: Xunit.CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Starts a program of the project the way its own start does (the entry point that My.Application
 ''' gives it) on a thread of its own, and lets a test reach its windows on that thread.

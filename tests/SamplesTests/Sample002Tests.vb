@@ -1,7 +1,6 @@
 Imports MD5230D_VB_NET_Sample_A
 Imports Xunit
 
-<Collection("Programs")>
 Public Class Sample002Tests
 
     <Fact>
