@@ -697,11 +697,13 @@ Partial Public Class MD5230D_AP_Sample_main
             gUnit(UnitNo).SpeedEditFlag = False
             gUnit(UnitNo).MotorFreeActive = False
             Chk_MotorFree_X.Checked = gUnit(UnitNo).MotorFreeActive
+            Chk_MotorFree_X.BackColor = SystemColors.Control
             gUnit(UnitNo).SpeedEditFlagY = False
             gUnit(UnitNo).MotorFreeActiveY = False
             ' The flag is cleared first, so this CheckedChanged stops at the equality guard. No
             ' HON is sent on top of the RST.
             Chk_MotorFree_Y.Checked = gUnit(UnitNo).MotorFreeActiveY
+            Chk_MotorFree_Y.BackColor = SystemColors.Control
         Catch ex As UnauthorizedAccessException
             Timer_Screen_No_1.Enabled = False
             MessageBox.Show(ex.Message & vbNewLine & Me.GetType.Name, "MD5230D", MessageBoxButtons.OK, MessageBoxIcon.Error)

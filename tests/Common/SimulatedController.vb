@@ -72,6 +72,18 @@ Public Module FormControls
                End Sub)
     End Sub
 
+    ''' <summary>Runs a job against the program started with the simulated controller (its converter name, axes, options).</summary>
+    Public Sub WithProgram(program As Type, axes As Integer, options As String, job As Action(Of AppHarness))
+        Using sim As New SimulatedController(CStr(program.GetField("ComName").GetValue(Nothing)), axes, options), app As New AppHarness(program)
+            job(app)
+        End Using
+    End Sub
+
+    ''' <summary>A menu item of the main form by its designer name.</summary>
+    Public Function Menu(app As AppHarness, name As String) As ToolStripMenuItem
+        Return DirectCast(app.MainForm.GetType().GetProperty(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).GetValue(app.MainForm), ToolStripMenuItem)
+    End Function
+
     Public Sub Type(app As AppHarness, name As String, text As String)
         Dim c = Ctl(app.MainForm, name)
         app.Ui(Sub() c.Text = text)

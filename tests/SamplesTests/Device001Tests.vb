@@ -9,19 +9,22 @@ Public Module OneAxisJobs
     Public Const LimitPlus As String = "＋方向ハードウェアリミット発生"
 
     ''' <summary>Start: the port is found, RVR shown in the unit's frame (title); the version dialog names the unit; Exit ends.</summary>
-    Public Sub StartVersionExit(title As String, version As ToolStripMenuItem, exitItem As ToolStripMenuItem, app As AppHarness)
-        Assert.True(Shows(app, "Display_screen_No_1", title))
-        app.Ui(Sub() version.PerformClick())
+    Public Sub StartVersionExit(title As String, app As AppHarness, Optional frame As String = "Display_screen_No_1", Optional unit As String = "01: MD5130D", Optional firmware As String = "1.0.00.00")
+        Assert.True(Shows(app, frame, title))
+        app.Ui(Sub() Menu(app, "SampleA_TsmiVersion").PerformClick())
         Dim dialog = AppHarness.WaitFor(Function() Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "MD5130D_Version_Information" AndAlso f.Visible))
-        Assert.Equal("01: MD5130D", app.Ui(Function() Ctl(dialog, "Screen_No1_Unit_Name").Text))
-        Assert.Equal("1.0.00.00", app.Ui(Function() Ctl(dialog, "Unit1_Version").Text))
-        Assert.True(app.Ends(Sub() exitItem.PerformClick()))
+        Assert.Equal(unit, app.Ui(Function() Ctl(dialog, "Screen_No1_Unit_Name").Text))
+        Assert.Equal(firmware, app.Ui(Function() Ctl(dialog, "Unit1_Version").Text))
+        Assert.True(app.Ends(Sub() Menu(app, "TS_MenuItem_File_Exit").PerformClick()))
     End Sub
 
-    ''' <summary>A two-axis unit is refused with the program's message, and its name is not shown.</summary>
-    Public Sub WrongModel(app As AppHarness)
-        Assert.Contains("MD5130D以外のモデルをはずしてください。", app.TakeMessageBox())
-        Assert.Equal("", app.Ui(Function() Ctl(app.MainForm, "Display_screen_No_1").Text))
+    ''' <summary>A unit of the other axis count is refused with the program's message, and its name is not shown. Waits until
+    ''' the message box's modal loop has ended: a close sent while it unwinds is lost there and the program never ends.</summary>
+    Public Sub WrongModel(app As AppHarness, Optional model As String = "MD5130D", Optional frame As String = "Display_screen_No_1")
+        Dim box = AppHarness.WaitFor(Function() Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.Visible))
+        Assert.Contains(model & "の装置が見つかりませんでした。", app.TakeMessageBox())
+        AppHarness.WaitFor(Function() Not box.IsHandleCreated)
+        Assert.Equal("", app.Ui(Function() Ctl(app.MainForm, frame).Text))
     End Sub
 
     ''' <summary>Set speed, CNT +, the status poll while driving, then Stop.</summary>
@@ -66,14 +69,14 @@ Public Module OneAxisJobs
     End Sub
 
     ''' <summary>Motor free ticks the box (001 shows "Free ON") and the unit refuses moves (0F shown); Reset clears the box (001: "Free OFF") and moves work again.</summary>
-    Public Sub MotorFreeAndReset(title As String, freeOn As String, freeOff As String, app As AppHarness, Optional english As Boolean = False)
+    Public Sub MotorFreeAndReset(title As String, freeOn As String, freeOff As String, app As AppHarness, Optional refused As String = ExcitationOff)
         Assert.True(Shows(app, "Display_screen_No_1", title))
         Dim box = DirectCast(Ctl(app.MainForm, "Chk_MotorFree_Screen_No1"), CheckBox)
         app.Ui(Sub() box.Checked = True)
         Assert.Equal(freeOn, app.Ui(Function() box.Text))
         Type(app, "Txt_INC_Screen_No1", "100")
         Click(app, "Btn_Start_INC_Screen_No1")
-        Assert.True(Shows(app, "Lab_UnitStatus_Screen_No1", If(english, "Motor excitation off.", ExcitationOff)))
+        Assert.True(Shows(app, "Lab_UnitStatus_Screen_No1", refused))
         Click(app, "Btn_Start_RST_Screen_No1")
         Assert.False(app.Ui(Function() box.Checked))
         Assert.Equal(freeOff, app.Ui(Function() box.Text))
@@ -82,12 +85,12 @@ Public Module OneAxisJobs
     End Sub
 
     ''' <summary>A move sent while driving shows the unit's "motor rotating" code; reaching the + limit shows its event and lamp.</summary>
-    Public Sub RotatingAndLimit(title As String, app As AppHarness, Optional english As Boolean = False)
+    Public Sub RotatingAndLimit(title As String, app As AppHarness, Optional refused As String = Rotating)
         Assert.True(Shows(app, "Display_screen_No_1", title))
         Type(app, "Txt_INC_Screen_No1", "100")
         Click(app, "Btn_Start_CNTp_Screen_No1", "Btn_Start_INC_Screen_No1")
-        Assert.True(Shows(app, "Lab_UnitStatus_Screen_No1", If(english, "Command rejected for stepper rotation.", Rotating)))
-        Assert.True(Shows(app, "Lab_UnitStatus_Screen_No1", If(english, "Hardware limit + error.", LimitPlus)))
+        Assert.True(Shows(app, "Lab_UnitStatus_Screen_No1", refused))
+        Assert.True(Shows(app, "Lab_UnitStatus_Screen_No1", LimitPlus))
         Assert.True(Lit(app, "Lbl_Screen_No1_HLMTP_DriveRed", "Lbl_Screen_No1_HLMTP_DriveGray", True))
         Assert.True(Lit(app, "Lbl_Screen_No1_HLMTM_DriveRed", "Lbl_Screen_No1_HLMTM_DriveGray", False))
         Assert.True(app.Ui(Function() Ctl(app.MainForm, "Btn_Start_CNTm_Screen_No1").Enabled))
@@ -95,50 +98,51 @@ Public Module OneAxisJobs
     End Sub
 End Module
 
-<Collection("Programs")>
-Public Class Device001Tests
-    Private Const Title As String = "01:MD5130D (COM5)"
+''' <summary>The device tests of a one-axis program; the subclasses name the program and what its form shows.</summary>
+Public MustInherit Class OneAxisDeviceTests
+    Private ReadOnly program As Type, title As String, freeOn As String, freeOff As String, rotatingText As String, freeText As String
+
+    Protected Sub New(program As Type, title As String, freeOn As String, freeOff As String, Optional rotatingText As String = Rotating, Optional freeText As String = ExcitationOff)
+        Me.program = program : Me.title = title : Me.freeOn = freeOn : Me.freeOff = freeOff
+        Me.rotatingText = rotatingText : Me.freeText = freeText
+    End Sub
 
     <Fact>
     Public Sub StartShowsUnitVersionAndExits()
-        Using ctl As New SimulatedController(MD5130D_AP_Sample_main.ComName, 1), app As New AppHarness(GetType(MD5130D_AP_Sample_main))
-            Dim form = DirectCast(app.MainForm, MD5130D_AP_Sample_main)
-            StartVersionExit(Title, form.SampleA_TsmiVersion, form.TS_MenuItem_File_Exit, app)
-        End Using
+        WithProgram(program, 1, "", Sub(app) StartVersionExit(title, app))
     End Sub
 
     <Fact>
     Public Sub TwoAxisUnitIsRefused()
-        Using ctl As New SimulatedController(MD5130D_AP_Sample_main.ComName, 2), app As New AppHarness(GetType(MD5130D_AP_Sample_main))
-            WrongModel(app)
-        End Using
+        WithProgram(program, 2, "", Sub(app) WrongModel(app))
     End Sub
 
     <Fact>
     Public Sub SetSpeedContinuousMoveAndStop()
-        Using ctl As New SimulatedController(MD5130D_AP_Sample_main.ComName, 1), app As New AppHarness(GetType(MD5130D_AP_Sample_main))
-            SpeedContinuousStop(app)
-        End Using
+        WithProgram(program, 1, "", AddressOf SpeedContinuousStop)
     End Sub
 
     <Fact>
     Public Sub IncAbsAndHome()
-        Using ctl As New SimulatedController(MD5130D_AP_Sample_main.ComName, 1, "--speed 200000"), app As New AppHarness(GetType(MD5130D_AP_Sample_main))
-            MovesAndHome(Title, app)
-        End Using
+        WithProgram(program, 1, "--speed 200000", Sub(app) MovesAndHome(title, app))
     End Sub
 
     <Fact>
     Public Sub MotorFreeRefusesMovesUntilReset()
-        Using ctl As New SimulatedController(MD5130D_AP_Sample_main.ComName, 1, "--speed 200000"), app As New AppHarness(GetType(MD5130D_AP_Sample_main))
-            MotorFreeAndReset(Title, "Free ON", "Free OFF", app)
-        End Using
+        WithProgram(program, 1, "--speed 200000", Sub(app) MotorFreeAndReset(title, freeOn, freeOff, app, freeText))
     End Sub
 
     <Fact>
     Public Sub MoveWhileDrivingAndLimitShowTheirMessages()
-        Using ctl As New SimulatedController(MD5130D_AP_Sample_main.ComName, 1, "--travel 5000"), app As New AppHarness(GetType(MD5130D_AP_Sample_main))
-            RotatingAndLimit(Title, app)
-        End Using
+        WithProgram(program, 1, "--travel 5000", Sub(app) RotatingAndLimit(title, app, rotatingText))
+    End Sub
+End Class
+
+<Collection("Programs")>
+Public Class Device001Tests
+    Inherits OneAxisDeviceTests
+
+    Public Sub New()
+        MyBase.New(GetType(MD5130D_AP_Sample_main), "01:MD5130D (COM5)", "Free ON", "Free OFF")
     End Sub
 End Class
