@@ -53,7 +53,6 @@ Partial Public Class FrmConfiguration
                 '■ データの転送
                 Globals.gResponseMode = SharedEnum.Response.ConfigurationSet
                 '送信コマンドの送信
-                Globals.gExecMode = SharedEnum.ExecMode.AnAxis
 
 
                 ' The main timer is stopped and given its longest interval, and the data-received

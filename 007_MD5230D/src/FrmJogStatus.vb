@@ -197,7 +197,7 @@ Public Class FrmJogStatus
             If File.Exists(fileName) Then
                 objFileAccess.LoadOperationInformation(fileName)
             Else
-                Dim info As Object = gOperationManagement
+                Dim info As ValueType = gOperationManagement    'Object 型の変数では SetValue が構造体の写しに書かれる
                 For Each field As Reflection.FieldInfo In GetType(SharedEnum.OperationManagement).GetFields()
                     field.SetValue(info, objFileAccess.GetInitValue(field.Name))
                 Next
@@ -353,12 +353,13 @@ Public Class FrmJogStatus
     End Sub
 
     ''' <summary>
-    ''' 周期読出し：位置、駆動状態、入力信号
+    ''' 周期読出し：論理位置、実位置（エンコーダ）、駆動状態、入出力信号
+    ''' 続けて送る指令は区切りなしでつなぐ（空白の後の指令名は引数として読まれる）
     ''' </summary>
     Private Sub TmrMain_Tick(sender As Object, e As EventArgs) Handles TmrMain.Tick
         If Not gConnectFlg OrElse mProgramULDLFlg OrElse gResponseMode <> 0 Then Exit Sub
         Try
-            ComPort.SendCommand(gSerialPort, CmdCommRlp & " " & CmdCommRdr & " " & CmdCommRin)
+            ComPort.SendCommand(gSerialPort, CmdCommRlp & CmdCommRrp & CmdCommRdr & CmdCommRin)
         Catch ex As Exception
             Console.WriteLine(ex.Message & " " & Me.GetType.Name & "::" & System.Reflection.MethodBase.GetCurrentMethod.Name)
         End Try
@@ -394,6 +395,7 @@ Public Class FrmJogStatus
                     If w.Length < 2 OrElse Not Integer.TryParse(w(1), value) Then Continue For
                     If w(0) = CmdXAxis Then m_ActualPositionX = value
                     If w(0) = CmdYAxis Then m_ActualPositionY = value
+                    ShowEncoderPosition(w(0), value)
                 Next
             Case CmdCommRdr
                 AnalyzeDriveStatus(rest)
@@ -401,12 +403,23 @@ Public Class FrmJogStatus
                 Dim w As String() = rest.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
                 If w.Length >= 3 Then
                     gInSignalStatusControl = ToBinary(w(0))
+                    '出力信号：ビット i が gOutSignalStatus(i)
+                    Dim outputs As String = ToBinary(w(1))
+                    For i As Integer = 0 To gOutSignalStatus.Length - 1
+                        gOutSignalStatus(i) = If(outputs(15 - i) = "1"c, 1, 0)
+                    Next
                     gInSignalStatusX = ToBinary(w(2))
                     If w.Length >= 4 Then gInSignalStatusY = ToBinary(w(3))
                 End If
             Case CmdCommRvr
                 Dim f As String() = rest.Split(New Char() {" "c}, 4, StringSplitOptions.RemoveEmptyEntries)
-                If f.Length >= 3 AndAlso gUnitIndex > 0 Then gUnit(gUnitIndex).Version = f(2)
+                If f.Length >= 3 AndAlso gUnitIndex > 0 Then
+                    gUnit(gUnitIndex).Version = f(2)
+                    gUnit(gUnitIndex).UnitName = If(f.Length > 3, f(3), "")
+                    CmbDestination.Items(gUnitIndex - 1) = gUnit(gUnitIndex).Id & ": " & gUnit(gUnitIndex).UnitName
+                    CmbDestination.SelectedIndex = gUnitIndex - 1
+                    mFrmMDIMain.FirmwareVersionDisp()
+                End If
             Case CmdCommEev
                 '「EEV X 022」：コードは [7..8]
                 If reply.Length >= 9 Then ShowError(reply.Substring(4, 1), reply.Substring(7, 2))
@@ -458,6 +471,7 @@ Public Class FrmJogStatus
         If rest.Length < 2 Then Exit Sub
         Dim code As String = rest.Substring(rest.Length - 2)
         Dim axis As String = If(rest.StartsWith(CmdYAxis), CmdYAxis, CmdXAxis)
+        If head = CmdCommSpd Then ShowSpeed5Result(axis, code)
         If code <> ResOk Then
             ShowError(axis, code)
             Exit Sub
@@ -469,12 +483,32 @@ Public Class FrmJogStatus
             Case CmdCommHon
                 If axis = CmdXAxis Then mJogMotorFreeActiveX = False Else mJogMotorFreeActiveY = False
                 ShowMotorFree(axis, 0)
+            Case CmdCommUNA, CmdCommCPG
+                'ユニット名称の変更・工場出荷設定の後はユニット名称とバージョンを読み直す
+                ComPort.SendCommand(gSerialPort, CmdCommRvr)
             Case CmdCommRst
                 mUnitXErrorTbl.ErrorID = ""
                 mUnitYErrorTbl.ErrorID = ""
                 JogControllerResetStatus = False
                 FrmMDIMain.ClearDispMessage(LblErrorCode, LblErrorMessage, TmrError)
         End Select
+    End Sub
+
+    ''' <summary>
+    ''' 速度５編集画面の SPD の結果：結果コードを渡し、受け付けられた速度（gDriveSpeed5X/Y）を表示する
+    ''' </summary>
+    Private Sub ShowSpeed5Result(ByVal Axis As String, ByVal Code As String)
+        If mfrmSpeed5Edit Is Nothing OrElse mfrmSpeed5Edit.IsDisposed OrElse mSpeedPattern <> SharedEnum.SpeedPattern.Five Then Exit Sub
+        mfrmSpeed5Edit.SpdCommandReturnCode = Code
+        mfrmSpeed5Edit.SpdCommandReturn = True
+        If Code <> ResOk Then Exit Sub
+        If Axis = CmdYAxis Then
+            mfrmSpeed5Edit.TxtDsd5DriveSpeedY.Text = gDriveSpeed5Y.ToString("#,##0")
+            LblSpeedDriveSpeedY.Text = mfrmSpeed5Edit.TxtDsd5DriveSpeedY.Text
+        Else
+            mfrmSpeed5Edit.TxtDsd5DriveSpeedX.Text = gDriveSpeed5X.ToString("#,##0")
+            LblSpeedDriveSpeedX.Text = mfrmSpeed5Edit.TxtDsd5DriveSpeedX.Text
+        End If
     End Sub
 
     ''' <summary>
@@ -520,6 +554,25 @@ Public Class FrmJogStatus
     ''' <summary>
     ''' パルス値を表示単位の文字列にする
     ''' </summary>
+    ''' <summary>
+    ''' エンコーダスケール画面の表示中の軸（編集中でない軸）に実位置を表示スケールで出す
+    ''' </summary>
+    Private Sub ShowEncoderPosition(ByVal Axis As String, ByVal Pulse As Integer)
+        Dim frm As FrmShowEncoderScale = mfrmShowEncoderScale
+        If frm Is Nothing OrElse frm.IsDisposed Then Exit Sub
+        If (Axis = CmdXAxis AndAlso frm.mEncoderPositionEditX) OrElse (Axis = CmdYAxis AndAlso (frm.mEncoderPositionEditY OrElse gExecMode <> 2)) Then Exit Sub
+        Dim box As TextBox = If(Axis = CmdYAxis, frm.TxtEncoderPositionY, frm.TxtEncoderPositionX)
+        Select Case frm.CmbIndicateScale.SelectedIndex
+            Case 1
+                box.Text = mComPort.GetPositionDispEncoderValue(Axis, Pulse).ToString("#,0")
+            Case 2
+                Dim encoder As Double = mComPort.GetPositionDispEncoderValue(Axis, Pulse)
+                box.Text = mComPort.GetPositionDispValue(Axis, CLng(encoder)).ToString(mComPort.GetDispPositionFormat(Axis))
+            Case Else
+                box.Text = Pulse.ToString("#,0")
+        End Select
+    End Sub
+
     Private Function GetPositionText(ByVal Axis As String, ByVal Pulse As Integer) As String
         Dim unitLabel As String = If(Axis = CmdXAxis, LblAxisScaleDriveStatus.Text, LblAxisScaleDriveStatusY.Text)
         If unitLabel = "[" & PositionUnitPulse & "]" Then Return Pulse.ToString("#,0")
@@ -680,7 +733,26 @@ Public Class FrmJogStatus
         Dim pattern As Short = CShort(CType(sender, CheckBox).Text)
         If mSpeedPattern = SharedEnum.SpeedPattern.Five AndAlso pattern <> SharedEnum.SpeedPattern.Five Then FrmSpeed5Edit_Close()
         SelectSpeedPattern(pattern)
+        SendSpeedPattern()
         If pattern = SharedEnum.SpeedPattern.Five Then ShowSpeed5Edit()
+    End Sub
+
+    ''' <summary>
+    ''' 選択した速度パターンの駆動速度をユニットに設定する（SPD）。連続・スキャンのジョグはこの速度で動く。
+    ''' </summary>
+    Private Sub SendSpeedPattern()
+        Dim x As Integer = CInt(Val(LblSpeedDriveSpeedX.Text.Replace(",", "")))
+        Dim y As Integer = CInt(Val(LblSpeedDriveSpeedY.Text.Replace(",", "")))
+        If x <= 0 Then Exit Sub
+        If mSpeedPattern = SharedEnum.SpeedPattern.Five Then
+            gDriveSpeed5X = x
+            gDriveSpeed5Y = y
+        End If
+        If gExecMode = 2 AndAlso y > 0 Then
+            SendJogCommand(CmdCommSpd, CmdXAxis, x.ToString, CmdYAxis, y.ToString)
+        Else
+            SendJogCommand(CmdCommSpd, CmdXAxis, x.ToString)
+        End If
     End Sub
 
     Private Sub BtnSpeedSelectEdit_Click(sender As Object, e As EventArgs) Handles BtnSpeedSelectEdit.Click
@@ -703,6 +775,7 @@ Public Class FrmJogStatus
         Dim value As Integer
         If Not Integer.TryParse(gOperationManagement.SpeedPattern, value) OrElse value < 1 OrElse value > 4 Then value = 1
         SelectSpeedPattern(CShort(value))
+        SendSpeedPattern()
     End Sub
 
     Private Sub ChkJogMode_Click(sender As Object, e As EventArgs) Handles ChkJogScan.Click, ChkJogContinuous.Click, ChkJogPreset.Click
@@ -935,8 +1008,23 @@ Public Class FrmJogStatus
 
     ''' <summary>
     ''' 転送スレッドを開始する。通常の受信処理を外した後に呼ばれ、転送が終わると受信処理と周期読出しを戻す。
+    ''' 前の転送（全てのダウンロードのコンフィグレーション）が動作中なら、その終了を待ってから始める。
     ''' </summary>
     Public Sub StartProgramULDLThread()
+        Dim mode As Integer = gResponseMode
+        If mULDLThread IsNot Nothing AndAlso mULDLThread.IsAlive Then
+            While mULDLThread.IsAlive OrElse mProgramULDLFlg
+                Application.DoEvents()
+                Thread.Sleep(10)
+            End While
+            '前の転送の終了処理が戻した受信処理と周期読出しを再び外す
+            gResponseMode = mode
+            TmrMain.Enabled = False
+            RemoveHandlerSerialportOnDataReceived()
+            EndCommandRpocTimer()
+        End If
+        mTransferMode = mode
+        mTransferError = ""
         mProgramULDLFlg = True
         ProgressEnd = False
         mULDLThread = New Thread(AddressOf ProgramULDLThread)
@@ -944,6 +1032,9 @@ Public Class FrmJogStatus
         mULDLThread.Name = "ProgramULDL"
         mULDLThread.Start()
     End Sub
+
+    Private mTransferMode As Integer        '転送の種類（開始時の gResponseMode）
+    Private mTransferError As String        '失敗した応答（空なら成功またはタイムアウト）
 
     Private Sub ProgramULDLThread()
         Dim success As Boolean = False
@@ -957,34 +1048,41 @@ Public Class FrmJogStatus
                     Console.WriteLine("Transfer timeout ::" & System.Reflection.MethodBase.GetCurrentMethod.Name)
                     Exit While
                 End Try
-                '周期読出しの残りの応答は読み捨てる
-                If reply.StartsWith(CmdCommRlp) OrElse reply.StartsWith(CmdCommRdr) OrElse reply.StartsWith(CmdCommRin) Then Continue While
+                '呼出し側が例外で転送を取り止めた（後始末は呼出し側で済んでいる）
+                If Not mProgramULDLFlg Then Return
+                '周期読出しの残りの応答とイベントは読み捨てる
+                If reply.StartsWith(CmdCommRlp) OrElse reply.StartsWith(CmdCommRdr) OrElse reply.StartsWith(CmdCommRin) OrElse reply.StartsWith(CmdCommEev) Then Continue While
                 Console.WriteLine("Recv:" & reply)
                 Dim done As Boolean = False
-                If Not ProcessTransferReply(reply, axis, done, success) Then Exit While
+                If Not ProcessTransferReply(reply, axis, done, success) Then
+                    mTransferError = reply
+                    Exit While
+                End If
                 If done Then Exit While
             End While
         Catch ex As Exception
             Console.WriteLine(ex.Message & " " & Me.GetType.Name & "::" & System.Reflection.MethodBase.GetCurrentMethod.Name)
-        Finally
-            FinishTransfer(success)
         End Try
+        If mProgramULDLFlg Then FinishTransfer(success)
     End Sub
 
     ''' <summary>
     ''' 転送中の応答を１件処理する。False で中断、done で完了。
-    ''' ・ダウンロード（gResponseMode 4、それ以外はコンフィグレーション gConfigurationCommands）：結果 00 で次の行を送る
-    ''' ・アップロード（13 プログラム、11 コンフィグレーション、1 全て）：「SET 軸 …」行を読み、COMP で次の軸または終了
+    ''' ・ダウンロード（4 プログラム、2 コンフィグレーション gConfigurationCommands）：応答の結果が 00 なら次の行を送る
+    ''' ・アップロード（13 プログラム、11 コンフィグレーション、1 全て）：「SET 軸 …」行を読むごとに ACK を送り、
+    ''' 　COMP で次の軸または終了
     ''' </summary>
     Private Function ProcessTransferReply(ByVal reply As String, ByRef axis As String, ByRef done As Boolean, ByRef success As Boolean) As Boolean
-        Select Case gResponseMode
-            Case 4
+        Select Case mTransferMode
+            Case SharedEnum.Response.ProgramSet
                 Return DownloadNext(reply, axis, done, success, True)
-            Case 13
-                If reply.StartsWith(CmdPrgmSet & " ") AndAlso reply.Length > 5 Then
+            Case SharedEnum.Response.Menu_ProgramGet
+                If reply.StartsWith("SET F :") Then
+                    gUnitProgramName = reply.Substring(7)
+                ElseIf reply.StartsWith(CmdPrgmSet & " ") AndAlso reply.Length > 5 Then
                     If reply.Substring(4, 1) = CmdYAxis Then AnalyzeGetProgramCommandY(reply) Else AnalyzeGetProgramCommandX(reply)
                     gCommandCount += 1
-                ElseIf reply.Contains(CmdPrgmCmp) Then
+                ElseIf reply.StartsWith(CmdCommPrg & " " & CmdGet & " " & axis & " " & CmdPrgmCmp) Then
                     If axis = CmdXAxis AndAlso gExecMode = 2 Then
                         axis = CmdYAxis
                         ComPort.SendCommand(gSerialPort, CmdPRG_GET_Y)
@@ -992,27 +1090,31 @@ Public Class FrmJogStatus
                         success = True
                         done = True
                     End If
-                ElseIf IsErrorReply(reply) Then
+                    Return True
+                Else
                     Return False
                 End If
-            Case 1, 11
+                ComPort.SendCommand(gSerialPort, CmdCommPrg & " " & CmdConfAck & " " & axis)
+            Case SharedEnum.Response.ConfigurationGet, SharedEnum.Response.Menu_ConfigurationGet
                 If reply.StartsWith(CmdConfSet & " ") Then
                     SetConfigurationValue(reply)
                     gCommandCount += 1
-                ElseIf reply.Contains(CmdConfComp) Then
+                    ComPort.SendCommand(gSerialPort, CmdCommPar & " " & CmdConfAck & " " & axis)
+                ElseIf reply.StartsWith(CmdCommPar & " " & CmdConfGet & " " & axis & " " & CmdConfComp) Then
                     If axis = CmdXAxis AndAlso gExecMode = 2 Then
                         axis = CmdYAxis
                         GetConfigurationValues(CmdYAxis, gResponseMode)
-                    ElseIf gResponseMode = 1 Then
+                    ElseIf mTransferMode = SharedEnum.Response.ConfigurationGet Then
                         '全てのアップロード：コンフィグレーションの後にプログラム
-                        gResponseMode = 13
+                        mTransferMode = SharedEnum.Response.Menu_ProgramGet
+                        gResponseMode = mTransferMode
                         axis = CmdXAxis
                         ComPort.SendCommand(gSerialPort, If(GetUnitSubVersion() >= SharedEnum.UnitVersionModelType.UnitPrgFileNameRegistrationVersion, CmdPRG_GET_X, CmdCommPrg & " " & CmdGet & " " & CmdXAxis))
                     Else
                         success = True
                         done = True
                     End If
-                ElseIf IsErrorReply(reply) Then
+                Else
                     Return False
                 End If
             Case Else
@@ -1022,18 +1124,14 @@ Public Class FrmJogStatus
     End Function
 
     Private Shared Function IsErrorReply(ByVal reply As String) As Boolean
-        Return reply.Length >= 2 AndAlso reply.Substring(reply.Length - 2) <> ResOk
+        Return reply.Length < 2 OrElse reply.Substring(reply.Length - 2) <> ResOk
     End Function
 
     ''' <summary>
     ''' ダウンロード：直前の行の結果が 00 なら次の行を送る。X を送り終えたら Y（２軸）、全て送ったら終了。
     ''' </summary>
     Private Function DownloadNext(ByVal reply As String, ByRef axis As String, ByRef done As Boolean, ByRef success As Boolean, ByVal program As Boolean) As Boolean
-        If IsErrorReply(reply) OrElse reply.Length < 2 Then
-            Dim code As String = If(reply.Length >= 2, reply.Substring(reply.Length - 2), "")
-            Me.BeginInvoke(New Action(Of String, String)(AddressOf ShowError), axis, code)
-            Return False
-        End If
+        If IsErrorReply(reply) Then Return False
         Dim commandsX As String() = If(program, gProgramCommandsX, gConfigurationCommands)
         Dim commandsY As String() = If(program, gProgramCommandsY, gConfigurationCommandsY)
         Dim countX As Integer = CountCommands(commandsX)
@@ -1064,14 +1162,15 @@ Public Class FrmJogStatus
     End Function
 
     ''' <summary>
-    ''' 転送終了：進捗ダイアログを閉じ、受信処理と周期読出しを戻す
+    ''' 転送終了：進捗ダイアログを閉じ、受信処理と周期読出しを戻す。失敗は応答のエラーコードとメッセージで知らせる。
     ''' </summary>
     Private Sub FinishTransfer(ByVal success As Boolean)
         If Me.InvokeRequired Then
             Me.BeginInvoke(New Action(Of Boolean)(AddressOf FinishTransfer), success)
             Exit Sub
         End If
-        Dim mode As Integer = gResponseMode
+        Dim mode As Integer = mTransferMode
+        Dim failure As String = mTransferError
         ProgressEnd = True
         mProgramULDLFlg = False
         gResponseMode = 0
@@ -1080,12 +1179,36 @@ Public Class FrmJogStatus
         SetTmrMainInterval(SendTimerBaseInterval)
         ReStartCommandRpocTimer()
         If success Then
-            If mode = 13 AndAlso PFrmProgram IsNot Nothing AndAlso Not PFrmProgram.IsDisposed AndAlso PFrmProgram.Visible Then
-                Dim grid As New ProgramGrid
-                grid.ShowProgram(PFrmProgram)
-                If gExecMode = 2 Then grid.ShowProgramY(PFrmProgram)
+            If mode = SharedEnum.Response.Menu_ProgramGet AndAlso PFrmProgram IsNot Nothing AndAlso Not PFrmProgram.IsDisposed Then
+                PFrmProgram.LblPrg_FileName.Text = gUnitProgramName
+                If PFrmProgram.Visible Then
+                    'プログラム画面のロードと同じく、表示の書込みでは入力イベントを抑止する
+                    Dim saveCancel As Boolean = PFrmProgram.EventCencelFlg
+                    PFrmProgram.EventCencelFlg = True
+                    Dim grid As New ProgramGrid
+                    grid.ShowProgram(PFrmProgram)
+                    If gExecMode = 2 Then grid.ShowProgramY(PFrmProgram)
+                    PFrmProgram.EventCencelFlg = saveCancel
+                End If
             End If
-            If mode = 11 OrElse mode = 13 Then RegenerationProgramConfigParameter()
+            If mode = SharedEnum.Response.Menu_ConfigurationGet OrElse mode = SharedEnum.Response.Menu_ProgramGet Then RegenerationProgramConfigParameter()
+        Else
+            '失敗：応答の軸とコード（無応答はタイムアウト）を表示する
+            Dim w As String() = failure.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
+            Dim axis As String = If(Array.IndexOf(w, CmdYAxis) > 0, CmdYAxis, CmdXAxis)
+            If failure.Length >= 2 Then ShowError(axis, failure.Substring(failure.Length - 2))
+            Dim id As Integer
+            Select Case mode
+                Case SharedEnum.Response.ProgramSet
+                    id = If(failure = "", 48, 805)
+                Case SharedEnum.Response.Menu_ProgramGet
+                    id = If(failure = "", 13, 201)
+                Case SharedEnum.Response.ConfigurationGet, SharedEnum.Response.Menu_ConfigurationGet
+                    id = If(failure = "", 13, 203)
+                Case Else
+                    id = If(failure = "", 48, 803)
+            End Select
+            MessageBox.Show(PoPUpJpnEngNameTable.GetPopUpMsg(id) & If(failure = "", "", vbCrLf & failure), gApplicationNameShort, MessageBoxButtons.OK)
         End If
     End Sub
 
@@ -1148,27 +1271,31 @@ Public Class FrmJogStatus
     End Sub
 
     Private Sub AnalyzeGetProgramCommand(ByVal Command As String, ByVal LabelSuffix As String, ByVal Axis As String)
-        Dim w As String() = Command.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
+        'ラベルが空の行（X 軸）は「SET X  000 000 …」となるので、空の欄も数える
+        Dim w As String() = Command.Trim().Split(" "c)
         If w.Length < 6 Then Exit Sub
         Dim row As Integer
         If Not Integer.TryParse(w(4), row) OrElse row < 0 OrElse row >= gPrgmTable.Rows.Count Then Exit Sub
         Dim r As DataRow = gPrgmTable.Rows(row)
         r("FirmLabel" & LabelSuffix) = w(2)
-        r("Label" & LabelSuffix) = If(w(2) = "000", "", w(2))
-        r("JumpLabel" & LabelSuffix) = If(w(3) = "000", "", w(3))
+        r("Label" & LabelSuffix) = w(2)
+        r("JumpLabel" & LabelSuffix) = w(3)
         r("RowNo" & LabelSuffix) = w(4)
         r("Cmd" & Axis) = w(5)
+        'S速度 T時間 E自モードはデータの後（IST, SST, HOM, HMB はデータなし）。JSR S01 などのデータはそのまま
+        Dim withOptions As Boolean = Array.IndexOf({"ABS", "INC", "ABB", "ICB", "ABA", "ICA", "CNT", "LNI", "CWI", "CCW", "IST", "SST", "HOM", "HMB"}, w(5)) >= 0
+        Dim firstOption As Integer = If(Array.IndexOf({"IST", "SST", "HOM", "HMB"}, w(5)) >= 0, 6, 7)
         Dim data As New List(Of String)
         For i As Integer = 6 To w.Length - 1
             Dim item As String = w(i)
             Dim tail As String = If(item.Length > 1, item.Substring(1), "")
-            If item.StartsWith("S") AndAlso IsNumeric(tail) Then
+            If withOptions AndAlso i >= firstOption AndAlso item.StartsWith("S") Then
                 r("Speed" & Axis) = tail
-            ElseIf item.StartsWith("T") AndAlso IsNumeric(tail) Then
+            ElseIf withOptions AndAlso i >= firstOption AndAlso item.StartsWith("T") Then
                 r("Timer" & Axis) = tail
-            ElseIf item.StartsWith("E") AndAlso IsNumeric(tail) Then
+            ElseIf withOptions AndAlso i >= firstOption AndAlso item.StartsWith("E") Then
                 r("End" & Axis) = tail
-            Else
+            ElseIf item <> "" Then
                 data.Add(item)
             End If
         Next

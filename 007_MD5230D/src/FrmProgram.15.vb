@@ -426,10 +426,10 @@ Partial Public Class FrmProgram
             'セルの内容をスライド
             Clipboard.SetDataObject(DgvProgram.GetClipboardContent)
             ' The copied block has replaced the clipboard contents; its text is parsed back into
-            ' one string array per row, split at CRLF between rows and at Tab between cells.
+            ' one string array per row, split at the line break (CRLF or LF) between rows and at Tab between cells.
             Dim ClipBoardList As New ArrayList
             Dim ClipBoardSubList() As String
-            Dim RowStr() As String = Split(Clipboard.GetText(), vbCrLf, , vbBinaryCompare)
+            Dim RowStr() As String = Split(Clipboard.GetText().Replace(vbCrLf, vbLf), vbLf, , vbBinaryCompare)
             For j As Integer = 0 To RowStr.Length - 1
                 ClipBoardSubList = Split(RowStr(j), vbTab, , vbBinaryCompare)
                 ClipBoardList.Add(ClipBoardSubList)

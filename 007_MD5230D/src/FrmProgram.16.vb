@@ -200,7 +200,7 @@ Partial Public Class FrmProgram
             ' Copy of selected cell
             Clipboard.SetDataObject(Me.DgvProgram.GetClipboardContent)
             ClipStr = New ArrayList
-            SplitString = Split(Clipboard.GetText, vbCrLf)
+            SplitString = Split(Clipboard.GetText.Replace(vbCrLf, vbLf), vbLf)
             For rowcounter As Integer = 0 To SplitString.Length - 1
                 ' New String array size
                 SplitStr = Split(SplitString(rowcounter), vbTab)
@@ -294,7 +294,7 @@ Partial Public Class FrmProgram
             EventCencelFlg = True
             AryList = New ArrayList
             ' Each clipboard line becomes one String() of tab-separated values.
-            SplitString = Split(Clipboard.GetText, vbCrLf)
+            SplitString = Split(Clipboard.GetText.Replace(vbCrLf, vbLf), vbLf)
             For rowcounter = 0 To SplitString.Length - 1
                 SplitStr = Split(SplitString(rowcounter), vbTab) 'New String array size
                 AryList.Add(SplitStr)                           ' Copy information addition

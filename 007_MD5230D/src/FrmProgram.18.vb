@@ -36,12 +36,16 @@ Partial Public Class FrmProgram
 
                 ' 大文字に変換
                 If Not DgvProgram(e.ColumnIndex, e.RowIndex).Value Is Nothing Then
+                    EventCencelFlg = True
                     DgvProgram(e.ColumnIndex, e.RowIndex).Value = Buff.ToUpper
+                    EventCencelFlg = False
                 End If
             ElseIf dgv.Columns(e.ColumnIndex).Name = "LabelY" Then
                 ' LabelYの場合
                 If Not DgvProgram(e.ColumnIndex, e.RowIndex).Value Is Nothing Then
+                    EventCencelFlg = True
                     DgvProgram(e.ColumnIndex, e.RowIndex).Value = Buff.ToUpper
+                    EventCencelFlg = False
                 End If
             ElseIf dgv.Columns(e.ColumnIndex).Name = "DataX" Then
                 ' 値セル(X)の場合
@@ -64,7 +68,9 @@ Partial Public Class FrmProgram
                 SetTraceBackPrgmCommandParameter(e.ColumnIndex, e.RowIndex, strSpeed)
 
                 ' 大文字に変換
+                EventCencelFlg = True
                 DgvProgram(e.ColumnIndex, e.RowIndex).Value = Buff.ToUpper
+                EventCencelFlg = False
             ElseIf dgv.Columns(e.ColumnIndex).Name = "CmdY" Then
                 ' コマンドセル(Y)の場合
 
@@ -75,7 +81,9 @@ Partial Public Class FrmProgram
                 SetTraceBackPrgmCommandParameter(e.ColumnIndex, e.RowIndex, strSpeed)
 
                 ' 大文字に変換
+                EventCencelFlg = True
                 DgvProgram(e.ColumnIndex, e.RowIndex).Value = Buff.ToUpper
+                EventCencelFlg = False
             End If
 
             ' These steps run for every column, including ones not listed above, so any accepted

@@ -218,7 +218,6 @@ Partial Public Class FrmProgram
                 ' editing. It only carries per-step data alongside the visible Data text.
                 DgvData.Name = "DataPulseX"
                 DgvData.HeaderText = "Data"
-                DgvData.Width = 0 'プログラミングマニュアル
                 .Columns.Add(DgvData)
 
 
@@ -285,7 +284,6 @@ Partial Public Class FrmProgram
                     DgvData = New DataGridViewTextBoxColumn
                     DgvData.Name = "DataPulseY"
                     DgvData.HeaderText = "Data"
-                    DgvData.Width = 0 'プログラミングマニュアル
                     .Columns.Add(DgvData)
 
                 End If
