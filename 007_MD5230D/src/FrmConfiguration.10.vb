@@ -189,8 +189,8 @@ Partial Public Class FrmConfiguration
                 Dim FileName As String
                 FileName = DialogSaveFile.FileName
                 ' Remembers the folder for the next dialog. For example, "C:\data\a.csv" gives
-                ' "C:\data". A dialog file name is a full path, so a backslash is present.
-                Globals.gOperationManagement.FileOpenFolder = FileName.Substring(0, FileName.LastIndexOf("\"))
+                ' "C:\data". A dialog file name is a full path, so a directory separator is present.
+                Globals.gOperationManagement.FileOpenFolder = FileName.Substring(0, FileName.LastIndexOf(IO.Path.DirectorySeparatorChar))
 
                 'ファイルに書き込む
                 If Globals.gExecMode = SharedEnum.ExecMode.TwoAxes Then

@@ -360,6 +360,8 @@ Public Class FrmJogStatus
         If Not gConnectFlg OrElse mProgramULDLFlg OrElse gResponseMode <> 0 Then Exit Sub
         Try
             ComPort.SendCommand(gSerialPort, CmdCommRlp & CmdCommRrp & CmdCommRdr & CmdCommRin)
+            'プログラム運転モード中は運転状態と実行行も読む（RPE は引数付きなので最後に送る）
+            If PFrmProgram IsNot Nothing AndAlso PFrmProgram.OperationMode = SharedEnum.ProgramMode.Run Then ComPort.SendCommand(gSerialPort, CmdCommRpe & " " & If(gExecMode = 2, CmdXAxis & "," & CmdYAxis, CmdXAxis))
         Catch ex As Exception
             Console.WriteLine(ex.Message & " " & Me.GetType.Name & "::" & System.Reflection.MethodBase.GetCurrentMethod.Name)
         End Try
@@ -423,9 +425,37 @@ Public Class FrmJogStatus
             Case CmdCommEev
                 '「EEV X 022」：コードは [7..8]
                 If reply.Length >= 9 Then ShowError(reply.Substring(4, 1), reply.Substring(7, 2))
+            Case CmdCommRpe
+                '「RPE X s nnn」s：0 停止、1 実行中、2 一時停止、nnn：実行中（一時停止中は次）の行
+                Dim w As String() = rest.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
+                Dim state, line As Integer
+                If w.Length >= 3 AndAlso Integer.TryParse(w(1), state) AndAlso Integer.TryParse(w(2), line) Then ShowProgramRun(w(0), state, line)
             Case Else
                 AnalyzeCommandResult(head, rest)
         End Select
+    End Sub
+
+    ''' <summary>
+    ''' コントローラが報告するプログラムの運転状態を実行中フラグ、プログラム画面の運転状態と実行行に反映する
+    ''' </summary>
+    Private Sub ShowProgramRun(ByVal Axis As String, ByVal State As Integer, ByVal Line As Integer)
+        Dim status As Integer = If(State = 0, SharedEnum.RunMode.NoRun, If(State = 2, SharedEnum.RunMode.Pause, SharedEnum.RunMode.Run))
+        If Axis = CmdYAxis Then gProgramExecFlgY = State <> 0 Else gProgramExecFlg = State <> 0
+        Dim f As FrmProgram = PFrmProgram
+        If f Is Nothing OrElse f.IsDisposed OrElse f.OperationMode <> SharedEnum.ProgramMode.Run Then Exit Sub
+        If Axis = CmdYAxis Then
+            f.RunModeStatusY = status
+            f.ProgramPauseLineNoY = Line
+        Else
+            f.RunModeStatus = status
+            f.ProgramPauseLineNoX = Line
+        End If
+        If State <> 0 AndAlso Line < f.DgvProgram.RowCount AndAlso f.DgvProgram.Columns.Contains("Cmd" & Axis) Then f.DgvProgram.CurrentCell = f.DgvProgram.Rows(Line).Cells("Cmd" & Axis)
+        '一時停止・終了で開始（再開）とステップを再び押せるようにする（開始とステップの押下で無効になる）
+        If State <> 1 Then
+            f.BtnRunRun.Enabled = True
+            f.BtnRunStep.Enabled = True
+        End If
     End Sub
 
     ''' <summary>
@@ -1025,6 +1055,7 @@ Public Class FrmJogStatus
         End If
         mTransferMode = mode
         mTransferError = ""
+        gCommandCount = 0       '転送ごとに応答数を数え直す（コンフィグレーションのダウンロードは数えずに始める）
         mProgramULDLFlg = True
         ProgressEnd = False
         mULDLThread = New Thread(AddressOf ProgramULDLThread)
@@ -1179,6 +1210,8 @@ Public Class FrmJogStatus
         SetTmrMainInterval(SendTimerBaseInterval)
         ReStartCommandRpocTimer()
         If success Then
+            'コントローラがプログラムを持った（運転モードに入れる）
+            If mode = SharedEnum.Response.ProgramSet OrElse mode = SharedEnum.Response.Menu_ProgramGet Then gProgramCommandsX_EmptyFlag = False
             If mode = SharedEnum.Response.Menu_ProgramGet AndAlso PFrmProgram IsNot Nothing AndAlso Not PFrmProgram.IsDisposed Then
                 PFrmProgram.LblPrg_FileName.Text = gUnitProgramName
                 If PFrmProgram.Visible Then

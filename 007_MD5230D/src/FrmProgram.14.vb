@@ -166,7 +166,7 @@ Partial Public Class FrmProgram
         ' ファイルアクセスクラスのインスタンス作成
         Dim mFileAccess As New FileAccess
 
-        ' The folder of the chosen file, cut at the last backslash, is stored before any write, so
+        ' The folder of the chosen file, cut at the last directory separator, is stored before any write, so
         ' it is kept even if saving fails. For example, C:\Prog\a.csv stores C:\Prog.
         Try
 
@@ -186,7 +186,7 @@ Partial Public Class FrmProgram
                 Dim FileName As String = (SaveFileDialog.FileName)
 
                 ' 保存した時のフォルダを記憶する
-                gOperationManagement.FileOpenFolder = FileName.Substring(0, FileName.LastIndexOf("\"))
+                gOperationManagement.FileOpenFolder = FileName.Substring(0, FileName.LastIndexOf(IO.Path.DirectorySeparatorChar))
 
                 ' The write order matches the overwrite path in FileSave: lower half, then upper
                 ' half, then the shared SaveProgramFile call.

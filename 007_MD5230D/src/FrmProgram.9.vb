@@ -466,9 +466,9 @@ Partial Public Class FrmProgram
                 Dim retFile As String = dialog.FileName
                 gProgramFileName = dialog.FileName
                 gUnitProgramName = dialog.FileName
-                ' The dialog returns a full path, so a backslash is present. For
+                ' The dialog returns a full path, so a directory separator is present. For
                 ' "C:\data\prog.csv" the folder saved for the next dialog is "C:\data".
-                gOperationManagement.FileOpenFolder = retFile.Substring(0, retFile.LastIndexOf("\"))
+                gOperationManagement.FileOpenFolder = retFile.Substring(0, retFile.LastIndexOf(IO.Path.DirectorySeparatorChar))
                 ' OpenFile must run before the loops below, because they read the command cells it
                 ' has just filled. A read or parse error throws to the Catch here, the message box
                 ' is shown, and the function returns False.
@@ -494,7 +494,7 @@ Partial Public Class FrmProgram
                 '▼▼▼ NOTE !!! 今回は CSVファイルのオープンのみで保存型を取り消す
                 ''' Form_Main(Form1)のMenuから File_Open_CSV(Mnu_File_Open)を選択した場合
                 Dim Mx As Integer = retFile.Length '■■■ 文字列長を返す
-                Dim Nx As Integer = (retFile.LastIndexOf("\") + 1) '■■■ 文字列の最後のインデックス番号
+                Dim Nx As Integer = (retFile.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1) '■■■ 文字列の最後のインデックス番号
                 ' For "C:\data\prog.csv", Mx = 16 and Nx = 8, so the rightmost 8 characters give
                 ' "prog.csv".
                 gOpenFileName = Strings.Right(retFile, Mx - Nx)

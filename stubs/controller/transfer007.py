@@ -15,10 +15,10 @@ Transfer handshake (the host's transfer thread waits for one reply before it sen
   upload    PRG GET X [F] / PAR GET X: the first line ("SET F :name", "SET X ..."), then one more line
             for every "PRG ACK X" / "PAR ACK X"; after the last one "PRG GET X COMP <hex>" /
             "PAR GET X COMP". An ACK with no upload running gets "PRG ACK X 0D".
-Program run: PRG STA a p (run from label p), PRG STT a p (step: one line, then paused), PSE a Ln
-(pause when line n is reached), PSP a (pause after the running line), PRS a (resume; one line in step
-mode), EDP a (end), SST a (stop, ends the program), TSM ON|OF (test mode: excitation off), RPE a ->
-"RPE a s nnn" (s 0 stopped, 1 running, 2 paused; nnn the current line). The end of a program is
+Program run: PRG STA a p (run from label p), PRG STT a p (the same in test mode), PSE a Ln (step:
+line n alone, then paused; from a stopped or paused program), PSP a (pause after the running line),
+PRS a (resume), EDP a (end), SST a (stop, ends the program), TSM ON|OF (test mode: excitation off), RPE a ->
+"RPE a s nnn" (s 0 stopped, 1 running, 2 paused; nnn the running line, or when paused the next one). The end of a program is
 reported as the event "EEV a 01E".
 Options: --program-lines N (lines a program memory holds, default 1000), --garble-line N (the Nth
 program line received is changed as by line noise, so its COMP sum differs).
@@ -32,10 +32,10 @@ CONFIG_KEYS = ("MOD", "PRM", "HOM", "DS", "SP")
 
 
 def factory_configuration(axis):
-    """The configuration a new (or CPG 0/2 cleared) controller holds: MOD, PRM, HOM, DS and SP lines."""
+    """The configuration a new (or CPG 0/2 cleared) controller holds: MOD, PRM, HOM, DS (mode 1, constant speed) and SP lines."""
     prm = {"4": 100000, "5": -100000, "6": 10, "7": 1, "8": 1, "9": 1, "A": 1, "C": 100}
     lines = ["SET %s MOD%X 0" % (axis, i) for i in range(13)]
-    lines += ["SET %s DS%d%d %d" % (axis, n, i, {1: 100, 2: 1000 * n, 3: 100, 4: 100}.get(i, 0))
+    lines += ["SET %s DS%d%d %d" % (axis, n, i, {0: 1, 1: 100, 2: 1000 * n, 3: 100, 4: 100}.get(i, 0))
               for n in range(1, 6) for i in range(8)]
     lines += ["SET %s PRM%X %d" % (axis, i, prm.get("%X" % i, 0)) for i in range(13)]
     lines += ["SET %s HOM%X 0" % (axis, i) for i in range(12)]
@@ -52,10 +52,10 @@ class Runner:
 
     def __init__(self, lines, start, step):
         self.lines = lines
-        self.line = start
+        self.line = start       # the next line to run
+        self.current = start    # the line running (the last one started)
         self.step = step
         self.paused = False
-        self.pause_at = None
         self.pause_after = False
         self.wait_until = 0.0
         self.repeat = []
@@ -181,8 +181,7 @@ class Transfer:
 
     # --- program run ---
     def start(self, words):
-        """PRG STA X P01[,Y P02] / PRG STT X P01"""
-        step = words[1] == "STT"
+        """PRG STA X P01[,Y P02] / PRG STT X P01 (test mode)"""
         replies = []
         for part in " ".join(words[2:]).split(","):
             w = part.split()
@@ -197,7 +196,7 @@ class Transfer:
             elif not rows:
                 replies.append("PRG %s %s 0C" % (words[1], axis))
             else:
-                self.runners[axis] = Runner(lines, rows[0], step)
+                self.runners[axis] = Runner(lines, rows[0], False)
                 replies.append("PRG %s %s 00" % (words[1], axis))
         return replies
 
@@ -215,20 +214,28 @@ class Transfer:
                 replies.append("%s %s 06" % (head, a))
             elif head == "RPE":
                 state = 0 if runner is None else 2 if runner.paused else 1
-                replies.append("RPE %s %d %03d" % (a, state, runner.line if runner else 0))
+                line = 0 if runner is None else runner.line if runner.paused else runner.current
+                replies.append("RPE %s %d %03d" % (a, state, line))
             elif head == "SST":
                 self.runners.pop(a, None)
                 replies.extend(device.controller.handle("SST " + a))
+            elif head == "PSE":
+                line = device.controller.number(value.lstrip("L"))
+                lines = self.programs[a]["lines"]
+                if line is None or not 0 <= line < len(lines):
+                    replies.append("PSE %s 0C" % a)
+                elif runner is not None and not runner.paused:
+                    replies.append("PSE %s 04" % a)
+                else:
+                    self.runners[a] = Runner(lines, line, True)
+                    replies.append("PSE %s 00" % a)
             elif runner is None:
                 replies.append("%s %s 02" % (head, a))
-            elif head == "PSE":
-                runner.pause_at = device.controller.number(value.lstrip("L"))
-                replies.append("PSE %s 00" % a)
             elif head == "PSP":
                 runner.pause_after = True
                 replies.append("PSP %s 00" % a)
             elif head == "PRS":
-                runner.paused = False
+                runner.paused = runner.step = False
                 replies.append("PRS %s 00" % a)
             elif head == "EDP":
                 del self.runners[a]
@@ -241,15 +248,16 @@ class Transfer:
             axis = self.axes[a]
             if runner.paused or axis.driving or now < runner.wait_until:
                 continue
+            if runner.pause_after:
+                runner.pause_after = False
+                runner.paused = True
+                continue
             if runner.line >= len(runner.lines):
                 self.end(a, "1F")
                 continue
-            if runner.pause_at == runner.line and not runner.step:
-                runner.pause_at = None
-                runner.paused = True
-                continue
             fields = runner.lines[runner.line].split(" ")
             cmd, data = fields[5], fields[6:]
+            runner.current = runner.line
             runner.line += 1
             if cmd in ("ABS", "INC") and data:
                 n = self.device.controller.number(data[0])
@@ -266,9 +274,8 @@ class Transfer:
             elif cmd == "END":
                 self.end(a, "1E")
                 continue
-            if runner.step or runner.pause_after:
+            if runner.step:
                 runner.paused = True
-                runner.pause_after = False
 
     def end(self, a, code):
         del self.runners[a]
