@@ -1,0 +1,274 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports MD5230D
+Imports Xunit
+
+''' <summary>Part 007's program and configuration transfers and program runs against the simulated controller.</summary>
+<Collection("Programs")>
+Public Class TransferTests
+
+    ''' <summary>Rows typed into the program editor: label, command, data, speed, timer, end point, per axis.</summary>
+    Private Shared ReadOnly ProgramX As String()() = {
+        New String() {"P01", "ABS", "1000", "1", "0", "0"},
+        New String() {"J01", "INC", "-500", "2", "0", "0"},
+        New String() {"", "END", "", "", "", ""}}
+    Private Shared ReadOnly ProgramY As String()() = {
+        New String() {"P02", "ABS", "300", "1", "0", "0"},
+        New String() {"", "END", "", "", "", ""}}
+
+    Private Shared Function Editor(tool As OperationTool) As FrmProgram
+        tool.Menu(tool.Main.TsmiProgram)
+        Return tool.Window(Of FrmProgram)()
+    End Function
+
+    Private Shared Sub TypeProgram(tool As OperationTool, f As FrmProgram, axis As String, rows As String()())
+        Dim labelColumn = If(axis = "X", "Label", "LabelY")
+        ' The form's own flag for cells it writes itself (Mono raises CellValueChanged also for an unchanged value).
+        tool.Run(Sub()
+                     f.EventCencelFlg = True
+                     For i = 0 To rows.Length - 1
+                         Dim r = rows(i)
+                         f.DgvProgram.Item(labelColumn, i).Value = r(0)
+                         f.DgvProgram.Item("Cmd" & axis, i).Value = r(1)
+                         f.DgvProgram.Item("Data" & axis, i).Value = r(2)
+                         f.DgvProgram.Item("Speed" & axis, i).Value = r(3)
+                         f.DgvProgram.Item("Timer" & axis, i).Value = r(4)
+                         f.DgvProgram.Item("End" & axis, i).Value = r(5)
+                     Next
+                     f.EventCencelFlg = False
+                 End Sub)
+    End Sub
+
+    ''' <summary>What the editor shows for the axis: "label cmd data speed timer end" per row up to the last command.</summary>
+    Private Shared Function Shown(tool As OperationTool, f As FrmProgram, axis As String, count As Integer) As String()
+        Dim labelColumn = If(axis = "X", "Label", "LabelY")
+        Return tool.Ui(Function() Enumerable.Range(0, count).Select(
+            Function(i) String.Join(" ", {labelColumn, "Cmd" & axis, "Data" & axis, "Speed" & axis, "Timer" & axis, "End" & axis}.Select(
+                Function(c) Convert.ToString(f.DgvProgram.Item(c, i).Value)))).ToArray())
+    End Function
+
+    Private Shared Function Typed(rows As String()()) As String()
+        Return rows.Select(Function(r) String.Join(" ", r)).ToArray()
+    End Function
+
+    ''' <summary>The editor's list download sends every line with the handshake; an upload into a new editor shows them back.</summary>
+    <Fact>
+    Public Sub ProgramDownloadThenUploadIntoAnEmptyEditorComesBackEqual()
+        Using ctl As New SimulatedController(Globals.ComName, 2), tool As New OperationTool()
+            ' The pulse scales the positions are converted with come from the controller's configuration.
+            tool.Menu(tool.Main.TsmiUploadConfigurationX)
+            Assert.Equal(1L, Globals.PrmPulseScaleDenominationY)
+            Dim f = Editor(tool)
+            TypeProgram(tool, f, "X", ProgramX)
+            TypeProgram(tool, f, "Y", ProgramY)
+            tool.Run(Sub() f.BtnListDownload.PerformClick())
+            AppHarness.WaitFor(Function() Globals.gResponseMode = 0 AndAlso Not tool.Jog.mProgramULDLFlg)
+            Assert.True(tool.Ui(Function() tool.Jog.TmrMain.Enabled))
+            Assert.Equal("", tool.Ui(Function() tool.Jog.LblErrorCode.Text))
+
+            tool.Run(Sub() f.Close())
+            Dim g = Editor(tool)
+            Assert.NotSame(f, g)
+            tool.Run(Sub() g.BtnListUpload.PerformClick())
+            AppHarness.WaitFor(Function() Globals.gResponseMode = 0 AndAlso Not tool.Jog.mProgramULDLFlg)
+            Assert.Equal(Typed(ProgramX), Shown(tool, g, "X", ProgramX.Length))
+            Assert.Equal(Typed(ProgramY), Shown(tool, g, "Y", ProgramY.Length))
+        End Using
+    End Sub
+
+    ''' <summary>Download > Program to a controller whose line noise changes one line: the controller refuses the COMP sum, the error is shown, polling resumes.</summary>
+    <Fact>
+    Public Sub WrongSumIsReportedAndThePanelPollsAgain()
+        Using ctl As New SimulatedController(Globals.ComName, 1, "--garble-line 2"), tool As New OperationTool()
+            tool.Menu(tool.Main.TsmiUploadConfigurationX)
+            Dim f = Editor(tool)
+            TypeProgram(tool, f, "X", ProgramX)
+            tool.Begin(Sub() tool.Main.TsmiDownloadProgramX.PerformClick())
+            Assert.StartsWith(PoPUpJpnEngNameTable.GetPopUpMsg(805), tool.App.TakeMessageBox())
+            Assert.Equal("X 01", tool.Ui(Function() tool.Jog.LblErrorCode.Text))
+            AppHarness.WaitFor(Function() Globals.gResponseMode = 0 AndAlso tool.Ui(Function() tool.Jog.TmrMain.Enabled))
+        End Using
+    End Sub
+
+    ''' <summary>Answers the Save dialog the configuration download opens: the file name typed and Save, or Cancel (Nothing).</summary>
+    Private Shared Sub AnswerSaveDialog(fileName As String)
+        Dim box = AppHarness.WaitFor(Function() Application.OpenForms.Cast(Of Form)().FirstOrDefault(
+            Function(f) f.Visible AndAlso f.GetType().FullName = "System.Windows.Forms.CommonDialog+DialogForm"))
+        box.Invoke(New Action(Sub()
+                                  Dim buttons = box.Controls.OfType(Of Button)()
+                                  If fileName Is Nothing Then
+                                      buttons.First(Function(b) b.Text = "Cancel").PerformClick()
+                                  Else
+                                      box.Controls.OfType(Of ComboBox)().First(Function(c) c.Text = "").Text = fileName
+                                      buttons.First(Function(b) b.Text = "Save").PerformClick()
+                                  End If
+                              End Sub))
+    End Sub
+
+    ''' <summary>Uploads while the configuration window shows other values: confirms message 806, waits for the end.</summary>
+    Private Shared Sub UploadOverShownConfiguration(tool As OperationTool, item As ToolStripMenuItem)
+        Dim finished = False
+        tool.Begin(Sub()
+                       item.PerformClick()
+                       finished = True
+                   End Sub)
+        Assert.StartsWith(PoPUpJpnEngNameTable.GetPopUpMsg(806), tool.App.TakeMessageBox())
+        AppHarness.WaitFor(Function() finished AndAlso Globals.gResponseMode = 0 AndAlso Not tool.Jog.mProgramULDLFlg, 30)
+    End Sub
+
+    ''' <summary>Download > Configuration sends every PAR SET line; an upload reads the changed value back from the controller.</summary>
+    <Fact>
+    Public Sub ConfigurationDownloadIsStoredByTheController()
+        Using ctl As New SimulatedController(Globals.ComName, 1), tool As New OperationTool()
+            tool.Menu(tool.Main.TsmiUploadConfigurationX)
+            tool.Menu(tool.Main.TsmiMode)
+            Dim conf = tool.Window(Of FrmConfiguration)()
+            tool.Run(Sub() conf.TxtPrmEndPulseWidthX.Text = "25")
+            tool.Begin(Sub() tool.Main.TsmiDownloadConfigurationX.PerformClick())
+            ' The configuration is sent before the file is saved: a cancelled Save keeps what the controller stored.
+            AnswerSaveDialog(Nothing)
+            AppHarness.WaitFor(Function() Globals.gResponseMode = 0 AndAlso Not tool.Jog.mProgramULDLFlg AndAlso tool.Ui(Function() tool.Jog.TmrMain.Enabled))
+            Globals.PrmEndPulseWidthX = 0
+            UploadOverShownConfiguration(tool, tool.Main.TsmiUploadConfigurationX)
+            Assert.Equal(25, Globals.PrmEndPulseWidthX)
+        End Using
+    End Sub
+
+    ''' <summary>Download > All (configuration, then program) on two axes; Upload > All into a new editor brings both back equal.</summary>
+    <Fact>
+    Public Sub DownloadAllThenUploadAllIntoAnEmptyEditorComesBackEqual()
+        Using ctl As New SimulatedController(Globals.ComName, 2), tool As New OperationTool()
+            tool.Menu(tool.Main.TsmiUploadConfigurationX)
+            Dim f = Editor(tool)
+            TypeProgram(tool, f, "X", ProgramX)
+            TypeProgram(tool, f, "Y", ProgramY)
+            tool.Menu(tool.Main.TsmiMode)
+            Dim conf = tool.Window(Of FrmConfiguration)()
+            tool.Run(Sub()
+                         conf.TxtPrmEndPulseWidthX.Text = "25"
+                         conf.TxtPrmEndPulseWidthY.Text = "30"
+                     End Sub)
+            Dim finished = False
+            tool.Begin(Sub()
+                           tool.Main.TsmiDownloadAllX.PerformClick()
+                           finished = True
+                       End Sub)
+            ' The program and configuration are kept in a file (the program's own backslash path) before the program is sent.
+            AnswerSaveDialog(tool.ConfigHome & "\all.csv")
+            AppHarness.WaitFor(Function() finished AndAlso Not tool.Jog.mProgramULDLFlg AndAlso tool.Ui(Function() tool.Jog.TmrMain.Enabled), 30)
+            Assert.Equal("", tool.Ui(Function() tool.Jog.LblErrorCode.Text))
+
+            tool.Run(Sub() f.Close())
+            Globals.PrmEndPulseWidthX = 0
+            Globals.PrmEndPulseWidthY = 0
+            Dim g = Editor(tool)
+            UploadOverShownConfiguration(tool, tool.Main.TsmiUploadAllX)
+            Assert.Equal(Typed(ProgramX), Shown(tool, g, "X", ProgramX.Length))
+            Assert.Equal(Typed(ProgramY), Shown(tool, g, "Y", ProgramY.Length))
+            Assert.Equal({25, 30}, {Globals.PrmEndPulseWidthX, Globals.PrmEndPulseWidthY})
+        End Using
+    End Sub
+
+    ''' <summary>Downloads the programs from a new editor and puts it in run mode (test run mode: two axes, message 826 confirmed) at label P01.</summary>
+    Private Shared Function RunMode(tool As OperationTool, Optional test As Boolean = False, Optional program As String()() = Nothing) As FrmProgram
+        tool.Menu(tool.Main.TsmiUploadConfigurationX)
+        Dim f = Editor(tool)
+        TypeProgram(tool, f, "X", If(program, ProgramX))
+        If test Then TypeProgram(tool, f, "Y", ProgramY)
+        tool.Run(Sub() f.BtnListDownload.PerformClick())
+        AppHarness.WaitFor(Function() Globals.gResponseMode = 0 AndAlso Not tool.Jog.mProgramULDLFlg AndAlso tool.Ui(Function() tool.Jog.TmrMain.Enabled))
+        If test Then
+            tool.Begin(Sub() OperationTool.Press(f.ChkTestModeRun))
+            Dim box = AppHarness.WaitFor(Function() Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(b) b.GetType().Name = "MessageBoxForm" AndAlso b.Visible))
+            box.Invoke(New Action(Sub() box.Controls.OfType(Of Button)().First(Function(b) b.Text.Contains("Yes")).PerformClick()))
+        Else
+            tool.Run(Sub() OperationTool.Press(f.ChkModeRun))
+        End If
+        AppHarness.WaitFor(Function() tool.Ui(Function() f.OperationMode = SharedEnum.ProgramMode.Run))
+        tool.Run(Sub()
+                     f.RunX_CheckBox.Checked = True
+                     f.RunY_CheckBox.Checked = False
+                     f.CmbXAxis.Text = "P01"
+                 End Sub)
+        Return f
+    End Function
+
+    Private Shared Function RunState(tool As OperationTool, f As FrmProgram, state As SharedEnum.RunMode, Optional row As Integer = -1) As Boolean
+        Return AppHarness.WaitFor(Function() tool.Ui(Function() f.RunModeStatus = state AndAlso (row < 0 OrElse f.DgvProgram.CurrentCell.RowIndex = row)))
+    End Function
+
+    ''' <summary>Start runs the stored program: running with its current line shown, then the end the controller reports.</summary>
+    <Fact>
+    Public Sub RunShowsTheRunningStateAndTheEndOfTheProgram()
+        Using ctl As New SimulatedController(Globals.ComName, 1), tool As New OperationTool()
+            Dim f = RunMode(tool)
+            tool.Run(Sub() f.BtnRunRun.PerformClick())
+            Assert.True(RunState(tool, f, SharedEnum.RunMode.Run))
+            Assert.True(Globals.gProgramExecFlg)
+            Assert.True(AppHarness.WaitFor(Function() tool.Ui(Function() tool.Jog.LblErrorCode.Text = "X 1E")))
+            Assert.True(RunState(tool, f, SharedEnum.RunMode.NoRun))
+            Assert.False(Globals.gProgramExecFlg)
+            Assert.True(AppHarness.WaitFor(Function() tool.Ui(Function() tool.Jog.LblPositionX.Text = "500")))
+        End Using
+    End Sub
+
+    ''' <summary>Step runs the selected line alone and pauses on the next one; Start resumes to the end.</summary>
+    <Fact>
+    Public Sub StepPausesOnTheNextLineAndStartResumes()
+        Using ctl As New SimulatedController(Globals.ComName, 1), tool As New OperationTool()
+            Dim f = RunMode(tool)
+            tool.Run(Sub()
+                         f.DgvProgram.CurrentCell = f.DgvProgram.Item("CmdX", 0)
+                         f.BtnRunStep.PerformClick()
+                     End Sub)
+            Assert.True(RunState(tool, f, SharedEnum.RunMode.Pause, 1))
+            Assert.True(AppHarness.WaitFor(Function() tool.Ui(Function() tool.Jog.LblPositionX.Text = "1,000")))
+            tool.Run(Sub() f.BtnRunRun.PerformClick())
+            Assert.True(AppHarness.WaitFor(Function() tool.Ui(Function() tool.Jog.LblErrorCode.Text = "X 1E")))
+            Assert.True(RunState(tool, f, SharedEnum.RunMode.NoRun))
+        End Using
+    End Sub
+
+    ''' <summary>Pause stops after the running line, Start resumes, Stop ends the program.</summary>
+    <Fact>
+    Public Sub PauseResumeAndStop()
+        Using ctl As New SimulatedController(Globals.ComName, 1), tool As New OperationTool()
+            ' Moves of some seconds, so that the program is still running when the buttons are pressed.
+            Dim f = RunMode(tool, program:={
+                New String() {"P01", "INC", "3000", "1", "0", "0"},
+                New String() {"", "INC", "-3000", "1", "0", "0"},
+                New String() {"", "END", "", "", "", ""}})
+            tool.Run(Sub() f.BtnRunRun.PerformClick())
+            Assert.True(RunState(tool, f, SharedEnum.RunMode.Run))
+            tool.Run(Sub() f.BtnRunPause.PerformClick())
+            Assert.True(RunState(tool, f, SharedEnum.RunMode.Pause))
+            tool.Run(Sub() f.BtnRunRun.PerformClick())
+            Assert.True(RunState(tool, f, SharedEnum.RunMode.Run))
+            tool.Run(Sub() f.BtnRunStop.PerformClick())
+            Assert.True(RunState(tool, f, SharedEnum.RunMode.NoRun))
+            Assert.False(Globals.gProgramExecFlg)
+            Assert.Equal("", tool.Ui(Function() tool.Jog.LblErrorCode.Text))
+        End Using
+    End Sub
+
+    ''' <summary>Test mode (TSM ON) runs the program with the motor free, as the controller's drive status shows.</summary>
+    <Fact>
+    Public Sub TestModeRunsWithTheMotorFree()
+        Using ctl As New SimulatedController(Globals.ComName, 2), tool As New OperationTool()
+            Dim f = RunMode(tool, True)
+            Assert.True(AppHarness.WaitFor(Function() tool.Ui(Function() tool.Jog.LblDriveStatusX.Text.Contains("Motor free"))))
+            tool.Run(Sub() f.BtnRunRun.PerformClick())
+            Assert.True(AppHarness.WaitFor(Function() tool.Ui(Function() tool.Jog.LblErrorCode.Text = "X 1E")))
+            Assert.True(RunState(tool, f, SharedEnum.RunMode.NoRun))
+            ' Edit mode ends test mode (TSM OF): the controller excites the motor again; the panel's Motor Free buttons follow.
+            tool.Run(Sub() OperationTool.Press(f.ChkModeEdit))
+            Assert.True(AppHarness.WaitFor(Function() tool.Ui(Function() Not tool.Jog.LblDriveStatusX.Text.Contains("Motor free"))))
+            tool.Run(Sub()
+                         OperationTool.Press(tool.Jog.ChkJogMotorFreeX)
+                         OperationTool.Press(tool.Jog.ChkJogMotorFreeY)
+                     End Sub)
+            AppHarness.WaitFor(Function() Not tool.Jog.mJogMotorFreeActiveX AndAlso Not tool.Jog.mJogMotorFreeActiveY)
+        End Using
+    End Sub
+
+End Class
