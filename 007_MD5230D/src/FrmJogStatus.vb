@@ -552,7 +552,9 @@ Public Class FrmJogStatus
             Exit Sub
         End Try
         Dim message As String = If(gMessage IsNot Nothing, gMessage.GetMessageEventError(id), "")
-        If axis = CmdYAxis Then
+        If code = ResEPrgmOk Then
+            'プログラムの正常終了は表示のみ（エラーテーブルに残すと次の運転ができない）
+        ElseIf axis = CmdYAxis Then
             mUnitYErrorTbl.ErrorID = code
             mUnitYErrorTbl.ErrorMessage = message
         Else

@@ -197,7 +197,7 @@ Public Class TransferTests
         Return AppHarness.WaitFor(Function() tool.Ui(Function() f.RunModeStatus = state AndAlso (row < 0 OrElse f.DgvProgram.CurrentCell.RowIndex = row)))
     End Function
 
-    ''' <summary>Start runs the stored program: running with its current line shown, then the end the controller reports.</summary>
+    ''' <summary>Start runs the stored program: running with its current line shown, then the end the controller reports; Start again runs it again.</summary>
     <Fact>
     Public Sub RunShowsTheRunningStateAndTheEndOfTheProgram()
         Using ctl As New SimulatedController(Globals.ComName, 1), tool As New OperationTool()
@@ -209,6 +209,9 @@ Public Class TransferTests
             Assert.True(RunState(tool, f, SharedEnum.RunMode.NoRun))
             Assert.False(Globals.gProgramExecFlg)
             Assert.True(AppHarness.WaitFor(Function() tool.Ui(Function() tool.Jog.LblPositionX.Text = "500")))
+            ' The normal end is shown but is no error: Start runs the program again.
+            tool.Run(Sub() f.BtnRunRun.PerformClick())
+            Assert.True(RunState(tool, f, SharedEnum.RunMode.Run))
         End Using
     End Sub
 
