@@ -494,12 +494,12 @@ Partial Public Class FrmProgram
             For Each str() As String In Cells
                 For Each cell As String In str
                     ' col counts from 0 relative to startCol; in ModeX startCol is always 0, so it
-                    ' equals the absolute column. That column's text reads On or Off and is stored
+                    ' equals the absolute column. That column's text reads On or Off (1 or 0 in Mono's copy) and is stored
                     ' back as 1 or 0; any other text becomes empty.
                     If col = EndColX Then
-                        If cell.ToString = "On" Then
+                        If cell.ToString = "On" OrElse cell.ToString = "1" Then
                             DgvProgram(startCol + col, StartRow + row).Value = "1"
-                        ElseIf cell.ToString = "Off" Then
+                        ElseIf cell.ToString = "Off" OrElse cell.ToString = "0" Then
                             DgvProgram(startCol + col, StartRow + row).Value = "0"
                         Else
                             DgvProgram(startCol + col, StartRow + row).Value = ""
@@ -557,12 +557,12 @@ Partial Public Class FrmProgram
                     ' Cells past the last grid column are dropped.
                     If (startCol + index2 < DgvProgram.Columns.Count) Then
                         ' Here the absolute column is compared, so EndCol 12 means grid column 12
-                        ' whatever startCol is. On and Off become 1 and 0, other text empty.
+                        ' whatever startCol is. On and Off (1 and 0 in Mono's copy) become 1 and 0, other text empty.
                         If (startCol + index2) = EndCol Then
                             Dim Value As String = ""
-                            If str(index2).ToString = "On" Then
+                            If str(index2).ToString = "On" OrElse str(index2).ToString = "1" Then
                                 Value = "1"
-                            ElseIf str(index2).ToString = "Off" Then
+                            ElseIf str(index2).ToString = "Off" OrElse str(index2).ToString = "0" Then
                                 Value = "0"
                             End If
                             DgvProgram(startCol + index2, StartRow + index).Value = Value

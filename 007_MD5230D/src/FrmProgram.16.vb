@@ -26,14 +26,14 @@ Partial Public Class FrmProgram
                     ' Values past the last grid column are dropped. Only the column is checked
                     ' here, not the row.
                     If startCol + col <= DgvProgram.Columns.Count - 1 Then
-                        ' The copied text holds "On"/"Off" for the on/off columns, but their cells
-                        ' store "1"/"0", so those texts are converted back. Any other text,
+                        ' The copied text holds "On"/"Off" for the on/off columns (Mono copies the
+                        ' stored "1"/"0"), but their cells store "1"/"0", so those texts are converted back. Any other text,
                         ' including empty, is written as "".
                         If col = EndColX OrElse col = EndColY Then
                             Dim Excur As String = ""
-                            If FreeStr(col).ToString = "On" Then
+                            If FreeStr(col).ToString = "On" OrElse FreeStr(col).ToString = "1" Then
                                 Excur = "1"     ' Checked
-                            ElseIf FreeStr(col).ToString = "Off" Then
+                            ElseIf FreeStr(col).ToString = "Off" OrElse FreeStr(col).ToString = "0" Then
                                 Excur = "0"    ' Unchecked
                             End If
                             Me.DgvProgram(startCol + col, StartRow + row).Value = Excur
@@ -395,11 +395,11 @@ Partial Public Class FrmProgram
                                         End If
                                     Case 5, 12      ' On / Off colum
                                         StrToggle = ""
-                                        ' Displayed "On"/"Off" are stored as "1"/"0". An empty
+                                        ' Displayed "On"/"Off" (Mono copies "1"/"0") are stored as "1"/"0". An empty
                                         ' value clears the cell.
-                                        If SplitStrAxis(counter).ToString = "On" Then
+                                        If SplitStrAxis(counter).ToString = "On" OrElse SplitStrAxis(counter).ToString = "1" Then
                                             StrToggle = "1"
-                                        ElseIf SplitStrAxis(counter).ToString = "Off" Then
+                                        ElseIf SplitStrAxis(counter).ToString = "Off" OrElse SplitStrAxis(counter).ToString = "0" Then
                                             StrToggle = "0"
                                         ElseIf SplitStrAxis(counter).ToString = "" Then
                                             StrToggle = ""
