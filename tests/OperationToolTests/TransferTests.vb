@@ -7,9 +7,10 @@ Imports Xunit
 <Collection("Programs")>
 Public Class TransferTests
 
-    ''' <summary>Rows typed into the program editor: label, command, data, speed, timer, end point, per axis.</summary>
+    ''' <summary>Rows typed into the program editor: label, command, data, speed, timer, end point, per axis; X jumps to a label.</summary>
     Private Shared ReadOnly ProgramX As String()() = {
         New String() {"P01", "ABS", "1000", "1", "0", "0"},
+        New String() {"", "JMP", "J01", "", "", ""},
         New String() {"J01", "INC", "-500", "2", "0", "0"},
         New String() {"", "END", "", "", "", ""}}
     Private Shared ReadOnly ProgramY As String()() = {
