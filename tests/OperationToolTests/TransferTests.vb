@@ -52,6 +52,16 @@ Public Class TransferTests
         Return rows.Select(Function(r) String.Join(" ", r)).ToArray()
     End Function
 
+    ''' <summary>Empties the first rows of the axis in the editor, so that only an upload can fill them.</summary>
+    Private Shared Sub Empty(tool As OperationTool, f As FrmProgram, axis As String, count As Integer)
+        TypeProgram(tool, f, axis, Enumerable.Range(0, count).Select(Function(i) New String() {"", "", "", "", "", ""}).ToArray())
+    End Sub
+
+    ''' <summary>True once the editor shows the rows (the upload's lines reach the grid after the transfer ends).</summary>
+    Private Shared Function Uploaded(tool As OperationTool, f As FrmProgram, axis As String, rows As String()()) As Boolean
+        Return AppHarness.WaitFor(Function() Shown(tool, f, axis, rows.Length).SequenceEqual(Typed(rows)))
+    End Function
+
     ''' <summary>The editor's list download sends every line with the handshake; an upload into a new editor shows them back.</summary>
     <Fact>
     Public Sub ProgramDownloadThenUploadIntoAnEmptyEditorComesBackEqual()
@@ -69,11 +79,11 @@ Public Class TransferTests
 
             tool.Run(Sub() f.Close())
             Dim g = Editor(tool)
-            Assert.NotSame(f, g)
+            Empty(tool, g, "X", ProgramX.Length)
+            Empty(tool, g, "Y", ProgramY.Length)
             tool.Run(Sub() g.BtnListUpload.PerformClick())
-            AppHarness.WaitFor(Function() Globals.gResponseMode = 0 AndAlso Not tool.Jog.mProgramULDLFlg)
-            Assert.Equal(Typed(ProgramX), Shown(tool, g, "X", ProgramX.Length))
-            Assert.Equal(Typed(ProgramY), Shown(tool, g, "Y", ProgramY.Length))
+            Assert.True(Uploaded(tool, g, "X", ProgramX))
+            Assert.True(Uploaded(tool, g, "Y", ProgramY))
         End Using
     End Sub
 
@@ -88,6 +98,41 @@ Public Class TransferTests
             Assert.StartsWith(PoPUpJpnEngNameTable.GetPopUpMsg(805), tool.App.TakeMessageBox())
             Assert.Equal("X 01", tool.Ui(Function() tool.Jog.LblErrorCode.Text))
             AppHarness.WaitFor(Function() Globals.gResponseMode = 0 AndAlso tool.Ui(Function() tool.Jog.TmrMain.Enabled))
+        End Using
+    End Sub
+
+    ''' <summary>A controller whose program memory holds two lines refuses the third: the refused line and its code are shown, polling resumes.</summary>
+    <Fact>
+    Public Sub RefusedLineIsReported()
+        Using ctl As New SimulatedController(Globals.ComName, 1, "--program-lines 2"), tool As New OperationTool()
+            tool.Menu(tool.Main.TsmiUploadConfigurationX)
+            Dim f = Editor(tool)
+            TypeProgram(tool, f, "X", ProgramX)
+            tool.Begin(Sub() tool.Main.TsmiDownloadProgramX.PerformClick())
+            Dim message = tool.App.TakeMessageBox()
+            Assert.StartsWith(PoPUpJpnEngNameTable.GetPopUpMsg(805), message)
+            Assert.EndsWith("SET X 06", message)
+            Assert.Equal("X 06", tool.Ui(Function() tool.Jog.LblErrorCode.Text))
+            AppHarness.WaitFor(Function() Globals.gResponseMode = 0 AndAlso tool.Ui(Function() tool.Jog.TmrMain.Enabled))
+        End Using
+    End Sub
+
+    ''' <summary>Program clear (CPG 1) empties the controller's program: an upload into a new editor brings back no line.</summary>
+    <Fact>
+    Public Sub ProgramClearEmptiesTheController()
+        Using ctl As New SimulatedController(Globals.ComName, 1), tool As New OperationTool()
+            tool.Menu(tool.Main.TsmiUploadConfigurationX)
+            Dim f = Editor(tool)
+            TypeProgram(tool, f, "X", ProgramX)
+            tool.Run(Sub() f.BtnListDownload.PerformClick())
+            AppHarness.WaitFor(Function() Globals.gResponseMode = 0 AndAlso Not tool.Jog.mProgramULDLFlg)
+            tool.Run(Sub() f.Close())
+            tool.Begin(Sub() tool.Main.TsmiProgramClear.PerformClick())
+            Dim box = AppHarness.WaitFor(Function() Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(b) b.GetType().Name = "MessageBoxForm" AndAlso b.Visible))
+            box.Invoke(New Action(Sub() box.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()))
+            Dim g = Editor(tool)
+            tool.Run(Sub() g.BtnListUpload.PerformClick())
+            Assert.True(Uploaded(tool, g, "X", ProgramX.Select(Function(r) New String() {"", "", "", "", "", ""}).ToArray()))
         End Using
     End Sub
 
@@ -163,9 +208,11 @@ Public Class TransferTests
             Globals.PrmEndPulseWidthX = 0
             Globals.PrmEndPulseWidthY = 0
             Dim g = Editor(tool)
+            Empty(tool, g, "X", ProgramX.Length)
+            Empty(tool, g, "Y", ProgramY.Length)
             UploadOverShownConfiguration(tool, tool.Main.TsmiUploadAllX)
-            Assert.Equal(Typed(ProgramX), Shown(tool, g, "X", ProgramX.Length))
-            Assert.Equal(Typed(ProgramY), Shown(tool, g, "Y", ProgramY.Length))
+            Assert.True(Uploaded(tool, g, "X", ProgramX))
+            Assert.True(Uploaded(tool, g, "Y", ProgramY))
             Assert.Equal({25, 30}, {Globals.PrmEndPulseWidthX, Globals.PrmEndPulseWidthY})
         End Using
     End Sub
