@@ -150,7 +150,7 @@ Public Class OnlineTests
         End Using
     End Sub
 
-    ''' <summary>The encoder window shows the real position (RRP) and its clear (SRP) zeroes it while the logical position stays.</summary>
+    ''' <summary>The encoder window shows the real position (RRP), its clear (SRP) zeroes it while the logical position stays, a typed position is set.</summary>
     <Fact>
     Public Sub EncoderPositionShownAndCleared()
         Using ctl As New SimulatedController(Globals.ComName, 2, "--speed 200000"), tool = Connect()
@@ -165,6 +165,14 @@ Public Class OnlineTests
             tool.Run(Sub() enc.BtnPositionClear.PerformClick())
             Assert.True(Shows(tool, enc.TxtEncoderPositionX, "0"))
             Assert.Equal("700", tool.Ui(Function() jog.LblPositionX.Text))
+            ' The X box made editable, a typed position is set (SRP X 250).
+            tool.Run(Sub() enc.ChkEncoderPositionX.Checked = True)
+            Mouse(tool, enc.ChkEncoderPositionX, False)
+            tool.Run(Sub()
+                         enc.TxtEncoderPositionX.Text = "250"
+                         enc.BtnEncoderPositionSetting.PerformClick()
+                     End Sub)
+            Assert.True(Shows(tool, enc.TxtEncoderPositionX, "250"))
         End Using
     End Sub
 
