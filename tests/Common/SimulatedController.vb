@@ -12,6 +12,8 @@ Public NotInheritable Class SimulatedController
     Implements IDisposable
 
     Private ReadOnly process As Process
+    ''' <summary>The commands the controller received, in order (from its --verbose trace).</summary>
+    Public ReadOnly Received As New System.Collections.Concurrent.ConcurrentQueue(Of String)
     Private ReadOnly previousFolder As String
     Public ReadOnly Folder As String
 
@@ -21,10 +23,17 @@ Public NotInheritable Class SimulatedController
         Folder = Path.Combine(Path.GetTempPath(), "simctl-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(Folder)
         Dim script = Path.Combine(RepoRoot(), "stubs", "controller", "controller.py")
-        Dim info As New ProcessStartInfo("python3", String.Format("""{0}"" --axes {1} --dir ""{2}"" --name ""{3}"" --stdin {4}", script, axes, Folder, converter, String.Join(" ", options)))
+        Dim info As New ProcessStartInfo("python3", String.Format("""{0}"" --axes {1} --dir ""{2}"" --name ""{3}"" --stdin --verbose {4}", script, axes, Folder, converter, String.Join(" ", options)))
         info.UseShellExecute = False
         info.RedirectStandardInput = True
-        process = Process.Start(info)
+        info.RedirectStandardError = True
+        process = New Process With {.StartInfo = info}
+        AddHandler process.ErrorDataReceived, Sub(sender, e)
+                                                  Dim at = If(e.Data, "").IndexOf(": -> ")
+                                                  If at >= 0 Then Received.Enqueue(e.Data.Substring(at + 5)) Else If e.Data IsNot Nothing AndAlso Not e.Data.Contains(": <- ") Then Console.Error.WriteLine(e.Data)
+                                              End Sub
+        process.Start()
+        process.BeginErrorReadLine()
         AppHarness.WaitFor(Function() File.Exists(Path.Combine(Folder, "COM5")))
         previousFolder = Environment.CurrentDirectory
         Environment.CurrentDirectory = Folder

@@ -150,6 +150,20 @@ Public Class OnlineTests
         End Using
     End Sub
 
+    ''' <summary>Split pulse X starts the output with the pattern chosen (SSP X n), pressed again stops it (SSP X 0).</summary>
+    <Fact>
+    Public Sub SplitPulseStartsAndStops()
+        Using ctl As New SimulatedController(Globals.ComName, 2), tool = Connect()
+            Dim jog = tool.Jog
+            tool.Run(Sub() jog.CmbSplitPulse.SelectedIndex = 2)
+            Click(tool, jog.ChkJogSplutPulseX)
+            Assert.True(AppHarness.WaitFor(Function() ctl.Received.Contains("SSP X 3")))
+            Click(tool, jog.ChkJogSplutPulseX)
+            Assert.True(AppHarness.WaitFor(Function() ctl.Received.Contains("SSP X 0")))
+            Assert.Equal("", tool.Ui(Function() jog.LblErrorCode.Text))
+        End Using
+    End Sub
+
     ''' <summary>The encoder window shows the real position (RRP), its clear (SRP) zeroes it while the logical position stays, a typed position is set.</summary>
     <Fact>
     Public Sub EncoderPositionShownAndCleared()
