@@ -150,6 +150,18 @@ Public Class OnlineTests
         End Using
     End Sub
 
+    ''' <summary>Once the configuration is read, speed 2 sets the unit's speed to its preset (SPD) and the panel shows it.</summary>
+    <Fact>
+    Public Sub SpeedSelectSendsTheConfiguredSpeed()
+        Using ctl As New SimulatedController(Globals.ComName, 2), tool = Connect()
+            Dim jog = tool.Jog
+            tool.Menu(tool.Main.TsmiUploadConfigurationX)
+            Click(tool, jog.ChkSpeedSelect2)
+            Assert.True(AppHarness.WaitFor(Function() ctl.Received.Contains("SPD X 2000,Y 2000")))
+            Assert.Equal("2,000", tool.Ui(Function() jog.LblSpeedDriveSpeedX.Text))
+        End Using
+    End Sub
+
     ''' <summary>Split pulse X starts the output with the pattern chosen (SSP X n), pressed again stops it (SSP X 0).</summary>
     <Fact>
     Public Sub SplitPulseStartsAndStops()
