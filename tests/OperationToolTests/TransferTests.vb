@@ -48,6 +48,20 @@ Public Class TransferTests
                 Function(c) Convert.ToString(f.DgvProgram.Item(c, i).Value)))).ToArray())
     End Function
 
+    ''' <summary>
+    ''' Reads the configuration (the pulse scales the positions are converted with), types the programs into a new editor
+    ''' and sends them with its list download; returns the editor once the panel polls again.
+    ''' </summary>
+    Private Shared Function Download(tool As OperationTool, rowsX As String()(), Optional rowsY As String()() = Nothing) As FrmProgram
+        tool.Menu(tool.Main.TsmiUploadConfigurationX)
+        Dim f = Editor(tool)
+        TypeProgram(tool, f, "X", rowsX)
+        If rowsY IsNot Nothing Then TypeProgram(tool, f, "Y", rowsY)
+        tool.Run(Sub() f.BtnListDownload.PerformClick())
+        AppHarness.WaitFor(Function() Globals.gResponseMode = 0 AndAlso Not tool.Jog.mProgramULDLFlg AndAlso tool.Ui(Function() tool.Jog.TmrMain.Enabled))
+        Return f
+    End Function
+
     Private Shared Function Typed(rows As String()()) As String()
         Return rows.Select(Function(r) String.Join(" ", r)).ToArray()
     End Function
@@ -66,15 +80,8 @@ Public Class TransferTests
     <Fact>
     Public Sub ProgramDownloadThenUploadIntoAnEmptyEditorComesBackEqual()
         Using ctl As New SimulatedController(Globals.ComName, 2), tool As New OperationTool()
-            ' The pulse scales the positions are converted with come from the controller's configuration.
-            tool.Menu(tool.Main.TsmiUploadConfigurationX)
+            Dim f = Download(tool, ProgramX, ProgramY)
             Assert.Equal(1L, Globals.PrmPulseScaleDenominationY)
-            Dim f = Editor(tool)
-            TypeProgram(tool, f, "X", ProgramX)
-            TypeProgram(tool, f, "Y", ProgramY)
-            tool.Run(Sub() f.BtnListDownload.PerformClick())
-            AppHarness.WaitFor(Function() Globals.gResponseMode = 0 AndAlso Not tool.Jog.mProgramULDLFlg)
-            Assert.True(tool.Ui(Function() tool.Jog.TmrMain.Enabled))
             Assert.Equal("", tool.Ui(Function() tool.Jog.LblErrorCode.Text))
 
             tool.Run(Sub() f.Close())
@@ -87,45 +94,42 @@ Public Class TransferTests
         End Using
     End Sub
 
-    ''' <summary>Download > Program to a controller whose line noise changes one line: the controller refuses the COMP sum, the error is shown, polling resumes.</summary>
-    <Fact>
-    Public Sub WrongSumIsReportedAndThePanelPollsAgain()
-        Using ctl As New SimulatedController(Globals.ComName, 1, "--garble-line 2"), tool As New OperationTool()
-            tool.Menu(tool.Main.TsmiUploadConfigurationX)
-            Dim f = Editor(tool)
-            TypeProgram(tool, f, "X", ProgramX)
-            tool.Begin(Sub() tool.Main.TsmiDownloadProgramX.PerformClick())
-            Assert.StartsWith(PoPUpJpnEngNameTable.GetPopUpMsg(805), tool.App.TakeMessageBox())
-            Assert.Equal("X 01", tool.Ui(Function() tool.Jog.LblErrorCode.Text))
-            AppHarness.WaitFor(Function() Globals.gResponseMode = 0 AndAlso tool.Ui(Function() tool.Jog.TmrMain.Enabled))
-        End Using
-    End Sub
-
-    ''' <summary>A controller whose program memory holds two lines refuses the third: the refused line and its code are shown, polling resumes.</summary>
-    <Fact>
-    Public Sub RefusedLineIsReported()
-        Using ctl As New SimulatedController(Globals.ComName, 1, "--program-lines 2"), tool As New OperationTool()
+    ''' <summary>Download > Program of ProgramX to a one-axis controller started with the options, which refuses it: the message and the error code shown, once polling has resumed.</summary>
+    Private Shared Function RefusedDownload(controllerOptions As String) As String()
+        Using ctl As New SimulatedController(Globals.ComName, 1, controllerOptions), tool As New OperationTool()
             tool.Menu(tool.Main.TsmiUploadConfigurationX)
             Dim f = Editor(tool)
             TypeProgram(tool, f, "X", ProgramX)
             tool.Begin(Sub() tool.Main.TsmiDownloadProgramX.PerformClick())
             Dim message = tool.App.TakeMessageBox()
-            Assert.StartsWith(PoPUpJpnEngNameTable.GetPopUpMsg(805), message)
-            Assert.EndsWith("SET X 06", message)
-            Assert.Equal("X 06", tool.Ui(Function() tool.Jog.LblErrorCode.Text))
+            Dim code = tool.Ui(Function() tool.Jog.LblErrorCode.Text)
             AppHarness.WaitFor(Function() Globals.gResponseMode = 0 AndAlso tool.Ui(Function() tool.Jog.TmrMain.Enabled))
+            Return {message, code}
         End Using
+    End Function
+
+    ''' <summary>Line noise changes one line: the controller refuses the COMP sum, the error is shown, polling resumes.</summary>
+    <Fact>
+    Public Sub WrongSumIsReportedAndThePanelPollsAgain()
+        Dim shown = RefusedDownload("--garble-line 2")
+        Assert.StartsWith(PoPUpJpnEngNameTable.GetPopUpMsg(805), shown(0))
+        Assert.Equal("X 01", shown(1))
+    End Sub
+
+    ''' <summary>A controller whose program memory holds two lines refuses the third: the refused line and its code are shown.</summary>
+    <Fact>
+    Public Sub RefusedLineIsReported()
+        Dim shown = RefusedDownload("--program-lines 2")
+        Assert.StartsWith(PoPUpJpnEngNameTable.GetPopUpMsg(805), shown(0))
+        Assert.EndsWith("SET X 06", shown(0))
+        Assert.Equal("X 06", shown(1))
     End Sub
 
     ''' <summary>Program clear (CPG 1) empties the controller's program: an upload into a new editor brings back no line.</summary>
     <Fact>
     Public Sub ProgramClearEmptiesTheController()
         Using ctl As New SimulatedController(Globals.ComName, 1), tool As New OperationTool()
-            tool.Menu(tool.Main.TsmiUploadConfigurationX)
-            Dim f = Editor(tool)
-            TypeProgram(tool, f, "X", ProgramX)
-            tool.Run(Sub() f.BtnListDownload.PerformClick())
-            AppHarness.WaitFor(Function() Globals.gResponseMode = 0 AndAlso Not tool.Jog.mProgramULDLFlg)
+            Dim f = Download(tool, ProgramX)
             tool.Run(Sub() f.Close())
             tool.Begin(Sub() tool.Main.TsmiProgramClear.PerformClick())
             Dim box = AppHarness.WaitFor(Function() Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(b) b.GetType().Name = "MessageBoxForm" AndAlso b.Visible))
@@ -219,12 +223,7 @@ Public Class TransferTests
 
     ''' <summary>Downloads the programs from a new editor and puts it in run mode (test run mode: two axes, message 826 confirmed) at label P01.</summary>
     Private Shared Function RunMode(tool As OperationTool, Optional test As Boolean = False, Optional program As String()() = Nothing) As FrmProgram
-        tool.Menu(tool.Main.TsmiUploadConfigurationX)
-        Dim f = Editor(tool)
-        TypeProgram(tool, f, "X", If(program, ProgramX))
-        If test Then TypeProgram(tool, f, "Y", ProgramY)
-        tool.Run(Sub() f.BtnListDownload.PerformClick())
-        AppHarness.WaitFor(Function() Globals.gResponseMode = 0 AndAlso Not tool.Jog.mProgramULDLFlg AndAlso tool.Ui(Function() tool.Jog.TmrMain.Enabled))
+        Dim f = Download(tool, If(program, ProgramX), If(test, ProgramY, Nothing))
         If test Then
             tool.Begin(Sub() OperationTool.Press(f.ChkTestModeRun))
             Dim box = AppHarness.WaitFor(Function() Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(b) b.GetType().Name = "MessageBoxForm" AndAlso b.Visible))
