@@ -584,9 +584,6 @@ Public Class FrmJogStatus
     End Function
 
     ''' <summary>
-    ''' パルス値を表示単位の文字列にする
-    ''' </summary>
-    ''' <summary>
     ''' エンコーダスケール画面の表示中の軸（編集中でない軸）に実位置を表示スケールで出す
     ''' </summary>
     Private Sub ShowEncoderPosition(ByVal Axis As String, ByVal Pulse As Integer)
@@ -605,6 +602,9 @@ Public Class FrmJogStatus
         End Select
     End Sub
 
+    ''' <summary>
+    ''' パルス値を表示単位の文字列にする
+    ''' </summary>
     Private Function GetPositionText(ByVal Axis As String, ByVal Pulse As Integer) As String
         Dim unitLabel As String = If(Axis = CmdXAxis, LblAxisScaleDriveStatus.Text, LblAxisScaleDriveStatusY.Text)
         If unitLabel = "[" & PositionUnitPulse & "]" Then Return Pulse.ToString("#,0")

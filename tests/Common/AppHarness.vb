@@ -60,11 +60,15 @@ Public NotInheritable Class AppHarness
         Return e.Handled
     End Function
 
-    ''' <summary>The open message box's text, once one is shown; closes it.</summary>
-    Public Function TakeMessageBox() As String
+    ''' <summary>The open message box's text, once one is shown; closes it, or presses the button whose text holds button.</summary>
+    Public Function TakeMessageBox(Optional button As String = Nothing) As String
         Dim box As Form = WaitFor(Function() Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.Visible))
         Dim text = CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box))
-        box.Invoke(New Action(AddressOf box.Close))
+        If button Is Nothing Then
+            box.Invoke(New Action(AddressOf box.Close))
+        Else
+            box.Invoke(New Action(Sub() box.Controls.OfType(Of Button)().First(Function(b) b.Text.Contains(button)).PerformClick()))
+        End If
         Return text
     End Function
 

@@ -27,14 +27,6 @@ Public Class OnlineTests
         tool.Run(Sub() control.GetType().GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {EventArgs.Empty}))
     End Sub
 
-    ''' <summary>Presses OK in the open message box and returns its text.</summary>
-    Private Shared Function ConfirmMessageBox() As String
-        Dim box As Form = AppHarness.WaitFor(Function() Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.Visible))
-        Dim text = CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box))
-        box.Invoke(New Action(Sub() box.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()))
-        Return text
-    End Function
-
     <Fact>
     Public Sub StartListsTheTwoAxisUnitAndHelpShowsItsVersion()
         Using ctl As New SimulatedController(Globals.ComName, 2), tool = Connect()
@@ -215,7 +207,7 @@ Public Class OnlineTests
                      End Sub)
             Assert.True(Shows(tool, jog.CmbDestination, "01: STAGE A"))
             tool.Begin(Sub() tool.Main.TsmiShipmentState.PerformClick())
-            ConfirmMessageBox()
+            tool.App.TakeMessageBox("OK")
             Assert.True(Shows(tool, jog.CmbDestination, "01: MD5230D"))
         End Using
     End Sub

@@ -132,8 +132,7 @@ Public Class TransferTests
             Dim f = Download(tool, ProgramX)
             tool.Run(Sub() f.Close())
             tool.Begin(Sub() tool.Main.TsmiProgramClear.PerformClick())
-            Dim box = AppHarness.WaitFor(Function() Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(b) b.GetType().Name = "MessageBoxForm" AndAlso b.Visible))
-            box.Invoke(New Action(Sub() box.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()))
+            tool.App.TakeMessageBox("OK")
             Dim g = Editor(tool)
             tool.Run(Sub() g.BtnListUpload.PerformClick())
             Assert.True(Uploaded(tool, g, "X", ProgramX.Select(Function(r) New String() {"", "", "", "", "", ""}).ToArray()))
@@ -226,8 +225,7 @@ Public Class TransferTests
         Dim f = Download(tool, If(program, ProgramX), If(test, ProgramY, Nothing))
         If test Then
             tool.Begin(Sub() OperationTool.Press(f.ChkTestModeRun))
-            Dim box = AppHarness.WaitFor(Function() Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(b) b.GetType().Name = "MessageBoxForm" AndAlso b.Visible))
-            box.Invoke(New Action(Sub() box.Controls.OfType(Of Button)().First(Function(b) b.Text.Contains("Yes")).PerformClick()))
+            tool.App.TakeMessageBox("Yes")
         Else
             tool.Run(Sub() OperationTool.Press(f.ChkModeRun))
         End If
