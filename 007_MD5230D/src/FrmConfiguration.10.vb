@@ -52,7 +52,6 @@ Partial Public Class FrmConfiguration
 
                 '■ データの転送
                 Globals.gResponseMode = SharedEnum.Response.ConfigurationSet
-                '送信コマンドの送信
 
 
                 ' The main timer is stopped and given its longest interval, and the data-received

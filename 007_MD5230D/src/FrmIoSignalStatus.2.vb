@@ -348,7 +348,7 @@ Partial Public Class FrmIoSignalStatus
     '　備考：
     '-------------------------------------------------------------------------------
     Private Sub BtnOut1X_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnOut1X.Click
-        ' Toggles X output 2, using the same Connect and Init checks as BtnOut0X.
+        ' Toggles X output 2, using the same Connect and ConnectNoPrgm checks as BtnOut0X.
         Dim cmd As String
         Dim comm As ICreateCommandCommunication
         Dim CmdVal As SharedEnum.CommandValues
@@ -396,7 +396,7 @@ Partial Public Class FrmIoSignalStatus
     '　備考：
     '-------------------------------------------------------------------------------
     Private Sub BtnOut0Y_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnOut0Y.Click
-        ' Toggles Y output 1. This one checks Connect and InitTarget rather than Init. It makes no
+        ' Toggles Y output 1. Like the X outputs, it checks Connect and ConnectNoPrgm. It makes no
         ' mode check of its own, so in AnAxis it depends on the enable state set in InitializeForm.
         Dim cmd As String
         Dim comm As ICreateCommandCommunication
@@ -446,7 +446,7 @@ Partial Public Class FrmIoSignalStatus
     '　備考：
     '-------------------------------------------------------------------------------
     Private Sub BtnOut1Y_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnOut1Y.Click
-        ' Toggles Y output 2, gated on Connect and InitTarget.
+        ' Toggles Y output 2, gated on Connect and ConnectNoPrgm.
         Dim cmd As String
         Dim comm As ICreateCommandCommunication
         Dim CmdVal As SharedEnum.CommandValues
@@ -494,7 +494,7 @@ Partial Public Class FrmIoSignalStatus
     '　備考：
     '-------------------------------------------------------------------------------
     Private Sub BtnXDriveControl_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnXDriveControl.Click
-        ' Toggles the X drive signal, gated on Connect and InitTarget.
+        ' Toggles the X drive signal, gated on Connect and ConnectNoPrgm.
         Dim cmd As String
         Dim comm As ICreateCommandCommunication
         Dim CmdVal As SharedEnum.CommandValues
@@ -543,7 +543,7 @@ Partial Public Class FrmIoSignalStatus
     '　備考：
     '-------------------------------------------------------------------------------
     Private Sub BtnXErrorControl_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnXErrorControl.Click
-        ' Toggles the X error reset signal, gated on Connect and InitTarget.
+        ' Toggles the X error reset signal, gated on Connect and ConnectNoPrgm.
         Dim cmd, cmdRes As String
         Dim comm As ICreateCommandCommunication
         Dim CmdVal As SharedEnum.CommandValues
@@ -592,7 +592,7 @@ Partial Public Class FrmIoSignalStatus
     '　備考：
     '-------------------------------------------------------------------------------
     Private Sub BtnYDriveControl_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnYDriveControl.Click
-        ' Toggles the Y drive signal, gated on Connect and InitTarget.
+        ' Toggles the Y drive signal, gated on Connect and ConnectNoPrgm.
         Dim cmd As String
         Dim comm As ICreateCommandCommunication
         Dim CmdVal As SharedEnum.CommandValues
@@ -640,7 +640,7 @@ Partial Public Class FrmIoSignalStatus
     '　備考：
     '-------------------------------------------------------------------------------
     Private Sub BtnYErrorControl_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnYErrorControl.Click
-        ' Toggles the Y error reset signal, gated on Connect and InitTarget.
+        ' Toggles the Y error reset signal, gated on Connect and ConnectNoPrgm.
         Dim cmd As String
         Dim comm As ICreateCommandCommunication
         Dim CmdVal As SharedEnum.CommandValues
@@ -688,7 +688,7 @@ Partial Public Class FrmIoSignalStatus
     '　備考：
     '-------------------------------------------------------------------------------
     Private Sub BtnPowerLed_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnPowerLed.Click
-        ' Toggles the power LED, gated on Connect and InitTarget.
+        ' Toggles the power LED, gated on Connect and ConnectNoPrgm.
         Dim cmd As String
         Dim comm As ICreateCommandCommunication
         Dim CmdVal As SharedEnum.CommandValues
@@ -737,7 +737,7 @@ Partial Public Class FrmIoSignalStatus
     '　備考：
     '-------------------------------------------------------------------------------
     Private Sub BtnXDriveErrorLed_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnXDriveErrorLed.Click
-        ' Toggles the X drive error LED, gated on Connect and InitTarget.
+        ' Toggles the X drive error LED, gated on Connect and ConnectNoPrgm.
         Dim cmd As String
         Dim comm As ICreateCommandCommunication
         Dim CmdVal As SharedEnum.CommandValues
@@ -785,7 +785,7 @@ Partial Public Class FrmIoSignalStatus
     '　備考：
     '-------------------------------------------------------------------------------
     Private Sub BtnYDriveErrorLed_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnYDriveErrorLed.Click
-        ' Toggles the Y drive error LED, gated on Connect and InitTarget.
+        ' Toggles the Y drive error LED, gated on Connect and ConnectNoPrgm.
         Dim cmd As String
         Dim comm As ICreateCommandCommunication
         Dim CmdVal As SharedEnum.CommandValues

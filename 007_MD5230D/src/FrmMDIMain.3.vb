@@ -31,7 +31,7 @@ Partial Public Class FrmMDIMain
             ' ends up under the per-user application data folder as Sample Devices\OperationMD51
             ' or OperationMD52, then "id" plus the unit id plus ".xml".
             If System.IO.Directory.Exists(operationInfoSaveFolder) = True Then Else System.IO.Directory.CreateDirectory(operationInfoSaveFolder)
-            Dim unitIndex As String = ComPort.GetUnitIdFromIndex(gUnitIndex)
+            Dim unitIndex As String = GetUnitIdFromIndex(gUnitIndex)
             Dim operationInfoFilePath As String = operationInfoSaveFolder & "id" & unitIndex & ".xml"
             objFileAccess.SaveOperationInformation(operationInfoFilePath)
             Console.WriteLine("操作情報ファイル保存が完了しました。")
@@ -290,7 +290,7 @@ Partial Public Class FrmMDIMain
         ' below need it.
         If mFrmProgram Is Nothing Then mFrmProgram = New FrmProgram(mFrmJogStatus)
 
-        If Not ComPort.CheckActionConditions(0) Then Exit Sub
+        If Not CheckActionConditions(0) Then Exit Sub
         If gResponseMode <> 0 Then Exit Sub
         If Me.mFrmProgram.OperationMode = SharedEnum.ProgramMode.Edit Then Exit Sub
         '編集モードでプログラムが変更されている場合は更新処理を行う
@@ -378,7 +378,7 @@ Partial Public Class FrmMDIMain
 
     Private Sub TsmiUploadConfigurationX_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TsmiUploadConfigurationX.Click
         If mFrmProgram Is Nothing Then mFrmProgram = New FrmProgram(mFrmJogStatus)
-        If Not ComPort.CheckActionConditions(0) Then Exit Sub
+        If Not CheckActionConditions(0) Then Exit Sub
         If gResponseMode <> 0 Then Exit Sub
         If Me.mFrmProgram.OperationMode = SharedEnum.ProgramMode.Edit Then Exit Sub
         Dim dialogStatus As Integer

@@ -9,8 +9,6 @@ Imports System.Text
 Partial Public Class FrmMDIMain
     Inherits System.Windows.Forms.Form
 
-    '2022.3.23 added sleep------------------------
-    '2022.3.23 added sleep------------------------
 
     '    /////<summary>
     '    /////Change History

@@ -7,13 +7,6 @@ Partial Public Class FrmMDIMain
 
     '閉じる処理:実行カウンタ
 
-    ''' <summary>
-    ''' SLEEPメソッドのメソッド定義５
-    ''' </summary>
-    ''' <param name="dwMilliseconds">Sleep時間</param>
-    ''' <remarks></remarks>
-    'VB6にて提供されていたSleepに代わる関数
-
     'ダウンロード開始:X軸ﾖﾐﾀﾞｳﾝﾛｰﾄﾞ:
 #Region "すべて"
 

@@ -1,6 +1,6 @@
 // Stand-in for the System.IO.Ports.SerialPort members that Mono lacks or that fail on a pseudo-terminal
 // (the simulated controller's port). Patched at run time with Lib.Harmony, as .NET behaves on Windows:
-// - ReceivedBytesThreshold get/set: Mono throws NotImplementedException; the value is kept per port.
+// - ReceivedBytesThreshold set: Mono throws NotImplementedException; the value is kept per port.
 // - DataReceived: Mono never raises it; a watcher thread started after Open raises it (SerialData.Chars)
 //   when new bytes arrive and the received count reaches the threshold, and ends when the port closes.
 // - GetPortNames: lists the "COMn" entries of the current folder (the ports linked there), not /dev/tty*.
@@ -41,19 +41,12 @@ namespace Launcher
                 var harmony = new Harmony("stubs.launcher.serialport");
                 var port = typeof(SerialPort);
                 var self = typeof(SerialPatches);
-                harmony.Patch(AccessTools.PropertyGetter(port, nameof(SerialPort.ReceivedBytesThreshold)), new HarmonyMethod(self, nameof(GetThreshold)));
                 harmony.Patch(AccessTools.PropertySetter(port, nameof(SerialPort.ReceivedBytesThreshold)), new HarmonyMethod(self, nameof(SetThreshold)));
                 harmony.Patch(AccessTools.Method(port, nameof(SerialPort.Open)), postfix: new HarmonyMethod(self, nameof(StartWatcher)));
                 harmony.Patch(AccessTools.Method(port, nameof(SerialPort.GetPortNames)), new HarmonyMethod(self, nameof(PortNames)));
                 var stream = port.Assembly.GetType("System.IO.Ports.SerialPortStream");
                 harmony.Patch(AccessTools.Method(stream, "SetSignal"), finalizer: new HarmonyMethod(self, nameof(IgnoreSignalError)));
             }
-        }
-
-        private static bool GetThreshold(SerialPort __instance, ref int __result)
-        {
-            __result = States.GetOrCreateValue(__instance).Threshold;
-            return false;
         }
 
         private static bool SetThreshold(SerialPort __instance, int value)

@@ -18,12 +18,6 @@ namespace GrapeCity.Win.MultiTouch
     /// <summary>The font sizes of one zoom step: the size before the zoom and the zoom factor.</summary>
     public class ZoomFontInfo
     {
-        public ZoomFontInfo(float currentFontSize, float zoomFactor)
-        {
-            CurrentFontSize = currentFontSize;
-            ZoomFactor = zoomFactor;
-        }
-
         public float CurrentFontSize { get; }
 
         public float ZoomFactor { get; }
@@ -51,10 +45,6 @@ namespace GrapeCity.Win.MultiTouch
     /// <summary>The zoom component the forms place on themselves (Target = the form).</summary>
     public class GcZoom : Component
     {
-        public GcZoom()
-        {
-        }
-
         public GcZoom(IContainer container)
         {
             container?.Add(this);

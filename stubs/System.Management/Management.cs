@@ -21,7 +21,7 @@ namespace System.Management
 
         internal ManagementBaseObject(string name)
         {
-            properties = new Dictionary<string, object>(StringComparer.OrdinalIgnoreCase) { { "Name", name }, { "Caption", name } };
+            properties = new Dictionary<string, object>(StringComparer.OrdinalIgnoreCase) { { "Name", name } };
         }
 
         public object this[string propertyName] { get { return GetPropertyValue(propertyName); } }
@@ -45,7 +45,7 @@ namespace System.Management
         public ManagementException(string message) : base(message) { }
     }
 
-    public class ManagementObjectCollection : IEnumerable, IDisposable
+    public class ManagementObjectCollection : IEnumerable
     {
         private readonly List<ManagementObject> items;
 
@@ -54,11 +54,7 @@ namespace System.Management
             items = names.Select(n => new ManagementObject(n)).ToList();
         }
 
-        public int Count { get { return items.Count; } }
-
         public IEnumerator GetEnumerator() { return items.GetEnumerator(); }
-
-        public void Dispose() { }
 
         internal static IEnumerable<string> Devices()
         {
@@ -67,7 +63,7 @@ namespace System.Management
         }
     }
 
-    public class ManagementObjectSearcher : IDisposable
+    public class ManagementObjectSearcher
     {
         public ObjectQuery Query { get; } = new ObjectQuery();
 
@@ -83,11 +79,9 @@ namespace System.Management
             }
             return new ManagementObjectCollection(names);
         }
-
-        public void Dispose() { }
     }
 
-    public class ManagementClass : IDisposable
+    public class ManagementClass
     {
         public ManagementClass(string path) { }
 
@@ -95,7 +89,5 @@ namespace System.Management
         {
             return new ManagementObjectCollection(ManagementObjectCollection.Devices());
         }
-
-        public void Dispose() { }
     }
 }
