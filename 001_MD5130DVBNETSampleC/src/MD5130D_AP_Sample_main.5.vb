@@ -400,6 +400,7 @@ Partial Public Class MD5130D_AP_Sample_main
         Try
             If e.Control Then
                 If e.KeyCode = Keys.V Then
+                    e.SuppressKeyPress = True
                     If Clipboard.ContainsText Then
                         Dim strData As String = Clipboard.GetText
                         ' An empty clipboard text leaves the box unchanged.

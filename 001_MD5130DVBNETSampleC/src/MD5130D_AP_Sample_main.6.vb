@@ -44,6 +44,7 @@ Partial Public Class MD5130D_AP_Sample_main
         Try
             If e.Control Then
                 If e.KeyCode = Keys.V Then
+                    e.SuppressKeyPress = True
                     If Clipboard.ContainsText Then 'クリップボード監視
                         Temp1 = Clipboard.GetText() 'クリップボード値の取得
                         ' Empty clipboard text leaves the box unchanged. Text made only of spaces
@@ -196,6 +197,7 @@ Partial Public Class MD5130D_AP_Sample_main
         Try
             If e.Control Then
                 If e.KeyCode = Keys.V Then
+                    e.SuppressKeyPress = True
                     If Clipboard.ContainsText Then 'クリップボード監視
                         Temp1 = Clipboard.GetText() 'クリップボード値の取得
                         ' Same paste filter as the move amount box. A leading '-' survives the

@@ -976,6 +976,7 @@ Public Class MD5230D_AP_Sample_main
             If e.Control = True Then                                                '制御キーあり(Ctrl+キー)
                 Select Case e.KeyCode
                     Case System.Windows.Forms.Keys.V                               '押下されているのがVキーなら
+                        e.SuppressKeyPress = True
                         If Clipboard.ContainsText Then
                             ClipText = Clipboard.GetText()                           'クリップボードから文字列を取得
                             ' Empty clipboard text leaves the box unchanged.
@@ -1090,6 +1091,7 @@ Public Class MD5230D_AP_Sample_main
             If e.Control = True Then                                                '制御キーあり(Ctrl+キー)
                 Select Case e.KeyCode
                     Case System.Windows.Forms.Keys.V                               '押下されているのがVキーなら
+                        e.SuppressKeyPress = True
                         If Clipboard.ContainsText Then
                             ClipText = Clipboard.GetText()                           'クリップボードから文字列を取得
                             If Len(ClipText) = 0 Then Exit Sub

@@ -357,6 +357,7 @@ Partial Public Class MD5230D_AP_Sample_main
         Try
             If e.Control Then
                 If e.KeyCode = Keys.V Then
+                    e.SuppressKeyPress = True
                     ' Current application contains data in clipboard?
                     If Clipboard.ContainsText Then
                         ' Retrieve data in text format from clipboard
@@ -545,6 +546,7 @@ Partial Public Class MD5230D_AP_Sample_main
         Try
             If e.Control Then
                 If e.KeyCode = Keys.V Then
+                    e.SuppressKeyPress = True
                     ' Current application contains data in clipboard?
                     If Clipboard.ContainsText Then
                         ' Retrieve data in text format from clipboard

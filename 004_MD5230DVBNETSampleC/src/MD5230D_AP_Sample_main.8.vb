@@ -128,6 +128,7 @@ Partial Public Class MD5230D_AP_Sample_main
         Try
             If e.Control = True Then 'CTRLキーが押されているときtrue
                 If e.KeyCode = System.Windows.Forms.Keys.V Then 'CTRL + V
+                    e.SuppressKeyPress = True
                     If Clipboard.ContainsText() Then
                         s_data = Clipboard.GetText()
                         If Len(s_data) = 0 Then

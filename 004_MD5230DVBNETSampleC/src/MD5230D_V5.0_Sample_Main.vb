@@ -89,6 +89,7 @@ Partial Public Class MD5230D_AP_Sample_main
 
             If e.Control Then
                 If e.KeyCode = Keys.V Then
+                    e.SuppressKeyPress = True
                     If Clipboard.ContainsText Then
                         Dim strClipBoard As String = Clipboard.GetText
 
@@ -274,6 +275,7 @@ Partial Public Class MD5230D_AP_Sample_main
 
             If e.Control Then
                 If e.KeyCode = Keys.V Then
+                    e.SuppressKeyPress = True
                     If Clipboard.ContainsText Then
                         strClipBoard = Clipboard.GetText
 
@@ -439,6 +441,7 @@ Partial Public Class MD5230D_AP_Sample_main
 
             If e.Control Then
                 If e.KeyCode = Keys.V Then
+                    e.SuppressKeyPress = True
                     If Clipboard.ContainsText Then
                         strClipBoard = Clipboard.GetText
 

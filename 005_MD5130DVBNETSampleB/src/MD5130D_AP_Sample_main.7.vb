@@ -28,6 +28,7 @@ Partial Public Class MD5130D_AP_Sample_main
             If e.Control = True Then
 
                 If e.KeyCode = Keys.V Then
+                    e.SuppressKeyPress = True
 
                     'paste
                     If Clipboard.ContainsText = True Then
@@ -209,6 +210,7 @@ chk_ok_copy_data:
             If e.Control = True Then
                 'paste
                 If e.KeyCode = Keys.V Then
+                    e.SuppressKeyPress = True
 
                     If Clipboard.ContainsText = True Then
 
@@ -377,6 +379,7 @@ chk_ok_copy_data:
             If e.Control = True Then
                 'paste
                 If e.KeyCode = Keys.V Then
+                    e.SuppressKeyPress = True
 
                     If Clipboard.ContainsText = True Then
 

@@ -318,6 +318,7 @@ Partial Public Class MD5130D_AP_Sample_main
             ' MotorFreeActive was set first, so this change re-enters CheckedChanged and returns
             ' without sending HON.
             Chk_MotorFree_Screen_No1.Checked = gUnit(AxisNo).MotorFreeActive
+            Chk_MotorFree_Screen_No1.BackColor = SystemColors.Control
 
         Catch ex As UnauthorizedAccessException
             Timer_Screen_No_1.Enabled = False

@@ -504,6 +504,7 @@ Partial Public Class MD5130D_AP_Sample_main
             ' reached while Ctrl is held.
             If e.Control = TRUE_ Then
                 If e.KeyCode = Keys.V Then
+                    e.SuppressKeyPress = True
                     If Clipboard.ContainsText() = TRUE_ Then
                         clip = Clipboard.GetText()
                         If Len(clip) = 0 Then

@@ -77,6 +77,7 @@ Partial Public Class MD5130D_AP_Sample_main
             If e.Control = True Then 'キー操作
                 'ctrl+v/c
                 If e.KeyCode = Keys.V Then
+                    e.SuppressKeyPress = True
                     If Clipboard.ContainsText Then
                         'クリップボードから貼り付ける
                         Clip = Clipboard.GetText
@@ -167,6 +168,7 @@ Partial Public Class MD5130D_AP_Sample_main
             If e.Control = True Then 'キー操作
                 'ctrl+v/c
                 If e.KeyCode = Keys.V Then
+                    e.SuppressKeyPress = True
                     If Clipboard.ContainsText Then
                         'クリップボードから貼り付ける
                         Clip = Clipboard.GetText

@@ -116,6 +116,7 @@ class Device:
     bootloader, runs timers and the controller's motion, and writes replies (text + NUL)."""
 
     IDLE = 0.02  # a command at the end of the input is complete after this quiet time (s)
+    HOLD = 1.0   # ... or after this one when it ends in the first letters of a command name (s)
 
     def __init__(self, link, controller, board=None):
         self.link = link
@@ -163,20 +164,36 @@ class Device:
     def heads(self):
         return set(self.controller.HEADS) | set(self.commands)
 
-    def split(self, final):
+    def split(self, quiet):
         """Takes the complete commands from the buffer. A known head starts a new command unless
-        a space stands before it (then it is an argument, e.g. "PRG SET X")."""
+        a space stands before it (then it is an argument, e.g. "PRG SET X"). The last one is complete
+        at a terminator or after quiet seconds without input: IDLE, or HOLD when it ends in the
+        first letters of a name (the rest of "RD" or "RLP XR" is still on its way)."""
         heads = self.heads()
         starts = [i for i in range(len(self.buffer) - 2)
                   if self.buffer[i:i + 3] in heads and (i == 0 or self.buffer[i - 1] != " ")]
         cuts = [0] + [i for i in starts if i > 0]
         pieces = [self.buffer[a:b] for a, b in zip(cuts, cuts[1:])]
         tail = self.buffer[cuts[-1]:]
-        if final or tail.endswith(("\r", "\n", "\0")):
+        if quiet >= (self.HOLD if self.partial(tail, heads) else self.IDLE) or tail.endswith(("\r", "\n", "\0")):
             pieces.append(tail)
             tail = ""
         self.buffer = tail
         return [p.strip("\r\n\0 ") for p in pieces if p.strip("\r\n\0 ")]
+
+    @staticmethod
+    def partial(tail, heads):
+        """True when the tail ends in one or two first letters of a name that stand at its start or
+        right after a name, an axis letter or a number ("RD", "RDRR", "RLP XR", "INC X 777RL"), or
+        is a name and a space whose argument is to come ("SPG ")."""
+        if tail.endswith(" ") and tail.rstrip(" ") in heads:
+            return True
+        for n in (1, 2):
+            rest, end = tail[:-n], tail[-n:]
+            if len(end) == n and any(h.startswith(end) for h in heads) and \
+                    (rest == "" or rest in heads or rest[-1] in "XY0123456789+-,"):
+                return True
+        return False
 
     def dispatch(self, command):
         self.trace("-> " + command)
@@ -194,7 +211,7 @@ class Device:
                 self.trace("-> " + message)
                 self.board.on_message(message.strip("\r\n"))
         else:
-            for command in self.split(False):
+            for command in self.split(0):
                 self.dispatch(command)
 
     def run(self):
@@ -214,7 +231,7 @@ class Device:
                     self.feed(data)
             now = time.monotonic()
             if not self.board and self.buffer and now - self.last_input >= self.IDLE:
-                for command in self.split(True):
+                for command in self.split(now - self.last_input):
                     self.dispatch(command)
             for due in [t for t in self.timers if t[0] <= now]:
                 self.timers.remove(due)

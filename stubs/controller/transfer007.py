@@ -20,8 +20,7 @@ line n alone, then paused; from a stopped or paused program), PSP a (pause after
 PRS a (resume), EDP a (end), SST a (stop, ends the program), TSM ON|OF (test mode: excitation off), RPE a ->
 "RPE a s nnn" (s 0 stopped, 1 running, 2 paused; nnn the running line, or when paused the next one). The end of a program is
 reported as the event "EEV a 01E".
-Options: --program-lines N (lines a program memory holds, default 1000), --garble-line N (the Nth
-program line received is changed as by line noise, so its COMP sum differs).
+Options: --garble-line N (the Nth program line received is changed as by line noise, so its COMP sum differs).
 """
 import argparse
 
@@ -33,13 +32,13 @@ CONFIG_KEYS = ("MOD", "PRM", "HOM", "DS", "SP")
 
 def factory_configuration(axis):
     """The configuration a new (or CPG 0/2 cleared) controller holds: MOD, PRM, HOM, DS (mode 1, constant speed) and SP lines."""
-    prm = {"4": 100000, "5": -100000, "6": 10, "7": 1, "8": 1, "9": 1, "A": 1, "C": 100}
+    prm = {"0": 1, "1": 1, "2": 1, "4": 100000, "5": -100000, "6": 10, "7": 1, "8": 1, "9": 1, "A": 1, "B": 1, "C": 100}
     lines = ["SET %s MOD%X 0" % (axis, i) for i in range(13)]
     lines += ["SET %s DS%d%d %d" % (axis, n, i, {0: 1, 1: 100, 2: 1000 * n, 3: 100, 4: 100}.get(i, 0))
               for n in range(1, 6) for i in range(8)]
     lines += ["SET %s PRM%X %d" % (axis, i, prm.get("%X" % i, 0)) for i in range(13)]
     lines += ["SET %s HOM%X 0" % (axis, i) for i in range(12)]
-    lines += ["SET %s SP%d%d 0" % (axis, n, i) for n in range(1, 5) for i in range(3)]
+    lines += ["SET %s SP%d%d %d" % (axis, n, i, (500, 100, 0)[i]) for n in range(1, 5) for i in range(3)]
     return lines
 
 
@@ -284,10 +283,9 @@ class Transfer:
 
 def register(device):
     parser = argparse.ArgumentParser(add_help=False)
-    parser.add_argument("--program-lines", type=int, default=1000)
     parser.add_argument("--garble-line", type=int, default=0)
     args, _ = parser.parse_known_args()
-    transfer = Transfer(device, args.program_lines, args.garble_line)
+    transfer = Transfer(device, garble_line=args.garble_line)
     device.add_command("PRG", transfer.prg)
     device.add_command("PAR", transfer.par)
     device.add_command("SET", transfer.set_line)

@@ -53,6 +53,21 @@ Public NotInheritable Class AppHarness
         GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {New KeyEventArgs(key)})
     End Sub
 
+    ' Xvfb runs no window manager, so no window is active and SendKeys finds no target; Type gives the window the
+    ' X keyboard focus as a window manager would.
+    Private Declare Function XOpenDisplay Lib "libX11" (name As IntPtr) As IntPtr
+    Private Declare Function XSetInputFocus Lib "libX11" (display As IntPtr, window As IntPtr, revertTo As Integer, time As IntPtr) As Integer
+    Private Declare Function XCloseDisplay Lib "libX11" (display As IntPtr) As Integer
+
+    ''' <summary>Types keys (SendKeys notation) into a control through the keyboard's path.</summary>
+    Public Sub Type(control As Control, keys As String)
+        Dim display = XOpenDisplay(IntPtr.Zero)
+        XSetInputFocus(display, Ui(Function() control.TopLevelControl.Handle), 2, IntPtr.Zero)
+        XCloseDisplay(display)
+        Ui(Sub() control.Focus())
+        Ui(Sub() SendKeys.SendWait(keys))
+    End Sub
+
     ''' <summary>Raises KeyPress for a typed character; returns True when the form refused it.</summary>
     Public Shared Function KeyPress(control As Control, ch As Char) As Boolean
         Dim e As New KeyPressEventArgs(ch)

@@ -1,3 +1,4 @@
+Imports System.Drawing
 Imports System.Windows.Forms
 Imports MD5130D_VB_NET_Sample_C
 Imports Xunit
@@ -68,7 +69,7 @@ Public Module OneAxisJobs
         Assert.True(Shows(app, "Lab_RRP_Screen_No1", "0"))
     End Sub
 
-    ''' <summary>Motor free ticks the box (001 shows "Free ON") and the unit refuses moves (0F shown); Reset clears the box (001: "Free OFF") and moves work again.</summary>
+    ''' <summary>Motor free ticks the box (001 shows "Free ON") and the unit refuses moves (0F shown); Reset clears the box and its colour (001: "Free OFF") and moves work again.</summary>
     Public Sub MotorFreeAndReset(title As String, freeOn As String, freeOff As String, app As AppHarness, Optional refused As String = ExcitationOff)
         Assert.True(Shows(app, "Display_screen_No_1", title))
         Dim box = DirectCast(Ctl(app.MainForm, "Chk_MotorFree_Screen_No1"), CheckBox)
@@ -78,7 +79,7 @@ Public Module OneAxisJobs
         Click(app, "Btn_Start_INC_Screen_No1")
         Assert.True(Shows(app, "Lab_UnitStatus_Screen_No1", refused))
         Click(app, "Btn_Start_RST_Screen_No1")
-        Assert.False(app.Ui(Function() box.Checked))
+        Assert.False(app.Ui(Function() box.Checked OrElse box.BackColor <> SystemColors.Control))
         Assert.Equal(freeOff, app.Ui(Function() box.Text))
         Click(app, "Btn_Start_INC_Screen_No1")
         Assert.True(Shows(app, "Lab_RLP_Screen_No1", "100"))

@@ -73,13 +73,14 @@ Public MustInherit Class SampleWindowTests
         End Using
     End Sub
 
+    ''' <summary>Ctrl+V typed in the move box leaves only the filtered clipboard text (Mono's own paste is not added).</summary>
     <Fact>
     Public Sub MovePulsePasteKeepsOnlyAnInteger()
         Using app = Start()
             Dim box = Item(Of TextBox)(app.MainForm, moveBox)
             For Each pasted In {New String() {"-1 234", "-1234"}, New String() {"12.5", "0"}}
                 app.Ui(Sub() Clipboard.SetText(pasted(0)))
-                app.Ui(Sub() AppHarness.KeyDown(box, Keys.Control Or Keys.V))
+                app.Type(box, "^v")
                 Assert.Equal(pasted(1), app.Ui(Function() box.Text))
             Next
         End Using
