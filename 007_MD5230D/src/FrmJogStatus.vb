@@ -103,6 +103,8 @@ Public Class FrmJogStatus
                 SetUseFieldsThreadDetail(TmrMain, True)
                 SetTmrMainInterval(SendTimerBaseInterval)
                 ReStartCommandRpocTimer()
+                '接続したユニットのコンフィグレーションを読む（ファイル > アップロード > コンフィグレーションと同じ）
+                mFrmMDIMain.TsmiUploadConfigurationX.PerformClick()
             End If
         Catch ex As Exception
             mEventCancelFlg = False
@@ -1371,9 +1373,11 @@ Public Class FrmJogStatus
         If Not dgv.Columns.Contains(DataColumn) OrElse Not dgv.Columns.Contains(PulseColumn) Then Exit Sub
         Dim format As String = mComPort.GetDispPositionFormat(Axis)
         For Each row As DataGridViewRow In dgv.Rows
-            Dim pulse As Long
-            If row.Cells(PulseColumn).Value Is Nothing OrElse Not Long.TryParse(row.Cells(PulseColumn).Value.ToString().Replace(",", ""), pulse) Then Continue For
-            row.Cells(DataColumn).Value = mComPort.GetPositionDispValue(Axis, pulse).ToString(format)
+            Dim pulse As Double
+            'プログラム画面が位置として換算するコマンドの行だけ
+            If Array.IndexOf({"ABS", "INC", "ABA", "ICA", "ABB", "ICB", "POS", "LNI", "CEN", "CCW", "CWI", "WTP"}, CStr(row.Cells("Cmd" & Axis).Value)) < 0 Then Continue For
+            If row.Cells(PulseColumn).Value Is Nothing OrElse Not Double.TryParse(row.Cells(PulseColumn).Value.ToString().Replace(",", ""), pulse) Then Continue For
+            row.Cells(DataColumn).Value = mComPort.GetPositionDispValue(Axis, CLng(pulse)).ToString(format)
         Next
     End Sub
 #End Region

@@ -4,7 +4,8 @@ Imports GrapeCity.Win.MultiTouch
 Partial Public Class FrmProgram
     Inherits System.Windows.Forms.Form
 #Region "Variable"
-
+    ' The value of the cell being edited when its editing control was shown.
+    Private mEditStartValue As String
 #End Region
 #Region "Event Define"
     Private Sub DgvProgram_CellValueChanged(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DgvProgram.CellValueChanged
@@ -30,6 +31,8 @@ Partial Public Class FrmProgram
             ' ------------------------------
             ' グリッドの値が変更していれば
             Dim Buff As String = CStr(DgvProgram(e.ColumnIndex, e.RowIndex).Value)
+            ' Mono commits a cell left unchanged as well: an edit that changed nothing does nothing.
+            If dgv.IsCurrentCellInEditMode AndAlso dgv.CurrentCell.ColumnIndex = e.ColumnIndex AndAlso dgv.CurrentCell.RowIndex = e.RowIndex AndAlso Buff = mEditStartValue Then Return
 
             If dgv.Columns(e.ColumnIndex).Name = "Label" Then
                 ' Labelの場合
@@ -182,6 +185,16 @@ Partial Public Class FrmProgram
         End Try
         Return Cnt
     End Function
+    ''' <summary>
+    ''' A combo cell with a ValueMember (EndP: Id 1/0) shows its item's DisplayMember (On/Off), which Mono does not look up.
+    ''' </summary>
+    Private Sub DgvProgram_CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles DgvProgram.CellFormatting
+        Dim column As DataGridViewComboBoxColumn = TryCast(DgvProgram.Columns(e.ColumnIndex), DataGridViewComboBoxColumn)
+        If column Is Nothing OrElse String.IsNullOrEmpty(column.ValueMember) OrElse e.Value Is Nothing Then Exit Sub
+        For Each item As DataRow In DirectCast(column.DataSource, DataTable).Rows
+            If CStr(item(column.ValueMember)) = CStr(e.Value) Then e.Value = item(column.DisplayMember)
+        Next
+    End Sub
     Private Sub DgvProgram_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles DgvProgram.DataError
         ' ------------------------------------------------------
         ' 内容	:プログラムデータグリッドデータエラーイベント
@@ -211,10 +224,14 @@ Partial Public Class FrmProgram
         ' ------------------------------------------------------
 
         Try
+            mEditStartValue = CStr(DgvProgram.CurrentCell.Value)
             ' 編集機能付コントロールの種類判定
             If TypeOf e.Control Is DataGridViewComboBoxEditingControl Then
                 ' キャストしてコントロールオブジェクトを受け取る
                 Dim dgv As DataGridView = DirectCast(sender, DataGridView)
+                ' The editing combo starts on the cell's item (Mono leaves it on the list's first item).
+                Dim cellCombo As DataGridViewComboBoxEditingControl = DirectCast(e.Control, DataGridViewComboBoxEditingControl)
+                cellCombo.SelectedIndex = cellCombo.FindStringExact(CStr(dgv.CurrentCell.FormattedValue))
                 ' Which handlers are attached depends on the column of the cell being edited.
                 Select Case dgv.CurrentCell.OwningColumn.Name
                     Case "CmdX"

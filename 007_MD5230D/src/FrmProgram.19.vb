@@ -52,7 +52,7 @@ Partial Public Class FrmProgram
                 ' the top padding on each side vertically.
                 rect.Inflate(padding_left, padding_top)
                 ' Numbers are 1-based, so row index 0 shows "1".
-                TextRenderer.DrawText(e.Graphics, (e.RowIndex + 1).ToString(), e.InheritedRowStyle.Font, rect, e.InheritedRowStyle.ForeColor, TextFormatFlags.Right Or TextFormatFlags.VerticalCenter)
+                TextRenderer.DrawText(e.Graphics, (e.RowIndex + 1).ToString(), If(e.InheritedRowStyle.Font, dgv.Font), rect, If(e.InheritedRowStyle.ForeColor.IsEmpty, dgv.ForeColor, e.InheritedRowStyle.ForeColor), TextFormatFlags.Right Or TextFormatFlags.VerticalCenter)
             End If
 
         Catch ex As Exception
@@ -558,6 +558,13 @@ Partial Public Class FrmProgram
                 ' インデックスをインクリメントする
                 mBasePos = mBasePos + 1
             End If
+
+            ' Each row's hidden pulse value follows its position data (insert, delete, cut and paste move only the shown cells).
+            For Each axis As String In If(gExecMode = SharedEnum.ExecMode.TwoAxes, {"X", "Y"}, {"X"})
+                For r As Integer = 0 To DgvProgram.RowCount - 1
+                    If CStr(DgvProgram("Data" & axis, r).Value) <> "" Then PostProcProgramGridDataCol(axis, r, CStr(DgvProgram("Data" & axis, r).Value))
+                Next
+            Next
 
             ' データグリッドをUndoテーブルへ記録する
             mUndoTable(mBasePos).Dgv = SaveDgvState()

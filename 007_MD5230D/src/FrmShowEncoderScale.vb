@@ -679,6 +679,7 @@ Public Class FrmShowEncoderScale
                             ' Text raises TextChanged, which applies its own checks.
                             If Strings.Right(wStrData, 1) = "." Then wStrData &= "0"
                             TxtEncoderPositionX.Text = wStrData
+                            e.SuppressKeyPress = True
                         End If
                     Case Keys.C 'C
                         ' The copy happens only when the clipboard already holds text. Otherwise
@@ -1026,6 +1027,7 @@ Public Class FrmShowEncoderScale
 
                             If Strings.Right(wStrData, 1) = "." Then wStrData &= "0"
                             TxtEncoderPositionY.Text = wStrData
+                            e.SuppressKeyPress = True
                         End If
                     Case Keys.C 'C
                         If Clipboard.ContainsText = True Then Clipboard.SetText(TxtEncoderPositionY.Text)

@@ -25,6 +25,8 @@ Public Class FrmSplash
 
     Private Sub FrmSplash_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         Me.Refresh()
+        'ラベルを描いてから（メイン画面の接続は描画を待たせる）
+        Application.DoEvents()
         'メイン画面を開き、閉じられたらこの画面も閉じる
         AddHandler FrmMDIMain.FormClosed, AddressOf FrmMDIMain_FormClosed
         FrmMDIMain.Show()

@@ -50,10 +50,10 @@ Public Class Globals
     ''' The pulse scale fields are Long while the other Prm fields are Integer, which matches
     ''' the Long bounds CmdConfPrmPulseScaleMinValue and CmdConfPrmPulseScaleMaxValue.
     ''' </summary>
-    Public Shared PrmPulseScaleNumerationX As Long
-    Public Shared PrmPulseScaleDenominationX As Long
-    Public Shared PrmEncoderScaleNumerationX As Integer
-    Public Shared PrmEncoderScaleDenominationX As Integer
+    Public Shared PrmPulseScaleNumerationX As Long = 1
+    Public Shared PrmPulseScaleDenominationX As Long = 1
+    Public Shared PrmEncoderScaleNumerationX As Integer = 1
+    Public Shared PrmEncoderScaleDenominationX As Integer = 1
     Public Shared PrmStepOutDifferentialX As Integer
     Public Shared PrmHomeSearchLowSpeedX As Integer
 
@@ -159,10 +159,10 @@ Public Class Globals
     Public Shared PrmSoftwareLimitPlusY As Integer
     Public Shared PrmSoftwareLimitMinusY As Integer
     Public Shared PrmEndPulseWidthY As Integer
-    Public Shared PrmPulseScaleNumerationY As Long
-    Public Shared PrmPulseScaleDenominationY As Long
-    Public Shared PrmEncoderScaleNumerationY As Integer
-    Public Shared PrmEncoderScaleDenominationY As Integer
+    Public Shared PrmPulseScaleNumerationY As Long = 1
+    Public Shared PrmPulseScaleDenominationY As Long = 1
+    Public Shared PrmEncoderScaleNumerationY As Integer = 1
+    Public Shared PrmEncoderScaleDenominationY As Integer = 1
     Public Shared PrmStepOutDifferentialY As Integer
     Public Shared PrmHomeSearchLowSpeedY As Integer
 

@@ -142,15 +142,19 @@ Public Class OnlineTests
         End Using
     End Sub
 
-    ''' <summary>Once the configuration is read, speed 2 sets the unit's speed to its preset (SPD) and the panel shows it.</summary>
+    ''' <summary>The configuration is read at connect: speed 2 sets the unit's speed to its preset (SPD) and the panel shows it; a preset jog in mm is scaled.</summary>
     <Fact>
     Public Sub SpeedSelectSendsTheConfiguredSpeed()
         Using ctl As New SimulatedController(Globals.ComName, 2), tool = Connect()
             Dim jog = tool.Jog
-            tool.Menu(tool.Main.TsmiUploadConfigurationX)
             Click(tool, jog.ChkSpeedSelect2)
             Assert.True(AppHarness.WaitFor(Function() ctl.Received.Contains("SPD X 2000,Y 2000")))
             Assert.Equal("2,000", tool.Ui(Function() jog.LblSpeedDriveSpeedX.Text))
+            tool.Menu(tool.Main.TsmiMmY)
+            Click(tool, jog.ChkJogPreset)
+            tool.Run(Sub() jog.TxtJogPresetY.Text = "3")
+            Mouse(tool, jog.BtnJogUpper, True)
+            Assert.True(AppHarness.WaitFor(Function() ctl.Received.Contains("INC Y 3 S2 T0 E0")))
         End Using
     End Sub
 
@@ -183,13 +187,12 @@ Public Class OnlineTests
             tool.Run(Sub() enc.BtnPositionClear.PerformClick())
             Assert.True(Shows(tool, enc.TxtEncoderPositionX, "0"))
             Assert.Equal("700", tool.Ui(Function() jog.LblPositionX.Text))
-            ' The X box made editable, a typed position is set (SRP X 250).
+            ' The X box made editable, a pasted position (Ctrl+V) is set (SRP X 250).
             tool.Run(Sub() enc.ChkEncoderPositionX.Checked = True)
             Mouse(tool, enc.ChkEncoderPositionX, False)
-            tool.Run(Sub()
-                         enc.TxtEncoderPositionX.Text = "250"
-                         enc.BtnEncoderPositionSetting.PerformClick()
-                     End Sub)
+            tool.Run(Sub() Clipboard.SetText("250"))
+            tool.App.Type(enc.TxtEncoderPositionX, "^v")
+            tool.Run(Sub() enc.BtnEncoderPositionSetting.PerformClick())
             Assert.True(Shows(tool, enc.TxtEncoderPositionX, "250"))
         End Using
     End Sub

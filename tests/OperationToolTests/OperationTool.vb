@@ -22,8 +22,9 @@ Public NotInheritable Class OperationTool
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Me.ConfigHome)
         App = New AppHarness(GetType(FrmMDIMain))
         Main = DirectCast(App.MainForm, FrmMDIMain)
-        ' The jog panel's Load (connection, then the operation settings) has run once it shows the connection state.
-        AppHarness.WaitFor(Function() App.Ui(Function() Jog IsNot Nothing AndAlso Jog.MdiParent Is Main AndAlso Jog.LblConnect.Text <> ""))
+        ' The jog panel's Load has run once it shows the connection state and, connected, the unit's configuration is read and polling runs.
+        AppHarness.WaitFor(Function() App.Ui(Function() Jog IsNot Nothing AndAlso Jog.MdiParent Is Main AndAlso Jog.LblConnect.Text <> "" AndAlso
+                                                 (Not Globals.gConnectFlg OrElse (Jog.ProgressEnd AndAlso Globals.gResponseMode = 0 AndAlso Jog.TmrMain.Enabled))))
     End Sub
 
     Public Shared Function NewFolder() As String

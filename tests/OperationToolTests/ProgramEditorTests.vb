@@ -46,10 +46,30 @@ Public Class ProgramEditorTests
             Dim p = OpenEditor(tool)
             Enter(tool, p, "ABS 100 1", "INC 50", "END")
             Assert.True(tool.Ui(Function() p.EditFlg))
+            ' No unit is connected: the position scale is the factory 1/1, so the row after a position gets its defaults.
+            Assert.Equal("1 0", tool.Ui(Function() CStr(p.DgvProgram("SpeedX", 1).Value) & " " & CStr(p.DgvProgram("TimerX", 1).Value)))
+            ' Entering a combo cell again and leaving it keeps its item; the end point shows its item.
+            tool.Run(Sub()
+                         p.DgvProgram("SpeedX", 0).Value = "2"
+                         For Each column In {"CmdX", "SpeedX"}
+                             p.DgvProgram.CurrentCell = p.DgvProgram(column, 0)
+                             p.DgvProgram.BeginEdit(True)
+                             p.DgvProgram.EndEdit()
+                         Next
+                     End Sub)
+            Assert.Equal("ABS 2 On", tool.Ui(Function() CStr(p.DgvProgram("CmdX", 0).Value) & " " & CStr(p.DgvProgram("SpeedX", 0).Value) & " " & CStr(p.DgvProgram("EndX", 0).FormattedValue)))
+            ' The second row's number is drawn in its row header.
+            Assert.True(tool.Ui(Function()
+                                    Using bmp As New Drawing.Bitmap(p.DgvProgram.Width, p.DgvProgram.Height)
+                                        p.DgvProgram.DrawToBitmap(bmp, New Drawing.Rectangle(0, 0, bmp.Width, bmp.Height))
+                                        Dim row = p.DgvProgram.GetRowDisplayRectangle(1, True)
+                                        Return Enumerable.Range(p.DgvProgram.RowHeadersWidth \ 2, p.DgvProgram.RowHeadersWidth \ 2 - 3).Any(Function(x) Enumerable.Range(row.Top + 3, row.Height - 6).Any(Function(y) bmp.GetPixel(x, y).GetBrightness() < 0.5))
+                                    End Using
+                                End Function))
             EditAt(tool, p, 1, p.BtnEditCut)
             Assert.Equal("ABS 100 1||END|", Rows(tool, p, 4))
             EditAt(tool, p, 3, p.BtnEditPaste)
-            Assert.Equal("ABS 100 1||END|INC 50", Rows(tool, p, 4))
+            Assert.Equal("ABS 100 1||END|INC 50 0", Rows(tool, p, 4))
             tool.Run(Sub() p.BtnEditUndo.PerformClick())
             Assert.Equal("ABS 100 1||END|", Rows(tool, p, 4))
             EditAt(tool, p, 0, p.BtnEditInsert)
@@ -60,6 +80,23 @@ Public Class ProgramEditorTests
             EditAt(tool, p, 0, p.BtnEditCopy)
             EditAt(tool, p, 2, p.BtnEditPaste)
             Assert.Equal("ABS 100 1|END|ABS 100 1|", Rows(tool, p, 4))
+        End Using
+    End Sub
+
+    ''' <summary>A new pulse scale (configuration Apply and download) converts the position of an ABS row, also after an inserted line, and leaves a TIM row alone.</summary>
+    <Fact>
+    Public Sub ScaleChangeConvertsThePositionRowsOnly()
+        Using ctl As New SimulatedController(Globals.ComName, 2), tool As New OperationTool()
+            Dim p = OpenEditor(tool)
+            Enter(tool, p, "ABS 1000", "TIM 3000")
+            EditAt(tool, p, 0, p.BtnEditInsert)
+            tool.Menu(tool.Main.TsmiParameter)
+            Dim c = tool.Window(Of FrmConfiguration)()
+            tool.Run(Sub() c.TxtPrmPulseScaleNumerationX.Text = "2")
+            tool.Begin(Sub() c.BtnApply.PerformClick())
+            TransferTests.AnswerSaveDialog(Nothing)
+            AppHarness.WaitFor(Function() Globals.gResponseMode = 0 AndAlso tool.Ui(Function() tool.Jog.TmrMain.Enabled))
+            Assert.Equal("|ABS 500 0|TIM 3000", Rows(tool, p, 3))
         End Using
     End Sub
 

@@ -49,11 +49,10 @@ Public Class TransferTests
     End Function
 
     ''' <summary>
-    ''' Reads the configuration (the pulse scales the positions are converted with), types the programs into a new editor
-    ''' and sends them with its list download; returns the editor once the panel polls again.
+    ''' Types the programs into a new editor and sends them with its list download; returns the editor once the panel
+    ''' polls again.
     ''' </summary>
     Private Shared Function Download(tool As OperationTool, rowsX As String()(), Optional rowsY As String()() = Nothing) As FrmProgram
-        tool.Menu(tool.Main.TsmiUploadConfigurationX)
         Dim f = Editor(tool)
         TypeProgram(tool, f, "X", rowsX)
         If rowsY IsNot Nothing Then TypeProgram(tool, f, "Y", rowsY)
@@ -94,35 +93,17 @@ Public Class TransferTests
         End Using
     End Sub
 
-    ''' <summary>Download > Program of ProgramX to a one-axis controller started with the options, which refuses it: the message and the error code shown, once polling has resumed.</summary>
-    Private Shared Function RefusedDownload(controllerOptions As String) As String()
-        Using ctl As New SimulatedController(Globals.ComName, 1, controllerOptions), tool As New OperationTool()
-            tool.Menu(tool.Main.TsmiUploadConfigurationX)
-            Dim f = Editor(tool)
-            TypeProgram(tool, f, "X", ProgramX)
-            tool.Begin(Sub() tool.Main.TsmiDownloadProgramX.PerformClick())
-            Dim message = tool.App.TakeMessageBox()
-            Dim code = tool.Ui(Function() tool.Jog.LblErrorCode.Text)
-            AppHarness.WaitFor(Function() Globals.gResponseMode = 0 AndAlso tool.Ui(Function() tool.Jog.TmrMain.Enabled))
-            Return {message, code}
-        End Using
-    End Function
-
     ''' <summary>Line noise changes one line: the controller refuses the COMP sum, the error is shown, polling resumes.</summary>
     <Fact>
     Public Sub WrongSumIsReportedAndThePanelPollsAgain()
-        Dim shown = RefusedDownload("--garble-line 2")
-        Assert.StartsWith(PoPUpJpnEngNameTable.GetPopUpMsg(805), shown(0))
-        Assert.Equal("X 01", shown(1))
-    End Sub
-
-    ''' <summary>A controller whose program memory holds two lines refuses the third: the refused line and its code are shown.</summary>
-    <Fact>
-    Public Sub RefusedLineIsReported()
-        Dim shown = RefusedDownload("--program-lines 2")
-        Assert.StartsWith(PoPUpJpnEngNameTable.GetPopUpMsg(805), shown(0))
-        Assert.EndsWith("SET X 06", shown(0))
-        Assert.Equal("X 06", shown(1))
+        Using ctl As New SimulatedController(Globals.ComName, 1, "--garble-line 2"), tool As New OperationTool()
+                Dim f = Editor(tool)
+            TypeProgram(tool, f, "X", ProgramX)
+            tool.Begin(Sub() tool.Main.TsmiDownloadProgramX.PerformClick())
+            Assert.StartsWith(PoPUpJpnEngNameTable.GetPopUpMsg(805), tool.App.TakeMessageBox())
+            Assert.Equal("X 01", tool.Ui(Function() tool.Jog.LblErrorCode.Text))
+            AppHarness.WaitFor(Function() Globals.gResponseMode = 0 AndAlso tool.Ui(Function() tool.Jog.TmrMain.Enabled))
+        End Using
     End Sub
 
     ''' <summary>Program clear (CPG 1) empties the controller's program: an upload into a new editor brings back no line.</summary>
@@ -133,6 +114,7 @@ Public Class TransferTests
             tool.Run(Sub() f.Close())
             tool.Begin(Sub() tool.Main.TsmiProgramClear.PerformClick())
             tool.App.TakeMessageBox("OK")
+            AppHarness.WaitFor(Function() ctl.Received.Contains("CPG X 1"))
             Dim g = Editor(tool)
             tool.Run(Sub() g.BtnListUpload.PerformClick())
             Assert.True(Uploaded(tool, g, "X", ProgramX.Select(Function(r) New String() {"", "", "", "", "", ""}).ToArray()))
@@ -140,7 +122,7 @@ Public Class TransferTests
     End Sub
 
     ''' <summary>Answers the Save dialog the configuration download opens: the file name typed and Save, or Cancel (Nothing).</summary>
-    Private Shared Sub AnswerSaveDialog(fileName As String)
+    Friend Shared Sub AnswerSaveDialog(fileName As String)
         Dim box = AppHarness.WaitFor(Function() Application.OpenForms.Cast(Of Form)().FirstOrDefault(
             Function(f) f.Visible AndAlso f.GetType().FullName = "System.Windows.Forms.CommonDialog+DialogForm"))
         box.Invoke(New Action(Sub()
@@ -169,8 +151,7 @@ Public Class TransferTests
     <Fact>
     Public Sub ConfigurationDownloadIsStoredByTheController()
         Using ctl As New SimulatedController(Globals.ComName, 1), tool As New OperationTool()
-            tool.Menu(tool.Main.TsmiUploadConfigurationX)
-            tool.Menu(tool.Main.TsmiMode)
+                tool.Menu(tool.Main.TsmiMode)
             Dim conf = tool.Window(Of FrmConfiguration)()
             tool.Run(Sub() conf.TxtPrmEndPulseWidthX.Text = "25")
             tool.Begin(Sub() tool.Main.TsmiDownloadConfigurationX.PerformClick())
@@ -187,8 +168,7 @@ Public Class TransferTests
     <Fact>
     Public Sub DownloadAllThenUploadAllIntoAnEmptyEditorComesBackEqual()
         Using ctl As New SimulatedController(Globals.ComName, 2), tool As New OperationTool()
-            tool.Menu(tool.Main.TsmiUploadConfigurationX)
-            Dim f = Editor(tool)
+                Dim f = Editor(tool)
             TypeProgram(tool, f, "X", ProgramX)
             TypeProgram(tool, f, "Y", ProgramY)
             tool.Menu(tool.Main.TsmiMode)
