@@ -562,7 +562,7 @@ Partial Public Class FrmProgram
             ' Each row's hidden pulse value follows its position data (insert, delete, cut and paste move only the shown cells).
             For Each axis As String In If(gExecMode = SharedEnum.ExecMode.TwoAxes, {"X", "Y"}, {"X"})
                 For r As Integer = 0 To DgvProgram.RowCount - 1
-                    If CStr(DgvProgram("Data" & axis, r).Value) <> "" Then PostProcProgramGridDataCol(axis, r, CStr(DgvProgram("Data" & axis, r).Value))
+                    If IsNumeric(DgvProgram("Data" & axis, r).Value) Then PostProcProgramGridDataCol(axis, r, CStr(DgvProgram("Data" & axis, r).Value))
                 Next
             Next
 
