@@ -90,7 +90,7 @@ Public Class ConfigurationTests
             ' Without a controller nothing is sent; the computed values are kept all the same.
             Assert.Equal(PoPUpJpnEngNameTable.GetPopUpMsg(807), tool.App.TakeMessageBox())
             ' Then the configuration is offered for saving to a file: cancelled.
-            TransferTests.AnswerSaveDialog(Nothing)
+            OperationTool.AnswerSaveDialog(Nothing)
             tool.Run(Sub() Application.DoEvents())
             Assert.Equal("1,000", tool.Ui(Function() c.TxtDsd2AccelerationTimeX.Text))
             ' Preset 1: rate 10,000 / 0.2 s = 50,000; start speed √50,000 = 223.6, rounded to 224.

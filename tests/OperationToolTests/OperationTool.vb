@@ -70,6 +70,21 @@ Public NotInheritable Class OperationTool
         App.MainForm.BeginInvoke(code)
     End Sub
 
+    ''' <summary>Answers the Save dialog the configuration download opens: the file name typed and Save, or Cancel (Nothing).</summary>
+    Public Shared Sub AnswerSaveDialog(fileName As String)
+        Dim box = AppHarness.WaitFor(Function() Application.OpenForms.Cast(Of Form)().FirstOrDefault(
+            Function(f) f.Visible AndAlso f.GetType().FullName = "System.Windows.Forms.CommonDialog+DialogForm"))
+        box.Invoke(New Action(Sub()
+                                  Dim buttons = box.Controls.OfType(Of Button)()
+                                  If fileName Is Nothing Then
+                                      buttons.First(Function(b) b.Text = "Cancel").PerformClick()
+                                  Else
+                                      box.Controls.OfType(Of ComboBox)().First(Function(c) c.Text = "").Text = fileName
+                                      buttons.First(Function(b) b.Text = "Save").PerformClick()
+                                  End If
+                              End Sub))
+    End Sub
+
     ''' <summary>Clicks a control as the mouse does (a check box toggles, then raises Click).</summary>
     Public Shared Sub Press(control As Control)
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, {EventArgs.Empty})

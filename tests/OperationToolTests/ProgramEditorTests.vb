@@ -94,7 +94,7 @@ Public Class ProgramEditorTests
             Dim c = tool.Window(Of FrmConfiguration)()
             tool.Run(Sub() c.TxtPrmPulseScaleNumerationX.Text = "2")
             tool.Begin(Sub() c.BtnApply.PerformClick())
-            TransferTests.AnswerSaveDialog(Nothing)
+            OperationTool.AnswerSaveDialog(Nothing)
             AppHarness.WaitFor(Function() Globals.gResponseMode = 0 AndAlso tool.Ui(Function() tool.Jog.TmrMain.Enabled))
             Assert.Equal("|ABS 500 0|TIM 3000", Rows(tool, p, 3))
         End Using

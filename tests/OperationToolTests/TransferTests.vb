@@ -97,7 +97,7 @@ Public Class TransferTests
     <Fact>
     Public Sub WrongSumIsReportedAndThePanelPollsAgain()
         Using ctl As New SimulatedController(Globals.ComName, 1, "--garble-line 2"), tool As New OperationTool()
-                Dim f = Editor(tool)
+            Dim f = Editor(tool)
             TypeProgram(tool, f, "X", ProgramX)
             tool.Begin(Sub() tool.Main.TsmiDownloadProgramX.PerformClick())
             Assert.StartsWith(PoPUpJpnEngNameTable.GetPopUpMsg(805), tool.App.TakeMessageBox())
@@ -121,21 +121,6 @@ Public Class TransferTests
         End Using
     End Sub
 
-    ''' <summary>Answers the Save dialog the configuration download opens: the file name typed and Save, or Cancel (Nothing).</summary>
-    Friend Shared Sub AnswerSaveDialog(fileName As String)
-        Dim box = AppHarness.WaitFor(Function() Application.OpenForms.Cast(Of Form)().FirstOrDefault(
-            Function(f) f.Visible AndAlso f.GetType().FullName = "System.Windows.Forms.CommonDialog+DialogForm"))
-        box.Invoke(New Action(Sub()
-                                  Dim buttons = box.Controls.OfType(Of Button)()
-                                  If fileName Is Nothing Then
-                                      buttons.First(Function(b) b.Text = "Cancel").PerformClick()
-                                  Else
-                                      box.Controls.OfType(Of ComboBox)().First(Function(c) c.Text = "").Text = fileName
-                                      buttons.First(Function(b) b.Text = "Save").PerformClick()
-                                  End If
-                              End Sub))
-    End Sub
-
     ''' <summary>Uploads while the configuration window shows other values: confirms message 806, waits for the end.</summary>
     Private Shared Sub UploadOverShownConfiguration(tool As OperationTool, item As ToolStripMenuItem)
         Dim finished = False
@@ -151,12 +136,12 @@ Public Class TransferTests
     <Fact>
     Public Sub ConfigurationDownloadIsStoredByTheController()
         Using ctl As New SimulatedController(Globals.ComName, 1), tool As New OperationTool()
-                tool.Menu(tool.Main.TsmiMode)
+            tool.Menu(tool.Main.TsmiMode)
             Dim conf = tool.Window(Of FrmConfiguration)()
             tool.Run(Sub() conf.TxtPrmEndPulseWidthX.Text = "25")
             tool.Begin(Sub() tool.Main.TsmiDownloadConfigurationX.PerformClick())
             ' The configuration is sent before the file is saved: a cancelled Save keeps what the controller stored.
-            AnswerSaveDialog(Nothing)
+            OperationTool.AnswerSaveDialog(Nothing)
             AppHarness.WaitFor(Function() Globals.gResponseMode = 0 AndAlso Not tool.Jog.mProgramULDLFlg AndAlso tool.Ui(Function() tool.Jog.TmrMain.Enabled))
             Globals.PrmEndPulseWidthX = 0
             UploadOverShownConfiguration(tool, tool.Main.TsmiUploadConfigurationX)
@@ -168,7 +153,7 @@ Public Class TransferTests
     <Fact>
     Public Sub DownloadAllThenUploadAllIntoAnEmptyEditorComesBackEqual()
         Using ctl As New SimulatedController(Globals.ComName, 2), tool As New OperationTool()
-                Dim f = Editor(tool)
+            Dim f = Editor(tool)
             TypeProgram(tool, f, "X", ProgramX)
             TypeProgram(tool, f, "Y", ProgramY)
             tool.Menu(tool.Main.TsmiMode)
@@ -183,7 +168,7 @@ Public Class TransferTests
                            finished = True
                        End Sub)
             ' The program and configuration are kept in a file (the program's own backslash path) before the program is sent.
-            AnswerSaveDialog(tool.ConfigHome & "\all.csv")
+            OperationTool.AnswerSaveDialog(tool.ConfigHome & "\all.csv")
             AppHarness.WaitFor(Function() finished AndAlso Not tool.Jog.mProgramULDLFlg AndAlso tool.Ui(Function() tool.Jog.TmrMain.Enabled), 30)
             Assert.Equal("", tool.Ui(Function() tool.Jog.LblErrorCode.Text))
 
