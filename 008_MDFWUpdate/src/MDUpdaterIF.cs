@@ -75,6 +75,7 @@ namespace MDFWUpdate
 		/// </summary>
 		string RET = "\x0";
 		object lockObj = new object();
+		string recvBuffer = "";
 		int sendSize = 64;
 		string[] resultArgs;
 		int retry = 3;
@@ -175,19 +176,21 @@ namespace MDFWUpdate
 		
 		public void Disconnect(bool force)
 		{
-			if(port!=null){
-				try{
-					ShowDebugLine("close.");
-					port.Close();
-				}catch(Exception e){
-					if(!force){
-						ShowDebugLine(e.Message);
+			lock(lockObj){
+				if(port!=null){
+					try{
+						ShowDebugLine("close.");
+						port.Close();
+					}catch(Exception e){
+						if(!force){
+							ShowDebugLine(e.Message);
+						}
+					}finally{
+						if(port!=null){
+							port.Dispose();
+						}
+						port = null;
 					}
-				}finally{
-					if(port!=null){
-						port.Dispose();
-					}
-					port = null;
 				}
 			}
 		}
@@ -268,7 +271,10 @@ namespace MDFWUpdate
 				}
 			}
 			
-			string input = Encoding.ASCII.GetString(buf);
+			string input = recvBuffer + Encoding.ASCII.GetString(buf);
+			int end = input.LastIndexOf('\0');
+			recvBuffer = input.Substring(end + 1);
+			input = input.Substring(0, end + 1);
 			string[] inputs = input.Split(new char[]{'\0'},
 			                              StringSplitOptions.RemoveEmptyEntries);
 			
@@ -607,9 +613,9 @@ namespace MDFWUpdate
 			while(!sr.EndOfStream){
 				string s = sr.ReadLine();
 				
-				// A single line longer than sendSize is still sent alone, because sb is empty
-				// after the flush.
-				if(sb.Length + s.Length + 1 > sendSize){
+				// Only a chunk that holds lines is flushed, so a line longer than sendSize goes out
+				// alone, in a chunk of its own.
+				if(sb.Length != 0 && sb.Length + s.Length + 1 > sendSize){
 					result = Result.Undefine;
 					ret = Send(sb.ToString());
 					
