@@ -129,6 +129,7 @@ class Device:
         self.running = True
         self.verbose = False  # --verbose: every command and reply on stderr
         self.watch_stdin = False  # --stdin: stop when standard input closes (for a test's child process)
+        self.split_replies = False
         self.board = None
         if board:
             sys.path.insert(0, HERE)
@@ -137,7 +138,12 @@ class Device:
     # --- members for the hooks (see the module docstring) ---
     def send(self, text):
         self.trace("<- " + text)
-        self.link.write(text.encode("utf-8") + b"\0")
+        data = text.encode("utf-8") + b"\0"
+        if self.split_replies:  # --split-replies: in two pieces, as a converter may deliver a reply
+            self.link.write(data[:len(data) // 2])
+            time.sleep(self.IDLE)
+            data = data[len(data) // 2:]
+        self.link.write(data)
 
     def drop_port(self):
         self.log("port dropped")
@@ -520,6 +526,7 @@ def main():
     parser.add_argument("--board", default=None, help="firmware-update mode: bootloader.py's board NAME")
     parser.add_argument("--verbose", action="store_true", help="log every command and reply on stderr")
     parser.add_argument("--stdin", action="store_true", help="stop when standard input closes")
+    parser.add_argument("--split-replies", action="store_true", help="write each reply in two pieces, 20 ms apart")
     args, _ = parser.parse_known_args()  # options of bootloader.py / part007.py pass through
 
     link = SerialLink(args.dir, args.port, args.name)
@@ -527,6 +534,7 @@ def main():
     device = Device(link, controller, args.board)
     device.verbose = args.verbose
     device.watch_stdin = args.stdin
+    device.split_replies = args.split_replies
     if not args.board and os.path.exists(os.path.join(HERE, "part007.py")):
         sys.path.insert(0, HERE)
         importlib.import_module("part007").register(device)

@@ -58,6 +58,9 @@ Public Class UpdaterTests
     Public Sub FullUpdateRestartsIntoTheBootloaderAndCompletes()
         Assert.Contains(LogMessage.Complete, Update("BOARD1.mot", ""))
         Assert.Equal(0, ExitCode)
+        ' Replies that arrive in two pieces are joined before they are read.
+        Assert.Contains(LogMessage.Complete, Update("BOARD1.mot", "--split-replies"))
+        Assert.Equal(0, ExitCode)
     End Sub
 
     <Fact>
