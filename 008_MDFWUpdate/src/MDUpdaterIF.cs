@@ -73,7 +73,7 @@ namespace MDFWUpdate
 		/// <summary>
 		/// Each command ends with a NUL, and incoming data is split on NUL into separate messages.
 		/// </summary>
-		string RET = "\x0";
+		string terminator = "\x0";
 		object lockObj = new object();
 		string recvBuffer = "";
 		int sendSize = 64;
@@ -202,7 +202,7 @@ namespace MDFWUpdate
 		
 		public int Send(string input)
 		{
-			byte[] buf = Encoding.ASCII.GetBytes(input + RET);
+			byte[] buf = Encoding.ASCII.GetBytes(input + terminator);
 			
 			int ret = serialWrite(buf);
 			
@@ -338,7 +338,7 @@ namespace MDFWUpdate
 				return;
 			}
 			
-			double currentProgress = (double)arg/(double)max*progressWidth+progressOffset;
+			double currentProgress = (double)arg/max*progressWidth+progressOffset;
 			
 			if(Math.Abs(currentProgress-progressCurrent) > progressInterval){
 				UpdateProgress(currentProgress);
@@ -371,9 +371,7 @@ namespace MDFWUpdate
 		/// </summary>
 		bool BoardValid()
 		{
-			string name = Path.GetFileNameWithoutExtension(motFile);
-			
-			return boardName == name;
+			return boardName == Path.GetFileNameWithoutExtension(motFile);
 		}
 		
 		
@@ -607,7 +605,7 @@ namespace MDFWUpdate
 			int line = 0;
 			int ret = Result.OK;
 			StringBuilder sb = new StringBuilder();
-			bool brk = false;
+			bool readAll = false;
 			response = "ACK";
 
 			while(!sr.EndOfStream){
@@ -635,7 +633,7 @@ namespace MDFWUpdate
 			
 			// True only when the whole file was read. False means a chunk failed, so the failing
 			// result is returned instead of waiting for DONE.
-			brk = sr.EndOfStream;
+			readAll = sr.EndOfStream;
 			sr.Close();
 			
 			// The board sent DONE before the file was exhausted, so the remaining lines are not
@@ -647,7 +645,7 @@ namespace MDFWUpdate
 			if(sb.Length != 0)
 				Send(sb.ToString());
 			
-			if(!brk)
+			if(!readAll)
 				return result;
 			
 			return CheckDoneResult();
