@@ -23,7 +23,7 @@ namespace Launcher
         private class PortState
         {
             public int Threshold = 1;
-            public int Watcher;
+            public int WatcherGeneration;
         }
 
         private static readonly ConditionalWeakTable<SerialPort, PortState> States = new ConditionalWeakTable<SerialPort, PortState>();
@@ -72,7 +72,7 @@ namespace Launcher
         private static void StartWatcher(SerialPort __instance)
         {
             var state = States.GetOrCreateValue(__instance);
-            var generation = Interlocked.Increment(ref state.Watcher);
+            var generation = Interlocked.Increment(ref state.WatcherGeneration);
             new Thread(() => Watch(__instance, state, generation)) { IsBackground = true, Name = "DataReceived " + __instance.PortName }.Start();
         }
 
@@ -80,7 +80,7 @@ namespace Launcher
         private static void Watch(SerialPort port, PortState state, int generation)
         {
             var seen = 0;
-            while (state.Watcher == generation)
+            while (state.WatcherGeneration == generation)
             {
                 int waiting;
                 try
