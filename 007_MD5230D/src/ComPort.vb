@@ -289,7 +289,6 @@ Public Class ComPort
                 Exit Try
             Else
                 For i As Integer = 0 To gUnit.Length - 1
-                    Dim fff As String = gUnit(i).ComNo
                     If UnitId.Substring(0, 2) = gUnit(i).Id Then 'それがあるユニットならば
                         result = gUnit(i).ComNo
                         Exit For
@@ -314,7 +313,6 @@ Public Class ComPort
                 Exit Try
             Else
                 For i As Integer = 0 To gUnit.Length - 1
-                    Dim fff As String = gUnit(i).ComNo
                     If UnitId.Substring(0, 2) = gUnit(i).Id Then 'それがあるユニットならば
                         result = gUnit(i).Version
                         Exit For

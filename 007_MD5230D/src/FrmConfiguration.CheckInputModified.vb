@@ -533,8 +533,6 @@ Partial Public Class FrmConfiguration
     Private Function CheckInputModifiedSpdX() As Integer
         Dim ret As Integer = 9
         Try
-            Dim buff As Integer
-            buff = Spd1SplitLengthX
             If ((Integer.Parse(TxtSpd1SplitLengthX.Text.Replace(",", "")) <> Spd1SplitLengthX)) Then
                 ret = 0
                 Exit Try

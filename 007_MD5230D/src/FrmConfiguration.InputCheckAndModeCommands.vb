@@ -324,7 +324,6 @@ Partial Public Class FrmConfiguration
 
             ' Entries are added in the order written here: B and C go in before 9 and A.
             CmbItem = CmbModStepOutDetectionX.SelectedItem
-            Dim aa As String = CStr(Globals.ModStepOutDetectionX)
             values.NoParam1 = "B"
             values.Values = CmbItem.Id
             ReDim Preserve Globals.gConfigurationCommands(mCommandCount)
@@ -332,7 +331,6 @@ Partial Public Class FrmConfiguration
             mCommandCount = mCommandCount + 1
 
             CmbItem = CmbModStepOutDetectingTimingX.SelectedItem
-            Dim bb As String = CStr(Globals.ModStepOutDetectionX)
             values.NoParam1 = "C"
             values.Values = CmbItem.Id
             result = createCmd.CreateCommandConfiguration(values)
