@@ -85,7 +85,7 @@ Public Class MD5230D_AP_Sample_main
     ':::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::
 
     Private Sub SLP_LogicalPosition_Set(ByVal Data As String)
-        Dim RPos As String
+        Dim RespCode As String
         Dim Unit As Integer = 1
         ' The axis letter is the fifth character, as in the sent "SLP X ...", and a reply with
         ' neither letter re-enables no box. Either result code re-enables the matching box; only
@@ -99,8 +99,8 @@ Public Class MD5230D_AP_Sample_main
 
             If MD5130D_VbStrings.Mid(Data, 5, 1) = CmdXAxis Then
                 ''００：正常終了
-                RPos = MD5130D_VbStrings.Right(Data, 2)
-                If RPos = "00" Then
+                RespCode = MD5130D_VbStrings.Right(Data, 2)
+                If RespCode = "00" Then
                     Me.Txt_SLP_PositionX.Enabled = True
                     Console.WriteLine("正常応答が返ってきた。:" & Data)
                 Else
@@ -109,8 +109,8 @@ Public Class MD5230D_AP_Sample_main
                 End If
             ElseIf MD5130D_VbStrings.Mid(Data, 5, 1) = CmdYAxis Then
                 ''００：正常終了
-                RPos = MD5130D_VbStrings.Right(Data, 2)
-                If RPos = "00" Then
+                RespCode = MD5130D_VbStrings.Right(Data, 2)
+                If RespCode = "00" Then
                     Me.Txt_SLP_PositionY.Enabled = True
                     Console.WriteLine("正常応答が返ってきた。:" & Data)
                 Else
@@ -142,13 +142,13 @@ Public Class MD5230D_AP_Sample_main
             ' to the next comma, and the Y value from two past "Y" to the end, giving 1,200 and
             ' -300. A reply missing either letter, or a number that fails to parse, leaves both
             ' labels unchanged.
-            Dim pZ As Integer = Data.IndexOf(CmdXAxis, 0)
-            ix = Data.IndexOf(",", pZ + 2)
+            Dim pX As Integer = Data.IndexOf(CmdXAxis, 0)
+            ix = Data.IndexOf(",", pX + 2)
             Dim pY As Integer = Data.IndexOf(CmdYAxis, 0)
             Val1 = 0
             Val2 = 0
-            If pZ <> -1 And pY <> -1 Then
-                Val1 = Long.Parse(Data.Substring(pZ + 2, ix - (pZ + 2)))
+            If pX <> -1 And pY <> -1 Then
+                Val1 = Long.Parse(Data.Substring(pX + 2, ix - (pX + 2)))
                 Val2 = Long.Parse(Data.Substring(pY + 2))
                 Lab_RLP_PositionX.Text = Val1.ToString(FormattingConst)
                 Lab_RLP_PositionY.Text = Val2.ToString(FormattingConst)
@@ -196,7 +196,7 @@ Public Class MD5230D_AP_Sample_main
         Dim name As String
         Dim ix, i As Integer
         Dim npos As Integer
-        Dim UName As String = ""
+        Dim ComNo As String = ""
 
         Try
             'PortNo
@@ -215,9 +215,9 @@ Public Class MD5230D_AP_Sample_main
                 npos = name.IndexOf(ComName)
                 If npos > -1 Then
                     '名前からＩＤを取得する。
-                    UName = MD5130D_VbStrings.Mid(MD5130D_VbStrings.Mid(name, 1, name.Length - 1), name.IndexOf("COM", 68) + 1)
-                    gUnit(i).ComNo = UName
-                    gUnit(i).gSerialPort = New SerialPort(UName)  ' メモリ確保処理。　型名に NEW つける
+                    ComNo = MD5130D_VbStrings.Mid(MD5130D_VbStrings.Mid(name, 1, name.Length - 1), name.IndexOf("COM", 68) + 1)
+                    gUnit(i).ComNo = ComNo
+                    gUnit(i).gSerialPort = New SerialPort(ComNo)  ' メモリ確保処理。　型名に NEW つける
                     If i = 1 Then '最初はデバイス１対象
                         ' Only unit 1 gets the receive handler, and StartOnDataReceivedDev1 only
                         ' looks up unit 1.
@@ -358,7 +358,7 @@ Public Class MD5230D_AP_Sample_main
     Private Sub Btn_Wrt_SLP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Wrt_SLP.Click
         Dim Command As String
         Dim g As New MD5130D_ComPort
-        Dim Dataz1 As Long = 0
+        Dim Datax1 As Long = 0
         Dim Datay1 As Long = 0
         Dim Unit As Integer = 1
 
@@ -380,7 +380,7 @@ Public Class MD5230D_AP_Sample_main
         '１　ｘ (0 to 999999999999)0 ～ 9999999999999
 
         Try
-            Dataz1 = Long.Parse(Me.Txt_SLP_PositionX.Text.Replace(",", ""))
+            Datax1 = Long.Parse(Me.Txt_SLP_PositionX.Text.Replace(",", ""))
             ' Both values are parsed before anything is disabled or sent, so a non-numeric or
             ' empty entry, including an empty Y box, throws here and only shows the message.
             Datay1 = Long.Parse(Me.Txt_SLP_PositionY.Text.Replace(",", ""))
@@ -394,7 +394,7 @@ Public Class MD5230D_AP_Sample_main
 
             ' MaxLength 13 limits typing only; the reformatted text can be longer once separators
             ' are added.
-            Me.Txt_SLP_PositionX.Text = Dataz1.ToString(FormattingConst)
+            Me.Txt_SLP_PositionX.Text = Datax1.ToString(FormattingConst)
             Me.Txt_SLP_PositionY.Text = Datay1.ToString(FormattingConst)
             Exit Try
         Catch syserror As UnauthorizedAccessException
