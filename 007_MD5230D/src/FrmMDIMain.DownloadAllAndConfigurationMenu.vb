@@ -496,16 +496,12 @@ Partial Public Class FrmMDIMain
             Me.TsmiUpload.Enabled = True
             Me.TsmiDowmload.Enabled = True
 
-            '#2384
             Me.TsmiShipmentState.Enabled = True
 
-            '#2386
             Me.TsmiProgramClear.Enabled = True
 
-            '#2387
             Me.TsmiConfigrationClear.Enabled = True
 
-            '#2388
             If gDriveFlg = True OrElse gProgramExecFlg = True Then
                 ' Factory setting stays disabled while gDriveFlg or gProgramExecFlg is set. The
                 ' running branch below does not touch it, so this choice stands in both branches.

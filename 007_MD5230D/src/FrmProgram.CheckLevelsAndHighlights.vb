@@ -217,7 +217,7 @@ Partial Public Class FrmProgram
                             err.Col = LabelIndex
                             Exit For
                         End If
-                    ElseIf rtn = "RET" Then     '//G4.11.T5 Add
+                    ElseIf rtn = "RET" Then
                         If cnt > 0 Then
                             err.No = 564 '//CHECK_STATUS_TABLE[564] = "Repレベル数はL3までです";
                             err.Row = i
@@ -424,9 +424,9 @@ Partial Public Class FrmProgram
         Return err
     End Function
 
-    '//AR040 ラベル単位のREPカウントとREDカウントを計算する様に変更 AR040 2019/07/10
+    'ラベル単位のREPカウントとREDカウントを計算する
     ''' <summary>
-    ''' ラベル毎のREPカウント数とREDカウント数が一致しない場合にエラーとする　//AR040
+    ''' ラベル毎のREPカウント数とREDカウント数が一致しない場合にエラーとする
     ''' </summary>
     Private Function CheckLabelRepRedCount(ByVal Axis As String, ByVal t As DataTable) As ErrorInfo
         ' Makes two checks. Within each firm label block the REP and RED counts must match. Across
@@ -663,7 +663,6 @@ Partial Public Class FrmProgram
         Dim ret As Integer
 
         Try
-            '//RSL240 シーケンスコマンド メモリリニューアル
             Data.Mode = "SET" '## MD512シーケンス対応 START
             'セット情報
             Data.Axis1 = Axis
@@ -683,14 +682,13 @@ Partial Public Class FrmProgram
                     gProgramCommandsX(mCommandCount) = Cmd.CreateCommandProgram(Data) & " " & Convert.ToString(SumData, 16)
                     Console.WriteLine("Cmd:" & gProgramCommandsX(mCommandCount))
                 Else
-                    '//F4.4.11 メモリ最大数切り替え追加 2012/09/11 6.0
                     ret = PFrmJogStatus.GetUnitSubVersion()
 
                     ' Despite its name, MemoryMaxCount is compared with the unit sub version. " F"
                     ' is appended only on the X axis in non-COMP mode, when that version is at
                     ' least 20 and a program file name is shown.
-                    If ret >= MemoryMaxCount Then    '//F4.4.11 6.0 Add
-                        '//F4.4.11 GYS-20120913-001 プログラム名をSET命令に表示 2012/09/13 6.0
+                    If ret >= MemoryMaxCount Then
+                        'プログラム名をSET命令に表示
                         gUnitProgramName = LblPrg_FileName.Text()
                         If gUnitProgramName <> "" Then
                             'SET命令にF命令を付加する

@@ -93,7 +93,7 @@ Partial Public Class FrmProgram
                     End If
 
                     If Axis = "X" Then
-                        '設定したファームウエアバージョンに対応    'ID_4018
+                        '設定したファームウエアバージョンに対応
                         Dim prgUnitSubVer As Integer = PFrmJogStatus.GetUnitSubVersion()
                         ' For X from sub version 20 on, the row number sent is one lower when the
                         ' file name box is not empty. Example: with mCommandCount 5 this gives
@@ -195,7 +195,7 @@ Partial Public Class FrmProgram
 
 
                     If Axis = "X" Then
-                        '設定したファームウエアバージョンに対応    'ID_4018
+                        '設定したファームウエアバージョンに対応
                         Dim prgUnitSubVer As Integer = PFrmJogStatus.GetUnitSubVersion()
                         If (prgUnitSubVer >= 20) Then   'Ver1.20以前は無条件に最終行の番号+1でSaveしていた
                             gUnitProgramName = LblPrg_FileName.Text
@@ -331,7 +331,7 @@ Partial Public Class FrmProgram
                     End If
 
                     If Axis = "X" Then
-                        '設定したファームウエアバージョンに対応    'ID_4018
+                        '設定したファームウエアバージョンに対応
                         Dim prgUnitSubVer As Integer = PFrmJogStatus.GetUnitSubVersion()
                         If (prgUnitSubVer >= 20) Then   'Ver1.20以前は無条件に最終行の番号+1でSaveしていた
                             gUnitProgramName = LblPrg_FileName.Text

@@ -352,7 +352,6 @@ Partial Public Class FrmProgram
                 '切り離したConfigurationウインドウがテンポラリのParamをもっているので
                 '条件を設定してから実行
                 If FileOpen(1) = True Then
-                    '2023/04/03 is0463 【改善要求】PRG54 機械値指令 040
                     '*      *新仕様*
                     PFrmJogStatus.RegenerationProgramConfigParameter(0)
 
