@@ -716,7 +716,7 @@ Public Class MD5230D_AP_Sample_main
         Dim I_XPos As Long
         Dim I_YPos As Long
         Dim I_Xstr As Integer
-        Dim I_Ystr As Integer
+        Dim I_Xend As Integer
 
         Try
             ' The X value starts two characters after "X" (the letter plus one separator) and ends
@@ -724,14 +724,14 @@ Public Class MD5230D_AP_Sample_main
             ' to the end. Example: with "X" at 4 and the comma at 10, the X value is Substring(6,
             ' 4).
             I_Xstr = Data.IndexOf(CmdXAxis, 0)
-            I_Ystr = Data.IndexOf(",", I_Xstr + 2)
+            I_Xend = Data.IndexOf(",", I_Xstr + 2)
             Dim I_Yfir As Integer = Data.IndexOf(CmdYAxis, 0)
             I_XPos = 0
             I_YPos = 0
             ' If either letter is missing, both labels keep their old text. A value that
             ' Long.Parse rejects is only logged.
             If Not I_Xstr = -1 And Not I_Yfir = -1 Then
-                I_XPos = Long.Parse(Data.Substring(I_Xstr + 2, I_Ystr - (I_Xstr + 2)))
+                I_XPos = Long.Parse(Data.Substring(I_Xstr + 2, I_Xend - (I_Xstr + 2)))
                 I_YPos = Long.Parse(Data.Substring(I_Yfir + 2))
                 ' "#,0" shows 1234567 as "1,234,567" and -50 as "-50".
                 Lab_RLP_X.Text = I_XPos.ToString(FormattingConst)
