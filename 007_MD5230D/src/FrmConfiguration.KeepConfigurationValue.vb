@@ -177,11 +177,6 @@ Partial Public Class FrmConfiguration
     ''' </summary>
     Private Sub KeepConfigurationValueSpeedX()
 
-        ' These constants are compared with the mode combo's Id. They decide which time boxes are
-        ' read.
-        Const CST_SPEED_PROFILE_ACCELERATION_INCREASE_MODE As Integer = 1
-        Const CST_SPEED_PROFILE_CONSTANT_ACCELERATION_DECELERATION_MODE As Integer = 4
-
         Dim IntDriveSpeed As Integer = 0
         Dim IntAccelerationTime As Integer = 0
         Dim IntDecelerationTime As Integer = 0
@@ -204,7 +199,7 @@ Partial Public Class FrmConfiguration
             Dsd1DriveSpeedX = IntDriveSpeed
 
             ' In mode 1 the acceleration time box is ignored and 1 is stored.
-            If Short.Parse(ht.Id) = CST_SPEED_PROFILE_ACCELERATION_INCREASE_MODE Then
+            If Short.Parse(ht.Id) = SharedEnum.SpeedMode.Constant Then
                 IntAccelerationTime = 1
             Else
                 If TxtDsd1AccelerationTimeX.Text <> "" Then
@@ -217,7 +212,7 @@ Partial Public Class FrmConfiguration
             Dsd1AccelerationTimeX = IntAccelerationTime
 
             ' The deceleration time box is read only in mode 4. Every other mode stores 1.
-            If Short.Parse(ht.Id) = CST_SPEED_PROFILE_CONSTANT_ACCELERATION_DECELERATION_MODE Then
+            If Short.Parse(ht.Id) = SharedEnum.SpeedMode.Trapezoid3 Then
                 If TxtDsd1DecelerationTimeX.Text <> "" Then
                     IntDecelerationTime = Integer.Parse(TxtDsd1DecelerationTimeX.Text.Replace(",", ""))
                 Else
@@ -248,7 +243,7 @@ Partial Public Class FrmConfiguration
             End If
             Dsd2DriveSpeedX = IntDriveSpeed
 
-            If Short.Parse(ht.Id) = CST_SPEED_PROFILE_ACCELERATION_INCREASE_MODE Then
+            If Short.Parse(ht.Id) = SharedEnum.SpeedMode.Constant Then
                 IntAccelerationTime = 1
             Else
                 If TxtDsd2AccelerationTimeX.Text <> "" Then
@@ -259,7 +254,7 @@ Partial Public Class FrmConfiguration
             End If
             Dsd2AccelerationTimeX = IntAccelerationTime
 
-            If Short.Parse(ht.Id) = CST_SPEED_PROFILE_CONSTANT_ACCELERATION_DECELERATION_MODE Then
+            If Short.Parse(ht.Id) = SharedEnum.SpeedMode.Trapezoid3 Then
                 If TxtDsd2DecelerationTimeX.Text <> "" Then
                     IntDecelerationTime = Integer.Parse(TxtDsd2DecelerationTimeX.Text.Replace(",", ""))
                 Else
@@ -288,7 +283,7 @@ Partial Public Class FrmConfiguration
             End If
             Dsd3DriveSpeedX = IntDriveSpeed
 
-            If Short.Parse(ht.Id) = CST_SPEED_PROFILE_ACCELERATION_INCREASE_MODE Then
+            If Short.Parse(ht.Id) = SharedEnum.SpeedMode.Constant Then
                 IntAccelerationTime = 1
             Else
                 If TxtDsd3AccelerationTimeX.Text <> "" Then
@@ -299,7 +294,7 @@ Partial Public Class FrmConfiguration
             End If
             Dsd3AccelerationTimeX = IntAccelerationTime
 
-            If Short.Parse(ht.Id) = CST_SPEED_PROFILE_CONSTANT_ACCELERATION_DECELERATION_MODE Then
+            If Short.Parse(ht.Id) = SharedEnum.SpeedMode.Trapezoid3 Then
                 If TxtDsd3DecelerationTimeX.Text <> "" Then
                     IntDecelerationTime = Integer.Parse(TxtDsd3DecelerationTimeX.Text.Replace(",", ""))
                 Else
@@ -326,7 +321,7 @@ Partial Public Class FrmConfiguration
             End If
             Dsd4DriveSpeedX = IntDriveSpeed
 
-            If Short.Parse(ht.Id) = CST_SPEED_PROFILE_ACCELERATION_INCREASE_MODE Then
+            If Short.Parse(ht.Id) = SharedEnum.SpeedMode.Constant Then
                 IntAccelerationTime = 1
             Else
                 If TxtDsd4AccelerationTimeX.Text <> "" Then
@@ -337,7 +332,7 @@ Partial Public Class FrmConfiguration
             End If
             Dsd4AccelerationTimeX = IntAccelerationTime
 
-            If Short.Parse(ht.Id) = CST_SPEED_PROFILE_CONSTANT_ACCELERATION_DECELERATION_MODE Then
+            If Short.Parse(ht.Id) = SharedEnum.SpeedMode.Trapezoid3 Then
                 If TxtDsd4DecelerationTimeX.Text <> "" Then
                     IntDecelerationTime = Integer.Parse(TxtDsd4DecelerationTimeX.Text.Replace(",", ""))
                 Else
@@ -369,9 +364,6 @@ Partial Public Class FrmConfiguration
     ''' </summary>
     Private Sub KeepConfigurationValueSpeedY()
 
-        Const CST_SPEED_PROFILE_ACCELERATION_INCREASE_MODE As Integer = 1
-        Const CST_SPEED_PROFILE_CONSTANT_ACCELERATION_DECELERATION_MODE As Integer = 4
-
         Dim IntDriveSpeed As Integer = 0
         Dim IntAccelerationTime As Integer = 0
         Dim IntDecelerationTime As Integer = 0
@@ -391,7 +383,7 @@ Partial Public Class FrmConfiguration
             End If
             Dsd1DriveSpeedY = IntDriveSpeed
 
-            If Short.Parse(ht.Id) = CST_SPEED_PROFILE_ACCELERATION_INCREASE_MODE Then
+            If Short.Parse(ht.Id) = SharedEnum.SpeedMode.Constant Then
                 IntAccelerationTime = 1
             Else
                 If TxtDsd1AccelerationTimeY.Text <> "" Then
@@ -402,7 +394,7 @@ Partial Public Class FrmConfiguration
             End If
             Dsd1AccelerationTimeY = IntAccelerationTime
 
-            If Short.Parse(ht.Id) = CST_SPEED_PROFILE_CONSTANT_ACCELERATION_DECELERATION_MODE Then
+            If Short.Parse(ht.Id) = SharedEnum.SpeedMode.Trapezoid3 Then
                 If TxtDsd1DecelerationTimeY.Text <> "" Then
                     IntDecelerationTime = Integer.Parse(TxtDsd1DecelerationTimeY.Text.Replace(",", ""))
                 Else
@@ -430,7 +422,7 @@ Partial Public Class FrmConfiguration
             End If
             Dsd2DriveSpeedY = IntDriveSpeed
 
-            If Short.Parse(ht.Id) = CST_SPEED_PROFILE_ACCELERATION_INCREASE_MODE Then
+            If Short.Parse(ht.Id) = SharedEnum.SpeedMode.Constant Then
                 IntAccelerationTime = 1
             Else
                 If TxtDsd2AccelerationTimeY.Text <> "" Then
@@ -441,7 +433,7 @@ Partial Public Class FrmConfiguration
             End If
             Dsd2AccelerationTimeY = IntAccelerationTime
 
-            If Short.Parse(ht.Id) = CST_SPEED_PROFILE_CONSTANT_ACCELERATION_DECELERATION_MODE Then
+            If Short.Parse(ht.Id) = SharedEnum.SpeedMode.Trapezoid3 Then
                 If TxtDsd2DecelerationTimeY.Text <> "" Then
                     IntDecelerationTime = Integer.Parse(TxtDsd2DecelerationTimeY.Text.Replace(",", ""))
                 Else
@@ -467,7 +459,7 @@ Partial Public Class FrmConfiguration
             End If
             Dsd3DriveSpeedY = IntDriveSpeed
 
-            If Short.Parse(ht.Id) = CST_SPEED_PROFILE_ACCELERATION_INCREASE_MODE Then
+            If Short.Parse(ht.Id) = SharedEnum.SpeedMode.Constant Then
                 IntAccelerationTime = 1
             Else
                 If TxtDsd3AccelerationTimeY.Text <> "" Then
@@ -478,7 +470,7 @@ Partial Public Class FrmConfiguration
             End If
             Dsd3AccelerationTimeY = IntAccelerationTime
 
-            If Short.Parse(ht.Id) = CST_SPEED_PROFILE_CONSTANT_ACCELERATION_DECELERATION_MODE Then
+            If Short.Parse(ht.Id) = SharedEnum.SpeedMode.Trapezoid3 Then
                 If TxtDsd3DecelerationTimeY.Text <> "" Then
                     IntDecelerationTime = Integer.Parse(TxtDsd3DecelerationTimeY.Text.Replace(",", ""))
                 Else
@@ -504,7 +496,7 @@ Partial Public Class FrmConfiguration
             End If
             Dsd4DriveSpeedY = IntDriveSpeed
 
-            If Short.Parse(ht.Id) = CST_SPEED_PROFILE_ACCELERATION_INCREASE_MODE Then
+            If Short.Parse(ht.Id) = SharedEnum.SpeedMode.Constant Then
                 IntAccelerationTime = 1
             Else
                 If TxtDsd4AccelerationTimeY.Text <> "" Then
@@ -515,7 +507,7 @@ Partial Public Class FrmConfiguration
             End If
             Dsd4AccelerationTimeY = IntAccelerationTime
 
-            If Short.Parse(ht.Id) = CST_SPEED_PROFILE_CONSTANT_ACCELERATION_DECELERATION_MODE Then
+            If Short.Parse(ht.Id) = SharedEnum.SpeedMode.Trapezoid3 Then
                 If TxtDsd4DecelerationTimeY.Text <> "" Then
                     IntDecelerationTime = Integer.Parse(TxtDsd4DecelerationTimeY.Text.Replace(",", ""))
                 Else
