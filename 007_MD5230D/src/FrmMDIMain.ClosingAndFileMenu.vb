@@ -313,7 +313,7 @@ Partial Public Class FrmMDIMain
             Dim subversion As Integer = mFrmJogStatus.GetUnitSubVersion()
             ' Units reporting subversion 20 or higher get the command with a trailing " F". Older
             ' units get "PRG GET X".
-            If subversion >= 20 Then
+            If subversion >= SharedEnum.UnitVersionModelType.UnitPrgFileNameRegistrationVersion Then
                 beginUploadStr = "PRG GET X F"
             Else
                 beginUploadStr = "PRG GET X"

@@ -268,7 +268,7 @@ Partial Public Class FrmMDIMain
                 Dim ret1 As Integer = mFrmJogStatus.GetUnitSubVersion()
                 ' Units below sub-version 20 get no SET F line, though the name length check above
                 ' still applies to them.
-                If ret1 >= 20 Then
+                If ret1 >= SharedEnum.UnitVersionModelType.UnitPrgFileNameRegistrationVersion Then
                     'UNIT NAME設定
                     gUnitProgramName = mFrmProgram.LblPrg_FileName.Text
                     'UNIT NAME[XX]

@@ -211,7 +211,7 @@ Partial Public Class FrmMDIMain
                 RtnVer = mFrmJogStatus.GetUnitSubVersion()
 
                 ' SET F: Insert at beginning of program
-                If RtnVer >= 20 Then
+                If RtnVer >= SharedEnum.UnitVersionModelType.UnitPrgFileNameRegistrationVersion Then
                     gUnitProgramName = mFrmProgram.LblPrg_FileName.Text '2022.1.24 display program name bug
                     If gUnitProgramName <> "" Then
                         gProgramCommandsX(mFrmProgram.mCommandCount) = "SET F :" & gUnitProgramName

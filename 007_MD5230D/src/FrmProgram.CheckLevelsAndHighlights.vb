@@ -684,10 +684,7 @@ Partial Public Class FrmProgram
                 Else
                     ret = PFrmJogStatus.GetUnitSubVersion()
 
-                    ' Despite its name, MemoryMaxCount is compared with the unit sub version. " F"
-                    ' is appended only on the X axis in non-COMP mode, when that version is at
-                    ' least 20 and a program file name is shown.
-                    If ret >= MemoryMaxCount Then
+                    If ret >= SharedEnum.UnitVersionModelType.UnitPrgFileNameRegistrationVersion Then
                         'プログラム名をSET命令に表示
                         gUnitProgramName = LblPrg_FileName.Text()
                         If gUnitProgramName <> "" Then

@@ -373,9 +373,8 @@ CONFIRM_SAVE:
     Private Sub ChkModeRun_Click(sender As Object, e As EventArgs) Handles ChkModeRun.Click
 
         ' 複数のアプリケーションが起動している場合は、ボタンを無効にする
-        If ComPort.CheckActionConditions(MemoryMaxCount) Then
-            ' The check uses MemoryMaxCount (20) as its limit. When it returns True the mode is
-            ' not changed.
+        If ComPort.CheckActionConditions(SharedEnum.ActionContition.NoConnect) Then
+            ' True when the unit is not connected; the mode is then not changed.
             Exit Sub
         End If
 
@@ -550,7 +549,7 @@ CONFIRM_SAVE:
         Dim ICreateCommand_Form As ICreateCommandCommunication = New CreateCommand()
 
         ' 複数のアプリケーションが起動している場合は、ボタンを無効にする
-        If ComPort.CheckActionConditions(MemoryMaxCount) Then
+        If ComPort.CheckActionConditions(SharedEnum.ActionContition.NoConnect) Then
             Exit Sub
         End If
 

@@ -99,7 +99,7 @@ Partial Public Class FrmProgram
                         ' file name box is not empty. Example: with mCommandCount 5 this gives
                         ' "003" with a name and "004" without. The box text is also copied into
                         ' gUnitProgramName on every row.
-                        If (prgUnitSubVer >= 20) Then   'Ver1.20以前は無条件に最終行の番号+1でSaveしていた
+                        If (prgUnitSubVer >= SharedEnum.UnitVersionModelType.UnitPrgFileNameRegistrationVersion) Then   'Ver1.20以前は無条件に最終行の番号+1でSaveしていた
                             gUnitProgramName = LblPrg_FileName.Text
 
                             If gUnitProgramName <> "" Then
@@ -197,7 +197,7 @@ Partial Public Class FrmProgram
                     If Axis = "X" Then
                         '設定したファームウエアバージョンに対応
                         Dim prgUnitSubVer As Integer = PFrmJogStatus.GetUnitSubVersion()
-                        If (prgUnitSubVer >= 20) Then   'Ver1.20以前は無条件に最終行の番号+1でSaveしていた
+                        If (prgUnitSubVer >= SharedEnum.UnitVersionModelType.UnitPrgFileNameRegistrationVersion) Then   'Ver1.20以前は無条件に最終行の番号+1でSaveしていた
                             gUnitProgramName = LblPrg_FileName.Text
 
                             If gUnitProgramName <> "" Then
@@ -333,7 +333,7 @@ Partial Public Class FrmProgram
                     If Axis = "X" Then
                         '設定したファームウエアバージョンに対応
                         Dim prgUnitSubVer As Integer = PFrmJogStatus.GetUnitSubVersion()
-                        If (prgUnitSubVer >= 20) Then   'Ver1.20以前は無条件に最終行の番号+1でSaveしていた
+                        If (prgUnitSubVer >= SharedEnum.UnitVersionModelType.UnitPrgFileNameRegistrationVersion) Then   'Ver1.20以前は無条件に最終行の番号+1でSaveしていた
                             gUnitProgramName = LblPrg_FileName.Text
 
                             If gUnitProgramName <> "" Then

@@ -103,10 +103,7 @@ Partial Public Class FrmProgram
 
             'ユニットのコマンドバージョン取得
             Dim unitsubVer As Integer = PFrmJogStatus.GetUnitSubVersion()
-            ' MemoryMaxCount (20) doubles as the unit sub-version threshold. At 20 or above, the
-            ' download adds a "SET F :" name row and the upload asks with "PRG GET X F". Changing
-            ' the row limit therefore also moves this threshold.
-            If unitsubVer >= MemoryMaxCount Then
+            If unitsubVer >= SharedEnum.UnitVersionModelType.UnitPrgFileNameRegistrationVersion Then
                 'プログラム名保持、追加
                 Globals.gUnitProgramName = LblPrg_FileName.Text
                 ' An empty file name adds no "SET F :" row, and mCommandCount stays where it was.
@@ -246,7 +243,7 @@ Partial Public Class FrmProgram
             'ユニットのコマンドバージョン取得
             Dim unitsubVer As Integer = PFrmJogStatus.GetUnitSubVersion()
 
-            If unitsubVer >= MemoryMaxCount Then
+            If unitsubVer >= SharedEnum.UnitVersionModelType.UnitPrgFileNameRegistrationVersion Then
                 Command = "PRG GET X F"
             Else
                 Command = "PRG GET X"
