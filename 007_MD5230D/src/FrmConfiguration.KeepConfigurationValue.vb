@@ -52,50 +52,50 @@ Partial Public Class FrmConfiguration
     Private Sub KeepConfigurationValueModX()
 
         Try
-            Dim ht As MyComboBoxItem
+            Dim selectedItem As MyComboBoxItem
 
             ' With no selection, SelectedItem is Nothing and reading Id throws. The remaining X
             ' mode settings are then left unchanged.
-            ht = CmbModRunCurrentX.SelectedItem
+            selectedItem = CmbModRunCurrentX.SelectedItem
             ' Id goes through ToString before Short.Parse. A non-numeric Id, or one outside
             ' -32768..32767, throws.
-            ModRunCurrentX = Short.Parse(ht.Id.ToString())
+            ModRunCurrentX = Short.Parse(selectedItem.Id.ToString())
 
-            ht = CmbModRestCurrentX.SelectedItem
-            ModRestCurrentX = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbModRestCurrentX.SelectedItem
+            ModRestCurrentX = Short.Parse(selectedItem.Id.ToString())
 
-            ht = CmbModStepResolutionX.SelectedItem
-            ModStepResolutionX = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbModStepResolutionX.SelectedItem
+            ModStepResolutionX = Short.Parse(selectedItem.Id.ToString())
 
-            ht = CmbModAutoCurrentReductionX.SelectedItem
-            ModAutoCurrentReductionX = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbModAutoCurrentReductionX.SelectedItem
+            ModAutoCurrentReductionX = Short.Parse(selectedItem.Id.ToString())
 
-            ht = CmbModHardwareLimitStopModeX.SelectedItem
-            ModHardwareLimitStopModeX = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbModHardwareLimitStopModeX.SelectedItem
+            ModHardwareLimitStopModeX = Short.Parse(selectedItem.Id.ToString())
 
-            ht = CmbModHardwareLimitActiveLevelX.SelectedItem
-            ModHardwareLimitActiveLevelX = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbModHardwareLimitActiveLevelX.SelectedItem
+            ModHardwareLimitActiveLevelX = Short.Parse(selectedItem.Id.ToString())
 
-            ht = CmbModSoftwareLimitEnableX.SelectedItem
-            ModSoftwareLimitEnableX = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbModSoftwareLimitEnableX.SelectedItem
+            ModSoftwareLimitEnableX = Short.Parse(selectedItem.Id.ToString())
 
-            ht = CmbModSoftwareLimitStopModeX.SelectedItem
-            ModSoftwareLimitStopModeX = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbModSoftwareLimitStopModeX.SelectedItem
+            ModSoftwareLimitStopModeX = Short.Parse(selectedItem.Id.ToString())
 
-            ht = CmbModEndPulseX.SelectedItem
-            ModEndPulseX = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbModEndPulseX.SelectedItem
+            ModEndPulseX = Short.Parse(selectedItem.Id.ToString())
 
-            ht = CmbModStepOutDetectionX.SelectedItem
-            ModStepOutDetectionX = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbModStepOutDetectionX.SelectedItem
+            ModStepOutDetectionX = Short.Parse(selectedItem.Id.ToString())
 
-            ht = CmbModStepOutDetectingTimingX.SelectedItem
-            ModStepOutDetectingTimingX = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbModStepOutDetectingTimingX.SelectedItem
+            ModStepOutDetectingTimingX = Short.Parse(selectedItem.Id.ToString())
 
-            ht = CmbModPowerOnHomeSearchStartX.SelectedItem
-            ModPowerOnHomeSearchStartX = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbModPowerOnHomeSearchStartX.SelectedItem
+            ModPowerOnHomeSearchStartX = Short.Parse(selectedItem.Id.ToString())
 
-            ht = CmbModPowerOnProgramStartX.SelectedItem
-            ModPowerOnProgramStartX = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbModPowerOnProgramStartX.SelectedItem
+            ModPowerOnProgramStartX = Short.Parse(selectedItem.Id.ToString())
 
 
         Catch ex As Exception
@@ -119,46 +119,46 @@ Partial Public Class FrmConfiguration
             ' called directly.
             If gExecMode = 1 Then Exit Sub
 
-            Dim ht As MyComboBoxItem
+            Dim selectedItem As MyComboBoxItem
 
-            ht = CmbModRunCurrentY.SelectedItem
-            ModRunCurrentY = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbModRunCurrentY.SelectedItem
+            ModRunCurrentY = Short.Parse(selectedItem.Id.ToString())
 
-            ht = CmbModRestCurrentY.SelectedItem
-            ModRestCurrentY = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbModRestCurrentY.SelectedItem
+            ModRestCurrentY = Short.Parse(selectedItem.Id.ToString())
 
-            ht = CmbModStepResolutionY.SelectedItem
-            ModStepResolutionY = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbModStepResolutionY.SelectedItem
+            ModStepResolutionY = Short.Parse(selectedItem.Id.ToString())
 
-            ht = CmbModAutoCurrentReductionY.SelectedItem
-            ModAutoCurrentReductionY = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbModAutoCurrentReductionY.SelectedItem
+            ModAutoCurrentReductionY = Short.Parse(selectedItem.Id.ToString())
 
-            ht = CmbModHardwareLimitStopModeY.SelectedItem
-            ModHardwareLimitStopModeY = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbModHardwareLimitStopModeY.SelectedItem
+            ModHardwareLimitStopModeY = Short.Parse(selectedItem.Id.ToString())
 
-            ht = CmbModHardwareLimitActiveLevelY.SelectedItem
-            ModHardwareLimitActiveLevelY = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbModHardwareLimitActiveLevelY.SelectedItem
+            ModHardwareLimitActiveLevelY = Short.Parse(selectedItem.Id.ToString())
 
-            ht = CmbModSoftwareLimitEnableY.SelectedItem
-            ModSoftwareLimitEnableY = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbModSoftwareLimitEnableY.SelectedItem
+            ModSoftwareLimitEnableY = Short.Parse(selectedItem.Id.ToString())
 
-            ht = CmbModSoftwareLimitStopModeY.SelectedItem
-            ModSoftwareLimitStopModeY = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbModSoftwareLimitStopModeY.SelectedItem
+            ModSoftwareLimitStopModeY = Short.Parse(selectedItem.Id.ToString())
 
-            ht = CmbModEndPulseY.SelectedItem
-            ModEndPulseY = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbModEndPulseY.SelectedItem
+            ModEndPulseY = Short.Parse(selectedItem.Id.ToString())
 
-            ht = CmbModStepOutDetectionY.SelectedItem
-            ModStepOutDetectionY = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbModStepOutDetectionY.SelectedItem
+            ModStepOutDetectionY = Short.Parse(selectedItem.Id.ToString())
 
-            ht = CmbModStepOutDetectingTimingY.SelectedItem
-            ModStepOutDetectingTimingY = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbModStepOutDetectingTimingY.SelectedItem
+            ModStepOutDetectingTimingY = Short.Parse(selectedItem.Id.ToString())
 
-            ht = CmbModPowerOnHomeSearchStartY.SelectedItem
-            ModPowerOnHomeSearchStartY = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbModPowerOnHomeSearchStartY.SelectedItem
+            ModPowerOnHomeSearchStartY = Short.Parse(selectedItem.Id.ToString())
 
-            ht = CmbModPowerOnProgramStartY.SelectedItem
-            ModPowerOnProgramStartY = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbModPowerOnProgramStartY.SelectedItem
+            ModPowerOnProgramStartY = Short.Parse(selectedItem.Id.ToString())
 
         Catch ex As Exception
 
@@ -185,9 +185,9 @@ Partial Public Class FrmConfiguration
 
             '[ DSD1 Mode X ]
             IntDriveSpeed = 0
-            Dim ht As MyComboBoxItem
-            ht = CmbDsd1ModeX.SelectedItem
-            Dsd1ModeX = Short.Parse(ht.Id.ToString())
+            Dim selectedItem As MyComboBoxItem
+            selectedItem = CmbDsd1ModeX.SelectedItem
+            Dsd1ModeX = Short.Parse(selectedItem.Id.ToString())
 
             ' The start speed is copied from mDsd1StartSpeedX, not from a text box.
             Dsd1StartSpeedX = mDsd1StartSpeedX
@@ -199,7 +199,7 @@ Partial Public Class FrmConfiguration
             Dsd1DriveSpeedX = IntDriveSpeed
 
             ' In mode 1 the acceleration time box is ignored and 1 is stored.
-            If Short.Parse(ht.Id) = SharedEnum.SpeedMode.Constant Then
+            If Short.Parse(selectedItem.Id) = SharedEnum.SpeedMode.Constant Then
                 IntAccelerationTime = 1
             Else
                 If TxtDsd1AccelerationTimeX.Text <> "" Then
@@ -212,7 +212,7 @@ Partial Public Class FrmConfiguration
             Dsd1AccelerationTimeX = IntAccelerationTime
 
             ' The deceleration time box is read only in mode 4. Every other mode stores 1.
-            If Short.Parse(ht.Id) = SharedEnum.SpeedMode.Trapezoid3 Then
+            If Short.Parse(selectedItem.Id) = SharedEnum.SpeedMode.Trapezoid3 Then
                 If TxtDsd1DecelerationTimeX.Text <> "" Then
                     IntDecelerationTime = Integer.Parse(TxtDsd1DecelerationTimeX.Text.Replace(",", ""))
                 Else
@@ -234,8 +234,8 @@ Partial Public Class FrmConfiguration
             ' IntDriveSpeed was reset to 0 just above. Without that reset, an empty DSD2 drive
             ' speed box would store DSD1's speed. The acceleration and deceleration times need no
             ' reset because every branch assigns them.
-            ht = CmbDsd2ModeX.SelectedItem
-            Dsd2ModeX = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbDsd2ModeX.SelectedItem
+            Dsd2ModeX = Short.Parse(selectedItem.Id.ToString())
 
             Dsd2StartSpeedX = mDsd2StartSpeedX
             If TxtDsd2DriveSpeedX.Text <> "" Then
@@ -243,7 +243,7 @@ Partial Public Class FrmConfiguration
             End If
             Dsd2DriveSpeedX = IntDriveSpeed
 
-            If Short.Parse(ht.Id) = SharedEnum.SpeedMode.Constant Then
+            If Short.Parse(selectedItem.Id) = SharedEnum.SpeedMode.Constant Then
                 IntAccelerationTime = 1
             Else
                 If TxtDsd2AccelerationTimeX.Text <> "" Then
@@ -254,7 +254,7 @@ Partial Public Class FrmConfiguration
             End If
             Dsd2AccelerationTimeX = IntAccelerationTime
 
-            If Short.Parse(ht.Id) = SharedEnum.SpeedMode.Trapezoid3 Then
+            If Short.Parse(selectedItem.Id) = SharedEnum.SpeedMode.Trapezoid3 Then
                 If TxtDsd2DecelerationTimeX.Text <> "" Then
                     IntDecelerationTime = Integer.Parse(TxtDsd2DecelerationTimeX.Text.Replace(",", ""))
                 Else
@@ -274,8 +274,8 @@ Partial Public Class FrmConfiguration
             IntDriveSpeed = 0
             ' Same rules as DSD1: empty drive speed gives 0, mode 1 forces acceleration time 1,
             ' and only mode 4 reads the deceleration time.
-            ht = CmbDsd3ModeX.SelectedItem
-            Dsd3ModeX = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbDsd3ModeX.SelectedItem
+            Dsd3ModeX = Short.Parse(selectedItem.Id.ToString())
 
             Dsd3StartSpeedX = mDsd3StartSpeedX
             If TxtDsd3DriveSpeedX.Text <> "" Then
@@ -283,7 +283,7 @@ Partial Public Class FrmConfiguration
             End If
             Dsd3DriveSpeedX = IntDriveSpeed
 
-            If Short.Parse(ht.Id) = SharedEnum.SpeedMode.Constant Then
+            If Short.Parse(selectedItem.Id) = SharedEnum.SpeedMode.Constant Then
                 IntAccelerationTime = 1
             Else
                 If TxtDsd3AccelerationTimeX.Text <> "" Then
@@ -294,7 +294,7 @@ Partial Public Class FrmConfiguration
             End If
             Dsd3AccelerationTimeX = IntAccelerationTime
 
-            If Short.Parse(ht.Id) = SharedEnum.SpeedMode.Trapezoid3 Then
+            If Short.Parse(selectedItem.Id) = SharedEnum.SpeedMode.Trapezoid3 Then
                 If TxtDsd3DecelerationTimeX.Text <> "" Then
                     IntDecelerationTime = Integer.Parse(TxtDsd3DecelerationTimeX.Text.Replace(",", ""))
                 Else
@@ -312,8 +312,8 @@ Partial Public Class FrmConfiguration
             '[ X DSD4 Mode ]
             IntDriveSpeed = 0
             ' Same rules as DSD1 for the last X profile.
-            ht = CmbDsd4ModeX.SelectedItem
-            Dsd4ModeX = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbDsd4ModeX.SelectedItem
+            Dsd4ModeX = Short.Parse(selectedItem.Id.ToString())
 
             Dsd4StartSpeedX = mDsd4StartSpeedX
             If TxtDsd4DriveSpeedX.Text <> "" Then
@@ -321,7 +321,7 @@ Partial Public Class FrmConfiguration
             End If
             Dsd4DriveSpeedX = IntDriveSpeed
 
-            If Short.Parse(ht.Id) = SharedEnum.SpeedMode.Constant Then
+            If Short.Parse(selectedItem.Id) = SharedEnum.SpeedMode.Constant Then
                 IntAccelerationTime = 1
             Else
                 If TxtDsd4AccelerationTimeX.Text <> "" Then
@@ -332,7 +332,7 @@ Partial Public Class FrmConfiguration
             End If
             Dsd4AccelerationTimeX = IntAccelerationTime
 
-            If Short.Parse(ht.Id) = SharedEnum.SpeedMode.Trapezoid3 Then
+            If Short.Parse(selectedItem.Id) = SharedEnum.SpeedMode.Trapezoid3 Then
                 If TxtDsd4DecelerationTimeX.Text <> "" Then
                     IntDecelerationTime = Integer.Parse(TxtDsd4DecelerationTimeX.Text.Replace(",", ""))
                 Else
@@ -372,10 +372,10 @@ Partial Public Class FrmConfiguration
 
             '[ Y DSD1 Mode ]
             IntDriveSpeed = 0
-            Dim ht As MyComboBoxItem
+            Dim selectedItem As MyComboBoxItem
             ' A missing selection throws here, before any DSD1 Y value is stored.
-            ht = CmbDsd1ModeY.SelectedItem
-            Dsd1ModeY = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbDsd1ModeY.SelectedItem
+            Dsd1ModeY = Short.Parse(selectedItem.Id.ToString())
 
             Dsd1StartSpeedY = mDsd1StartSpeedY
             If TxtDsd1DriveSpeedY.Text <> "" Then
@@ -383,7 +383,7 @@ Partial Public Class FrmConfiguration
             End If
             Dsd1DriveSpeedY = IntDriveSpeed
 
-            If Short.Parse(ht.Id) = SharedEnum.SpeedMode.Constant Then
+            If Short.Parse(selectedItem.Id) = SharedEnum.SpeedMode.Constant Then
                 IntAccelerationTime = 1
             Else
                 If TxtDsd1AccelerationTimeY.Text <> "" Then
@@ -394,7 +394,7 @@ Partial Public Class FrmConfiguration
             End If
             Dsd1AccelerationTimeY = IntAccelerationTime
 
-            If Short.Parse(ht.Id) = SharedEnum.SpeedMode.Trapezoid3 Then
+            If Short.Parse(selectedItem.Id) = SharedEnum.SpeedMode.Trapezoid3 Then
                 If TxtDsd1DecelerationTimeY.Text <> "" Then
                     IntDecelerationTime = Integer.Parse(TxtDsd1DecelerationTimeY.Text.Replace(",", ""))
                 Else
@@ -413,8 +413,8 @@ Partial Public Class FrmConfiguration
             IntDriveSpeed = 0
             ' IntDriveSpeed was reset just above, so an empty box stores 0 rather than DSD1's
             ' speed.
-            ht = CmbDsd2ModeY.SelectedItem
-            Dsd2ModeY = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbDsd2ModeY.SelectedItem
+            Dsd2ModeY = Short.Parse(selectedItem.Id.ToString())
 
             Dsd2StartSpeedY = mDsd2StartSpeedY
             If TxtDsd2DriveSpeedY.Text <> "" Then
@@ -422,7 +422,7 @@ Partial Public Class FrmConfiguration
             End If
             Dsd2DriveSpeedY = IntDriveSpeed
 
-            If Short.Parse(ht.Id) = SharedEnum.SpeedMode.Constant Then
+            If Short.Parse(selectedItem.Id) = SharedEnum.SpeedMode.Constant Then
                 IntAccelerationTime = 1
             Else
                 If TxtDsd2AccelerationTimeY.Text <> "" Then
@@ -433,7 +433,7 @@ Partial Public Class FrmConfiguration
             End If
             Dsd2AccelerationTimeY = IntAccelerationTime
 
-            If Short.Parse(ht.Id) = SharedEnum.SpeedMode.Trapezoid3 Then
+            If Short.Parse(selectedItem.Id) = SharedEnum.SpeedMode.Trapezoid3 Then
                 If TxtDsd2DecelerationTimeY.Text <> "" Then
                     IntDecelerationTime = Integer.Parse(TxtDsd2DecelerationTimeY.Text.Replace(",", ""))
                 Else
@@ -450,8 +450,8 @@ Partial Public Class FrmConfiguration
 
             '[ Y DSD3 Mode ]
             IntDriveSpeed = 0
-            ht = CmbDsd3ModeY.SelectedItem
-            Dsd3ModeY = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbDsd3ModeY.SelectedItem
+            Dsd3ModeY = Short.Parse(selectedItem.Id.ToString())
 
             Dsd3StartSpeedY = mDsd3StartSpeedY
             If TxtDsd3DriveSpeedY.Text <> "" Then
@@ -459,7 +459,7 @@ Partial Public Class FrmConfiguration
             End If
             Dsd3DriveSpeedY = IntDriveSpeed
 
-            If Short.Parse(ht.Id) = SharedEnum.SpeedMode.Constant Then
+            If Short.Parse(selectedItem.Id) = SharedEnum.SpeedMode.Constant Then
                 IntAccelerationTime = 1
             Else
                 If TxtDsd3AccelerationTimeY.Text <> "" Then
@@ -470,7 +470,7 @@ Partial Public Class FrmConfiguration
             End If
             Dsd3AccelerationTimeY = IntAccelerationTime
 
-            If Short.Parse(ht.Id) = SharedEnum.SpeedMode.Trapezoid3 Then
+            If Short.Parse(selectedItem.Id) = SharedEnum.SpeedMode.Trapezoid3 Then
                 If TxtDsd3DecelerationTimeY.Text <> "" Then
                     IntDecelerationTime = Integer.Parse(TxtDsd3DecelerationTimeY.Text.Replace(",", ""))
                 Else
@@ -487,8 +487,8 @@ Partial Public Class FrmConfiguration
 
             '[ Y DSD4 Mode ]
             IntDriveSpeed = 0
-            ht = CmbDsd4ModeY.SelectedItem
-            Dsd4ModeY = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbDsd4ModeY.SelectedItem
+            Dsd4ModeY = Short.Parse(selectedItem.Id.ToString())
 
             Dsd4StartSpeedY = mDsd4StartSpeedY
             If TxtDsd4DriveSpeedY.Text <> "" Then
@@ -496,7 +496,7 @@ Partial Public Class FrmConfiguration
             End If
             Dsd4DriveSpeedY = IntDriveSpeed
 
-            If Short.Parse(ht.Id) = SharedEnum.SpeedMode.Constant Then
+            If Short.Parse(selectedItem.Id) = SharedEnum.SpeedMode.Constant Then
                 IntAccelerationTime = 1
             Else
                 If TxtDsd4AccelerationTimeY.Text <> "" Then
@@ -507,7 +507,7 @@ Partial Public Class FrmConfiguration
             End If
             Dsd4AccelerationTimeY = IntAccelerationTime
 
-            If Short.Parse(ht.Id) = SharedEnum.SpeedMode.Trapezoid3 Then
+            If Short.Parse(selectedItem.Id) = SharedEnum.SpeedMode.Trapezoid3 Then
                 If TxtDsd4DecelerationTimeY.Text <> "" Then
                     IntDecelerationTime = Integer.Parse(TxtDsd4DecelerationTimeY.Text.Replace(",", ""))
                 Else
@@ -723,41 +723,41 @@ Partial Public Class FrmConfiguration
     Private Sub KeepConfigurationValueHomeSearchModeX()
 
         Try
-            Dim ht As MyComboBoxItem
+            Dim selectedItem As MyComboBoxItem
 
-            ht = CmbHomSenserSignalX.SelectedItem
-            HomSenserSignalX = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbHomSenserSignalX.SelectedItem
+            HomSenserSignalX = Short.Parse(selectedItem.Id.ToString())
 
-            ht = CmbHomHomeSignalLevelX.SelectedItem
-            HomHomeSignalLevelX = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbHomHomeSignalLevelX.SelectedItem
+            HomHomeSignalLevelX = Short.Parse(selectedItem.Id.ToString())
 
-            ht = CmbHomZSignalLevelX.SelectedItem
-            HomZSignalLevelX = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbHomZSignalLevelX.SelectedItem
+            HomZSignalLevelX = Short.Parse(selectedItem.Id.ToString())
 
-            ht = CmbHomStep1EnableX.SelectedItem
-            HomStep1EnableX = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbHomStep1EnableX.SelectedItem
+            HomStep1EnableX = Short.Parse(selectedItem.Id.ToString())
 
-            ht = CmbHomStep1DirectionX.SelectedItem
-            HomStep1DirectionX = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbHomStep1DirectionX.SelectedItem
+            HomStep1DirectionX = Short.Parse(selectedItem.Id.ToString())
 
-            ht = CmbHomStep2EnableX.SelectedItem
-            HomStep2EnableX = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbHomStep2EnableX.SelectedItem
+            HomStep2EnableX = Short.Parse(selectedItem.Id.ToString())
 
-            ht = CmbHomStep2DirectionX.SelectedItem
-            HomStep2DirectionX = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbHomStep2DirectionX.SelectedItem
+            HomStep2DirectionX = Short.Parse(selectedItem.Id.ToString())
 
-            ht = CmbHomStep3EnableX.SelectedItem
-            HomStep3EnableX = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbHomStep3EnableX.SelectedItem
+            HomStep3EnableX = Short.Parse(selectedItem.Id.ToString())
 
-            ht = CmbHomStep3DirectionX.SelectedItem
-            HomStep3DirectionX = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbHomStep3DirectionX.SelectedItem
+            HomStep3DirectionX = Short.Parse(selectedItem.Id.ToString())
 
             ' Step 4 reads only an enable setting. No direction is read for it here.
-            ht = CmbHomStep4EnableX.SelectedItem
-            HomStep4EnableX = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbHomStep4EnableX.SelectedItem
+            HomStep4EnableX = Short.Parse(selectedItem.Id.ToString())
 
-            ht = CmbHomPositionClearX.SelectedItem
-            HomPositionClearX = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbHomPositionClearX.SelectedItem
+            HomPositionClearX = Short.Parse(selectedItem.Id.ToString())
 
         Catch ex As Exception
 
@@ -776,40 +776,40 @@ Partial Public Class FrmConfiguration
     Private Sub KeepConfigurationValueHomeSearchModeY()
 
         Try
-            Dim ht As MyComboBoxItem
+            Dim selectedItem As MyComboBoxItem
 
-            ht = CmbHomSenserSignalY.SelectedItem
-            HomSenserSignalY = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbHomSenserSignalY.SelectedItem
+            HomSenserSignalY = Short.Parse(selectedItem.Id.ToString())
 
-            ht = CmbHomHomeSignalLevelY.SelectedItem
-            HomHomeSignalLevelY = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbHomHomeSignalLevelY.SelectedItem
+            HomHomeSignalLevelY = Short.Parse(selectedItem.Id.ToString())
 
-            ht = CmbHomZSignalLevelY.SelectedItem
-            HomZSignalLevelY = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbHomZSignalLevelY.SelectedItem
+            HomZSignalLevelY = Short.Parse(selectedItem.Id.ToString())
 
-            ht = CmbHomStep1EnableY.SelectedItem
-            HomStep1EnableY = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbHomStep1EnableY.SelectedItem
+            HomStep1EnableY = Short.Parse(selectedItem.Id.ToString())
 
-            ht = CmbHomStep1DirectionY.SelectedItem
-            HomStep1DirectionY = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbHomStep1DirectionY.SelectedItem
+            HomStep1DirectionY = Short.Parse(selectedItem.Id.ToString())
 
-            ht = CmbHomStep2EnableY.SelectedItem
-            HomStep2EnableY = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbHomStep2EnableY.SelectedItem
+            HomStep2EnableY = Short.Parse(selectedItem.Id.ToString())
 
-            ht = CmbHomStep2DirectionY.SelectedItem
-            HomStep2DirectionY = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbHomStep2DirectionY.SelectedItem
+            HomStep2DirectionY = Short.Parse(selectedItem.Id.ToString())
 
-            ht = CmbHomStep3EnableY.SelectedItem
-            HomStep3EnableY = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbHomStep3EnableY.SelectedItem
+            HomStep3EnableY = Short.Parse(selectedItem.Id.ToString())
 
-            ht = CmbHomStep3DirectionY.SelectedItem
-            HomStep3DirectionY = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbHomStep3DirectionY.SelectedItem
+            HomStep3DirectionY = Short.Parse(selectedItem.Id.ToString())
 
-            ht = CmbHomStep4EnableY.SelectedItem
-            HomStep4EnableY = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbHomStep4EnableY.SelectedItem
+            HomStep4EnableY = Short.Parse(selectedItem.Id.ToString())
 
-            ht = CmbHomPositionClearY.SelectedItem
-            HomPositionClearY = Short.Parse(ht.Id.ToString())
+            selectedItem = CmbHomPositionClearY.SelectedItem
+            HomPositionClearY = Short.Parse(selectedItem.Id.ToString())
 
         Catch ex As Exception
 
