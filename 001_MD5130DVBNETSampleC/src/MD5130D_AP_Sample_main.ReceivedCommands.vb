@@ -338,7 +338,7 @@ Partial Public Class MD5130D_AP_Sample_main
     '***********************************************************************/
     Private Sub RSD_ShowLogicalPosition_Screen_No1(ByVal Data As String)
         Dim n As Integer
-        Dim Position As Int64 = 0        'Version 5.0.1 32bit化 2022.01.26
+        Dim Speed As Int64 = 0        'Version 5.0.1 32bit化 2022.01.26
 
         Try
             n = Data.IndexOf("X", 0)                                  'Version 4.1　2.3　Status Flagn条件を追加　0:Non Active　1:Active 2022.07.29
@@ -347,11 +347,11 @@ Partial Public Class MD5130D_AP_Sample_main
             If gUnit(1).SpeedEditFlag Then Exit Sub         'Version 5.0 2024.04.09                      'Version 5.0.1　アクティブ時のみ 2022.09.27
             If n <> -1 Then              '-1の時は見つからない場合
                 If IsNumeric(Data.Substring(6)) Then
-                    Position = Int64.Parse(Data.Substring(6))                              'Version 5.0.1 32bit化 2022.01.26
+                    Speed = Int64.Parse(Data.Substring(6))                              'Version 5.0.1 32bit化 2022.01.26
                     ' Written without group separators, unlike the labels. SettingSpeede receives
                     ' the same plain digits.
-                    Txt_RSD_Screen_No1.Text = Position.ToString()
-                    gUnit(1).SettingSpeede = Position.ToString()
+                    Txt_RSD_Screen_No1.Text = Speed.ToString()
+                    gUnit(1).SettingSpeede = Speed.ToString()
                 Else
                     System.Console.WriteLine("設定スピード取得異常!!")
                 End If
