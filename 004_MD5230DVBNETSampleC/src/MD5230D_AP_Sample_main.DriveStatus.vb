@@ -737,15 +737,15 @@ Partial Public Class MD5230D_AP_Sample_main
             Dim index As Integer = Data.IndexOf("X", 0)
             ''X軸
             If index <> -1 Then
-                Dim Puls As String = Data.Substring(7, 2)
-                CMD_DriveStatusX_EventMSG(Puls)
+                Dim EEV_Code As String = Data.Substring(7, 2)
+                CMD_DriveStatusX_EventMSG(EEV_Code)
             End If
 
             Dim index2 As Integer = Data.IndexOf("Y", 0)
             ''Y軸
             If index2 <> -1 Then
-                Dim Puls As String = Data.Substring(7, 2)
-                CMD_DriveStatusY_EventMSG(Puls)
+                Dim EEV_Code As String = Data.Substring(7, 2)
+                CMD_DriveStatusY_EventMSG(EEV_Code)
             End If
 
         Catch ex As Exception
