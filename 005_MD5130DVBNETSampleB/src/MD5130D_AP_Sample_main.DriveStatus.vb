@@ -539,16 +539,16 @@ Partial Public Class MD5130D_AP_Sample_main
 		
 		Try
 			
-			Dim StrData As Integer
+			Dim XIndex As Integer
 			Dim EEV_Code As String
 			
 			' Any "X" anywhere in Data counts here, not only the fifth character that the command
 			' handlers test.
-			StrData = Data.IndexOf("X", 0)
+			XIndex = Data.IndexOf("X", 0)
 			
 			' The event code is the two characters at zero-based index 7. Data needs at least 9
 			' characters or Substring throws and no message is shown.
-			If StrData <> -1 Then
+			If XIndex <> -1 Then
 				'---EEV_CodeProduction-----------------------------------------
 				EEV_Code = Data.Substring(7, 2)
 				

@@ -271,15 +271,15 @@ Partial Public Class MD5130D_AP_Sample_main
 
                 ' A device without a Name would throw here. The Catch would then end
                 ' InitializeForm before any port is opened.
-                Dim pnpid = obj("Name").ToString()
+                Dim deviceName = obj("Name").ToString()
 
-                If pnpid.IndexOf(ComName) > -1 Then
+                If deviceName.IndexOf(ComName) > -1 Then
 
                     ' Trims the last character, then starts at the first "COM" at or after
                     ' position 68. ComName is 67 characters, so when the name starts with it this
                     ' skips the "COM" inside the device name. For "...Virtual COM Port (COM3)" (74
                     ' chars) IndexOf gives 69, and the +1 gives start 70, which yields "COM3".
-                    temp = MD5130D_VbStrings.Mid(MD5130D_VbStrings.Mid(pnpid, 1, pnpid.Length - 1), pnpid.IndexOf("COM", 68) + 1)
+                    temp = MD5130D_VbStrings.Mid(MD5130D_VbStrings.Mid(deviceName, 1, deviceName.Length - 1), deviceName.IndexOf("COM", 68) + 1)
 
                     gUnit(index).ComNo = temp
 

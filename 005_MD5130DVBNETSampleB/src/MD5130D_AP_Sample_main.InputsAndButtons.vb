@@ -201,8 +201,8 @@ chk_ok_copy_data:
     ByVal e As System.Windows.Forms.KeyEventArgs _
     ) Handles Txt_INC_Screen_No1.KeyDown
 
-        Dim copyString As String
-        Dim copyText As String = ""
+        Dim pasteString As String
+        Dim pasteText As String = ""
         Dim DecLenText As Long
         Dim DecI As Integer
 
@@ -214,52 +214,52 @@ chk_ok_copy_data:
 
                     If Clipboard.ContainsText = True Then
 
-                        copyString = Clipboard.GetText
+                        pasteString = Clipboard.GetText
 
-                        If Len(copyString) = 0 Then Exit Sub
+                        If Len(pasteString) = 0 Then Exit Sub
 
-                        copyText = ""
+                        pasteText = ""
                         DecLenText = 0
                         ' Same filter as the absolute box. Any rejected character turns the whole
                         ' paste into "0".
-                        For DecI = 1 To copyString.Length
+                        For DecI = 1 To pasteString.Length
                             'Integer  0:48  9:57
                             'Integer  A:65  Z:90  a:97  z:122
                             'Integer  !:33  /:47:  :58
                             'Integer @:64   [:91   `:96
                             'Integer  {:123   ~:126
-                            Select Case Mid(copyString, DecI, 1)
+                            Select Case Mid(pasteString, DecI, 1)
                                 Case "0" To "9"
-                                    copyText = copyText + Mid(copyString, DecI, 1)
+                                    pasteText = pasteText + Mid(pasteString, DecI, 1)
                                 Case "-"
                                     If DecI = 1 Then
-                                        copyText = copyText + Mid(copyString, DecI, 1)
+                                        pasteText = pasteText + Mid(pasteString, DecI, 1)
                                     Else
-                                        copyText = "0"
+                                        pasteText = "0"
                                         GoTo chk_ok_copy_data
                                     End If
                                 Case "."
-                                    copyText = "0"
+                                    pasteText = "0"
                                     GoTo chk_ok_copy_data
                                 Case " ", ""
                                 Case "A" To "Z", "a" To "z"
-                                    copyText = "0"
+                                    pasteText = "0"
                                     GoTo chk_ok_copy_data
                                 Case "!" To "/", ":" To "@"
-                                    copyText = "0"
+                                    pasteText = "0"
                                     GoTo chk_ok_copy_data
                                 Case "[" To "`", "{" To "}"
-                                    copyText = "0"
+                                    pasteText = "0"
                                     GoTo chk_ok_copy_data
                             End Select
                         Next
 
 chk_ok_copy_data:
 
-                        If MD5130D_VbStrings.Right(copyText, 1) = "." Then copyText = copyText + "0"
+                        If MD5130D_VbStrings.Right(pasteText, 1) = "." Then pasteText = pasteText + "0"
 
                         'Screen No.1
-                        Txt_INC_Screen_No1.Text = copyText
+                        Txt_INC_Screen_No1.Text = pasteText
                     End If
 
                 ElseIf e.KeyCode = Keys.C Then
@@ -369,8 +369,8 @@ chk_ok_copy_data:
     ByVal e As System.Windows.Forms.KeyEventArgs _
     ) Handles Txt_RSD_Screen_No1.KeyDown
 
-        Dim copyString As String
-        Dim copyText As String = ""
+        Dim pasteString As String
+        Dim pasteText As String = ""
         Dim DecLenText As Long
         Dim DecI As Integer
 
@@ -383,50 +383,50 @@ chk_ok_copy_data:
 
                     If Clipboard.ContainsText = True Then
 
-                        copyString = Clipboard.GetText
+                        pasteString = Clipboard.GetText
 
-                        If Len(copyString) = 0 Then Exit Sub
+                        If Len(pasteString) = 0 Then Exit Sub
 
-                        copyText = ""
+                        pasteText = ""
                         DecLenText = 0
-                        For DecI = 1 To copyString.Length
+                        For DecI = 1 To pasteString.Length
                             'Integer  0:48  9:57
                             'Integer  A:65  Z:90  a:97  z:122
                             'Integer  !:33  /:47:  :58
                             'Integer @:64   [:91   `:96
                             'Integer  {:123   ~:126
-                            Select Case Mid(copyString, DecI, 1)
+                            Select Case Mid(pasteString, DecI, 1)
                                 Case "0" To "9"
-                                    copyText = copyText + Mid(copyString, DecI, 1)
+                                    pasteText = pasteText + Mid(pasteString, DecI, 1)
                                 Case "-"
                                     If DecI = 1 Then
-                                        copyText = copyText + Mid(copyString, DecI, 1)
+                                        pasteText = pasteText + Mid(pasteString, DecI, 1)
                                     Else
-                                        copyText = "0"
+                                        pasteText = "0"
                                         GoTo chk_ok_copy_data
                                     End If
                                 Case "."
-                                    copyText = "0"
+                                    pasteText = "0"
                                     GoTo chk_ok_copy_data
                                 Case " ", ""
                                 Case "A" To "Z", "a" To "z"
-                                    copyText = "0"
+                                    pasteText = "0"
                                     GoTo chk_ok_copy_data
                                 Case "!" To "/", ":" To "@"
-                                    copyText = "0"
+                                    pasteText = "0"
                                     GoTo chk_ok_copy_data
                                 Case "[" To "`", "{" To "}"
-                                    copyText = "0"
+                                    pasteText = "0"
                                     GoTo chk_ok_copy_data
                             End Select
                         Next
 
 chk_ok_copy_data:
 
-                        If MD5130D_VbStrings.Right(copyText, 1) = "." Then copyText = copyText + "0"
+                        If MD5130D_VbStrings.Right(pasteText, 1) = "." Then pasteText = pasteText + "0"
 
                         'Screen No.1
-                        Txt_RSD_Screen_No1.Text = copyText
+                        Txt_RSD_Screen_No1.Text = pasteText
                     End If
 
                 ElseIf e.KeyCode = Keys.C Then
