@@ -182,7 +182,7 @@ Partial Public Class MD5130D_AP_Sample_main
         ' 1.
         Dim UnitTblNo As Integer = 1
         Dim StSpeed As String
-        Dim ModbusCmd As New MD5130D_ComPort
+        Dim MD5130DCom As New MD5130D_ComPort
         Lab_UnitStatus_Screen_No1.Text = ""  'ステーテースラベル
         If Txt_RSD_Screen_No1.Text = "" Then Exit Sub
         If gUnit(UnitTblNo).gSerialPort Is Nothing Then Exit Sub
@@ -195,7 +195,7 @@ Partial Public Class MD5130D_AP_Sample_main
                 ' For example, "SPD X " & "1000" sends "SPD X 1000"; Write adds no line
                 ' terminator.
                 StSpeed = CmdMsgSPD + Txt_RSD_Screen_No1.Text.Replace(",", "")
-                ModbusCmd.SendCommand_Screen_No_1(gUnit(UnitTblNo).gSerialPort, StSpeed)
+                MD5130DCom.SendCommand_Screen_No_1(gUnit(UnitTblNo).gSerialPort, StSpeed)
             Else
                 'VB6.0での再現
                 Txt_RSD_Screen_No1.Focus()
@@ -228,7 +228,7 @@ Partial Public Class MD5130D_AP_Sample_main
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub Btn_Start_HOM_Screen_No1_Click(sender As Object, e As EventArgs) Handles Btn_Start_HOM_Screen_No1.Click
-        Dim ModbusCmd As New MD5130D_ComPort
+        Dim MD5130DCom As New MD5130D_ComPort
         Dim UnitTblNo As Integer = 1
         Lab_UnitStatus_Screen_No1.Text = ""  'ステーテースラベル
 
@@ -238,7 +238,7 @@ Partial Public Class MD5130D_AP_Sample_main
         If gUnit(UnitTblNo).DriveStatus = True Then Exit Sub
 
         Try
-            ModbusCmd.SendCommand_Screen_No_1(gUnit(UnitTblNo).gSerialPort, CmdMsgHOM)
+            MD5130DCom.SendCommand_Screen_No_1(gUnit(UnitTblNo).gSerialPort, CmdMsgHOM)
 
         Catch ex As UnauthorizedAccessException
             Timer_Screen_No_1.Enabled = False
@@ -261,7 +261,7 @@ Partial Public Class MD5130D_AP_Sample_main
     Private Sub Chk_MotorFree_Screen_No1_CheckedChanged(sender As Object, e As EventArgs) Handles Chk_MotorFree_Screen_No1.CheckedChanged
 
         Dim UnitTblNo As Integer = 1
-        Dim ModbusCmd As New MD5130D_ComPort
+        Dim MD5130DCom As New MD5130D_ComPort
         ' Setting Checked in code raises this handler again. MotorFreeActive is always set to the
         ' new value first, so the re-entry stops here and no second HOF or HON is sent.
         If Chk_MotorFree_Screen_No1.Checked = gUnit(UnitTblNo).MotorFreeActive Then Exit Sub
@@ -292,10 +292,10 @@ Partial Public Class MD5130D_AP_Sample_main
             ' MotorFreeActive follows the box so the guard can compare them. Checked sends HOF,
             ' unchecked sends HON.
             gUnit(UnitTblNo).MotorFreeActive = True
-            ModbusCmd.SendCommand_Screen_No_1(gUnit(UnitTblNo).gSerialPort, CmdMsgHOF)
+            MD5130DCom.SendCommand_Screen_No_1(gUnit(UnitTblNo).gSerialPort, CmdMsgHOF)
         Else
             gUnit(UnitTblNo).MotorFreeActive = False
-            ModbusCmd.SendCommand_Screen_No_1(gUnit(UnitTblNo).gSerialPort, CmdMsgHON)
+            MD5130DCom.SendCommand_Screen_No_1(gUnit(UnitTblNo).gSerialPort, CmdMsgHON)
         End If
 
     End Sub
@@ -303,14 +303,14 @@ Partial Public Class MD5130D_AP_Sample_main
 
     Private Sub Btn_Start_RST_Screen_No1_Click(sender As Object, e As EventArgs) Handles Btn_Start_RST_Screen_No1.Click
 
-        Dim ModbusCmd As New MD5130D_ComPort
+        Dim MD5130DCom As New MD5130D_ComPort
         Lab_UnitStatus_Screen_No1.Text = ""    'ステーテースラベル
         Dim UnitTblNo As Integer = 1
         If gUnit(UnitTblNo).gSerialPort Is Nothing Then Exit Sub
         If gUnit(UnitTblNo).gSerialPort.IsOpen = False Then Exit Sub
 
         Try
-            ModbusCmd.SendCommand_Screen_No_1(gUnit(UnitTblNo).gSerialPort, "RST")
+            MD5130DCom.SendCommand_Screen_No_1(gUnit(UnitTblNo).gSerialPort, "RST")
             Btn_Start_CNTp_Screen_No1.Enabled = True
             Btn_Start_CNTm_Screen_No1.Enabled = True
             gUnit(UnitTblNo).SpeedEditFlag = False
