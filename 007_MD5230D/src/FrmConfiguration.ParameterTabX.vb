@@ -43,7 +43,7 @@ Partial Public Class FrmConfiguration
     ''' until InputCheck returns 0.
     ''' </summary>
     Private Sub TxtPrmHomeSearchOffsetX_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TxtPrmHomeSearchOffsetX.Validating
-        Dim Index As Integer
+        Dim checkResult As Integer
         Try
             ' When the control taking focus has CausesValidation turned off, the check is skipped
             ' and the text stays as typed. A control like that can therefore be used to leave the
@@ -54,13 +54,13 @@ Partial Public Class FrmConfiguration
 
             ' "PRM3" must match the key given to SetInputGuide for the same box. The axis letter
             ' is passed through as well.
-            Index = InputCheck("PRM3", _
+            checkResult = InputCheck("PRM3", _
                                TxtPrmHomeSearchOffsetX.Text, _
                                "X")
             ' Any nonzero result from InputCheck counts as a failure. Cancelling keeps focus in
             ' the box, and the Validated handler does not run. If InputCheck throws, Cancel stays
             ' False and focus moves on.
-            If Not (Index = 0) Then
+            If Not (checkResult = 0) Then
                 e.Cancel = True
             End If
         Catch ex As Exception
@@ -145,7 +145,7 @@ Partial Public Class FrmConfiguration
 
 
     Private Sub TxtPrmSoftwareLimitPlusX_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TxtPrmSoftwareLimitPlusX.Validating
-        Dim Index As Integer
+        Dim checkResult As Integer
         Try
             If Not Me.ActiveControl.CausesValidation Then
                 Exit Sub
@@ -153,10 +153,10 @@ Partial Public Class FrmConfiguration
 
             ' "PRM4" is also the key that GotFocus passes to SetInputGuide for this box, so the
             ' two must stay the same.
-            Index = InputCheck("PRM4", _
+            checkResult = InputCheck("PRM4", _
                                TxtPrmSoftwareLimitPlusX.Text, _
                                "X")
-            If Not (Index = 0) Then
+            If Not (checkResult = 0) Then
                 e.Cancel = True
             End If
         Catch ex As Exception
@@ -206,16 +206,16 @@ Partial Public Class FrmConfiguration
     End Sub
 
     Private Sub TxtPrmSoftwareLimitMinusX_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TxtPrmSoftwareLimitMinusX.Validating
-        Dim Index As Integer
+        Dim checkResult As Integer
         Try
             If Not Me.ActiveControl.CausesValidation Then
                 Exit Sub
             End If
 
-            Index = InputCheck("PRM5", _
+            checkResult = InputCheck("PRM5", _
                                TxtPrmSoftwareLimitMinusX.Text, _
                                "X")
-            If Not (Index = 0) Then
+            If Not (checkResult = 0) Then
                 e.Cancel = True
             End If
         Catch ex As Exception
@@ -259,17 +259,17 @@ Partial Public Class FrmConfiguration
     End Sub
 
     Private Sub TxtPrmEndPulseWidthX_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TxtPrmEndPulseWidthX.Validating
-        Dim Index As Integer
+        Dim checkResult As Integer
         Try
             If Not Me.ActiveControl.CausesValidation Then
                 Exit Sub
             End If
 
-            Index = InputCheck("PRM6", _
+            checkResult = InputCheck("PRM6", _
                                TxtPrmEndPulseWidthX.Text, _
                                "X")
 
-            If Not (Index = 0) Then
+            If Not (checkResult = 0) Then
                 e.Cancel = True
             End If
         Catch ex As Exception
@@ -332,16 +332,16 @@ Partial Public Class FrmConfiguration
     End Sub
 
     Private Sub TxtPrmPulseScaleNumerationX_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TxtPrmPulseScaleNumerationX.Validating
-        Dim Index As Integer
+        Dim checkResult As Integer
         Try
             If Not Me.ActiveControl.CausesValidation Then
                 Exit Sub
             End If
 
-            Index = InputCheck("PRM7", _
+            checkResult = InputCheck("PRM7", _
                                TxtPrmPulseScaleNumerationX.Text, _
                                "X")
-            If Not (Index = 0) Then
+            If Not (checkResult = 0) Then
                 e.Cancel = True
             End If
         Catch ex As Exception
@@ -395,17 +395,17 @@ Partial Public Class FrmConfiguration
     End Sub
 
     Private Sub TxtPrmPulseScaleDenominationX_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TxtPrmPulseScaleDenominationX.Validating
-        Dim Index As Integer
+        Dim checkResult As Integer
         Try
             If Not Me.ActiveControl.CausesValidation Then
                 Exit Sub
             End If
 
-            Index = InputCheck("PRM8", _
+            checkResult = InputCheck("PRM8", _
                                TxtPrmPulseScaleDenominationX.Text, _
                                "X")
 
-            If Not (Index = 0) Then
+            If Not (checkResult = 0) Then
                 e.Cancel = True
             End If
         Catch ex As Exception
@@ -444,16 +444,16 @@ Partial Public Class FrmConfiguration
     End Sub
 
     Private Sub TxtPrmEncoderScaleNumerationX_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TxtPrmEncoderScaleNumerationX.Validating
-        Dim Index As Integer
+        Dim checkResult As Integer
         Try
             If Not Me.ActiveControl.CausesValidation Then
                 Exit Sub
             End If
 
-            Index = InputCheck("PRM9", _
+            checkResult = InputCheck("PRM9", _
                                TxtPrmEncoderScaleNumerationX.Text, _
                                "X")
-            If Not (Index = 0) Then
+            If Not (checkResult = 0) Then
                 e.Cancel = True
             End If
         Catch ex As Exception
@@ -488,16 +488,16 @@ Partial Public Class FrmConfiguration
     End Sub
 
     Private Sub TxtPrmEncoderScaleDenominationX_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TxtPrmEncoderScaleDenominationX.Validating
-        Dim Index As Integer
+        Dim checkResult As Integer
         Try
             If Not Me.ActiveControl.CausesValidation Then
                 Exit Sub
             End If
 
-            Index = InputCheck("PRMA", _
+            checkResult = InputCheck("PRMA", _
                                TxtPrmEncoderScaleDenominationX.Text, _
                                "X")
-            If Not (Index = 0) Then
+            If Not (checkResult = 0) Then
                 e.Cancel = True
             End If
         Catch ex As Exception
@@ -532,16 +532,16 @@ Partial Public Class FrmConfiguration
     End Sub
 
     Private Sub TxtPrmStepOutDifferentialX_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TxtPrmStepOutDifferentialX.Validating
-        Dim Index As Integer
+        Dim checkResult As Integer
         Try
             If Not Me.ActiveControl.CausesValidation Then
                 Exit Sub
             End If
 
-            Index = InputCheck("PRMB", _
+            checkResult = InputCheck("PRMB", _
                                TxtPrmStepOutDifferentialX.Text, _
                                "X")
-            If Not (Index = 0) Then
+            If Not (checkResult = 0) Then
                 e.Cancel = True
             End If
         Catch ex As Exception
@@ -580,16 +580,16 @@ Partial Public Class FrmConfiguration
     End Sub
 
     Private Sub TxtPrmPostTimer1Y_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TxtPrmPostTimer1Y.Validating
-        Dim Index As Integer
+        Dim checkResult As Integer
         Try
             If Not Me.ActiveControl.CausesValidation Then
                 Exit Sub
             End If
 
-            Index = InputCheck("PRM0", _
+            checkResult = InputCheck("PRM0", _
                                TxtPrmPostTimer1Y.Text, _
                                "X")
-            If Not (Index = 0) Then
+            If Not (checkResult = 0) Then
                 e.Cancel = True
             End If
         Catch ex As Exception
@@ -624,16 +624,16 @@ Partial Public Class FrmConfiguration
     End Sub
 
     Private Sub TxtPrmPostTimer2Y_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TxtPrmPostTimer2Y.Validating
-        Dim Index As Integer
+        Dim checkResult As Integer
         Try
             If Not Me.ActiveControl.CausesValidation Then
                 Exit Sub
             End If
 
-            Index = InputCheck("PRM1", _
+            checkResult = InputCheck("PRM1", _
                                TxtPrmPostTimer2Y.Text, _
                                "X")
-            If Not (Index = 0) Then
+            If Not (checkResult = 0) Then
                 e.Cancel = True
             End If
         Catch ex As Exception
@@ -668,16 +668,16 @@ Partial Public Class FrmConfiguration
     End Sub
 
     Private Sub TxtPrmPostTimer3Y_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TxtPrmPostTimer3Y.Validating
-        Dim Index As Integer
+        Dim checkResult As Integer
         Try
             If Not Me.ActiveControl.CausesValidation Then
                 Exit Sub
             End If
 
-            Index = InputCheck("PRM2", _
+            checkResult = InputCheck("PRM2", _
                                TxtPrmPostTimer3Y.Text, _
                                "X")
-            If Not (Index = 0) Then
+            If Not (checkResult = 0) Then
                 e.Cancel = True
             End If
         Catch ex As Exception

@@ -38,16 +38,16 @@ Partial Public Class FrmConfiguration
         SetTextBoxFormat(2, TxtSpd2PulseWidthY)
     End Sub
     Private Sub TxtSpd2PulseWidthY_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TxtSpd2PulseWidthY.Validating
-        Dim blnCancel As Integer
+        Dim checkResult As Integer
 
         Try
             ' When the active control has CausesValidation set to False, the check is skipped and
             ' the box can be left with any text in it.
             If Me.ActiveControl.CausesValidation = False Then Exit Sub
-            blnCancel = InputCheck("SP21", TxtSpd2PulseWidthY.Text, "X")
+            checkResult = InputCheck("SP21", TxtSpd2PulseWidthY.Text, "X")
             ' A nonzero InputCheck result cancels validation, which keeps focus in the box and
             ' stops the Validated handler from running.
-            If blnCancel <> 0 Then e.Cancel = True
+            If checkResult <> 0 Then e.Cancel = True
         Catch ex As Exception
             Console.WriteLine(ex.Message & "::" & MethodBase.GetCurrentMethod.Name)
         End Try
@@ -76,12 +76,12 @@ Partial Public Class FrmConfiguration
         SetTextBoxFormat(2, TxtSpd2PulseCountY)
     End Sub
     Private Sub TxtSpd2PulseCountY_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TxtSpd2PulseCountY.Validating
-        Dim blnCancel As Integer
+        Dim checkResult As Integer
 
         Try
             If Me.ActiveControl.CausesValidation = False Then Exit Sub
-            blnCancel = InputCheck("SP22", TxtSpd2PulseCountY.Text, "X")
-            If blnCancel <> 0 Then e.Cancel = True
+            checkResult = InputCheck("SP22", TxtSpd2PulseCountY.Text, "X")
+            If checkResult <> 0 Then e.Cancel = True
         Catch ex As Exception
             Console.WriteLine(ex.Message & "::" & MethodBase.GetCurrentMethod.Name)
         End Try
@@ -110,12 +110,12 @@ Partial Public Class FrmConfiguration
         SetTextBoxFormat(2, TxtSpd3SplitLengthY)
     End Sub
     Private Sub TxtSpd3SplitLengthY_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TxtSpd3SplitLengthY.Validating
-        Dim blnCancel As Integer
+        Dim checkResult As Integer
 
         Try
             If Me.ActiveControl.CausesValidation = False Then Exit Sub
-            blnCancel = InputCheck("SP30", TxtSpd3SplitLengthY.Text, "X")
-            If blnCancel <> 0 Then e.Cancel = True
+            checkResult = InputCheck("SP30", TxtSpd3SplitLengthY.Text, "X")
+            If checkResult <> 0 Then e.Cancel = True
         Catch ex As Exception
             Console.WriteLine(ex.Message & "::" & MethodBase.GetCurrentMethod.Name)
         End Try
@@ -144,12 +144,12 @@ Partial Public Class FrmConfiguration
         SetTextBoxFormat(2, TxtSpd3PulseWidthY)
     End Sub
     Private Sub TxtSpd3PulseWidthY_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TxtSpd3PulseWidthY.Validating
-        Dim blnCancel As Integer
+        Dim checkResult As Integer
 
         Try
             If Me.ActiveControl.CausesValidation = False Then Exit Sub
-            blnCancel = InputCheck("SP31", TxtSpd3PulseWidthY.Text, "X")
-            If blnCancel <> 0 Then e.Cancel = True
+            checkResult = InputCheck("SP31", TxtSpd3PulseWidthY.Text, "X")
+            If checkResult <> 0 Then e.Cancel = True
         Catch ex As Exception
             Console.WriteLine(ex.Message & "::" & MethodBase.GetCurrentMethod.Name)
         End Try
@@ -178,12 +178,12 @@ Partial Public Class FrmConfiguration
         SetTextBoxFormat(2, TxtSpd3PulseCountY)
     End Sub
     Private Sub TxtSpd3PulseCountY_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TxtSpd3PulseCountY.Validating
-        Dim blnCancel As Integer
+        Dim checkResult As Integer
 
         Try
             If Me.ActiveControl.CausesValidation = False Then Exit Sub
-            blnCancel = InputCheck("SP32", TxtSpd3PulseCountY.Text, "X")
-            If blnCancel <> 0 Then e.Cancel = True
+            checkResult = InputCheck("SP32", TxtSpd3PulseCountY.Text, "X")
+            If checkResult <> 0 Then e.Cancel = True
         Catch ex As Exception
             Console.WriteLine(ex.Message & "::" & MethodBase.GetCurrentMethod.Name)
         End Try
@@ -214,12 +214,12 @@ Partial Public Class FrmConfiguration
         SetTextBoxFormat(2, TxtSpd4SplitLengthY)
     End Sub
     Private Sub TxtSpd4SplitLengthY_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TxtSpd4SplitLengthY.Validating
-        Dim blnCancel As Integer
+        Dim checkResult As Integer
 
         Try
             If Me.ActiveControl.CausesValidation = False Then Exit Sub
-            blnCancel = InputCheck("SP40", TxtSpd4SplitLengthY.Text, "X")
-            If blnCancel <> 0 Then e.Cancel = True
+            checkResult = InputCheck("SP40", TxtSpd4SplitLengthY.Text, "X")
+            If checkResult <> 0 Then e.Cancel = True
         Catch ex As Exception
             Console.WriteLine(ex.Message & "::" & MethodBase.GetCurrentMethod.Name)
         End Try
@@ -248,12 +248,12 @@ Partial Public Class FrmConfiguration
         SetTextBoxFormat(2, TxtSpd4PulseWidthY)
     End Sub
     Private Sub TxtSpd4PulseWidthY_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TxtSpd4PulseWidthY.Validating
-        Dim blnCancel As Integer
+        Dim checkResult As Integer
 
         Try
             If Me.ActiveControl.CausesValidation = False Then Exit Sub
-            blnCancel = InputCheck("SP41", TxtSpd4PulseWidthY.Text, "X")
-            If blnCancel <> 0 Then e.Cancel = True
+            checkResult = InputCheck("SP41", TxtSpd4PulseWidthY.Text, "X")
+            If checkResult <> 0 Then e.Cancel = True
         Catch ex As Exception
             Console.WriteLine(ex.Message & "::" & MethodBase.GetCurrentMethod.Name)
         End Try
@@ -282,12 +282,12 @@ Partial Public Class FrmConfiguration
         SetTextBoxFormat(2, TxtSpd4PulseCountY)
     End Sub
     Private Sub TxtSpd4PulseCountY_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TxtSpd4PulseCountY.Validating
-        Dim blnCancel As Integer
+        Dim checkResult As Integer
 
         Try
             If Me.ActiveControl.CausesValidation = False Then Exit Sub
-            blnCancel = InputCheck("SP42", TxtSpd4PulseCountY.Text, "X")
-            If blnCancel <> 0 Then e.Cancel = True
+            checkResult = InputCheck("SP42", TxtSpd4PulseCountY.Text, "X")
+            If checkResult <> 0 Then e.Cancel = True
         Catch ex As Exception
             Console.WriteLine(ex.Message & "::" & MethodBase.GetCurrentMethod.Name)
         End Try
