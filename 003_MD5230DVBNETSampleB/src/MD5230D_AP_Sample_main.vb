@@ -217,8 +217,7 @@ Public Class MD5230D_AP_Sample_main
 
         ReDim gEEVTbl(50)
 
-        ' The row built with CmdTypeHOM has the code "44". "FF" ends the table and must sit at the
-        ' same index as in gEEVTbl_Eng.
+        ' "FF" ends the table and must sit at the same index as in gEEVTbl_Eng.
         gEEVTbl_Jap = New CMD_RespStructure() {New CMD_RespStructure("10", "脱調エラー発生"), _
                                                 New CMD_RespStructure("11", "指定位置通過待ち[WTP]中にモータ停止が発生又は、既にモータ停止状態"), _
                                                 New CMD_RespStructure("12", "位置条件ジャンプ[PJP]でモータ停止中に本コマンドを実行した。"), _
@@ -254,7 +253,7 @@ Public Class MD5230D_AP_Sample_main
                                                 New CMD_RespStructure("34", ""), _
                                                 New CMD_RespStructure("35", "STOP信号によりモータ回転停止が発生しました。"), _
                                                 New CMD_RespStructure("43", "補間ドライブでのスピード設定によるドライブモードが定速モードではありません。"), _
-                                                New CMD_RespStructure(CmdTypeHOM, "補間ドライブでのスピード設定によるドライブスピードがオーバーしています。"), _
+                                                New CMD_RespStructure("44", "補間ドライブでのスピード設定によるドライブスピードがオーバーしています。"), _
                                                 New CMD_RespStructure("45", "連続補間ドライブでの補間ドライブコマンドの書込みが可能になりました。"), _
                                                 New CMD_RespStructure("46", "直線補間ドライブでのドライブモードは、Ｓ字モードの使用はできません。"), _
                                                 New CMD_RespStructure("FF", "")}
@@ -296,7 +295,7 @@ Public Class MD5230D_AP_Sample_main
                                                 New CMD_RespStructure("34", ""), _
                                                 New CMD_RespStructure("35", "Stepper stop by STOP signal."), _
                                                 New CMD_RespStructure("43", "Select Constant speed in interpolation driving."), _
-                                                New CMD_RespStructure(CmdTypeHOM, "Set driving speed up to 500Kpps."), _
+                                                New CMD_RespStructure("44", "Set driving speed up to 500Kpps."), _
                                                 New CMD_RespStructure("45", "Interpolation driving."), _
                                                 New CMD_RespStructure("46", "S-curve acc./dec. cannot be selected in linear interpolation driving."), _
                                                 New CMD_RespStructure("FF", "")}

@@ -114,7 +114,7 @@ Partial Public Class MD5230D_AP_Sample_main
         New CMD_RespStructure("34", ""), _
         New CMD_RespStructure("35", "STOP信号によりモータ回転停止が発生しました。"), _
         New CMD_RespStructure("43", "補間ドライブでのスピード設定によるドライブモードが定速モードではありません。"), _
-        New CMD_RespStructure(CmdTypeHOM, "補間ドライブでのスピード設定によるドライブスピードがオーバーしています。"), _
+        New CMD_RespStructure("44", "補間ドライブでのスピード設定によるドライブスピードがオーバーしています。"), _
         New CMD_RespStructure("45", "連続補間ドライブでの補間ドライブコマンドの書込みが可能になりました。"), _
         New CMD_RespStructure("46", "直線補間ドライブでのドライブモードは、Ｓ字モードの使用はできません。"), _
         New CMD_RespStructure("FF", "") _
@@ -158,7 +158,7 @@ Partial Public Class MD5230D_AP_Sample_main
         New CMD_RespStructure("34", ""), _
         New CMD_RespStructure("35", "Stepper stop by STOP signal."), _
         New CMD_RespStructure("43", "Select Constant speed in interpolation driving."), _
-        New CMD_RespStructure(CmdTypeHOM, "Set driving speed up to 500Kpps."), _
+        New CMD_RespStructure("44", "Set driving speed up to 500Kpps."), _
         New CMD_RespStructure("45", "Interpolation driving."), _
         New CMD_RespStructure("46", "S-curve acc./dec. cannot be selected in linear interpolation driving."), _
         New CMD_RespStructure("FF", "") _
