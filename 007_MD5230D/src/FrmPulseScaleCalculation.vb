@@ -124,11 +124,11 @@ Partial Public Class FrmPulseScaleCalculation
     ''' </summary>
     Private Sub Btn_X_PulseScaleCalculation_Click(sender As Object, e As EventArgs) Handles Btn_X_PulseScaleCalculation.Click
         Dim wMessage As Integer = 0
-        Dim CalResult As Double
+        Dim wPitch As Double
         Dim wResultStr As String
-        Dim wStepTxt As Double
+        Dim wStepsPerTurn As Double
         Dim lResultDou As Double
-        Dim wStr As Integer
+        Dim wDecimalCount As Integer
 
         Try
             Dim wPulseScaleNumerationDou As Double
@@ -148,11 +148,11 @@ Partial Public Class FrmPulseScaleCalculation
                 Exit Try
             End If
 
-            CalResult = Double.Parse(Txt_PulseScale_PitchX.Text)
+            wPitch = Double.Parse(Txt_PulseScale_PitchX.Text)
 
             ' A zero pitch is rejected here because it becomes the divisor below; Double division
             ' by 0.0 gives Infinity rather than throwing, so nothing else would stop it.
-            If (CalResult = 0.0) Then
+            If (wPitch = 0.0) Then
                 Txt_PulseScale_PitchX.ForeColor = Color.Red
                 Txt_PulseScale_PitchX.Focus()
 
@@ -164,12 +164,12 @@ Partial Public Class FrmPulseScaleCalculation
             ' has a fractional part.
             Txt_PulseScaleDenominationX.Text = "1"
 
-            CalResult = Double.Parse(Txt_PulseScale_PitchX.Text)
-            wStepTxt = Double.Parse(Txt_PulseScale_StepX.Text) * Double.Parse(Lbl_PStepResolutionX.Text)
+            wPitch = Double.Parse(Txt_PulseScale_PitchX.Text)
+            wStepsPerTurn = Double.Parse(Txt_PulseScale_StepX.Text) * Double.Parse(Lbl_PStepResolutionX.Text)
             ' The numerator per unit of travel is base steps times microstep resolution divided by
             ' travel per turn. For example, 500 steps x 1 over a pitch of 8 gives 62.5; 500 x 2
             ' over a pitch of 5 gives 200.
-            lResultDou = wStepTxt / CalResult
+            lResultDou = wStepsPerTurn / wPitch
             ' "#0.####" rounds to at most four decimals and drops trailing zeros, so 62.5 stays
             ' "62.5" and 1000/3 becomes "333.3333".
             wResultStr = lResultDou.ToString("#0.####")
@@ -202,9 +202,9 @@ Partial Public Class FrmPulseScaleCalculation
                         ' The rounding above leaves at most four decimals, so the denominator is
                         ' 10, 100, 1000 or 10000. For example, 62.5 gives denominator 10 and
                         ' numerator 625.
-                        wStr = array(1).Length
+                        wDecimalCount = array(1).Length
                         ''10の桁数乗を代入しパルススケール分母に表示
-                        Txt_PulseScaleDenominationX.Text = (10 ^ wStr).ToString()
+                        Txt_PulseScaleDenominationX.Text = (10 ^ wDecimalCount).ToString()
                         ''パルススケール分母×Result2をパルススケール分子に表示
                         Txt_PulseScaleNumerationX.Text = (Double.Parse(Txt_PulseScaleDenominationX.Text) * wPulseScaleNumerationDou).ToString()
                     End If
@@ -322,11 +322,11 @@ Partial Public Class FrmPulseScaleCalculation
         ' Same steps and checks as the X-axis handler, reading the Y controls and enabling the Y
         ' Set button.
         Dim wMessage As Integer = 0
-        Dim CalResult As Double
+        Dim wPitch As Double
         Dim wResultStr As String
-        Dim wStepTxt As Double
+        Dim wStepsPerTurn As Double
         Dim lResultDou As Double
-        Dim wStr As Integer
+        Dim wDecimalCount As Integer
 
         Try
             Dim wPulseScaleNumerationDou As Double
@@ -346,10 +346,10 @@ Partial Public Class FrmPulseScaleCalculation
                 Exit Try
             End If
 
-            CalResult = Double.Parse(Txt_PulseScale_PitchY.Text)
+            wPitch = Double.Parse(Txt_PulseScale_PitchY.Text)
 
             ' Rejected before use as the divisor, as on the X axis.
-            If (CalResult = 0.0) Then
+            If (wPitch = 0.0) Then
                 Txt_PulseScale_PitchY.ForeColor = Color.Red
                 Txt_PulseScale_PitchY.Focus()
 
@@ -359,9 +359,9 @@ Partial Public Class FrmPulseScaleCalculation
 
             Txt_PulseScaleDenominationY.Text = "1"
 
-            CalResult = Double.Parse(Txt_PulseScale_PitchY.Text)
-            wStepTxt = Double.Parse(Txt_PulseScale_StepY.Text) * Double.Parse(Lbl_PStepResolutionY.Text)
-            lResultDou = wStepTxt / CalResult
+            wPitch = Double.Parse(Txt_PulseScale_PitchY.Text)
+            wStepsPerTurn = Double.Parse(Txt_PulseScale_StepY.Text) * Double.Parse(Lbl_PStepResolutionY.Text)
+            lResultDou = wStepsPerTurn / wPitch
             wResultStr = lResultDou.ToString("#0.####")
 
             wPulseScaleNumerationDou = Double.Parse(Txt_PulseScaleDenominationY.Text) * Double.Parse(wResultStr)
@@ -385,9 +385,9 @@ Partial Public Class FrmPulseScaleCalculation
                     If (array.Length) = 1 Then
                         Txt_PulseScaleNumerationY.Text = wPulseScaleNumerationDou.ToString()
                     Else
-                        wStr = array(1).Length
+                        wDecimalCount = array(1).Length
                         ''10の桁数乗を代入しパルススケール分母に表示
-                        Txt_PulseScaleDenominationY.Text = (10 ^ wStr).ToString()
+                        Txt_PulseScaleDenominationY.Text = (10 ^ wDecimalCount).ToString()
                         ''パルススケール分母×Result2をパルススケール分子に表示
                         Txt_PulseScaleNumerationY.Text = (Double.Parse(Txt_PulseScaleDenominationY.Text) * wPulseScaleNumerationDou).ToString()
                     End If
