@@ -234,24 +234,24 @@ Public Class ProgramGrid : Implements IDisposable
                     line = Mid(r(tcol.Data).ToString(), 6)
                     getData.Append(Port & " ; " & line)
                 Case "IJP"
-                    Dim port1 As Integer = r(tcol.Data).ToString.IndexOf(";")
-                    Dim port2 As Integer = r(tcol.Data).ToString.IndexOf(";", port1 + 1)
+                    Dim sep1 As Integer = r(tcol.Data).ToString.IndexOf(";")
+                    Dim sep2 As Integer = r(tcol.Data).ToString.IndexOf(";", sep1 + 1)
                     ' IJP data must look like "n ; v ; rest" with one space around each ";". For
-                    ' "3 ; 1 ; L10": port1 = 2 and port2 = 6, so the port is "3" shown as "03",
-                    ' the flag Substring(4, 1) is "1" giving Hi, and ports is "L10". Result: "03 ;
+                    ' "3 ; 1 ; L10": sep1 = 2 and sep2 = 6, so the port is "3" shown as "03",
+                    ' the flag Substring(4, 1) is "1" giving Hi, and jumpLabel is "L10". Result: "03 ;
                     ' Hi ; L10".
-                    Dim port1num As Integer = Integer.Parse(r(tcol.Data).ToString.Substring(0, port1 - 1))
+                    Dim port1num As Integer = Integer.Parse(r(tcol.Data).ToString.Substring(0, sep1 - 1))
                     Dim port1Str As String = port1num.ToString("00")
-                    Dim ports As String = r(tcol.Data).ToString.Substring(port2 + 2)
-                    Dim port2As As String = ""
+                    Dim jumpLabel As String = r(tcol.Data).ToString.Substring(sep2 + 2)
+                    Dim levelText As String = ""
 
-                    If r(tcol.Data).ToString.Substring(port1 + 2, port2 - port1 - 3) = "1" Then
-                        port2As = "Hi"
+                    If r(tcol.Data).ToString.Substring(sep1 + 2, sep2 - sep1 - 3) = "1" Then
+                        levelText = "Hi"
                     Else
-                        port2As = "Low"
+                        levelText = "Low"
                     End If
 
-                    getData.Append(port1Str & " ; " & port2As & " ; " & ports)
+                    getData.Append(port1Str & " ; " & levelText & " ; " & jumpLabel)
                 Case "PJP"
 
                     Dim edpos As Integer = r(tcol.Data).ToString.IndexOf(";")
