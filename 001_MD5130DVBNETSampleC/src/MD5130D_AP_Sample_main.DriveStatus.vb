@@ -284,7 +284,7 @@ Partial Public Class MD5130D_AP_Sample_main
             ' A 0 bit means the minus limit input is active, so red is shown. A 1 bit grays the
             ' label only when gSLMT_Flag is False, so a limit lit by an event is not cleared by
             ' the next input-status reply.
-            If Int32.Parse(BinBuff.Substring(7, 1)) = 0 Then    'HLMTM
+            If Int32.Parse(BinBuff.Substring(InSignalPos.Lmtm, 1)) = 0 Then    'HLMTM
                 Lbl_Screen_No1_HLMTM_DriveGray.Visible = False
                 Lbl_Screen_No1_HLMTM_DriveRed.Visible = True
             Else
@@ -296,7 +296,7 @@ Partial Public Class MD5130D_AP_Sample_main
 
             ' Same rule for the plus limit. 0 lights red, and 1 grays it only while no event-lit
             ' limit is held.
-            If Int32.Parse(BinBuff.Substring(8, 1)) = 0 Then    'HLMTP
+            If Int32.Parse(BinBuff.Substring(InSignalPos.Lmtp, 1)) = 0 Then    'HLMTP
                 Lbl_Screen_No1_HLMTP_DriveGray.Visible = False
                 Lbl_Screen_No1_HLMTP_DriveRed.Visible = True
             Else

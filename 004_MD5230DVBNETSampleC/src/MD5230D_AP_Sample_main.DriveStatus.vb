@@ -655,7 +655,7 @@ Partial Public Class MD5230D_AP_Sample_main
             DriveInsignalStatus = Long.Parse(System.Convert.ToString(System.Convert.ToInt32(Data.Substring(14, 4), 16), 2)).ToString("0000000000000000")
 
             '(-)方向ハードリミット
-            Src = DriveInsignalStatus.Substring(7, 1).ToString
+            Src = DriveInsignalStatus.Substring(InSignalPos.Lmtm, 1)
             ' Index 7 of the bit string is bit 8 of the hex value, and index 8 is bit 7. With
             ' "0080" index 8 is "1", so the (+) lamp turns gray. With "0100" index 7 is "1", so
             ' the (-) lamp turns gray. A "0" lights the red lamp.
@@ -672,7 +672,7 @@ Partial Public Class MD5230D_AP_Sample_main
             End Select
 
             '(+)方向ハードリミット
-            Src = DriveInsignalStatus.Substring(8, 1).ToString
+            Src = DriveInsignalStatus.Substring(InSignalPos.Lmtp, 1)
             Select Case Integer.Parse(Src)
                 Case 0 ''Hレベル
                     Lbl_HLMTP_DriveXGray.Visible = False
@@ -687,7 +687,7 @@ Partial Public Class MD5230D_AP_Sample_main
             DriveInsignalStatus = Long.Parse(System.Convert.ToString(System.Convert.ToInt32(Data.Substring(19, 4), 16), 2)).ToString("0000000000000000")
 
             '(-)方向ハードリミット
-            Src = DriveInsignalStatus.Substring(7, 1).ToString
+            Src = DriveInsignalStatus.Substring(InSignalPos.Lmtm, 1)
             ' The Y field is the 4 hex digits at positions 19 to 22, read the same way as the X
             ' field at 14 to 17, with the same bit positions. Its lamps are held by gSLMT_FlagY
             ' instead of gSLMT_Flag.
@@ -702,7 +702,7 @@ Partial Public Class MD5230D_AP_Sample_main
             End Select
 
             '(+)方向ハードリミット
-            Src = DriveInsignalStatus.Substring(8, 1).ToString
+            Src = DriveInsignalStatus.Substring(InSignalPos.Lmtp, 1)
             Select Case Integer.Parse(Src)
                 Case 0 ''Hレベル
                     Lbl_HLMTP_DriveYGray.Visible = False

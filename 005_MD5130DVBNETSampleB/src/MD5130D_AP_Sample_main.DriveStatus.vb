@@ -494,7 +494,7 @@ Partial Public Class MD5130D_AP_Sample_main
 			'Byte(14)    15     14      13      12       11     10      9       8       7       6
 			'Byte(15)     5      4       3       2        1      0
 			
-			If Integer.Parse(StatusBinary.Substring(7, 1)) = 0 Then
+			If Integer.Parse(StatusBinary.Substring(InSignalPos.Lmtm, 1)) = 0 Then
 				' A 0 bit lights the HLMTM indicator red whatever gSLMT_Flag holds.
 				Lbl_Screen_No1_HLMTM_DriveGray.Visible = False
 				Lbl_Screen_No1_HLMTM_DriveRed.Visible = True
@@ -508,7 +508,7 @@ Partial Public Class MD5130D_AP_Sample_main
 			End If
 			
 			' Same rule for bit 7 and the HLMTP indicator.
-			If Integer.Parse(StatusBinary.Substring(8, 1)) = 0 Then
+			If Integer.Parse(StatusBinary.Substring(InSignalPos.Lmtp, 1)) = 0 Then
 				Lbl_Screen_No1_HLMTP_DriveGray.Visible = False
 				Lbl_Screen_No1_HLMTP_DriveRed.Visible = True
 			Else

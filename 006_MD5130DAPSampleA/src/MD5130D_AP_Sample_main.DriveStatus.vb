@@ -370,7 +370,7 @@ Partial Public Class MD5130D_AP_Sample_main
                 pintAnswer = Int64.Parse(Convert.ToString(Convert.ToInt32(Data.Substring(14, 4), 16), 2))
                 bitString = pintAnswer.ToString("0000000000000000")
                 ' Index 7 of the padded string is bit 8 (0x0100), and index 8 is bit 7 (0x0080).
-                bitOne = Int32.Parse(bitString.Substring(7, 1))
+                bitOne = Int32.Parse(bitString.Substring(InSignalPos.Lmtm, 1))
 
                 If bitOne = 0 Then
                     Lbl_Screen_No1_HLMTM_DriveGray.Visible = FALSE_
@@ -380,7 +380,7 @@ Partial Public Class MD5130D_AP_Sample_main
                     Lbl_Screen_No1_HLMTM_DriveRed.Visible = FALSE_
                 End If
 
-                bitOne = Int32.Parse(bitString.Substring(8, 1))
+                bitOne = Int32.Parse(bitString.Substring(InSignalPos.Lmtp, 1))
                 If bitOne = 0 Then
                     Lbl_Screen_No1_HLMTP_DriveGray.Visible = FALSE_
                     Lbl_Screen_No1_HLMTP_DriveRed.Visible = TRUE_
@@ -391,7 +391,7 @@ Partial Public Class MD5130D_AP_Sample_main
             Else
                 pintAnswer = Int64.Parse(Convert.ToString(Convert.ToInt32(Data.Substring(14, 4), 16), 2))
                 bitString = pintAnswer.ToString("0000000000000000")
-                bitOne = Int32.Parse(bitString.Substring(7, 1))
+                bitOne = Int32.Parse(bitString.Substring(InSignalPos.Lmtm, 1))
 
                 If bitOne = 1 Then
                     Lbl_Screen_No1_HLMTM_DriveGray.Visible = FALSE_
@@ -401,7 +401,7 @@ Partial Public Class MD5130D_AP_Sample_main
                     Lbl_Screen_No1_HLMTM_DriveRed.Visible = FALSE_
                 End If
 
-                bitOne = Int32.Parse(bitString.Substring(8, 1))
+                bitOne = Int32.Parse(bitString.Substring(InSignalPos.Lmtp, 1))
                 If bitOne = 1 Then
                     Lbl_Screen_No1_HLMTP_DriveGray.Visible = FALSE_
                     Lbl_Screen_No1_HLMTP_DriveRed.Visible = TRUE_
