@@ -262,7 +262,7 @@ Public Class FileAccess
         Dim curValue As String
         Dim curCommand As String
         Dim HitIndex As Integer
-        Dim AfterComma As String
+        Dim AfterSemicolon As String
         Dim workStr As String
         Dim Port As New ComPort
         Dim CheckItem As New CheckItem
@@ -337,13 +337,13 @@ Public Class FileAccess
                                         ' throws, which ends the whole save through the Catch
                                         ' below and reaches the caller.
                                         workStr = Port.GetPositionPulseValue("X", Double.Parse(curValue.Substring(0, HitIndex)).ToString())
-                                        AfterComma = curValue.Substring(HitIndex)
+                                        AfterSemicolon = curValue.Substring(HitIndex)
                                         CheckItem.Value = workStr
                                         ' The check runs on the converted text, not on the input.
                                         ' If it fails, OutStr stays "" and the DATA field is
                                         ' written empty.
                                         If CheckItem.CheckInputItemMandatoryNumeric("") = SharedEnum.InputStatus.Ok Then
-                                            OutStr = workStr & AfterComma
+                                            OutStr = workStr & AfterSemicolon
                                         End If
                                     Else
                                         OutStr = curValue  ' ";"がなかった場合はそのまま保存
@@ -606,7 +606,7 @@ Public Class FileAccess
         Dim curValue As String
         Dim curCommand As String
         Dim HitIndex As Integer
-        Dim AfterComma As String
+        Dim AfterSemicolon As String
         Dim workStr As String
         Dim Port As New ComPort
         Dim CheckItem As New CheckItem
@@ -665,10 +665,10 @@ Public Class FileAccess
                                         ' This is the same split at the first ";" as in the X
                                         ' program, but converted for axis Y.
                                         workStr = Port.GetPositionPulseValue("Y", Double.Parse(curValue.Substring(0, HitIndex)).ToString())
-                                        AfterComma = curValue.Substring(HitIndex)
+                                        AfterSemicolon = curValue.Substring(HitIndex)
                                         CheckItem.Value = workStr
                                         If CheckItem.CheckInputItemMandatoryNumeric("") = SharedEnum.InputStatus.Ok Then
-                                            OutStr = workStr & AfterComma
+                                            OutStr = workStr & AfterSemicolon
                                         End If
                                     Else
                                         OutStr = curValue  ' ";"がなかった場合はそのまま保存
