@@ -203,35 +203,35 @@ Public Class FrmShowEncoderScale
         ' Toggles the axis edit flag instead of setting it: True becomes False with the normal
         ' control color, False becomes True with gold. A caller that wants an axis locked sets the
         ' flag to True first and then calls this.
-        Dim wBtn As New System.Windows.Forms.CheckBox
-        Dim wPol As Boolean = False
+        Dim wChk As New System.Windows.Forms.CheckBox
+        Dim wNewEditState As Boolean = False
 
         Try
             If Axis = "X" Then
-                wBtn = ChkEncoderPositionX
+                wChk = ChkEncoderPositionX
                 If mEncoderPositionEditX = True Then
-                    wPol = False
+                    wNewEditState = False
                     ChkEncoderPositionX.BackColor = System.Drawing.SystemColors.Control
                 Else
-                    wPol = True
+                    wNewEditState = True
                     ChkEncoderPositionX.BackColor = System.Drawing.Color.Gold
                 End If
-                mEncoderPositionEditX = wPol
+                mEncoderPositionEditX = wNewEditState
             ElseIf Axis = "Y" Then
                 ' With gExecMode 1 the Y axis is never toggled. The flag keeps whatever the caller
                 ' set, and the Y checkbox and its color are left alone.
                 If gExecMode = 1 Then
                     Exit Sub
                 End If
-                wBtn = ChkEncoderPositionY
+                wChk = ChkEncoderPositionY
                 If mEncoderPositionEditY = True Then
-                    wPol = False
+                    wNewEditState = False
                     ChkEncoderPositionY.BackColor = System.Drawing.SystemColors.Control
                 Else
-                    wPol = True
+                    wNewEditState = True
                     ChkEncoderPositionY.BackColor = System.Drawing.Color.Gold
                 End If
-                mEncoderPositionEditY = wPol
+                mEncoderPositionEditY = wNewEditState
             End If
 
             ' The checkbox follows the flag only for X, and for Y only when gExecMode is 2. Mode 0
@@ -239,10 +239,10 @@ Public Class FrmShowEncoderScale
             ' other Mode changes the flag and color but leaves the checkbox as it is.
             If (Axis = "X") OrElse (Axis = "Y" AndAlso gExecMode = 2) Then
                 If Mode = 0 Then
-                    wBtn.Checked = wPol
+                    wChk.Checked = wNewEditState
                 ElseIf Mode = 1 Then
                     Dim d As New DelegateChecked(AddressOf EncoderPositionSetCheckBoxChecked)
-                    Me.Invoke(d, New Object() {wBtn, wPol})
+                    Me.Invoke(d, New Object() {wChk, wNewEditState})
                 End If
             End If
 
