@@ -9,11 +9,9 @@ Public Class MD5130D_ComPort
     ''' The entries are devices, not bare port names.
     ''' </summary>
     Public Shared Function GetComNames() As ManagementObjectCollection
-        Dim results As ManagementObjectCollection = Nothing
         Dim searcher As New Management.ManagementObjectSearcher
         searcher.Query.QueryString = "SELECT * FROM Win32_PNPEntity Where (Name like '%(COM%)')"
-        results = searcher.Get
-        Return results
+        Return searcher.Get
     End Function
 
     ''' <summary>

@@ -10,12 +10,10 @@ Public Class MD5130D_ComPort
     Public Shared Function GetComNames() As System.Management.ManagementObjectCollection
         ' Matches Plug and Play devices whose Name contains "(COM" and ")", such as "USB Serial
         ' Port (COM3)". The caller gets device entries, not bare port names.
-        Dim moc As System.Management.ManagementObjectCollection = Nothing
         Dim mos As New System.Management.ManagementObjectSearcher
 
         mos.Query.QueryString = "SELECT * FROM Win32_PNPEntity Where (Name like '%(COM%)')"
-        moc = mos.Get()
-        Return moc
+        Return mos.Get()
     End Function
 
     ''' <summary>

@@ -563,13 +563,11 @@ Public Class MD5130D_ComPort
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Shared Function GetComNames() As ManagementObjectCollection
-        Dim prcSrc1 As ManagementObjectCollection = Nothing
         Dim prcSrc As New ManagementObjectSearcher
         ' WQL LIKE with % wildcards matches Plug and Play devices whose Name contains "(COM" and a
         ' later ")", e.g. "... (COM3)".
         prcSrc.Query.QueryString = "SELECT * FROM Win32_PNPEntity Where (Name like '%(COM%)')"
-        prcSrc1 = prcSrc.Get
-        Return prcSrc1
+        Return prcSrc.Get
     End Function
 
     ''' <summary>
