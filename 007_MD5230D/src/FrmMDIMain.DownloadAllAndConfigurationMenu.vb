@@ -265,10 +265,10 @@ Partial Public Class FrmMDIMain
                 '----------------------------------------------------------
                 '取得バージョンが2.0でサポートしているコマンド:SET F :～追加
                 '----------------------------------------------------------
-                Dim ret1 As Integer = mFrmJogStatus.GetUnitSubVersion()
+                Dim unitSubVersion As Integer = mFrmJogStatus.GetUnitSubVersion()
                 ' Units below sub-version 20 get no SET F line, though the name length check above
                 ' still applies to them.
-                If ret1 >= SharedEnum.UnitVersionModelType.UnitPrgFileNameRegistrationVersion Then
+                If unitSubVersion >= SharedEnum.UnitVersionModelType.UnitPrgFileNameRegistrationVersion Then
                     'UNIT NAME設定
                     gUnitProgramName = mFrmProgram.LblPrg_FileName.Text
                     'UNIT NAME[XX]

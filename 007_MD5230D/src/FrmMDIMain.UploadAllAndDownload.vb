@@ -17,7 +17,7 @@ Partial Public Class FrmMDIMain
     '    /////</summary>
     Private Sub TsmiUploadAllX_Click(sender As Object, e As EventArgs) Handles TsmiUploadAllX.Click
         Dim WrkString As String
-        Dim SW1 As Integer
+        Dim answer As Integer
 
         If mFrmProgram Is Nothing Then mFrmProgram = New FrmProgram(mFrmJogStatus)
 
@@ -35,8 +35,8 @@ Partial Public Class FrmMDIMain
             ' transfer state has changed.
             If FrmJogStatus.mFrmConfiguration.CheckInputModified() <> 9 Then
                 WrkString = GetPopUpMsg(806)
-                SW1 = MessageBox.Show(WrkString, gApplicationNameShort, MessageBoxButtons.YesNo)
-                If SW1 = System.Windows.Forms.DialogResult.No Then Exit Sub
+                answer = MessageBox.Show(WrkString, gApplicationNameShort, MessageBoxButtons.YesNo)
+                If answer = System.Windows.Forms.DialogResult.No Then Exit Sub
             End If
         End If
 

@@ -61,14 +61,14 @@ Partial Public Class FrmProgram
             ElseIf dgv.Columns(e.ColumnIndex).Name = "CmdX" Then
                 ' コマンドセル(X)の場合
 
-                ' Speed(X)
-                Dim strSpeed As String = CStr(DgvProgram(1, e.RowIndex).Value)
+                ' Command(X)
+                Dim strCommand As String = CStr(DgvProgram(1, e.RowIndex).Value)
                 ' Column 1 is the X command column, the same index
                 ' SetTraceBackPrgmCommandParameter expects for X, so the text passed on here is
                 ' the command as typed, before upper-casing.
-                SetDgvCellStatus("X", strSpeed, e.RowIndex)
+                SetDgvCellStatus("X", strCommand, e.RowIndex)
                 ' １つ前に同名のコマンドがあればそのオプション値をコピー
-                SetTraceBackPrgmCommandParameter(e.ColumnIndex, e.RowIndex, strSpeed)
+                SetTraceBackPrgmCommandParameter(e.ColumnIndex, e.RowIndex, strCommand)
 
                 ' 大文字に変換
                 EventCencelFlg = True
@@ -77,11 +77,11 @@ Partial Public Class FrmProgram
             ElseIf dgv.Columns(e.ColumnIndex).Name = "CmdY" Then
                 ' コマンドセル(Y)の場合
 
-                ' Speed(Y)
-                Dim strSpeed As String = CStr(DgvProgram(8, e.RowIndex).Value)
-                SetDgvCellStatus("Y", strSpeed, e.RowIndex)
+                ' Command(Y)
+                Dim strCommand As String = CStr(DgvProgram(8, e.RowIndex).Value)
+                SetDgvCellStatus("Y", strCommand, e.RowIndex)
                 ' １つ前に同名のコマンドがあればそのオプション値をコピー
-                SetTraceBackPrgmCommandParameter(e.ColumnIndex, e.RowIndex, strSpeed)
+                SetTraceBackPrgmCommandParameter(e.ColumnIndex, e.RowIndex, strCommand)
 
                 ' 大文字に変換
                 EventCencelFlg = True
@@ -114,24 +114,24 @@ Partial Public Class FrmProgram
     ''' row 4. Returns 0, or the nonzero result of CheckInputItemCommand when nothing was copied.
     ''' </summary>
     Private Function SetTraceBackPrgmCommandParameter(ByVal Col As Integer, ByVal Row As Integer, ByVal Command As String) As Integer
-        Dim Cnt As Integer = 0
+        Dim Result As Integer = 0
         ' 1つ前に同名のコマンドがあればそのオプション値をコピー
         If Col <> 1 And Col <> 8 Then Exit Function
         Try
             ' イベントキャンセルフラグ
             EventCencelFlg = True
 
-            Dim Cnt2 As Integer
+            Dim CopyEndPIndex As Integer
             Dim CopySpeedIndex As Integer
             Dim CopyTimerIndex As Integer
             If Col = 1 Then
                 CopySpeedIndex = 3
                 CopyTimerIndex = 4
-                Cnt2 = 5
+                CopyEndPIndex = 5
             Else
                 CopySpeedIndex = 10
                 CopyTimerIndex = 11
-                Cnt2 = 12
+                CopyEndPIndex = 12
             End If
             Dim prevCommand As String = ""
             Dim prevCommandIndex As Integer
@@ -154,7 +154,7 @@ Partial Public Class FrmProgram
             If find_flg = True Then
                 DgvProgram(CopySpeedIndex, Row).Value = DgvProgram(CopySpeedIndex, prevCommandIndex).Value
                 DgvProgram(CopyTimerIndex, Row).Value = DgvProgram(CopyTimerIndex, prevCommandIndex).Value
-                DgvProgram(Cnt2, Row).Value = DgvProgram(Cnt2, prevCommandIndex).Value
+                DgvProgram(CopyEndPIndex, Row).Value = DgvProgram(CopyEndPIndex, prevCommandIndex).Value
             Else
                 ' With no earlier match, a command that CheckInputItemCommand accepts gets speed
                 ' 1, timer 0 and third value 0. Only editable cells are set, and read-only ones
@@ -168,11 +168,11 @@ Partial Public Class FrmProgram
                         If DgvProgram(CopyTimerIndex, Row).ReadOnly = False Then
                             DgvProgram(CopyTimerIndex, Row).Value = "0"
                         End If
-                        If DgvProgram(Cnt2, Row).ReadOnly = False Then
-                            DgvProgram(Cnt2, Row).Value = "0"
+                        If DgvProgram(CopyEndPIndex, Row).ReadOnly = False Then
+                            DgvProgram(CopyEndPIndex, Row).Value = "0"
                         End If
                     Else
-                        Cnt = Flag
+                        Result = Flag
                     End If
                 End If
             End If
@@ -183,7 +183,7 @@ Partial Public Class FrmProgram
             ' remaining steps.
             Throw
         End Try
-        Return Cnt
+        Return Result
     End Function
     ''' <summary>
     ''' A combo cell with a ValueMember (EndP: Id 1/0) shows its item's DisplayMember (On/Off), which Mono does not look up.

@@ -39,18 +39,18 @@ Partial Public Class FrmProgram
                     GoTo NextCheck
 
                 Case "OUT"    'OUT HGH.L1 ; OFF.L3
-                    Dim OutSignal As Integer
+                    Dim SepPos As Integer
                     Dim OutSignalValue As String = ""
                     Dim OnOffLevelValue As String = ""
                     If Not Data = "" Then
-                        OutSignal = Data.IndexOf(";")
-                        If OutSignal = -1 Then Exit Function
+                        SepPos = Data.IndexOf(";")
+                        If SepPos = -1 Then Exit Function
                         ' This strips the space before ';' and the "; " after it, so Data must
                         ' read "signal ; level" with single spaces. In "HGH.L1 ; OFF.L3" the ';'
                         ' is at 7, giving Substring(0, 6) = "HGH.L1" and Substring(9) = "OFF.L3".
                         ' A ';' at index 0 makes the length -1, and Substring throws.
-                        OutSignalValue = Data.Substring(0, OutSignal - 1)
-                        OnOffLevelValue = Data.Substring(OutSignal + 2)
+                        OutSignalValue = Data.Substring(0, SepPos - 1)
+                        OnOffLevelValue = Data.Substring(SepPos + 2)
                     End If
                     ErrorNo = Chk.CheckInputItemMandatoryString
                     If ErrorNo = 0 Then
@@ -65,14 +65,14 @@ Partial Public Class FrmProgram
                     End If
 
                 Case "OTP"
-                    Dim OutSignal As Integer
+                    Dim SepPos As Integer
                     Dim OutSignalValue As String = ""
                     Dim OutputTime As String = ""
                     If Not Data = "" Then
-                        OutSignal = Data.IndexOf(";")
-                        If OutSignal = -1 Then Exit Function
-                        OutSignalValue = Data.Substring(0, OutSignal - 1)
-                        OutputTime = Data.Substring(OutSignal + 2)
+                        SepPos = Data.IndexOf(";")
+                        If SepPos = -1 Then Exit Function
+                        OutSignalValue = Data.Substring(0, SepPos - 1)
+                        OutputTime = Data.Substring(SepPos + 2)
                     End If
                     ErrorNo = Chk.CheckInputItemMandatoryString
                     If ErrorNo = 0 Then
@@ -86,22 +86,22 @@ Partial Public Class FrmProgram
                     If ErrorNo = 0 Then ErrorNo = Chk.CheckInputItemPulseWidth
 
                 Case "IJP"    'IJP LL.IN00 LOW L5.00 ; JMPNUM
-                    Dim InputSignal As Integer
-                    Dim InputSignal2 As Integer
+                    Dim SepPos As Integer
+                    Dim SepPos2 As Integer
                     Dim InputSignalValue As String = ""
                     Dim HighLowLevelValue As String = ""
                     Dim JumpDestValue As String = ""
                     If Not Data = "" Then
-                        InputSignal = Data.IndexOf(";")
-                        If InputSignal = -1 Then Exit Function
-                        InputSignalValue = Data.Substring(0, InputSignal - 1)
-                        InputSignal2 = Data.IndexOf(";", InputSignal + 1)
-                        If InputSignal2 = -1 Then Exit Function
+                        SepPos = Data.IndexOf(";")
+                        If SepPos = -1 Then Exit Function
+                        InputSignalValue = Data.Substring(0, SepPos - 1)
+                        SepPos2 = Data.IndexOf(";", SepPos + 1)
+                        If SepPos2 = -1 Then Exit Function
                         ' The middle part lies between "; " and " ;". For "A ; B ; C" the
                         ' separators are at 2 and 6, so this is Substring(4, 1) = "B" and the jump
                         ' label is Substring(8) = "C".
-                        HighLowLevelValue = Data.Substring(InputSignal + 2, InputSignal2 - InputSignal - 3)
-                        JumpDestValue = Data.Substring(InputSignal2 + 2)
+                        HighLowLevelValue = Data.Substring(SepPos + 2, SepPos2 - SepPos - 3)
+                        JumpDestValue = Data.Substring(SepPos2 + 2)
                     End If
                     ErrorNo = Chk.CheckInputItemMandatoryString
                     If ErrorNo = 0 Then
@@ -124,18 +124,18 @@ Partial Public Class FrmProgram
                     End If
 
                 Case "PJP"
-                    Dim Register As Integer
+                    Dim SepPos As Integer
                     Dim RegListValue As String = ""
                     Dim JumpDestValue As String = ""
                     ' Parsing happens before the empty test below. Empty Data has no ';' and so
                     ' returns 502 here. Data must not be Nothing, or IndexOf throws.
-                    Register = Data.IndexOf(";")
-                    If Register = -1 Then
+                    SepPos = Data.IndexOf(";")
+                    If SepPos = -1 Then
                         ErrorNo = 502
                         Exit Function
                     End If
-                    RegListValue = Data.Substring(0, Register - 1)
-                    JumpDestValue = Data.Substring(Register + 2)
+                    RegListValue = Data.Substring(0, SepPos - 1)
+                    JumpDestValue = Data.Substring(SepPos + 2)
                     If Not Data = "" Then
                         ErrorNo = Chk.CheckInputItemMandatoryString
                         If ErrorNo = 0 Then

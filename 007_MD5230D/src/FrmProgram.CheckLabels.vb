@@ -88,7 +88,7 @@ PrgExit:
         Try
             Dim i As Integer = 0
             Dim l As String = ""
-            Dim StatusColumn As String = ""
+            Dim TargetLabel As String = ""
             Dim strCommand As String = ""
             Dim DataColumn As String = ""
             Dim CmdColumn As String = ""
@@ -109,7 +109,7 @@ PrgExit:
 
             For i = 0 To t.Rows.Count - 1
                 l = t.Rows(i)(LabelColumn).ToString
-                StatusColumn = VbStrings.Right(t.Rows(i)(DataColumn).ToString, 3)
+                TargetLabel = VbStrings.Right(t.Rows(i)(DataColumn).ToString, 3)
                 strCommand = t.Rows(i)(CmdColumn).ToString
                 ' Only rows with both a FirmLabel and a command are checked, here and in the other
                 ' label checks of this region.
@@ -117,13 +117,13 @@ PrgExit:
                     If strCommand = "JSR" Then
                         ' A JSR target must be a subroutine label starting with S. JMP, IJP and
                         ' PJP targets must start with J.
-                        If StatusColumn.Substring(0, 1) <> "S" Then
+                        If TargetLabel.Substring(0, 1) <> "S" Then
                             statusFlag = True
                             Exit For
                         End If
                     ElseIf strCommand = "JMP" OrElse strCommand = "IJP" _
                            OrElse strCommand = "PJP" Then
-                        If StatusColumn.Substring(0, 1) <> "J" Then
+                        If TargetLabel.Substring(0, 1) <> "J" Then
                             statusFlag = True
                             Exit For
                         End If
@@ -158,7 +158,7 @@ PrgExit:
             Dim blFind As Boolean = True
             Dim labelData As String = ""
             Dim strcommand As String = ""
-            Dim StatusColumn As String = ""
+            Dim TargetLabel As String = ""
             Dim CmdColumn As String = ""
             Dim DataColumn As String = ""
             Dim startCol As Integer = 0
@@ -186,12 +186,12 @@ PrgExit:
                 strcommand = t.Rows(i)(CmdColumn).ToString
                 If (labelData IsNot Nothing AndAlso labelData <> "") And (strcommand IsNot Nothing AndAlso strcommand <> "") Then
                     If strcommand = "IJP" OrElse strcommand = "PJP" OrElse strcommand = "JMP" Then
-                        StatusColumn = VbStrings.Right(t.Rows(i)(DataColumn).ToString, 3)
-                        If StatusColumn IsNot Nothing AndAlso StatusColumn <> "" Then
+                        TargetLabel = VbStrings.Right(t.Rows(i)(DataColumn).ToString, 3)
+                        If TargetLabel IsNot Nothing AndAlso TargetLabel <> "" Then
                             Dim dr() As DataRow = Nothing
                             ' The target must exist in the Label column, else error 557. An empty
                             ' target skips the row instead of raising an error.
-                            dr = t.Select(JumpLabelColumn & "='" & StatusColumn & "'")
+                            dr = t.Select(JumpLabelColumn & "='" & TargetLabel & "'")
                             If dr.Count = 0 Then
                                 blFind = False
                                 Exit For
@@ -224,7 +224,7 @@ PrgExit:
 
             Dim CmdColumn As String = ""
             Dim DataColumn As String = ""
-            Dim StatusColumn As String = ""
+            Dim TargetLabel As String = ""
             Dim LabelColumn As String = ""
             Dim startCol As Integer = 0
             Dim visibleCol As String = ""
@@ -250,12 +250,12 @@ PrgExit:
                 strcommand = t.Rows(i)(CmdColumn).ToString
                 If (labelData IsNot Nothing AndAlso labelData <> "") And (strcommand IsNot Nothing AndAlso strcommand <> "") Then
                     If strcommand = "JSR" Then
-                        StatusColumn = VbStrings.Right(t.Rows(i)(DataColumn).ToString, 3)
-                        If StatusColumn IsNot Nothing AndAlso StatusColumn <> "" Then
+                        TargetLabel = VbStrings.Right(t.Rows(i)(DataColumn).ToString, 3)
+                        If TargetLabel IsNot Nothing AndAlso TargetLabel <> "" Then
                             Dim dr() As DataRow = Nothing
                             ' JSR targets follow the same rule against the Label column and are
                             ' reported as 558.
-                            dr = t.Select(visibleCol & "='" & StatusColumn & "'")
+                            dr = t.Select(visibleCol & "='" & TargetLabel & "'")
                             If dr.Count = 0 Then
                                 blFind = False
                                 Exit For
@@ -375,7 +375,7 @@ PrgExit:
             Dim i As Integer = 0
             Dim j As Integer = 0
             Dim sublabel As String = ""
-            Dim strcommand As String = ""
+            Dim CmdColumn As String = ""
             Dim blFind As Boolean = False
             Dim blEnd As Boolean = False
             Dim blJumpFind As Boolean = False
@@ -386,12 +386,12 @@ PrgExit:
             Dim subRowNo_From As String
             Dim subRowNo_To As String
             If Axis = "X" Then
-                strcommand = "CmdX"
+                CmdColumn = "CmdX"
                 SubLabelColumn = "Label"
                 SubRowNoColumn = "FirmLabel"
                 StartCol = 0
             Else
-                strcommand = "CmdY"
+                CmdColumn = "CmdY"
                 SubLabelColumn = "LabelY"
                 SubRowNoColumn = "FirmLabelY"
                 StartCol = 7
@@ -409,10 +409,10 @@ PrgExit:
                         subRowNo_To = t.Rows(j)(SubRowNoColumn).ToString
                         If (subRowNo_To IsNot Nothing AndAlso subRowNo_To <> "") Then
                             If subRowNo_From = subRowNo_To Then
-                                If t.Rows(j)(strcommand).ToString = "END" Then
+                                If t.Rows(j)(CmdColumn).ToString = "END" Then
                                     blEnd = True
                                     Exit For
-                                ElseIf t.Rows(j)(strcommand).ToString = "RET" Then
+                                ElseIf t.Rows(j)(CmdColumn).ToString = "RET" Then
                                     blJumpFind = True
                                     Exit For
                                 End If

@@ -35,7 +35,7 @@ Partial Public Class FrmProgram
             Dim bError As Boolean = False
             Dim dc As Short = 0
             Dim dr() As DataRow = Nothing
-            Dim dataColumn As String = ""
+            Dim labelColumn As String = ""
             Dim firmlabelcolumn As String = ""
 
             ' LabelNo is the column index reported in err.Col for the axis's label column: 1 for
@@ -43,17 +43,17 @@ Partial Public Class FrmProgram
             If Axis = "X" Then
                 CmdStr = "CmdX"
                 LabelNo = 1
-                dataColumn = "Label"
+                labelColumn = "Label"
                 firmlabelcolumn = "FirmLabel"
             Else
                 CmdStr = "CmdY"
                 LabelNo = 8
-                dataColumn = "LabelY"
+                labelColumn = "LabelY"
                 firmlabelcolumn = "FirmLabelY"
             End If
 
             For i = 0 To t.Rows.Count - 1
-                tmp1 = t.Rows(i).Item(dataColumn).ToString
+                tmp1 = t.Rows(i).Item(labelColumn).ToString
                 tmp2 = t.Rows(i).Item(firmlabelcolumn).ToString
                 ' The empty test comes before Substring(0, 1), so a blank label never reaches it.
                 If Not tmp1 Is Nothing AndAlso tmp1 <> "" AndAlso tmp1.Substring(0, 1) = "S" Then

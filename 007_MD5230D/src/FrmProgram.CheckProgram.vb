@@ -108,8 +108,8 @@ Partial Public Class FrmProgram
         Try
             Dim DispFormat As String
             Dim PopUpText As String
-            Dim MsgValue As String = ""
-            Dim DataText As String = ""
+            Dim MaxText As String = ""
+            Dim MinText As String = ""
 
             ' The order matters: interpolation pairing (TwoAxes mode only), then single-cell items,
             ' then related items. Each later check runs only if the earlier ones returned 0.
@@ -146,10 +146,10 @@ Partial Public Class FrmProgram
 
                 ' ShowMessageBox receives the lower limit as the data text and the upper limit as
                 ' the message value, both in the failing axis's display format.
-                MsgValue = ret.MaxValue.ToString(DispFormat)
-                DataText = ret.MinValue.ToString(DispFormat)
+                MaxText = ret.MaxValue.ToString(DispFormat)
+                MinText = ret.MinValue.ToString(DispFormat)
 
-                mMessage.ShowMessageBox(ret.No, DataText, MsgValue)
+                mMessage.ShowMessageBox(ret.No, MinText, MaxText)
                 ' Clears the selection and moves the current cell to the reported row and column,
                 ' so the user lands on the failing entry.
                 DgvProgram.ClearSelection()

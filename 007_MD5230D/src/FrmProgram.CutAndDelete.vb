@@ -87,9 +87,9 @@ Partial Public Class FrmProgram
             Dim colX As Integer
             EventCencelFlg = True
             ' GetInsDelRowCount returns the number of distinct rows holding selected cells and
-            ' writes the lowest such row into RowIndex. So MinIndex holds the count and RowIndex
+            ' writes the lowest such row into RowIndex. So SelRowCount holds the count and RowIndex
             ' the start row, and DeleteDgvCell takes them in that order.
-            Dim MinIndex As Integer = GetInsDelRowCount(RowIndex)
+            Dim SelRowCount As Integer = GetInsDelRowCount(RowIndex)
             Dim RangeSelection As SelectedCellRange = GetSelectedCellRange()
             If DgvProgram.Rows.GetRowCount(DataGridViewElementStates.Selected) <> 0 Then
                 RowCount = DgvProgram.Rows.GetRowCount(DataGridViewElementStates.Selected)
@@ -113,8 +113,8 @@ Partial Public Class FrmProgram
             Select Case (Mode)
                 Case "All"
                     ' Whole rows are selected in this branch, and GetInsDelRowCount counts nothing
-                    ' then, so MinIndex is 0 here.
-                    If MinIndex = 0 Then
+                    ' then, so SelRowCount is 0 here.
+                    If SelRowCount = 0 Then
                         RowIndex = 0
                         ' Row indexes are recorded before DeleteDgvRow removes these rows.
                         For Each row In DgvProgram.SelectedRows
@@ -132,7 +132,7 @@ Partial Public Class FrmProgram
                         Next
                     End If
                 Case "X", "Y"
-                    DeleteDgvCell(Mode, MinIndex, RowIndex)
+                    DeleteDgvCell(Mode, SelRowCount, RowIndex)
                     DgvProgram.ClearSelection()
                     ' The bounding rectangle of the earlier selection is selected again, which
                     ' also fills any gaps a non-rectangular selection had.

@@ -399,20 +399,20 @@ Partial Public Class FrmProgram
         ' line per row. Every row and every column is written, with no end-line cut-off. A blank
         ' first column is filled with the last label above it. Errors are written to the console
         ' and rethrown.
-        Dim mLabel As String '書き込み内容
+        Dim cellText As String '書き込み内容
 
         Try
             e = Encoding.GetEncoding("shift_jis")
 
-            ' OldAction is the label carried down to rows whose first column is blank. It starts
+            ' lastLabel is the label carried down to rows whose first column is blank. It starts
             ' empty, so blank rows above the first label get an empty label.
-            Dim OldAction As String
-            Dim NewAction As String
+            Dim lastLabel As String
+            Dim cellValue As String
 
             Dim sw As New StreamWriter(FileName, False, e)
 
             ' ラベル初期化
-            OldAction = ""
+            lastLabel = ""
             sw.Write("[Program]")   ' セクション名
             sw.Write(vbCrLf)        ' 改行
             ' Rows.Count includes the new-row placeholder when the grid allows adding rows, so
@@ -421,43 +421,43 @@ Partial Public Class FrmProgram
                 For mColNo As Integer = 0 To DgvProgram.Columns.Count - 1
 
                     ' ラベル、動作が無い場合の対策
-                    mLabel = ""
+                    cellText = ""
 
                     ' 動作を取得
-                    NewAction = DgvProgram.Item(mColNo, mRowNo).Value
+                    cellValue = DgvProgram.Item(mColNo, mRowNo).Value
                     '-------------------------------------------------------
                     ' 1回前のラベルが記述されていない場合はその記述
                     If mColNo = 0 Then
                         ' ラベルが存在する場合
-                        If NewAction <> "" Then
-                            mLabel = NewAction
+                        If cellValue <> "" Then
+                            cellText = cellValue
                             ' 行にラベルが記述されていない場合
-                        ElseIf NewAction = "" Then
+                        ElseIf cellValue = "" Then
                             ' A Nothing cell also takes this branch, since Nothing equals "" in a
                             ' VB string comparison.
-                            mLabel = OldAction
+                            cellText = lastLabel
                         End If
                         ' 新しいアクションまたは未アクションの場合は、
                         ' ラベルの更新を行う。
-                        If (NewAction <> "") AndAlso (NewAction.Substring(0, 1) <> "J") Then
+                        If (cellValue <> "") AndAlso (cellValue.Substring(0, 1) <> "J") Then
                             ' Labels starting with "J" are written on their own row but never
                             ' carried down. Example: first-column values A, blank, J1, blank are
                             ' written as A, A, J1, A.
-                            OldAction = NewAction
+                            lastLabel = cellValue
                         End If
                     Else
                         '-------------------------------------------------------
-                        mLabel = NewAction
+                        cellText = cellValue
                     End If
                     ' 最終カラムでない場合はカンマを追加する
                     If mColNo < DgvProgram.Columns.Count - 1 Then
                         ' Example with three columns holding A, B and C: "A," then "B," then "C"
                         ' give the line A,B,C. Blank cells still get their comma, so every line
                         ' has Columns.Count-1 commas.
-                        mLabel = mLabel & ","
+                        cellText = cellText & ","
                     End If
                     ' 書き込む
-                    sw.Write(mLabel)
+                    sw.Write(cellText)
                 Next
                 sw.Write(vbCrLf)    ' 改行
 

@@ -21,8 +21,8 @@ Partial Public Class FrmProgram
         ' than startCol + col.
         Try
             For row As Integer = 0 To Cells.Count - 1
-                Dim FreeStr() As String = CType(Cells(row), String())
-                For col As Integer = 0 To FreeStr.Length - 1
+                Dim RowValues() As String = CType(Cells(row), String())
+                For col As Integer = 0 To RowValues.Length - 1
                     ' Values past the last grid column are dropped. Only the column is checked
                     ' here, not the row.
                     If startCol + col <= DgvProgram.Columns.Count - 1 Then
@@ -30,15 +30,15 @@ Partial Public Class FrmProgram
                         ' stored "1"/"0"), but their cells store "1"/"0", so those texts are converted back. Any other text,
                         ' including empty, is written as "".
                         If col = EndColX OrElse col = EndColY Then
-                            Dim Excur As String = ""
-                            If FreeStr(col).ToString = "On" OrElse FreeStr(col).ToString = "1" Then
-                                Excur = "1"     ' Checked
-                            ElseIf FreeStr(col).ToString = "Off" OrElse FreeStr(col).ToString = "0" Then
-                                Excur = "0"    ' Unchecked
+                            Dim Value As String = ""
+                            If RowValues(col).ToString = "On" OrElse RowValues(col).ToString = "1" Then
+                                Value = "1"     ' Checked
+                            ElseIf RowValues(col).ToString = "Off" OrElse RowValues(col).ToString = "0" Then
+                                Value = "0"    ' Unchecked
                             End If
-                            Me.DgvProgram(startCol + col, StartRow + row).Value = Excur
+                            Me.DgvProgram(startCol + col, StartRow + row).Value = Value
                         Else
-                            Me.DgvProgram(startCol + col, StartRow + row).Value = FreeStr(col).ToString
+                            Me.DgvProgram(startCol + col, StartRow + row).Value = RowValues(col).ToString
                         End If
                     End If
                 Next
@@ -132,21 +132,21 @@ Partial Public Class FrmProgram
     ''' </summary>
     ''' <remarks></remarks>
     Private Sub InsertDgvRow()
-        Dim Ind As Integer
-        Dim Focus As Integer
+        Dim FirstRow As Integer
+        Dim SelRowCount As Integer
         Dim Counter As Integer
         Try
             With Me.DgvProgram
                 ' GetFirstRow returns the lowest selected index. All new rows go in there, one for
                 ' each selected row, even when the selection is not contiguous.
-                Ind = .Rows.GetFirstRow(DataGridViewElementStates.Selected)
-                Focus = .Rows.GetRowCount(DataGridViewElementStates.Selected)
-                .Rows.Insert(Ind, Focus)
+                FirstRow = .Rows.GetFirstRow(DataGridViewElementStates.Selected)
+                SelRowCount = .Rows.GetRowCount(DataGridViewElementStates.Selected)
+                .Rows.Insert(FirstRow, SelRowCount)
 
                 ' Removing the same number of rows from the end keeps the row count constant, so
                 ' the last rows are dropped. Example: with 2 rows selected, 2 blank rows are
                 ' inserted and the 2 rows pushed past the old end are removed.
-                For Counter = 1 To Focus
+                For Counter = 1 To SelRowCount
                     .Rows.RemoveAt(Me.DgvProgram.Rows.Count - 1)
                 Next
             End With
@@ -285,9 +285,9 @@ Partial Public Class FrmProgram
         Dim SplitStrAxis As String()
         Dim rowcounter As Integer
         Dim counter As Integer
-        Dim DiText As String
+        Dim SpeedText As String
         Dim StrToggle As String
-        Dim StrTol As String
+        Dim TimerText As String
 
         Try
             check = 0                                           'Check flg Normal Process
@@ -360,38 +360,38 @@ Partial Public Class FrmProgram
                                             Me.DgvProgram.Item(rowcounter, rowindex).Value = SplitStrAxis(counter).ToString            ' Insert Text Box Number
                                         End If
                                     Case 3, 10     ' Di Function  colum
-                                        DiText = ""
+                                        SpeedText = ""
                                         ' Only "1" to "4" or an empty value are accepted.
                                         If SplitStrAxis(counter).ToString = "1" _
                                         OrElse SplitStrAxis(counter).ToString = "2" _
                                         OrElse SplitStrAxis(counter).ToString = "3" _
                                         OrElse SplitStrAxis(counter).ToString = "4" _
                                         OrElse SplitStrAxis(counter).ToString = "" Then
-                                            DiText = SplitStrAxis(counter)
+                                            SpeedText = SplitStrAxis(counter)
                                         Else
                                             check = 1 ' Error flg set
                                             Exit For
                                         End If
                                         ' Set Cell Value
                                         If Me.DgvProgram.Item(rowcounter, rowindex).ReadOnly = False Then
-                                            Me.DgvProgram.Item(rowcounter, rowindex).Value = DiText
+                                            Me.DgvProgram.Item(rowcounter, rowindex).Value = SpeedText
                                         End If
                                     Case 4, 11            ' O_Set Function  colum
-                                        StrTol = ""
+                                        TimerText = ""
                                         ' Only "0" to "3" or an empty value are accepted.
                                         If SplitStrAxis(counter).ToString = "0" _
                                         OrElse SplitStrAxis(counter).ToString = "1" _
                                         OrElse SplitStrAxis(counter).ToString = "2" _
                                         OrElse SplitStrAxis(counter).ToString = "3" _
                                         OrElse SplitStrAxis(counter).ToString = "" Then
-                                            StrTol = SplitStrAxis(counter).ToString
+                                            TimerText = SplitStrAxis(counter).ToString
                                         Else
                                             check = 1 ' Error flg set
                                             Exit For
                                         End If
                                         ' Set Cell Value
                                         If Me.DgvProgram.Item(rowcounter, rowindex).ReadOnly = False Then
-                                            Me.DgvProgram.Item(rowcounter, rowindex).Value = StrTol
+                                            Me.DgvProgram.Item(rowcounter, rowindex).Value = TimerText
                                         End If
                                     Case 5, 12      ' On / Off colum
                                         StrToggle = ""

@@ -407,7 +407,7 @@ Partial Public Class FrmProgram
     ''' <param name="Ctl">Axisに対してのコンボボックス</param>
     Public Sub getSpecifyRowProc(ByVal Axis As String, ByVal Ctl As ComboBox)
         Dim oldValue As String = ""
-        Dim posinfo As Short, cmdinf As Short
+        Dim labelCol As Short, cmdinf As Short
 
         Dim myArray As New ArrayList '' ここで定義する
 
@@ -415,17 +415,17 @@ Partial Public Class FrmProgram
         ' uses columns 8 and 7. These indexes must match the grid's column layout.
         If Axis = "X" Then '' X軸の場合。
             cmdinf = 1 '' コマンドは、'1'
-            posinfo = 0 '' 座標は、"空白”
+            labelCol = 0 '' 座標は、"空白”
         Else '' Y軸の場合
             cmdinf = 8 '' コマンドは、'8'
-            posinfo = 7 '' 座標は、G
+            labelCol = 7 '' 座標は、G
         End If
         Dim cnt As Integer = 0
         ' The scan always covers rows 0 to 999, so the grid must hold at least 1000 rows. A row
         ' counts only when both its command cell and its position cell are non-empty.
         For i As Integer = 0 To 999
-            If DgvProgram(cmdinf, i).Value <> "" And DgvProgram(posinfo, i).Value <> "" Then
-                myArray.Add(DgvProgram(posinfo, i).Value)
+            If DgvProgram(cmdinf, i).Value <> "" And DgvProgram(labelCol, i).Value <> "" Then
+                myArray.Add(DgvProgram(labelCol, i).Value)
                 cnt += 1
             End If
         Next
@@ -493,11 +493,11 @@ Partial Public Class FrmProgram
                 End If
                 '▼▼▼ NOTE !!! 今回は CSVファイルのオープンのみで保存型を取り消す
                 ''' Form_Main(Form1)のMenuから File_Open_CSV(Mnu_File_Open)を選択した場合
-                Dim Mx As Integer = retFile.Length '■■■ 文字列長を返す
-                Dim Nx As Integer = (retFile.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1) '■■■ 文字列の最後のインデックス番号
-                ' For "C:\data\prog.csv", Mx = 16 and Nx = 8, so the rightmost 8 characters give
-                ' "prog.csv".
-                gOpenFileName = Strings.Right(retFile, Mx - Nx)
+                Dim pathLength As Integer = retFile.Length '■■■ 文字列長を返す
+                Dim nameStart As Integer = (retFile.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1) '■■■ 文字列の最後のインデックス番号
+                ' For "C:\data\prog.csv", pathLength = 16 and nameStart = 8, so the rightmost 8
+                ' characters give "prog.csv".
+                gOpenFileName = Strings.Right(retFile, pathLength - nameStart)
 
                 LblPrg_FileName.Text = gOpenFileName
                 ' This replaces the full path stored in gUnitProgramName above, so from here on it

@@ -219,7 +219,7 @@ Partial Public Class FrmProgram
     End Sub
 
     Private Sub SetDgvCellStatus(ByVal Axis As String, ByVal Cmd As String, ByVal Row As Integer)
-        Dim lTargetCol As New ProgramGrid
+        Dim lProgramGrid As New ProgramGrid
 
         Try
             Try
@@ -229,7 +229,7 @@ Partial Public Class FrmProgram
                 Dim lTargetCol1 As SharedEnum.TargetColString
                 ' The same row index addresses the cells of either axis; only the column names
                 ' differ.
-                lTargetCol1 = lTargetCol.GetTargetCol(Axis)
+                lTargetCol1 = lProgramGrid.GetTargetCol(Axis)
 
                 ' コマンドで処理を切り替え
                 Select Case Cmd
@@ -424,8 +424,8 @@ Partial Public Class FrmProgram
 
             End Try
         Finally
-            ' lTargetCol is disposed even when the inner block rethrows.
-            lTargetCol.Dispose()
+            ' lProgramGrid is disposed even when the inner block rethrows.
+            lProgramGrid.Dispose()
         End Try
 
 

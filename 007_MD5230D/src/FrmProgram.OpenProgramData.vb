@@ -298,10 +298,10 @@ Partial Public Class FrmProgram
                     DgvProgram("Label", j).Value = Label
 
                     DgvProgram("CmdX", j).Value = tempCmd(0)
-                    Dim xmtmp As New ProgramGrid
+                    Dim lProgramGrid As New ProgramGrid
                     ' The grid shows the data formatted by EditProgramGridDataField, while
                     ' DataPulseX below keeps the raw text from the file.
-                    DgvProgram("DataX", j).Value = xmtmp.EditProgramGridDataField("X", tempCmd(0), tempData(0), 2)
+                    DgvProgram("DataX", j).Value = lProgramGrid.EditProgramGridDataField("X", tempCmd(0), tempData(0), 2)
 
 
                     DgvProgram("SpeedX", j).Value = tempSpd(0)
@@ -576,10 +576,10 @@ Partial Public Class FrmProgram
 
                 If CDbl(Mode) = 1 Then
 
-                    Dim xmtmp As New ProgramGrid
+                    Dim lProgramGrid As New ProgramGrid
                     DgvProgram("LabelY", j).Value = Label
                     DgvProgram("CmdY", j).Value = tempCmd(0)
-                    DgvProgram("DataY", j).Value = xmtmp.EditProgramGridDataField("Y", tempCmd(0), tempData(0), 2)
+                    DgvProgram("DataY", j).Value = lProgramGrid.EditProgramGridDataField("Y", tempCmd(0), tempData(0), 2)
 
 
                     DgvProgram("SpeedY", j).Value = tempSpd(0)
