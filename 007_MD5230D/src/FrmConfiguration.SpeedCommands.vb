@@ -330,14 +330,14 @@ Partial Public Class FrmConfiguration
         lErrString = ""
 
         Try
-            Dim lParam3 As Int32
+            Dim lDriveSpeed As Int32
             ' An empty text box sends 0.
-            lParam3 = 0
+            lDriveSpeed = 0
             If Ctl.Text <> "" Then
                 ' Only commas are removed before parsing, so "12,000" sends 12000. Spaces, decimal
                 ' points or other separators make Int32.Parse throw FormatException. Values above
                 ' 2147483647 throw OverflowException.
-                lParam3 = Int32.Parse(Ctl.Text.Replace(",", ""))
+                lDriveSpeed = Int32.Parse(Ctl.Text.Replace(",", ""))
             End If
 
 
@@ -346,7 +346,7 @@ Partial Public Class FrmConfiguration
             lConfigurationCommand.Axis1 = Axis
             lConfigurationCommand.NoParam1 = "2"
             lConfigurationCommand.NoParam2 = SpeedNo
-            lConfigurationCommand.Values = lParam3.ToString
+            lConfigurationCommand.Values = lDriveSpeed.ToString
             If Axis = "X" Then
                 ReDim Preserve gConfigurationCommands(mCommandCount)
                 gConfigurationCommands(mCommandCount) = lCreateCommand.CreateCommandConfiguration(lConfigurationCommand)
@@ -367,7 +367,7 @@ Partial Public Class FrmConfiguration
     ''' Appends DS selector 3, which carries the acceleration time.
     ''' </summary>
     Private Sub MakeCommandSetAccelerationTime(Axis As String, SpeedNo As String, SpeedModeOrg As Int16, SpeedModeAfter As Int16, AccelerationTimeOrg As Int32, Ctl As System.Windows.Forms.TextBox)
-        Dim lParam3 As Int32
+        Dim lAccelerationTime As Int32
         Dim lErrString As String
         Dim lCreateCommand As ICreateCommandConfiguration
 
@@ -376,19 +376,19 @@ Partial Public Class FrmConfiguration
         lCreateCommand = New CreateCommand
 
         lErrString = ""
-        lParam3 = 0
+        lAccelerationTime = 0
         Try
             ' In mode 1 the text box is ignored and 1 is always sent. In any other mode the typed
             ' value is used, and 1 is sent when the box is empty. For example, mode 2 with "1,500"
             ' sends 1500.
             If SpeedModeAfter = 1 Then
-                lParam3 = 1
+                lAccelerationTime = 1
             Else
                 If Ctl.Text <> "" Then
                     ' Same comma stripping and parse rules as the drive speed.
-                    lParam3 = Int32.Parse(Ctl.Text.Replace(",", ""))
+                    lAccelerationTime = Int32.Parse(Ctl.Text.Replace(",", ""))
                 Else
-                    lParam3 = 1
+                    lAccelerationTime = 1
                 End If
             End If
 
@@ -398,7 +398,7 @@ Partial Public Class FrmConfiguration
             lConfigurationCommand.Axis1 = Axis
             lConfigurationCommand.NoParam1 = "3"
             lConfigurationCommand.NoParam2 = SpeedNo
-            lConfigurationCommand.Values = lParam3.ToString
+            lConfigurationCommand.Values = lAccelerationTime.ToString
             If Axis = "X" Then
                 ReDim Preserve gConfigurationCommands(mCommandCount)
                 gConfigurationCommands(mCommandCount) = lCreateCommand.CreateCommandConfiguration(lConfigurationCommand)
@@ -424,24 +424,24 @@ Partial Public Class FrmConfiguration
         Dim lCreateCommand As ICreateCommandConfiguration
 
         Dim lConfigurationCommand As CommandValues
-        Dim lParam3 As Int32
+        Dim lDecelerationTime As Int32
 
         lConfigurationCommand = New CommandValues
         lCreateCommand = New CreateCommand
 
         lErrString = ""
-        lParam3 = 0
+        lDecelerationTime = 0
         Try
             ' Only mode 4 reads the text box. Every other mode sends 1, as does mode 4 with an
             ' empty box. For example, mode 4 with "800" sends 800, and mode 2 with "800" sends 1.
             If SpeedModeAfter = 4 Then
                 If Ctl.Text <> "" Then
-                    lParam3 = Int32.Parse(Ctl.Text.Replace(",", ""))
+                    lDecelerationTime = Int32.Parse(Ctl.Text.Replace(",", ""))
                 Else
-                    lParam3 = 1
+                    lDecelerationTime = 1
                 End If
             Else
-                lParam3 = 1
+                lDecelerationTime = 1
             End If
             lConfigurationCommand.Mode = "SET"
             lConfigurationCommand.Command = "DS"
@@ -449,7 +449,7 @@ Partial Public Class FrmConfiguration
             lConfigurationCommand.NoParam1 = "4"
             lConfigurationCommand.NoParam2 = SpeedNo
             ' Values receives the Int32 through implicit conversion to its decimal text.
-            lConfigurationCommand.Values = lParam3
+            lConfigurationCommand.Values = lDecelerationTime
             If Axis = "X" Then
                 ReDim Preserve gConfigurationCommands(mCommandCount)
                 gConfigurationCommands(mCommandCount) = lCreateCommand.CreateCommandConfiguration(lConfigurationCommand)
