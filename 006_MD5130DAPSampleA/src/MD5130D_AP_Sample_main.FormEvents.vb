@@ -167,7 +167,6 @@ Partial Public Class MD5130D_AP_Sample_main
 
     Private Sub TS_MenuItem_File_Exit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TS_MenuItem_File_Exit.Click
         Dim i As Integer
-        Dim here As Integer
         Try
             ' The timer is stopped first so no further tick fires while the threads are being shut
             ' down.
@@ -178,8 +177,7 @@ Partial Public Class MD5130D_AP_Sample_main
             Thread.Sleep(100)
 
             For i = 1 To 1
-                here = i
-                Select Case here
+                Select Case i
                     Case 1
                         ' Abort raises ThreadAbortException in ScreenNo1_Thread. Join then blocks
                         ' the UI thread until that thread has ended.
@@ -199,7 +197,6 @@ Partial Public Class MD5130D_AP_Sample_main
 
     Private Sub MD5130D_AP_Sample_main_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         Dim i As Integer = 0
-        Dim here As Integer
 
         Try
             '(注意)フォームのプロパティイベント
@@ -212,8 +209,7 @@ Partial Public Class MD5130D_AP_Sample_main
                 Thread.Sleep(100)
 
                 For i = 1 To 1
-                    here = i
-                    Select Case here
+                    Select Case i
                         Case 1
                             ScreenNo1_Thread.Abort()
                             ScreenNo1_Thread.Join()

@@ -19,15 +19,13 @@ Partial Public Class MD5130D_AP_Sample_main
     'Screen No.1のスレッドを起動する。
     Public Sub StartCommandRpocTimer()
         Dim nIndex As Integer = 0
-        Dim tag As Integer
         Try
             ' ThreadEnd is reset before the start, so the reader loop does not exit on its first
             ' pass.
             ThreadEnd = False
             'Screen No.1 Monitor Thread
             For nIndex = 1 To 1 Step 1
-                tag = nIndex
-                Select Case tag
+                Select Case nIndex
                     Case 1
                         ' Thread.Start throws ThreadStateException if it is called a second time
                         ' on the same thread, so this method must run only once per thread object.
