@@ -141,7 +141,7 @@ Public Class CalculateSpeedValues
                 Case SharedEnum.CalculateSpeed.StartSpeed
                     Calculate = GetStartSpeedCalculate()
                 Case SharedEnum.CalculateSpeed.CheckDecelerationRate
-                    Calculate = CheckDecelerationTime()
+                    Calculate = CheckDecelerationRate()
                 Case SharedEnum.CalculateSpeed.CheckAccelerationTime
                     Calculate = CheckMinimumAcccelerationTime()
                 Case SharedEnum.CalculateSpeed.CheckDecelerationTime
@@ -363,7 +363,7 @@ Public Class CalculateSpeedValues
     ''' <summary>
     ''' Check deceleration pulse
     ''' </summary>
-    Private Function CheckDecelerationTime() As Integer
+    Private Function CheckDecelerationRate() As Integer
         Dim Values As Integer = 1
         Try
             Select Case CalculateSpeedMode
