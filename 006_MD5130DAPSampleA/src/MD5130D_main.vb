@@ -344,7 +344,7 @@ Partial Public Class MD5130D_AP_Sample_main
                 gUnit(i).ComNo = ""
                 ' Gives 200 command slots, 0 to 199. Preserve keeps entries if the buffer was
                 ' already sized, while the three pointers below restart at 0.
-                ReDim Preserve gUnit(i).mCommandBuffer(0 To 199)
+                ReDim Preserve gUnit(i).mCommandBuffer(0 To LingBuffMax)
                 gUnit(i).mRdBufferDataPt = 0
                 gUnit(i).mWtBufferDataPt = 0
                 gUnit(i).mWtDataCt = 0
