@@ -59,8 +59,8 @@ Partial Public Class FrmIoSignalStatus
     ''' file means changing the matching constant here as well.
     ''' </summary>
     Private Const ImageConditionNon As String = "ConditionGray.png"
-    Private Const ImageConditionOk As String = "ConditionRed.png"
-    Private Const ImageConditionError As String = "ConditionBlue.png"
+    Private Const ImageConditionError As String = "ConditionRed.png"
+    Private Const ImageConditionOk As String = "ConditionBlue.png"
 
     ''' <summary>
     ''' The callback delegates are kept in fields so each timer has a fixed target while it lives. X
