@@ -317,7 +317,6 @@ Partial Public Class MD5230D_AP_Sample_main
         ' The status and the soft-limit flag are cleared before the busy check. They are reset
         ' even when the move is refused.
         gSLMT_FlagY = False
-        'Responsibility of question 3
         If gUnit(UnitNo).DriveStatusY = True Then
             Exit Sub
         End If
@@ -370,7 +369,6 @@ Partial Public Class MD5230D_AP_Sample_main
         Const UnitNo As Integer = 1
         Lab_UnitStatus_Y.Text = ""
         gSLMT_FlagY = False
-        'Responsibility of question 3
         If gUnit(UnitNo).DriveStatusY = True Then
             Exit Sub
         End If
@@ -416,7 +414,6 @@ Partial Public Class MD5230D_AP_Sample_main
         Const UnitNo As Integer = 1
         Lab_UnitStatus_Y.Text = ""
         gSLMT_FlagY = False
-        'Responsibility of question 3
         If gUnit(UnitNo).DriveStatusY = True Then
             Exit Sub
         End If
@@ -456,7 +453,6 @@ Partial Public Class MD5230D_AP_Sample_main
         Const UnitNo As Integer = 1
         Lab_UnitStatus_Y.Text = ""
         gSLMT_FlagY = False
-        'Responsibility of question 3
         If gUnit(UnitNo).DriveStatusY = True Then
             Exit Sub
         End If
@@ -495,7 +491,6 @@ Partial Public Class MD5230D_AP_Sample_main
         Const UnitNo As Integer = 1
         Lab_UnitStatus_Y.Text = ""
         gSLMT_FlagY = False
-        'Responsibility of question 3
         If gUnit(UnitNo).DriveStatusY = True Then
             Exit Sub
         End If
@@ -688,7 +683,6 @@ Partial Public Class MD5230D_AP_Sample_main
         End If
         Try
             Command.SendCommand_Screen_No_1(gUnit(UnitNo).gSerialPort, "RST") 'RST send
-            'Responsibility of question 3
             gSLMT_Flag = False
             gSLMT_FlagY = False
             Btn_Start_CNTp_X.Enabled = True
