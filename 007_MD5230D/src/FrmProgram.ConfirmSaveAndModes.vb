@@ -65,9 +65,7 @@ Partial Public Class FrmProgram
                             ReturnValue = False
                             Exit Do
                         ElseIf .PushButton = 3 Then
-                            Dim IsSaveOK As Boolean = False
-                            IsSaveOK = FileSaveAs()
-                            If IsSaveOK = True Then
+                            If FileSaveAs() Then
                                 '保存したとみなす
                                 EditFlg = False
                                 ReturnValue = True
@@ -112,8 +110,7 @@ Partial Public Class FrmProgram
                     ' カスタム メッセージ ボックスを表示  
                     With FrmMessage
                         If Globals.Language = Jpn_Language Then .Text = "プログラム保存の確認"
-                        Dim str As String = PoPUpJpnEngNameTable.GetPopUpMsg(SharedEnum.InputStatus.CautionsMessage_823)
-                        .MessageText = str
+                        .MessageText = PoPUpJpnEngNameTable.GetPopUpMsg(SharedEnum.InputStatus.CautionsMessage_823)
                         .ShowDialog()
 
                         'ボタン取得 Ｙｅｓ と Ｎｏ は「はい」「いいえ」を表示する場合なので、Ｄ５２３０の画面に置き換える
@@ -121,9 +118,7 @@ Partial Public Class FrmProgram
                             ReturnValue = False
                             Exit Do
                         ElseIf .PushButton = 3 Then
-                            Dim IsSaveOK As Boolean = False
-                            IsSaveOK = FileSaveAs()
-                            If IsSaveOK = True Then
+                            If FileSaveAs() Then
                                 '保存したとみなす
                                 EditFlg = False
                                 ReturnValue = True

@@ -308,7 +308,7 @@ Partial Public Class FrmProgram
                 Rows.Sort()
                 GetInsDelRowCount = Rows.Count
                 If Rows.Count > 0 Then
-                    MinIndex = CInt(Rows.Item(0).ToString)
+                    MinIndex = CInt(Rows.Item(0))
                 End If
             End If
         Catch ex As Exception
@@ -497,9 +497,9 @@ Partial Public Class FrmProgram
                     ' equals the absolute column. That column's text reads On or Off (1 or 0 in Mono's copy) and is stored
                     ' back as 1 or 0; any other text becomes empty.
                     If col = EndColX Then
-                        If cell.ToString = "On" OrElse cell.ToString = "1" Then
+                        If cell = "On" OrElse cell = "1" Then
                             DgvProgram(startCol + col, StartRow + row).Value = "1"
-                        ElseIf cell.ToString = "Off" OrElse cell.ToString = "0" Then
+                        ElseIf cell = "Off" OrElse cell = "0" Then
                             DgvProgram(startCol + col, StartRow + row).Value = "0"
                         Else
                             DgvProgram(startCol + col, StartRow + row).Value = ""
@@ -560,14 +560,14 @@ Partial Public Class FrmProgram
                         ' whatever startCol is. On and Off (1 and 0 in Mono's copy) become 1 and 0, other text empty.
                         If (startCol + index2) = EndCol Then
                             Dim Value As String = ""
-                            If str(index2).ToString = "On" OrElse str(index2).ToString = "1" Then
+                            If str(index2) = "On" OrElse str(index2) = "1" Then
                                 Value = "1"
-                            ElseIf str(index2).ToString = "Off" OrElse str(index2).ToString = "0" Then
+                            ElseIf str(index2) = "Off" OrElse str(index2) = "0" Then
                                 Value = "0"
                             End If
                             DgvProgram(startCol + index2, StartRow + index).Value = Value
                         Else
-                            DgvProgram.Item(startCol + index2, StartRow + index).Value = str(index2).ToString
+                            DgvProgram.Item(startCol + index2, StartRow + index).Value = str(index2)
                         End If
                     End If
                 Next

@@ -31,14 +31,14 @@ Partial Public Class FrmProgram
                         ' including empty, is written as "".
                         If col = EndColX OrElse col = EndColY Then
                             Dim Value As String = ""
-                            If RowValues(col).ToString = "On" OrElse RowValues(col).ToString = "1" Then
+                            If RowValues(col) = "On" OrElse RowValues(col) = "1" Then
                                 Value = "1"     ' Checked
-                            ElseIf RowValues(col).ToString = "Off" OrElse RowValues(col).ToString = "0" Then
+                            ElseIf RowValues(col) = "Off" OrElse RowValues(col) = "0" Then
                                 Value = "0"    ' Unchecked
                             End If
                             Me.DgvProgram(startCol + col, StartRow + row).Value = Value
                         Else
-                            Me.DgvProgram(startCol + col, StartRow + row).Value = RowValues(col).ToString
+                            Me.DgvProgram(startCol + col, StartRow + row).Value = RowValues(col)
                         End If
                     End If
                 Next
@@ -215,21 +215,20 @@ Partial Public Class FrmProgram
             Else
                 rowindex = MinIndex + RowCount
             End If
-            Dim n As Integer = StartEdge
             ' gExecMode 1 slides with a single on/off end column. Any other mode uses the two-axis
             ' version with separate X and Y end columns.
             If gExecMode = 1 Then
                 EndSlideClmn = GetInsDelSlideEndCol(Mode)
-                SlideRow(rowindex, n, ClipStr, EndSlideClmn)
+                SlideRow(rowindex, StartEdge, ClipStr, EndSlideClmn)
             Else
                 EndSlideClmnX = GetInsDelSlideEndCol(Mode, "X")
                 EndSlideClmnY = GetInsDelSlideEndCol(Mode, "Y")
-                SlideRow(rowindex, n, ClipStr, EndSlideClmnX, EndSlideClmnY)
+                SlideRow(rowindex, StartEdge, ClipStr, EndSlideClmnX, EndSlideClmnY)
             End If
 
             ' Delete back to selected information
             For rowcounter As Integer = MinIndex To MinIndex + RowCount - 1
-                For counter As Integer = n To EndEdge
+                For counter As Integer = StartEdge To EndEdge
                     Me.DgvProgram(counter, rowcounter).Value = ""
                 Next
             Next
@@ -312,7 +311,7 @@ Partial Public Class FrmProgram
 
                         .Rows.Add()
                         For counter = 0 To SplitStrAxis.Length - 1              ' Mathematics of a element of a string
-                            Me.DgvProgram(counter, rowcounter).Value = SplitStrAxis(counter).ToString           ' Cell Value entry
+                            Me.DgvProgram(counter, rowcounter).Value = SplitStrAxis(counter)           ' Cell Value entry
                         Next
                     Next
                 Else
@@ -339,12 +338,12 @@ Partial Public Class FrmProgram
                                         ' A read-only cell keeps its value but still consumes one
                                         ' clipboard value, so the later values stay aligned.
                                         If Me.DgvProgram.Item(rowcounter, rowindex).ReadOnly = False Then
-                                            Me.DgvProgram.Item(rowcounter, rowindex).Value = SplitStrAxis(counter).ToString            ' Insert Text Box Number
+                                            Me.DgvProgram.Item(rowcounter, rowindex).Value = SplitStrAxis(counter)            ' Insert Text Box Number
                                         End If
                                     Case 1, 8                                      ' Mode colum
                                         ' Mode text must pass PasteDgv_Cmd_Check before it is
                                         ' written.
-                                        chkflg = PasteDgv_Cmd_Check(SplitStrAxis(counter).ToString)
+                                        chkflg = PasteDgv_Cmd_Check(SplitStrAxis(counter))
                                         If chkflg = False Then
                                             check = 1 ' Error flg set
                                             ' Exit For leaves rowcounter on the rejected column.
@@ -353,20 +352,20 @@ Partial Public Class FrmProgram
                                             Exit For
                                         End If
                                         If Me.DgvProgram.Item(rowcounter, rowindex).ReadOnly = False Then
-                                            Me.DgvProgram.Item(rowcounter, rowindex).Value = SplitStrAxis(counter).ToString      ' Mode(Set Value Check) 
+                                            Me.DgvProgram.Item(rowcounter, rowindex).Value = SplitStrAxis(counter)      ' Mode(Set Value Check) 
                                         End If
                                     Case 2, 9      ' Command colum
                                         If Me.DgvProgram.Item(rowcounter, rowindex).ReadOnly = False Then
-                                            Me.DgvProgram.Item(rowcounter, rowindex).Value = SplitStrAxis(counter).ToString            ' Insert Text Box Number
+                                            Me.DgvProgram.Item(rowcounter, rowindex).Value = SplitStrAxis(counter)            ' Insert Text Box Number
                                         End If
                                     Case 3, 10     ' Di Function  colum
                                         SpeedText = ""
                                         ' Only "1" to "4" or an empty value are accepted.
-                                        If SplitStrAxis(counter).ToString = "1" _
-                                        OrElse SplitStrAxis(counter).ToString = "2" _
-                                        OrElse SplitStrAxis(counter).ToString = "3" _
-                                        OrElse SplitStrAxis(counter).ToString = "4" _
-                                        OrElse SplitStrAxis(counter).ToString = "" Then
+                                        If SplitStrAxis(counter) = "1" _
+                                        OrElse SplitStrAxis(counter) = "2" _
+                                        OrElse SplitStrAxis(counter) = "3" _
+                                        OrElse SplitStrAxis(counter) = "4" _
+                                        OrElse SplitStrAxis(counter) = "" Then
                                             SpeedText = SplitStrAxis(counter)
                                         Else
                                             check = 1 ' Error flg set
@@ -379,12 +378,12 @@ Partial Public Class FrmProgram
                                     Case 4, 11            ' O_Set Function  colum
                                         TimerText = ""
                                         ' Only "0" to "3" or an empty value are accepted.
-                                        If SplitStrAxis(counter).ToString = "0" _
-                                        OrElse SplitStrAxis(counter).ToString = "1" _
-                                        OrElse SplitStrAxis(counter).ToString = "2" _
-                                        OrElse SplitStrAxis(counter).ToString = "3" _
-                                        OrElse SplitStrAxis(counter).ToString = "" Then
-                                            TimerText = SplitStrAxis(counter).ToString
+                                        If SplitStrAxis(counter) = "0" _
+                                        OrElse SplitStrAxis(counter) = "1" _
+                                        OrElse SplitStrAxis(counter) = "2" _
+                                        OrElse SplitStrAxis(counter) = "3" _
+                                        OrElse SplitStrAxis(counter) = "" Then
+                                            TimerText = SplitStrAxis(counter)
                                         Else
                                             check = 1 ' Error flg set
                                             Exit For
@@ -397,11 +396,11 @@ Partial Public Class FrmProgram
                                         StrToggle = ""
                                         ' Displayed "On"/"Off" (Mono copies "1"/"0") are stored as "1"/"0". An empty
                                         ' value clears the cell.
-                                        If SplitStrAxis(counter).ToString = "On" OrElse SplitStrAxis(counter).ToString = "1" Then
+                                        If SplitStrAxis(counter) = "On" OrElse SplitStrAxis(counter) = "1" Then
                                             StrToggle = "1"
-                                        ElseIf SplitStrAxis(counter).ToString = "Off" OrElse SplitStrAxis(counter).ToString = "0" Then
+                                        ElseIf SplitStrAxis(counter) = "Off" OrElse SplitStrAxis(counter) = "0" Then
                                             StrToggle = "0"
-                                        ElseIf SplitStrAxis(counter).ToString = "" Then
+                                        ElseIf SplitStrAxis(counter) = "" Then
                                             StrToggle = ""
                                         Else
                                             check = 1 ' Error flg set

@@ -155,10 +155,10 @@ Partial Public Class FrmProgram
                             Dim lPulseValue As Long
 
                             ' サフィックスを取得
-                            lStrSub = CStr(Data.Substring(lResult - 1))
+                            lStrSub = Data.Substring(lResult - 1)
 
                             ' 数値部分データを抽出
-                            lStr = CStr(Double.Parse(Data.Substring(0, lResult - 1)).ToString.Replace(",", ""))
+                            lStr = Double.Parse(Data.Substring(0, lResult - 1)).ToString.Replace(",", "")
 
                             lCheckItem.Value = lStr
 
