@@ -846,7 +846,7 @@ Public Class FrmJogStatus
     ''' 通信指令を作って送る。応答は受信処理で表示する。
     ''' </summary>
     Private Sub SendJogCommand(ByVal Command As String, ByVal Axis1 As String, ByVal Param1 As String, Optional ByVal Axis2 As String = "", Optional ByVal Param2 As String = "")
-        If Not ComPort.CheckActionConditions(0) Then Exit Sub
+        If Not ComPort.CheckActionConditions(SharedEnum.ActionContition.Connect) Then Exit Sub
         Dim values As New SharedEnum.CommandValues
         values.Command = Command
         values.Axis1 = Axis1

@@ -290,7 +290,7 @@ Partial Public Class FrmMDIMain
         ' below need it.
         If mFrmProgram Is Nothing Then mFrmProgram = New FrmProgram(mFrmJogStatus)
 
-        If Not CheckActionConditions(0) Then Exit Sub
+        If Not CheckActionConditions(SharedEnum.ActionContition.Connect) Then Exit Sub
         If gResponseMode <> 0 Then Exit Sub
         If Me.mFrmProgram.OperationMode = SharedEnum.ProgramMode.Edit Then Exit Sub
         '編集モードでプログラムが変更されている場合は更新処理を行う
@@ -378,7 +378,7 @@ Partial Public Class FrmMDIMain
 
     Private Sub TsmiUploadConfigurationX_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TsmiUploadConfigurationX.Click
         If mFrmProgram Is Nothing Then mFrmProgram = New FrmProgram(mFrmJogStatus)
-        If Not CheckActionConditions(0) Then Exit Sub
+        If Not CheckActionConditions(SharedEnum.ActionContition.Connect) Then Exit Sub
         If gResponseMode <> 0 Then Exit Sub
         If Me.mFrmProgram.OperationMode = SharedEnum.ProgramMode.Edit Then Exit Sub
         Dim dialogStatus As Integer

@@ -18,7 +18,7 @@ Partial Public Class FrmMDIMain
         Dim dataByteCount As Integer
 
         '条件を満たさない場合は中断
-        If ComPort.CheckActionConditions(0) = False Then Exit Sub
+        If ComPort.CheckActionConditions(SharedEnum.ActionContition.Connect) = False Then Exit Sub
 
         ' Any nonzero gResponseMode makes the download return at once without starting.
         If gResponseMode <> 0 Then
@@ -462,7 +462,7 @@ Partial Public Class FrmMDIMain
         ' items are enabled from the current unit state.
         Try
             '条件を満たさない場合
-            If ComPort.CheckActionConditions(0) = False Then
+            If ComPort.CheckActionConditions(SharedEnum.ActionContition.Connect) = False Then
                 'サーボドライブインジケータ、プログラム実行インジケータが点滅中は中断
                 Me.TsmiShipmentState.Enabled = False
 

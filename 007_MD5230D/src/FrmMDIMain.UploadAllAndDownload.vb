@@ -21,7 +21,7 @@ Partial Public Class FrmMDIMain
 
         If mFrmProgram Is Nothing Then mFrmProgram = New FrmProgram(mFrmJogStatus)
 
-        If Not ComPort.CheckActionConditions(0) Then Exit Sub
+        If Not ComPort.CheckActionConditions(SharedEnum.ActionContition.Connect) Then Exit Sub
 
         ' gResponseMode is 0 only when no exchange is running. This handler sets it to 1, the
         ' download handler sets it to 4, and both catch blocks set it back to 0.
@@ -151,7 +151,7 @@ Partial Public Class FrmMDIMain
 
             ' A closed program form is disposed, so it is created again here.
             If mFrmProgram Is Nothing OrElse mFrmProgram.IsDisposed Then mFrmProgram = New FrmProgram(mFrmJogStatus)
-            If Not ComPort.CheckActionConditions(0) Then Exit Sub
+            If Not ComPort.CheckActionConditions(SharedEnum.ActionContition.Connect) Then Exit Sub
             If gResponseMode <> 0 Then Exit Sub
             If mFrmProgram.Visible = False Then
                 mFrmJogStatus.PFrmProgram = mFrmProgram
@@ -301,7 +301,7 @@ Partial Public Class FrmMDIMain
     Private Sub TsmiDownloadConfigurationX_Click(sender As Object, e As EventArgs) Handles TsmiDownloadConfigurationX.Click
         Dim WrkReturn As Integer
 
-        If Not ComPort.CheckActionConditions(0) Then Exit Sub
+        If Not ComPort.CheckActionConditions(SharedEnum.ActionContition.Connect) Then Exit Sub
 
         If gResponseMode <> 0 Then Exit Sub
 

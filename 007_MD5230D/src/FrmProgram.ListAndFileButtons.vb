@@ -31,9 +31,9 @@ Partial Public Class FrmProgram
         Dim message As String       'インフォメーションメッセージ
 
         '処理中、処理をさせない
-        If ComPort.CheckActionConditions(0) = False Then Return
+        If ComPort.CheckActionConditions(SharedEnum.ActionContition.Connect) = False Then Return
 
-        If ComPort.CheckActionConditions(2) = False Then Return
+        If ComPort.CheckActionConditions(SharedEnum.ActionContition.ConnectNoPrgmNoDrive) = False Then Return
 
         ' A nonzero gResponseMode means another exchange is still running. This handler sets 4 and
         ' upload sets 13. Only the catch blocks here put it back to 0.
@@ -201,7 +201,7 @@ Partial Public Class FrmProgram
         Dim setId As SharedEnum.CommandValues          'セットID
 
         '処理中、処理をさせない
-        If ComPort.CheckActionConditions(0) = False Then Return
+        If ComPort.CheckActionConditions(SharedEnum.ActionContition.Connect) = False Then Return
         If Globals.gResponseMode <> 0 Then Exit Sub
         '==============================================================================
         '現在編集状態で保存してない場合はコントローラからプログラムを取得しない

@@ -240,8 +240,8 @@ Partial Public Class FrmProgram
     Private Sub Drive_SelectProgramMode(ByVal SelectPrgMode As Short)
 
         ' Until Load finishes, mLoadFlg is False, so the initial mode switch always runs. After
-        ' Load, the switch is skipped when CheckActionConditions(1) fails.
-        If (Not ComPort.CheckActionConditions(1)) AndAlso mLoadFlg Then
+        ' Load, the switch is skipped when CheckActionConditions(ConnectNoPrgm) fails.
+        If (Not ComPort.CheckActionConditions(SharedEnum.ActionContition.ConnectNoPrgm)) AndAlso mLoadFlg Then
             Exit Sub
         End If
 

@@ -21,7 +21,7 @@ Partial Public Class FrmProgram
         '運転中：中断中 は命令を出さない
         '-----------------------------------------------
         '動作中の場合 ')を無視する
-        If (ComPort.CheckActionConditions(0) = False) Then
+        If (ComPort.CheckActionConditions(SharedEnum.ActionContition.Connect) = False) Then
             Exit Sub
         End If
 
@@ -360,7 +360,7 @@ Partial Public Class FrmProgram
                 ' In screen mode at status 4, a parallel drive is handled by switching back to
                 ' mode 2 without a command. Any other drive gets SST on X.
                 If RunModeStatus = 4 Then
-                    If ComPort.CheckActionConditions(3) Then
+                    If ComPort.CheckActionConditions(SharedEnum.ActionContition.ConnectNoPrgmDrive) Then
                         If (gParallelDriveFlgX) Then
                             JogStatus_ButtonInfoReturn()
                             SelectProgramMode(2)
