@@ -33,8 +33,6 @@ Public Class ComPort
     ''' <remarks></remarks>
     Public Shared Function GetComNames() As System.Management.ManagementObjectCollection
 
-        Dim moc As ManagementObjectCollection = Nothing
-
         Dim ms As New ManagementObjectSearcher
 
         'ＣＯＭポートの検索を行う
@@ -42,8 +40,7 @@ Public Class ComPort
         ms.Query.QueryString = "SELECT * FROM Win32_PNPEntity Where (Name like '%(COM%)')"
         ' Each Name is the full device caption ending in "(COMn)", so the COM name must be cut out
         ' of it before it is passed to Connect. The caller owns the returned collection.
-        moc = ms.Get()
-        Return moc
+        Return ms.Get()
     End Function
     ''' <summary>
     ''' 通信ポートの接続・開始を行います。

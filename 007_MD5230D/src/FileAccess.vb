@@ -118,8 +118,7 @@ Public Class FileAccess
                 Case "SplitPulse", "SplitPulseY"
                     ReturnValue = "0"
                 Case "JogMode"
-                    Dim intValue As Integer = Integer.Parse(1)
-                    ReturnValue = intValue.ToString()
+                    ReturnValue = "1"
                 Case "JogTwirlAngle"
                     ReturnValue = "0"
                 Case "PresetValueX", "PresetValueY"

@@ -1041,8 +1041,7 @@ Public Class FrmSpeed5Edit
         Select Case Rate
             'Speed5 Rate is 1
             Case 1
-                aResult = Dspeed + Rate
-                Return aResult
+                Return Dspeed + Rate
             Case Else
                 aResult = CInt(Int(Dspeed / Rate))
                 aResult = aResult * Rate + Rate
@@ -1061,8 +1060,7 @@ Public Class FrmSpeed5Edit
         Select Case Rate
             'Speed5 Rate is 1
             Case 1
-                aResult = Dspeed - Rate
-                Return aResult
+                Return Dspeed - Rate
             Case Else
                 aResult = CInt(Int(Dspeed / Rate))
                 aResult = aResult * Rate - Rate
