@@ -59,43 +59,43 @@ Partial Public Class FrmConfiguration
             selectedItem = CmbModRunCurrentX.SelectedItem
             ' Id goes through ToString before Short.Parse. A non-numeric Id, or one outside
             ' -32768..32767, throws.
-            ModRunCurrentX = Short.Parse(selectedItem.Id.ToString())
+            ModRunCurrentX = Short.Parse(selectedItem.Id)
 
             selectedItem = CmbModRestCurrentX.SelectedItem
-            ModRestCurrentX = Short.Parse(selectedItem.Id.ToString())
+            ModRestCurrentX = Short.Parse(selectedItem.Id)
 
             selectedItem = CmbModStepResolutionX.SelectedItem
-            ModStepResolutionX = Short.Parse(selectedItem.Id.ToString())
+            ModStepResolutionX = Short.Parse(selectedItem.Id)
 
             selectedItem = CmbModAutoCurrentReductionX.SelectedItem
-            ModAutoCurrentReductionX = Short.Parse(selectedItem.Id.ToString())
+            ModAutoCurrentReductionX = Short.Parse(selectedItem.Id)
 
             selectedItem = CmbModHardwareLimitStopModeX.SelectedItem
-            ModHardwareLimitStopModeX = Short.Parse(selectedItem.Id.ToString())
+            ModHardwareLimitStopModeX = Short.Parse(selectedItem.Id)
 
             selectedItem = CmbModHardwareLimitActiveLevelX.SelectedItem
-            ModHardwareLimitActiveLevelX = Short.Parse(selectedItem.Id.ToString())
+            ModHardwareLimitActiveLevelX = Short.Parse(selectedItem.Id)
 
             selectedItem = CmbModSoftwareLimitEnableX.SelectedItem
-            ModSoftwareLimitEnableX = Short.Parse(selectedItem.Id.ToString())
+            ModSoftwareLimitEnableX = Short.Parse(selectedItem.Id)
 
             selectedItem = CmbModSoftwareLimitStopModeX.SelectedItem
-            ModSoftwareLimitStopModeX = Short.Parse(selectedItem.Id.ToString())
+            ModSoftwareLimitStopModeX = Short.Parse(selectedItem.Id)
 
             selectedItem = CmbModEndPulseX.SelectedItem
-            ModEndPulseX = Short.Parse(selectedItem.Id.ToString())
+            ModEndPulseX = Short.Parse(selectedItem.Id)
 
             selectedItem = CmbModStepOutDetectionX.SelectedItem
-            ModStepOutDetectionX = Short.Parse(selectedItem.Id.ToString())
+            ModStepOutDetectionX = Short.Parse(selectedItem.Id)
 
             selectedItem = CmbModStepOutDetectingTimingX.SelectedItem
-            ModStepOutDetectingTimingX = Short.Parse(selectedItem.Id.ToString())
+            ModStepOutDetectingTimingX = Short.Parse(selectedItem.Id)
 
             selectedItem = CmbModPowerOnHomeSearchStartX.SelectedItem
-            ModPowerOnHomeSearchStartX = Short.Parse(selectedItem.Id.ToString())
+            ModPowerOnHomeSearchStartX = Short.Parse(selectedItem.Id)
 
             selectedItem = CmbModPowerOnProgramStartX.SelectedItem
-            ModPowerOnProgramStartX = Short.Parse(selectedItem.Id.ToString())
+            ModPowerOnProgramStartX = Short.Parse(selectedItem.Id)
 
 
         Catch ex As Exception
@@ -122,43 +122,43 @@ Partial Public Class FrmConfiguration
             Dim selectedItem As MyComboBoxItem
 
             selectedItem = CmbModRunCurrentY.SelectedItem
-            ModRunCurrentY = Short.Parse(selectedItem.Id.ToString())
+            ModRunCurrentY = Short.Parse(selectedItem.Id)
 
             selectedItem = CmbModRestCurrentY.SelectedItem
-            ModRestCurrentY = Short.Parse(selectedItem.Id.ToString())
+            ModRestCurrentY = Short.Parse(selectedItem.Id)
 
             selectedItem = CmbModStepResolutionY.SelectedItem
-            ModStepResolutionY = Short.Parse(selectedItem.Id.ToString())
+            ModStepResolutionY = Short.Parse(selectedItem.Id)
 
             selectedItem = CmbModAutoCurrentReductionY.SelectedItem
-            ModAutoCurrentReductionY = Short.Parse(selectedItem.Id.ToString())
+            ModAutoCurrentReductionY = Short.Parse(selectedItem.Id)
 
             selectedItem = CmbModHardwareLimitStopModeY.SelectedItem
-            ModHardwareLimitStopModeY = Short.Parse(selectedItem.Id.ToString())
+            ModHardwareLimitStopModeY = Short.Parse(selectedItem.Id)
 
             selectedItem = CmbModHardwareLimitActiveLevelY.SelectedItem
-            ModHardwareLimitActiveLevelY = Short.Parse(selectedItem.Id.ToString())
+            ModHardwareLimitActiveLevelY = Short.Parse(selectedItem.Id)
 
             selectedItem = CmbModSoftwareLimitEnableY.SelectedItem
-            ModSoftwareLimitEnableY = Short.Parse(selectedItem.Id.ToString())
+            ModSoftwareLimitEnableY = Short.Parse(selectedItem.Id)
 
             selectedItem = CmbModSoftwareLimitStopModeY.SelectedItem
-            ModSoftwareLimitStopModeY = Short.Parse(selectedItem.Id.ToString())
+            ModSoftwareLimitStopModeY = Short.Parse(selectedItem.Id)
 
             selectedItem = CmbModEndPulseY.SelectedItem
-            ModEndPulseY = Short.Parse(selectedItem.Id.ToString())
+            ModEndPulseY = Short.Parse(selectedItem.Id)
 
             selectedItem = CmbModStepOutDetectionY.SelectedItem
-            ModStepOutDetectionY = Short.Parse(selectedItem.Id.ToString())
+            ModStepOutDetectionY = Short.Parse(selectedItem.Id)
 
             selectedItem = CmbModStepOutDetectingTimingY.SelectedItem
-            ModStepOutDetectingTimingY = Short.Parse(selectedItem.Id.ToString())
+            ModStepOutDetectingTimingY = Short.Parse(selectedItem.Id)
 
             selectedItem = CmbModPowerOnHomeSearchStartY.SelectedItem
-            ModPowerOnHomeSearchStartY = Short.Parse(selectedItem.Id.ToString())
+            ModPowerOnHomeSearchStartY = Short.Parse(selectedItem.Id)
 
             selectedItem = CmbModPowerOnProgramStartY.SelectedItem
-            ModPowerOnProgramStartY = Short.Parse(selectedItem.Id.ToString())
+            ModPowerOnProgramStartY = Short.Parse(selectedItem.Id)
 
         Catch ex As Exception
 
@@ -187,7 +187,7 @@ Partial Public Class FrmConfiguration
             IntDriveSpeed = 0
             Dim selectedItem As MyComboBoxItem
             selectedItem = CmbDsd1ModeX.SelectedItem
-            Dsd1ModeX = Short.Parse(selectedItem.Id.ToString())
+            Dsd1ModeX = Short.Parse(selectedItem.Id)
 
             ' The start speed is copied from mDsd1StartSpeedX, not from a text box.
             Dsd1StartSpeedX = mDsd1StartSpeedX
@@ -235,7 +235,7 @@ Partial Public Class FrmConfiguration
             ' speed box would store DSD1's speed. The acceleration and deceleration times need no
             ' reset because every branch assigns them.
             selectedItem = CmbDsd2ModeX.SelectedItem
-            Dsd2ModeX = Short.Parse(selectedItem.Id.ToString())
+            Dsd2ModeX = Short.Parse(selectedItem.Id)
 
             Dsd2StartSpeedX = mDsd2StartSpeedX
             If TxtDsd2DriveSpeedX.Text <> "" Then
@@ -275,7 +275,7 @@ Partial Public Class FrmConfiguration
             ' Same rules as DSD1: empty drive speed gives 0, mode 1 forces acceleration time 1,
             ' and only mode 4 reads the deceleration time.
             selectedItem = CmbDsd3ModeX.SelectedItem
-            Dsd3ModeX = Short.Parse(selectedItem.Id.ToString())
+            Dsd3ModeX = Short.Parse(selectedItem.Id)
 
             Dsd3StartSpeedX = mDsd3StartSpeedX
             If TxtDsd3DriveSpeedX.Text <> "" Then
@@ -313,7 +313,7 @@ Partial Public Class FrmConfiguration
             IntDriveSpeed = 0
             ' Same rules as DSD1 for the last X profile.
             selectedItem = CmbDsd4ModeX.SelectedItem
-            Dsd4ModeX = Short.Parse(selectedItem.Id.ToString())
+            Dsd4ModeX = Short.Parse(selectedItem.Id)
 
             Dsd4StartSpeedX = mDsd4StartSpeedX
             If TxtDsd4DriveSpeedX.Text <> "" Then
@@ -375,7 +375,7 @@ Partial Public Class FrmConfiguration
             Dim selectedItem As MyComboBoxItem
             ' A missing selection throws here, before any DSD1 Y value is stored.
             selectedItem = CmbDsd1ModeY.SelectedItem
-            Dsd1ModeY = Short.Parse(selectedItem.Id.ToString())
+            Dsd1ModeY = Short.Parse(selectedItem.Id)
 
             Dsd1StartSpeedY = mDsd1StartSpeedY
             If TxtDsd1DriveSpeedY.Text <> "" Then
@@ -414,7 +414,7 @@ Partial Public Class FrmConfiguration
             ' IntDriveSpeed was reset just above, so an empty box stores 0 rather than DSD1's
             ' speed.
             selectedItem = CmbDsd2ModeY.SelectedItem
-            Dsd2ModeY = Short.Parse(selectedItem.Id.ToString())
+            Dsd2ModeY = Short.Parse(selectedItem.Id)
 
             Dsd2StartSpeedY = mDsd2StartSpeedY
             If TxtDsd2DriveSpeedY.Text <> "" Then
@@ -451,7 +451,7 @@ Partial Public Class FrmConfiguration
             '[ Y DSD3 Mode ]
             IntDriveSpeed = 0
             selectedItem = CmbDsd3ModeY.SelectedItem
-            Dsd3ModeY = Short.Parse(selectedItem.Id.ToString())
+            Dsd3ModeY = Short.Parse(selectedItem.Id)
 
             Dsd3StartSpeedY = mDsd3StartSpeedY
             If TxtDsd3DriveSpeedY.Text <> "" Then
@@ -488,7 +488,7 @@ Partial Public Class FrmConfiguration
             '[ Y DSD4 Mode ]
             IntDriveSpeed = 0
             selectedItem = CmbDsd4ModeY.SelectedItem
-            Dsd4ModeY = Short.Parse(selectedItem.Id.ToString())
+            Dsd4ModeY = Short.Parse(selectedItem.Id)
 
             Dsd4StartSpeedY = mDsd4StartSpeedY
             If TxtDsd4DriveSpeedY.Text <> "" Then
@@ -726,38 +726,38 @@ Partial Public Class FrmConfiguration
             Dim selectedItem As MyComboBoxItem
 
             selectedItem = CmbHomSenserSignalX.SelectedItem
-            HomSenserSignalX = Short.Parse(selectedItem.Id.ToString())
+            HomSenserSignalX = Short.Parse(selectedItem.Id)
 
             selectedItem = CmbHomHomeSignalLevelX.SelectedItem
-            HomHomeSignalLevelX = Short.Parse(selectedItem.Id.ToString())
+            HomHomeSignalLevelX = Short.Parse(selectedItem.Id)
 
             selectedItem = CmbHomZSignalLevelX.SelectedItem
-            HomZSignalLevelX = Short.Parse(selectedItem.Id.ToString())
+            HomZSignalLevelX = Short.Parse(selectedItem.Id)
 
             selectedItem = CmbHomStep1EnableX.SelectedItem
-            HomStep1EnableX = Short.Parse(selectedItem.Id.ToString())
+            HomStep1EnableX = Short.Parse(selectedItem.Id)
 
             selectedItem = CmbHomStep1DirectionX.SelectedItem
-            HomStep1DirectionX = Short.Parse(selectedItem.Id.ToString())
+            HomStep1DirectionX = Short.Parse(selectedItem.Id)
 
             selectedItem = CmbHomStep2EnableX.SelectedItem
-            HomStep2EnableX = Short.Parse(selectedItem.Id.ToString())
+            HomStep2EnableX = Short.Parse(selectedItem.Id)
 
             selectedItem = CmbHomStep2DirectionX.SelectedItem
-            HomStep2DirectionX = Short.Parse(selectedItem.Id.ToString())
+            HomStep2DirectionX = Short.Parse(selectedItem.Id)
 
             selectedItem = CmbHomStep3EnableX.SelectedItem
-            HomStep3EnableX = Short.Parse(selectedItem.Id.ToString())
+            HomStep3EnableX = Short.Parse(selectedItem.Id)
 
             selectedItem = CmbHomStep3DirectionX.SelectedItem
-            HomStep3DirectionX = Short.Parse(selectedItem.Id.ToString())
+            HomStep3DirectionX = Short.Parse(selectedItem.Id)
 
             ' Step 4 reads only an enable setting. No direction is read for it here.
             selectedItem = CmbHomStep4EnableX.SelectedItem
-            HomStep4EnableX = Short.Parse(selectedItem.Id.ToString())
+            HomStep4EnableX = Short.Parse(selectedItem.Id)
 
             selectedItem = CmbHomPositionClearX.SelectedItem
-            HomPositionClearX = Short.Parse(selectedItem.Id.ToString())
+            HomPositionClearX = Short.Parse(selectedItem.Id)
 
         Catch ex As Exception
 
@@ -779,37 +779,37 @@ Partial Public Class FrmConfiguration
             Dim selectedItem As MyComboBoxItem
 
             selectedItem = CmbHomSenserSignalY.SelectedItem
-            HomSenserSignalY = Short.Parse(selectedItem.Id.ToString())
+            HomSenserSignalY = Short.Parse(selectedItem.Id)
 
             selectedItem = CmbHomHomeSignalLevelY.SelectedItem
-            HomHomeSignalLevelY = Short.Parse(selectedItem.Id.ToString())
+            HomHomeSignalLevelY = Short.Parse(selectedItem.Id)
 
             selectedItem = CmbHomZSignalLevelY.SelectedItem
-            HomZSignalLevelY = Short.Parse(selectedItem.Id.ToString())
+            HomZSignalLevelY = Short.Parse(selectedItem.Id)
 
             selectedItem = CmbHomStep1EnableY.SelectedItem
-            HomStep1EnableY = Short.Parse(selectedItem.Id.ToString())
+            HomStep1EnableY = Short.Parse(selectedItem.Id)
 
             selectedItem = CmbHomStep1DirectionY.SelectedItem
-            HomStep1DirectionY = Short.Parse(selectedItem.Id.ToString())
+            HomStep1DirectionY = Short.Parse(selectedItem.Id)
 
             selectedItem = CmbHomStep2EnableY.SelectedItem
-            HomStep2EnableY = Short.Parse(selectedItem.Id.ToString())
+            HomStep2EnableY = Short.Parse(selectedItem.Id)
 
             selectedItem = CmbHomStep2DirectionY.SelectedItem
-            HomStep2DirectionY = Short.Parse(selectedItem.Id.ToString())
+            HomStep2DirectionY = Short.Parse(selectedItem.Id)
 
             selectedItem = CmbHomStep3EnableY.SelectedItem
-            HomStep3EnableY = Short.Parse(selectedItem.Id.ToString())
+            HomStep3EnableY = Short.Parse(selectedItem.Id)
 
             selectedItem = CmbHomStep3DirectionY.SelectedItem
-            HomStep3DirectionY = Short.Parse(selectedItem.Id.ToString())
+            HomStep3DirectionY = Short.Parse(selectedItem.Id)
 
             selectedItem = CmbHomStep4EnableY.SelectedItem
-            HomStep4EnableY = Short.Parse(selectedItem.Id.ToString())
+            HomStep4EnableY = Short.Parse(selectedItem.Id)
 
             selectedItem = CmbHomPositionClearY.SelectedItem
-            HomPositionClearY = Short.Parse(selectedItem.Id.ToString())
+            HomPositionClearY = Short.Parse(selectedItem.Id)
 
         Catch ex As Exception
 

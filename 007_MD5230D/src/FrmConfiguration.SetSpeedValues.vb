@@ -187,10 +187,10 @@ Partial Public Class FrmConfiguration
                 .AccelerationRate = mDsd3AccelerationRateX
                 '減速度変化
                 .CalculateMode = SharedEnum.CalculateSpeed.DecelerationRate
-                mDsd3DecelerationRateX = CType(.Calculate(), Integer)
+                mDsd3DecelerationRateX = .Calculate()
                 '加速度変化量
                 .CalculateMode = SharedEnum.CalculateSpeed.AccelerationIncrease
-                mDsd3AccelerationIncreaseX = CType(.Calculate(), Integer)
+                mDsd3AccelerationIncreaseX = .Calculate()
                 .AccelerationIncrease = mDsd3AccelerationIncreaseX
                 '開始速度
                 .CalculateMode = SharedEnum.CalculateSpeed.StartSpeed
@@ -251,10 +251,10 @@ Partial Public Class FrmConfiguration
                 .AccelerationRate = mDsd4AccelerationRateX
                 '減速度変化
                 .CalculateMode = SharedEnum.CalculateSpeed.DecelerationRate
-                mDsd4DecelerationRateX = CType(.Calculate(), Integer)
+                mDsd4DecelerationRateX = .Calculate()
                 '加速度変化量
                 .CalculateMode = SharedEnum.CalculateSpeed.AccelerationIncrease
-                mDsd4AccelerationIncreaseX = CType(.Calculate(), Integer)
+                mDsd4AccelerationIncreaseX = .Calculate()
                 .AccelerationIncrease = mDsd4AccelerationIncreaseX
                 '開始速度
                 .CalculateMode = SharedEnum.CalculateSpeed.StartSpeed
@@ -314,10 +314,10 @@ Partial Public Class FrmConfiguration
                     .AccelerationRate = mDsd1AccelerationRateY
                     '減速度変化
                     .CalculateMode = SharedEnum.CalculateSpeed.DecelerationRate
-                    mDsd1DecelerationRateY = CType(.Calculate(), Integer)
+                    mDsd1DecelerationRateY = .Calculate()
                     '加速度変化量
                     .CalculateMode = SharedEnum.CalculateSpeed.AccelerationIncrease
-                    mDsd1AccelerationIncreaseY = CType(.Calculate(), Integer)
+                    mDsd1AccelerationIncreaseY = .Calculate()
                     .AccelerationIncrease = mDsd1AccelerationIncreaseY
                     '開始速度
                     .CalculateMode = SharedEnum.CalculateSpeed.StartSpeed
@@ -376,10 +376,10 @@ Partial Public Class FrmConfiguration
                     .AccelerationRate = mDsd2AccelerationRateY
                     '減速度変化
                     .CalculateMode = SharedEnum.CalculateSpeed.DecelerationRate
-                    mDsd2DecelerationRateY = CType(.Calculate(), Integer)
+                    mDsd2DecelerationRateY = .Calculate()
                     '加速度変化量
                     .CalculateMode = SharedEnum.CalculateSpeed.AccelerationIncrease
-                    mDsd2AccelerationIncreaseY = CType(.Calculate(), Integer)
+                    mDsd2AccelerationIncreaseY = .Calculate()
                     .AccelerationIncrease = mDsd2AccelerationIncreaseY
                     '開始速度
                     .CalculateMode = SharedEnum.CalculateSpeed.StartSpeed
@@ -431,10 +431,10 @@ Partial Public Class FrmConfiguration
                     .AccelerationRate = mDsd3AccelerationRateY
                     '減速度変化
                     .CalculateMode = SharedEnum.CalculateSpeed.DecelerationRate
-                    mDsd3DecelerationRateY = CType(.Calculate(), Integer)
+                    mDsd3DecelerationRateY = .Calculate()
                     '加速度変化量
                     .CalculateMode = SharedEnum.CalculateSpeed.AccelerationIncrease
-                    mDsd3AccelerationIncreaseY = CType(.Calculate(), Integer)
+                    mDsd3AccelerationIncreaseY = .Calculate()
                     .AccelerationIncrease = mDsd3AccelerationIncreaseY
                     '開始速度
                     .CalculateMode = SharedEnum.CalculateSpeed.StartSpeed
@@ -490,10 +490,10 @@ Partial Public Class FrmConfiguration
                     .AccelerationRate = mDsd4AccelerationRateY
                     '減速度変化
                     .CalculateMode = SharedEnum.CalculateSpeed.DecelerationRate
-                    mDsd4DecelerationRateY = CType(.Calculate(), Integer)
+                    mDsd4DecelerationRateY = .Calculate()
                     '加速度変化量
                     .CalculateMode = SharedEnum.CalculateSpeed.AccelerationIncrease
-                    mDsd4AccelerationIncreaseY = CType(.Calculate(), Integer)
+                    mDsd4AccelerationIncreaseY = .Calculate()
                     .AccelerationIncrease = mDsd4AccelerationIncreaseY
                     '開始速度
                     .CalculateMode = SharedEnum.CalculateSpeed.StartSpeed

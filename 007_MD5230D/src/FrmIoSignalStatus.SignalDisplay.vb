@@ -224,7 +224,7 @@ Partial Public Class FrmIoSignalStatus
             ' active-high.
             If (GetShowSignalActiveLevel(ctlOn.Name) = 1) Then
                 ' モータアラーム信号がアクティブ"1"の場合
-                If Integer.Parse(Status) = 1 Then
+                If Status = 1 Then
                     ctlOn.Visible = True
                     ctlOff.Visible = False
                 Else
@@ -233,7 +233,7 @@ Partial Public Class FrmIoSignalStatus
                 End If
             Else
                 ' モータアラーム信号がアクティブ"0"の場合
-                If Integer.Parse(Status) = 1 Then
+                If Status = 1 Then
                     ctlOff.Visible = True
                     ctlOn.Visible = False
                 Else
