@@ -139,7 +139,7 @@ Partial Public Class MD5130D_AP_Sample_main
     ''' The upper bound is 1, so there are two slots, but every loop runs 1 To 1 and slot 0 is never
     ''' used.
     ''' </summary>
-    Public gUnit(1) As UnitStructure              ' ユニット定義
+    Public gUnit(UnitMax) As UnitStructure              ' ユニット定義
 
     Public Sub New()
 
@@ -180,7 +180,7 @@ Partial Public Class MD5130D_AP_Sample_main
 
 
             ' Units whose device was not found keep gSerialPort as Nothing and are skipped.
-            For ii = 1 To 1
+            For ii = 1 To UnitMax
                 If gUnit(ii).gSerialPort Is Nothing Then
                     Continue For
                 End If
@@ -213,7 +213,7 @@ Partial Public Class MD5130D_AP_Sample_main
 
             '
             'ユニット初期設定
-            For i = 1 To 1
+            For i = 1 To UnitMax
                 ' An empty ComNo marks a unit with no device found. The open loop below relies on
                 ' this to skip it.
                 gUnit(i).Id = ""
@@ -252,12 +252,12 @@ Partial Public Class MD5130D_AP_Sample_main
                     ' Only the first matching device is taken. Stopping at i = 2 also keeps the
                     ' index inside gUnit, whose highest index is 1.
                     i += 1
-                    If i > 1 Then
+                    If i > UnitMax Then
                         Exit For
                     End If
                 End If
             Next
-            For i = 1 To 1
+            For i = 1 To UnitMax
                 ' Units left at "" by the search are not opened.
                 If gUnit(i).ComNo = "" Then
                     Continue For

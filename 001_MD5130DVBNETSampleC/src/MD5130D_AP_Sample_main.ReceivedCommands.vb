@@ -22,7 +22,7 @@ Partial Public Class MD5130D_AP_Sample_main
 
             ' Only unit 1 is checked. If its ComNo does not match this port, the handler returns
             ' without reading.
-            For unitIndex = 1 To 1
+            For unitIndex = 1 To UnitMax
                 If gUnit(unitIndex).ComNo = sp.PortName Then
                     Console.WriteLine("Dev1 DataReceived " + unitIndex.ToString() + ":" + gUnit(unitIndex).ComNo)
                     ' Clears any stale stop request so it cannot end the new read loop at once.

@@ -170,7 +170,7 @@ Partial Public Class MD5230D_AP_Sample_main
     ''' <summary>
     ''' Holds indices 0 and 1. The closing code looks only at index 1.
     ''' </summary>
-    Public gUnit(1) As UnitStructure  'ユニットの動作状態＆動作モード構造体
+    Public gUnit(UnitMax) As UnitStructure  'ユニットの動作状態＆動作モード構造体
 
 #End Region
 
@@ -194,14 +194,14 @@ Partial Public Class MD5230D_AP_Sample_main
 
             ' The loop covers unit 1 only. It leaves i at 1 if that unit has a serial port, or at
             ' 2 if it has none.
-            For i = 1 To 1
+            For i = 1 To UnitMax
                 If gUnit(i).gSerialPort IsNot Nothing Then
                     Exit For
                 End If
             Next
             ' With no port on unit 1 there is nothing to wait for or close, so closing goes ahead
             ' at once.
-            If i > 1 Then
+            If i > UnitMax Then
                 Return
             End If
 
@@ -214,7 +214,7 @@ Partial Public Class MD5230D_AP_Sample_main
             Loop While ThreadEnd AndAlso gUnit(1).gSerialPort.IsOpen
 
             ' Ports are closed only after the wait, and only where one was created.
-            For i = 1 To 1
+            For i = 1 To UnitMax
                 If gUnit(i).gSerialPort Is Nothing Then
                 Else
                     gUnit(i).gSerialPort.Close()

@@ -33,7 +33,7 @@ Partial Public Class MD5230D_AP_Sample_main
 
 
             ' Slot 1 is the only unit this form drives. Index 0 of gUnit is not used here.
-            For Cnt = 1 To 1
+            For Cnt = 1 To UnitMax
                 gUnit(Cnt).Id = ""
                 gUnit(Cnt).UnitName = ""
                 gUnit(Cnt).ComNo = ""
@@ -77,12 +77,12 @@ Partial Public Class MD5230D_AP_Sample_main
                     Cnt = Cnt + 1
                     ' Only the first matching port is taken, because just one unit slot (index 1)
                     ' is handled.
-                    If (Cnt > 1) Then Exit For
+                    If (Cnt > UnitMax) Then Exit For
                 End If
 
             Next
 
-            For Cnt = 1 To 1
+            For Cnt = 1 To UnitMax
 
                 If gUnit(Cnt).ComNo <> "" Then
 
@@ -168,7 +168,7 @@ Partial Public Class MD5230D_AP_Sample_main
 
             CurrentSerialPort = DirectCast(sender, SerialPort)
 
-            For ID = 1 To 1
+            For ID = 1 To UnitMax
                 If gUnit(ID).ComNo = CurrentSerialPort.PortName Then
                     System.Console.WriteLine("Dev1 DataReceived " & ID.ToString & ":" & gUnit(ID).ComNo)
                     ' A stop request left over from an earlier loop is cleared, so it cannot end

@@ -142,7 +142,7 @@ Partial Public Class MD5130D_AP_Sample_main
     ''' <summary>
     ''' This has two slots, 0 and 1, and only index 1 is read or written in this file.
     ''' </summary>
-    Public gUnit(1) As UnitStructure  'UnitTable
+    Public gUnit(UnitMax) As UnitStructure  'UnitTable
 
     Private Sub MD5130D_AP_Sample_main_Load(sender As Object, e As EventArgs) Handles Me.Load
 
@@ -164,13 +164,13 @@ Partial Public Class MD5130D_AP_Sample_main
 
             ' When unit 1 has no port, the loop runs out and leaves index at 2. The check below
             ' then skips both the wait and the close.
-            For index = 1 To 1
+            For index = 1 To UnitMax
                 If gUnit(index).gSerialPort IsNot Nothing Then
                     Exit For
                 End If
             Next index
 
-            If index > 1 Then
+            If index > UnitMax Then
                 Exit Sub
             End If
 
@@ -188,7 +188,7 @@ Partial Public Class MD5130D_AP_Sample_main
 
             ' Only ports that were created are closed. Closing an unopened port is left to
             ' SerialPort.
-            For index = 1 To 1
+            For index = 1 To UnitMax
                 If gUnit(index).gSerialPort IsNot Nothing Then
                     gUnit(index).gSerialPort.Close()
                 End If
@@ -238,7 +238,7 @@ Partial Public Class MD5130D_AP_Sample_main
             Command_Response_ErrorMessageTable_Creation()
 
             'Initialization of ProgramControlUnit
-            For index = 1 To 1
+            For index = 1 To UnitMax
                 ' Every field is reset before the port search, so a unit with no matching device
                 ' keeps an empty ComNo.
                 gUnit(index).Id = ""        '0A/03/24 Add
@@ -294,7 +294,7 @@ Partial Public Class MD5130D_AP_Sample_main
                     index += 1
 
                     'Oct'09/23/2019
-                    If index > 1 Then
+                    If index > UnitMax Then
                         ' Only the first matching device is taken, because the unit table holds a
                         ' single usable slot.
                         Exit For            'Table Max 1 remove
@@ -304,7 +304,7 @@ Partial Public Class MD5130D_AP_Sample_main
 
             Next obj
 
-            For index = 1 To 1
+            For index = 1 To UnitMax
 
                 ' Units with no matching device keep the empty ComNo set above and are never
                 ' opened.

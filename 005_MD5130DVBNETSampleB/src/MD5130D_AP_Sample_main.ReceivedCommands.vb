@@ -42,7 +42,7 @@ Partial Public Class MD5130D_AP_Sample_main
 
             ' Only unit 1 is served. If the port name differs from gUnit(1).ComNo, the method
             ' returns before the handler is removed, so it stays attached.
-            For i = 1 To 1
+            For i = 1 To UnitMax
                 If gUnit(i).ComNo = sp.PortName Then
                     System.Console.WriteLine("Dev1 DataReceived " & i.ToString & ":" & gUnit(i).ComNo)
                     ' Clearing ThreadEnd here keeps an earlier stop request from ending this new

@@ -152,7 +152,7 @@ Partial Public Class MD5130D_AP_Sample_main
     ''' <summary>
     ''' This array holds indexes 0 and 1, and every loop here uses only index 1.
     ''' </summary>
-    Public gUnit(1) As UnitStructure
+    Public gUnit(UnitMax) As UnitStructure
 
     '/// 通信関連＞＞＞
     Public ScreenNo1_Thread As New Thread(AddressOf ScreenNo1_ExecuteReceivedCommandProc1)
@@ -176,7 +176,7 @@ Partial Public Class MD5130D_AP_Sample_main
             ' 100 ms to see it and close the port themselves.
             Thread.Sleep(100)
 
-            For i = 1 To 1
+            For i = 1 To UnitMax
                 Select Case i
                     Case 1
                         ' Abort raises ThreadAbortException in ScreenNo1_Thread. Join then blocks
@@ -208,7 +208,7 @@ Partial Public Class MD5130D_AP_Sample_main
                 ThreadEnd = True
                 Thread.Sleep(100)
 
-                For i = 1 To 1
+                For i = 1 To UnitMax
                     Select Case i
                         Case 1
                             ScreenNo1_Thread.Abort()
@@ -221,7 +221,7 @@ Partial Public Class MD5130D_AP_Sample_main
 
             ' This runs whether or not the block above ran. An exception from Abort or Join jumps
             ' to the Catch and skips it.
-            For i = 1 To 1
+            For i = 1 To UnitMax
                 If gUnit(i).gSerialPort Is Nothing Then
                 Else
                     gUnit(i).gSerialPort.Close()
@@ -262,7 +262,7 @@ Partial Public Class MD5130D_AP_Sample_main
 
             ' Both branches leave the loop with Exit, so i is always 1 afterwards. Only unit 1 is
             ' served, and a port whose name differs from ComNo ends the call with a log line.
-            For i = 1 To 1
+            For i = 1 To UnitMax
                 If gUnit(i).ComNo = mySerialPort.PortName Then
                     Console.WriteLine("Dev1 DataReceived " & i.ToString & ":" & gUnit(i).ComNo)
                     Exit For

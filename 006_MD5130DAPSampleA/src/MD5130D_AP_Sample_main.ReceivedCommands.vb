@@ -24,7 +24,7 @@ Partial Public Class MD5130D_AP_Sample_main
             ' pass.
             ThreadEnd = False
             'Screen No.1 Monitor Thread
-            For nIndex = 1 To 1 Step 1
+            For nIndex = 1 To UnitMax Step 1
                 Select Case nIndex
                     Case 1
                         ' Thread.Start throws ThreadStateException if it is called a second time

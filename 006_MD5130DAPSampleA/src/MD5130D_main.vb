@@ -338,7 +338,7 @@ Partial Public Class MD5130D_AP_Sample_main
         Dim ComNo As String = ""
         Try
             Command_Response_ErrorMessageTable_Creation()   'コマンド、エラーメッセージ　データ格納テーブル設定
-            For i = 1 To 1
+            For i = 1 To UnitMax
                 gUnit(i).Id = ""
                 gUnit(i).UnitName = ""
                 gUnit(i).ComNo = ""
@@ -372,12 +372,12 @@ Partial Public Class MD5130D_AP_Sample_main
                         AddHandler gUnit(i).gSerialPort.DataReceived, AddressOf StartOnDataReceivedDev1
                     End If
                     i = i + 1
-                    If i > 1 Then
+                    If i > UnitMax Then
                         Exit For
                     End If
                 End If
             Next
-            For i = 1 To 1
+            For i = 1 To UnitMax
                 ' A unit with no matching device keeps ComNo "" and is never opened.
                 If gUnit(i).ComNo <> "" Then
                     If MB_ComPort.ConnectOpen(gUnit(i).gSerialPort, gUnit(i).ComNo) = False Then
