@@ -280,7 +280,7 @@ Partial Public Class FrmConfiguration
             SetTextBoxFormat(2, TxtSpd4PulseCountX)
 
             ' The Y boxes are formatted only when gExecMode is 2.
-            If gExecMode = 2 Then
+            If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                 ' The Y format replaces the X one before the Y position fields are formatted.
                 strFormat = objComPort.GetDispPositionFormat("Y")
                 SetTextBoxFormat(2, TxtDsd1StartSpeedY)
@@ -367,7 +367,7 @@ Partial Public Class FrmConfiguration
                 Exit Function
             End If
             ' The Y fields are checked only when gExecMode is 2.
-            If gExecMode = 2 Then
+            If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                 CheckPulseValue = InputCheck("PRM4", TxtPrmSoftwareLimitPlusY.Text, "Y")
                 If CheckPulseValue = 0 Then
                     CheckPulseValue = InputCheck("PRM5", TxtPrmSoftwareLimitMinusY.Text, "Y")
@@ -432,7 +432,7 @@ Partial Public Class FrmConfiguration
             TxtPrmSoftwareLimitMinusX.Text = CType(TxtPrmSoftwareLimitMinusX.Text.Replace(",", ""), Double).ToString(strFormat)
             ' The jog preset on the jog status form uses the same X format as the limits.
             mfrmJogStatus.TxtJogPresetX.Text = CType(mfrmJogStatus.TxtJogPresetX.Text.Replace(",", ""), Double).ToString(strFormat)
-            If gExecMode = 2 Then
+            If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                 ' The Y format is read separately because each axis can have its own format.
                 strFormat = objComPort.GetDispPositionFormat("Y")
                 TxtPrmSoftwareLimitPlusY.Text = CType(TxtPrmSoftwareLimitPlusY.Text.Replace(",", ""), Double).ToString(strFormat)
@@ -449,7 +449,7 @@ Partial Public Class FrmConfiguration
                     ' cleared.
                     mfrmJogStatus.PFrmProgram.InitializeUndo()
                 End If
-                If gExecMode = 2 Then
+                If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                     If gConfigurationPulseScaleEditFlgY Then
                         mfrmJogStatus.RegenerationPositionDataY()
                         mfrmJogStatus.PFrmProgram.InitializeUndo()

@@ -159,7 +159,7 @@ Partial Public Class FrmConfiguration
             X_ret = CheckInputModifiedPrmX()
             ' VB's And does not short-circuit, but both operands are plain comparisons, so
             ' evaluating both has no side effect.
-            If (gExecMode = 2) And (X_ret = 9) Then
+            If (gExecMode = SharedEnum.ExecMode.TwoAxes) And (X_ret = 9) Then
                 X_ret = CheckInputModifiedPrmY()
             End If
             ret = X_ret
@@ -339,7 +339,7 @@ Partial Public Class FrmConfiguration
         Dim X_ret As Integer = 9
         Try
             X_ret = CheckInputModifiedHomX()
-            If (gExecMode = 2) And (X_ret = 9) Then
+            If (gExecMode = SharedEnum.ExecMode.TwoAxes) And (X_ret = 9) Then
                 ret = CheckInputModifiedHomY()
             Else
                 ret = X_ret
@@ -513,7 +513,7 @@ Partial Public Class FrmConfiguration
         Dim X_ret As Integer = 9
         Try
             X_ret = CheckInputModifiedSpdX()
-            If (gExecMode = 2) And (X_ret = 9) Then
+            If (gExecMode = SharedEnum.ExecMode.TwoAxes) And (X_ret = 9) Then
                 ret = CheckInputModifiedSpdY()
             Else
                 ret = X_ret
@@ -662,7 +662,7 @@ Partial Public Class FrmConfiguration
         ' There is no Try block here, so any exception from the axis checks goes straight to the
         ' caller.
         X_ret = CheckApplyInputItemX()
-        If (gExecMode = 2) And (X_ret = 0) Then
+        If (gExecMode = SharedEnum.ExecMode.TwoAxes) And (X_ret = 0) Then
             ret = CheckApplyInputItemY()
         Else
             ret = X_ret

@@ -342,7 +342,7 @@ Partial Public Class FrmConfiguration
         SetComboBoxEnableDisable(Me.CmbHomPositionClearX)
 
         ' The Y-axis lists are filled only when gExecMode is 2. In any other mode they stay empty.
-        If gExecMode = 2 Then
+        If gExecMode = SharedEnum.ExecMode.TwoAxes Then
 
             SetComboBoxModRunCurrent(Me.CmbModRunCurrentY)
             SetComboBoxModRrestCurrent(Me.CmbModRestCurrentY)
@@ -418,7 +418,7 @@ Partial Public Class FrmConfiguration
 
 
         ' As with the other lists, the Y speed-mode boxes stay empty unless gExecMode is 2.
-        If gExecMode = 2 Then
+        If gExecMode = SharedEnum.ExecMode.TwoAxes Then
 
             Me.CmbDsd1ModeY.Items.Add(item1)
             Me.CmbDsd1ModeY.Items.Add(item2)

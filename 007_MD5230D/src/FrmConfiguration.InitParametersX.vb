@@ -144,7 +144,7 @@ Partial Public Class FrmConfiguration
 
             ' Two-axis mode. For any other gExecMode the Y controls are not touched and keep
             ' whatever they held before.
-            If gExecMode = 2 Then
+            If gExecMode = SharedEnum.ExecMode.TwoAxes Then
 
                 ''Mechanism Parameters
                 Me.LblPrmSoftwareLimitPlusUnitY.Text = Me.PositionUnitY

@@ -18,7 +18,7 @@ Partial Public Class FrmConfiguration
                 .TextBoxUnitName.Text = MD5130D_UnitName
 
                 'Ver1.0.8.0
-                If gExecMode <> 2 Then
+                If gExecMode <> SharedEnum.ExecMode.TwoAxes Then
                     ' When gExecMode is not 2, only the unit name is filled in. Every other Y
                     ' field keeps what it showed before, and Finally still disposes the port
                     ' object.

@@ -22,7 +22,7 @@ Partial Public Class FrmConfiguration
 
             ' Y is read only when gExecMode = 2. In any other mode the Y settings keep whatever
             ' they held before.
-            If gExecMode = 2 Then
+            If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                 Call KeepConfigurationValueModY()
                 Call KeepConfigurationValueSpeedY()
                 Call KeepConfigurationValueParameterY()
@@ -117,7 +117,7 @@ Partial Public Class FrmConfiguration
 
             ' Leaves every Y mode setting unchanged in single-axis mode, even when this method is
             ' called directly.
-            If gExecMode = 1 Then Exit Sub
+            If gExecMode = SharedEnum.ExecMode.AnAxis Then Exit Sub
 
             Dim selectedItem As MyComboBoxItem
 

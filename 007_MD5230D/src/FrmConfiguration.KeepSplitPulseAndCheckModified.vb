@@ -161,7 +161,7 @@ Partial Public Class FrmConfiguration
         Dim retMod As Integer = 9
         Try
             retMod = CheckInputModifiedModX() : If retMod <> 9 Then Return retMod
-            If Globals.gExecMode = 2 Then
+            If Globals.gExecMode = SharedEnum.ExecMode.TwoAxes Then
                 retMod = CheckInputModifiedModY() : If retMod <> 9 Then Return retMod
             End If
             ret = retMod
@@ -242,7 +242,7 @@ Partial Public Class FrmConfiguration
         Dim retMod As Integer = 9
         Try
             retMod = CheckInputModifiedDsdX() : If retMod <> 9 Then Return retMod
-            If Globals.gExecMode = 2 Then
+            If Globals.gExecMode = SharedEnum.ExecMode.TwoAxes Then
                 retMod = CheckInputModifiedDsdY() : If retMod <> 9 Then Return retMod
             End If
             ret = retMod

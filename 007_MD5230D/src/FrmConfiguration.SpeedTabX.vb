@@ -17,7 +17,7 @@ Partial Public Class FrmConfiguration
         With Me
             ' Only gExecMode = 1 locks the Y axis. In any other mode the Y controls keep whatever
             ' state they already had.
-            If gExecMode = 1 Then
+            If gExecMode = SharedEnum.ExecMode.AnAxis Then
 
                 ''-------------------------------------------------------------------------------
                 ''軸パラメータ[設定、位置決め]タブ

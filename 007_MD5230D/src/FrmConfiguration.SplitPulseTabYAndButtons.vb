@@ -534,7 +534,7 @@ Partial Public Class FrmConfiguration
             End If
 
             'パルススケール分子Y、分母Yが変更されたらフラグをON
-            If gExecMode = 2 Then
+            If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                 gConfigurationPulseScaleEditFlgY = False
                 If Long.Parse(Me.TxtPrmPulseScaleNumerationY.Text.Replace(",", "")) = PrmPulseScaleNumerationY AndAlso _
                    Long.Parse(Me.TxtPrmPulseScaleDenominationY.Text.Replace(",", "")) = PrmPulseScaleDenominationY _

@@ -148,7 +148,7 @@ Partial Public Class FrmIoSignalStatus
             bRet = ComPort.SendCommand(gSerialPort, OutCmd)
 
             ' Y軸
-            If gExecMode = 2 Then
+            If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                 ' This request is sent only when gExecMode is 2. Command is still "ROT" from the X
                 ' request, and only the axis and parameter change.
                 wCmdVal.Axis1 = "Y"

@@ -652,7 +652,7 @@ Public Class FrmProgramSub
             If Cmd = "OUT" OrElse Cmd = "OTP" Then
                 ' Mode 2 adds the 11 and 12 signals. Items are appended, not replaced, so this
                 ' must run only once per form.
-                If gExecMode = 2 Then
+                If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                     .CmbSignal.Items.Add("01")
                     .CmbSignal.Items.Add("02")
                     .CmbSignal.Items.Add("11")
@@ -665,7 +665,7 @@ Public Class FrmProgramSub
 
             ElseIf Cmd = "IJP" Then
 
-                If gExecMode = 2 Then
+                If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                     .CmbSignal.Items.Add("01")
                     .CmbSignal.Items.Add("02")
                     .CmbSignal.Items.Add("03")

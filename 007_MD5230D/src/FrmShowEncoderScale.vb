@@ -106,7 +106,7 @@ Public Class FrmShowEncoderScale
                 mEncoderSelctMode = Integer.Parse(gOperationManagement.DispEncoderScale)
 
                 ' カレント位置表示の Y 軸の状態を変更可に設定
-                If gExecMode = 1 Then
+                If gExecMode = SharedEnum.ExecMode.AnAxis Then
                     .TxtEncoderPositionY.BackColor = System.Drawing.Color.Empty
                     .TxtEncoderPositionY.Enabled = False
                     .TxtEncoderPositionY.Text = ""
@@ -220,7 +220,7 @@ Public Class FrmShowEncoderScale
             ElseIf Axis = "Y" Then
                 ' With gExecMode 1 the Y axis is never toggled. The flag keeps whatever the caller
                 ' set, and the Y checkbox and its color are left alone.
-                If gExecMode = 1 Then
+                If gExecMode = SharedEnum.ExecMode.AnAxis Then
                     Exit Sub
                 End If
                 wChk = ChkEncoderPositionY
@@ -237,7 +237,7 @@ Public Class FrmShowEncoderScale
             ' The checkbox follows the flag only for X, and for Y only when gExecMode is 2. Mode 0
             ' sets it directly. Mode 1 goes through Invoke for callers not on the UI thread. Any
             ' other Mode changes the flag and color but leaves the checkbox as it is.
-            If (Axis = "X") OrElse (Axis = "Y" AndAlso gExecMode = 2) Then
+            If (Axis = "X") OrElse (Axis = "Y" AndAlso gExecMode = SharedEnum.ExecMode.TwoAxes) Then
                 If Mode = 0 Then
                     wChk.Checked = wNewEditState
                 ElseIf Mode = 1 Then
@@ -559,7 +559,7 @@ Public Class FrmShowEncoderScale
             structCommand.NoParam1 = "0"
             ' One command clears X, and clears Y too only when gExecMode is 2. With any other
             ' gExecMode only X is cleared.
-            If gExecMode = 2 Then
+            If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                 structCommand.Axis2 = "Y"
                 structCommand.NoParam2 = "0"
             End If

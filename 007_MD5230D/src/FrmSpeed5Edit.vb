@@ -94,7 +94,7 @@ Public Class FrmSpeed5Edit
 
                 Dsd5DriveSpeedX = CInt(Replace(TxtDsd5DriveSpeedX.Text, ",", ""))
 
-                If gExecMode = 2 Then
+                If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                     Dsd5DriveSpeedY = CInt(Replace(TxtDsd5DriveSpeedY.Text, ",", ""))
                 End If
             End If
@@ -154,7 +154,7 @@ Public Class FrmSpeed5Edit
             ' The rate is stored as the combo index, not the step size. InitializeForm reads it
             ' back as an index.
             gOperationManagement.Speed5RateX = CStr(CmbDsdSpeed5RateX.SelectedIndex)
-            If gExecMode = 2 Then
+            If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                 gOperationManagement.Speed5ValueY = Replace(TxtDsd5DriveSpeedY.Text, ",", "")
                 gOperationManagement.Speed5RateY = CStr(CmbDsdSpeed5RateY.SelectedIndex)
             End If
@@ -745,7 +745,7 @@ Public Class FrmSpeed5Edit
             ' Keeps the parent label in step with the box from the start.
             mFrmJogStatus.LblSpeedDriveSpeedX.Text = Dsd5DriveSpeedX.ToString("#,##0")
 
-            If gExecMode = 2 Then
+            If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                 TxtDsd5DriveSpeedY.Text = Dsd5DriveSpeedY.ToString("#,##0")
                 mFrmJogStatus.LblSpeedDriveSpeedY.Text = Dsd5DriveSpeedY.ToString("#,##0")
             End If
@@ -754,13 +754,13 @@ Public Class FrmSpeed5Edit
             ' Speed5RateX/Y hold the combo index, so the item order in SetComboBoxItems must not
             ' change. An index that is not a number or is out of range throws here.
             CmbDsdSpeed5RateX.SelectedIndex = Integer.Parse(gOperationManagement.Speed5RateX)
-            If gExecMode = 2 Then
+            If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                 SetComboBoxItems(CmbDsdSpeed5RateY)
                 CmbDsdSpeed5RateY.SelectedIndex = Integer.Parse(gOperationManagement.Speed5RateY)
             End If
 
             'JoiningMoveモードでは無効
-            If gExecMode = 1 Then
+            If gExecMode = SharedEnum.ExecMode.AnAxis Then
                 TxtDsd5DriveSpeedY.Enabled = False
                 BtnUpY.Enabled = False
                 BtnDownY.Enabled = False
