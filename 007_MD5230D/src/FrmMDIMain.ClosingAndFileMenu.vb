@@ -299,7 +299,7 @@ Partial Public Class FrmMDIMain
             ' gResponseMode is set before any teardown so the guard above rejects a second upload
             ' while this one runs. The catch blocks reset it to 0 only after the receive handler
             ' and timers are restored.
-            gResponseMode = 13
+            gResponseMode = SharedEnum.Response.Menu_ProgramGet
             gProgramDownloadMode = False
             mFrmJogStatus.TmrMain.Interval = mFrmJogStatus.SendTimerMaxInterval
             mFrmJogStatus.TmrMain.Enabled = False
@@ -395,7 +395,7 @@ Partial Public Class FrmMDIMain
         Try
             ' Mode 11 is set before the timer and handler changes, and it matches the 11 passed to
             ' GetConfigurationValues below.
-            gResponseMode = 11
+            gResponseMode = SharedEnum.Response.Menu_ConfigurationGet
             mFrmJogStatus.TmrMain.Interval = mFrmJogStatus.SendTimerMaxInterval
             mFrmJogStatus.TmrMain.Enabled = False
             System.Threading.Thread.Sleep(200)      'アップロードコマンドと取扱説明書の処理がかち合わないよう対策
@@ -405,7 +405,7 @@ Partial Public Class FrmMDIMain
             System.Threading.Thread.Sleep(200)      'アップロードコマンドと取扱説明書の処理がかち合わないよう対策
             gCommandCount = 0
             ' gCommandCount is reset above so this reply count starts from zero.
-            mFrmJogStatus.GetConfigurationValues("X", 11)
+            mFrmJogStatus.GetConfigurationValues("X", SharedEnum.Response.Menu_ConfigurationGet)
             Call mFrmJogStatus.ShowConfigurationProgressDialog()
         Catch ex As UnauthorizedAccessException
             Console.WriteLine(ex.Message & " " & Me.GetType.Name & "::" & System.Reflection.MethodInfo.GetCurrentMethod().Name)

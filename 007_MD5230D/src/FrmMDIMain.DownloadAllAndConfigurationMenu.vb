@@ -221,7 +221,7 @@ Partial Public Class FrmMDIMain
                 'コマンド受信用のコマンド送信することで内部でプログレスバーを表示して待つ
                 '---------------------
                 '送信モードセット
-                gResponseMode = 4
+                gResponseMode = SharedEnum.Response.ProgramSet
 
                 ' gResponseMode is now 4, so a second click stops at the entry check until it
                 ' returns to 0.

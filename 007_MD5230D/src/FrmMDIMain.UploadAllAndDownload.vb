@@ -44,7 +44,7 @@ Partial Public Class FrmMDIMain
 
             gCommandCount = 0
 
-            gResponseMode = 1
+            gResponseMode = SharedEnum.Response.ConfigurationGet
             gProgramDownloadMode = False
 
             ' Stop the polling timer and detach the data-received handler before the transfer
@@ -104,7 +104,7 @@ Partial Public Class FrmMDIMain
             End If
 
             'Label to Program No Suscription from Firmware Label
-            mFrmJogStatus.GetConfigurationValues("X", 1)
+            mFrmJogStatus.GetConfigurationValues("X", SharedEnum.Response.ConfigurationGet)
 
             'Show ProgressBar
             mFrmJogStatus.ShowAllCfgPrgProgressDialog()
@@ -185,7 +185,7 @@ Partial Public Class FrmMDIMain
             If mFrmProgram.CheckProgram(1) = 0 Then
 
                 'Program Down Load Mode
-                gResponseMode = 4
+                gResponseMode = SharedEnum.Response.ProgramSet
                 gProgramDownloadMode = True
 
                 mFrmJogStatus.TmrMain.Interval = mFrmJogStatus.SendTimerMaxInterval '2020.5.14 ADD FOR TEST

@@ -72,7 +72,7 @@ Partial Public Class FrmProgram
             ' The steps from here to StartProgramULDLThread are undone in both catch blocks:
             ' timer, DataReceived handler, command timer and response mode. A new setup step needs
             ' a matching undo in each catch.
-            Globals.gResponseMode = 4                  'レスポンス用
+            Globals.gResponseMode = SharedEnum.Response.ProgramSet                  'レスポンス用
             Globals.gProgramDownloadMode = True
             '                                                                   'DL
             PFrmJogStatus.TmrMain.Interval = PFrmJogStatus.SendTimerMaxInterval
@@ -217,7 +217,7 @@ Partial Public Class FrmProgram
         Try
 
             'モードセット
-            Globals.gResponseMode = 13          'レスポンス用
+            Globals.gResponseMode = SharedEnum.Response.Menu_ProgramGet          'レスポンス用
             Globals.gProgramDownloadMode = False                        'ダウンロード、アップロードモード(False：ｱｯﾌﾟﾛｰﾄﾞ)
             ' The name is cleared before the request goes out. If the transfer fails, the box
             ' stays empty.
