@@ -136,8 +136,8 @@ Partial Public Class MD5130D_AP_Sample_main
     }           'EEV情報定義 English
     Public gSLMT_Flag As Boolean = False                        ' 0:ソフトリミットなし 1:ソフトリミットあり
     ''' <summary>
-    ''' The upper bound is 1, so there are two slots, but every loop runs 1 To 1 and slot 0 is never
-    ''' used.
+    ''' The upper bound is UnitMax (1), so there are two slots, but every loop runs 1 To UnitMax and
+    ''' slot 0 is never used.
     ''' </summary>
     Public gUnit(UnitMax) As UnitStructure              ' ユニット定義
 

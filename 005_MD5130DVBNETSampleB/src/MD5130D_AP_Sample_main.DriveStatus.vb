@@ -481,8 +481,8 @@ Partial Public Class MD5130D_AP_Sample_main
 			'--- TYPE ID2 : Broad = Bit Data 56bit ---
 			l_TypeID = Long.Parse(System.Convert.ToString(System.Convert.ToInt32(Data.Substring(14, 4), 16), 2))
 			
-			' StatusBinary holds 16 bits, most significant first, so Substring(7, 1) is bit 8 and
-			' Substring(8, 1) is bit 7. For a field of "0180": 384, binary "110000000", Long
+			' StatusBinary holds 16 bits, most significant first, so index InSignalPos.Lmtm (7) is bit 8
+			' and index InSignalPos.Lmtp (8) is bit 7. For a field of "0180": 384, binary "110000000", Long
 			' 110000000, padded to "0000000110000000", giving "1" at both indexes.
 			StatusBinary = l_TypeID.ToString("0000000000000000")
 			
