@@ -154,9 +154,9 @@ CloseConnection:
 
         Try
             Select Case Mode 'Set Format
-                Case 1
+                Case FocusMode.Gotfocus
                     check.SetTextBoxGotFocus(ctl)
-                Case 2
+                Case FocusMode.Lostfocus
                     check.SetTextBoxLostFocus(ctl)
             End Select
         Catch ex As Exception
@@ -179,9 +179,9 @@ CloseConnection:
 
         Try
             Select Case Mode 'Set Format
-                Case 1
+                Case FocusMode.Gotfocus
                     check.SetTextBoxGotFocus(ctl, formatting)
-                Case 2
+                Case FocusMode.Lostfocus
                     check.SetTextBoxLostFocus(ctl, formatting)
             End Select
         Catch ex As Exception

@@ -22,7 +22,7 @@ Partial Public Class FrmConfiguration
             Dim DsipFormat As String = objComPort.GetDispPositionFormat(Double.Parse(Replace(TxtPrmPulseScaleNumerationX.Text, ",", "")) _
                                                                         , Double.Parse(Replace(TxtPrmPulseScaleDenominationX.Text, ",", "")))
 
-            SetTextBoxFormat(2, _
+            SetTextBoxFormat(FocusMode.Lostfocus, _
                              TxtPrmHomeSearchOffsetX, _
                              DsipFormat)
         Catch ex As Exception
@@ -85,7 +85,7 @@ Partial Public Class FrmConfiguration
             SetTextBoxGotFocus(TxtPrmSoftwareLimitPlusX)
             SetInputGuide("PRM4", _
                           "X")
-            SetTextBoxFormat(1, _
+            SetTextBoxFormat(FocusMode.Gotfocus, _
                              TxtPrmSoftwareLimitPlusX, _
                              DsipFormat)
         Catch ex As Exception
@@ -131,7 +131,7 @@ Partial Public Class FrmConfiguration
             Dim DsipFormat As String = objComPort.GetDispPositionFormat(Double.Parse(Replace(TxtPrmPulseScaleNumerationX.Text, ",", "")) _
                                                                         , Double.Parse(Replace(TxtPrmPulseScaleDenominationX.Text, ",", "")))
 
-            SetTextBoxFormat(2, _
+            SetTextBoxFormat(FocusMode.Lostfocus, _
                              TxtPrmSoftwareLimitPlusX, _
                              DsipFormat)
         Catch ex As Exception
@@ -177,7 +177,7 @@ Partial Public Class FrmConfiguration
             SetTextBoxGotFocus(TxtPrmSoftwareLimitMinusX)
             SetInputGuide("PRM5", _
                           "X")
-            SetTextBoxFormat(1, _
+            SetTextBoxFormat(FocusMode.Gotfocus, _
                              TxtPrmSoftwareLimitMinusX, _
                              DsipFormat)
         Catch ex As Exception
@@ -193,7 +193,7 @@ Partial Public Class FrmConfiguration
             Dim DsipFormat As String = objComPort.GetDispPositionFormat(Double.Parse(Replace(TxtPrmPulseScaleNumerationX.Text, ",", "")) _
                                                                         , Double.Parse(Replace(TxtPrmPulseScaleDenominationX.Text, ",", "")))
 
-            SetTextBoxFormat(2, _
+            SetTextBoxFormat(FocusMode.Lostfocus, _
                              TxtPrmSoftwareLimitMinusX, _
                              DsipFormat)
         Catch ex As Exception
@@ -231,7 +231,7 @@ Partial Public Class FrmConfiguration
         Try
             SetTextBoxGotFocus(TxtPrmEndPulseWidthX)
             SetInputGuide("PRM6", "")
-            SetTextBoxFormat(1, _
+            SetTextBoxFormat(FocusMode.Gotfocus, _
                              TxtPrmEndPulseWidthX)
         Catch ex As Exception
             Console.WriteLine(ex.Message & "::" & System.Reflection.MethodBase.GetCurrentMethod.Name)
@@ -254,7 +254,7 @@ Partial Public Class FrmConfiguration
     ''' string.
     ''' </summary>
     Private Sub TxtPrmEndPulseWidthX_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtPrmEndPulseWidthX.Validated
-        SetTextBoxFormat(2, _
+        SetTextBoxFormat(FocusMode.Lostfocus, _
                         TxtPrmEndPulseWidthX)
     End Sub
 
@@ -327,7 +327,7 @@ Partial Public Class FrmConfiguration
     ''' is empty or not numeric, their formatting is skipped.
     ''' </summary>
     Private Sub TxtPrmPulseScaleNumerationX_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtPrmPulseScaleNumerationX.Validated
-        SetTextBoxFormat(2, _
+        SetTextBoxFormat(FocusMode.Lostfocus, _
                         TxtPrmPulseScaleNumerationX)
     End Sub
 
@@ -390,7 +390,7 @@ Partial Public Class FrmConfiguration
     End Sub
 
     Private Sub TxtPrmPulseScaleDenominationX_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtPrmPulseScaleDenominationX.Validated
-        SetTextBoxFormat(2, _
+        SetTextBoxFormat(FocusMode.Lostfocus, _
                         TxtPrmPulseScaleDenominationX)
     End Sub
 
@@ -421,7 +421,7 @@ Partial Public Class FrmConfiguration
         Try
             SetTextBoxGotFocus(TxtPrmEncoderScaleNumerationX)
             SetInputGuide("PRM9", "")
-            SetTextBoxFormat(1, _
+            SetTextBoxFormat(FocusMode.Gotfocus, _
                              TxtPrmEncoderScaleNumerationX)
         Catch ex As Exception
             Console.WriteLine(ex.Message & "::" & System.Reflection.MethodBase.GetCurrentMethod.Name)
@@ -439,7 +439,7 @@ Partial Public Class FrmConfiguration
     End Sub
 
     Private Sub TxtPrmEncoderScaleNumerationX_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtPrmEncoderScaleNumerationX.Validated
-        SetTextBoxFormat(2, _
+        SetTextBoxFormat(FocusMode.Lostfocus, _
                          TxtPrmEncoderScaleNumerationX)
     End Sub
 
@@ -465,7 +465,7 @@ Partial Public Class FrmConfiguration
         Try
             SetTextBoxGotFocus(TxtPrmEncoderScaleDenominationX)
             SetInputGuide("PRMA", "")
-            SetTextBoxFormat(1, _
+            SetTextBoxFormat(FocusMode.Gotfocus, _
                              TxtPrmEncoderScaleDenominationX)
         Catch ex As Exception
             Console.WriteLine(ex.Message & "::" & System.Reflection.MethodBase.GetCurrentMethod.Name)
@@ -483,7 +483,7 @@ Partial Public Class FrmConfiguration
     End Sub
 
     Private Sub TxtPrmEncoderScaleDenominationX_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtPrmEncoderScaleDenominationX.Validated
-        SetTextBoxFormat(2, _
+        SetTextBoxFormat(FocusMode.Lostfocus, _
                          TxtPrmEncoderScaleDenominationX)
     End Sub
 
@@ -509,7 +509,7 @@ Partial Public Class FrmConfiguration
         Try
             SetTextBoxGotFocus(TxtPrmStepOutDifferentialX)
             SetInputGuide("PRMB", "")
-            SetTextBoxFormat(1, _
+            SetTextBoxFormat(FocusMode.Gotfocus, _
                              TxtPrmStepOutDifferentialX)
         Catch ex As Exception
             Console.WriteLine(ex.Message & "::" & System.Reflection.MethodBase.GetCurrentMethod.Name)
@@ -527,7 +527,7 @@ Partial Public Class FrmConfiguration
     End Sub
 
     Private Sub TxtPrmStepOutDifferentialX_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtPrmStepOutDifferentialX.Validated
-        SetTextBoxFormat(2, _
+        SetTextBoxFormat(FocusMode.Lostfocus, _
                          TxtPrmStepOutDifferentialX)
     End Sub
 
@@ -557,7 +557,7 @@ Partial Public Class FrmConfiguration
         Try
             SetTextBoxGotFocus(TxtPrmPostTimer1Y)
             SetInputGuide("PRM0", "")
-            SetTextBoxFormat(1, _
+            SetTextBoxFormat(FocusMode.Gotfocus, _
                          TxtPrmPostTimer1Y)
         Catch ex As Exception
             Console.WriteLine(ex.Message & "::" & System.Reflection.MethodBase.GetCurrentMethod.Name)
@@ -575,7 +575,7 @@ Partial Public Class FrmConfiguration
     End Sub
 
     Private Sub TxtPrmPostTimer1Y_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtPrmPostTimer1Y.Validated
-        SetTextBoxFormat(2, _
+        SetTextBoxFormat(FocusMode.Lostfocus, _
              TxtPrmPostTimer1Y)
     End Sub
 
@@ -601,7 +601,7 @@ Partial Public Class FrmConfiguration
         Try
             SetTextBoxGotFocus(TxtPrmPostTimer2Y)
             SetInputGuide("PRM1", "")
-            SetTextBoxFormat(1, _
+            SetTextBoxFormat(FocusMode.Gotfocus, _
                          TxtPrmPostTimer2Y)
         Catch ex As Exception
             Console.WriteLine(ex.Message & "::" & System.Reflection.MethodBase.GetCurrentMethod.Name)
@@ -619,7 +619,7 @@ Partial Public Class FrmConfiguration
     End Sub
 
     Private Sub TxtPrmPostTimer2Y_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtPrmPostTimer2Y.Validated
-        SetTextBoxFormat(2, _
+        SetTextBoxFormat(FocusMode.Lostfocus, _
                      TxtPrmPostTimer2Y)
     End Sub
 
@@ -645,7 +645,7 @@ Partial Public Class FrmConfiguration
         Try
             SetTextBoxGotFocus(TxtPrmPostTimer3Y)
             SetInputGuide("PRM2", "")
-            SetTextBoxFormat(1, _
+            SetTextBoxFormat(FocusMode.Gotfocus, _
                          TxtPrmPostTimer3Y)
         Catch ex As Exception
             Console.WriteLine(ex.Message & "::" & System.Reflection.MethodBase.GetCurrentMethod.Name)
@@ -663,7 +663,7 @@ Partial Public Class FrmConfiguration
     End Sub
 
     Private Sub TxtPrmPostTimer3Y_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtPrmPostTimer3Y.Validated
-        SetTextBoxFormat(2, _
+        SetTextBoxFormat(FocusMode.Lostfocus, _
              TxtPrmPostTimer3Y)
     End Sub
 
@@ -700,7 +700,7 @@ Partial Public Class FrmConfiguration
             SetTextBoxGotFocus(TxtPrmHomeSearchOffsetY)
             SetInputGuide("PRM3", _
                           "Y")
-            SetTextBoxFormat(1, _
+            SetTextBoxFormat(FocusMode.Gotfocus, _
                              TxtPrmHomeSearchOffsetY, _
                              DsipFormat)
         Catch ex As Exception

@@ -20,7 +20,7 @@ Partial Public Class FrmConfiguration
             Dim strDispFmt As String = ComPort.GetDispPositionFormat(Double.Parse(Replace(TxtPrmPulseScaleNumerationX.Text, ",", "")), Double.Parse(Replace(TxtPrmPulseScaleDenominationX.Text, ",", "")))
 
             ' Set the text box format
-            SetTextBoxFormat(2, TxtPrmHomeSearchOffsetY, strDispFmt)
+            SetTextBoxFormat(FocusMode.Lostfocus, TxtPrmHomeSearchOffsetY, strDispFmt)
 
         Catch ex As Exception
             ' Failures are only written to the console with the handler name. The operator sees no
@@ -91,7 +91,7 @@ Partial Public Class FrmConfiguration
             SetInputGuide("PRM4", "Y")
 
             ' Set the text box format
-            SetTextBoxFormat(1, TxtPrmSoftwareLimitPlusY, strDispFmt)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtPrmSoftwareLimitPlusY, strDispFmt)
 
         Catch ex As Exception
             ' Only logged to the console. The box is left in whatever state it had when the
@@ -130,7 +130,7 @@ Partial Public Class FrmConfiguration
             Dim strDispFmt As String = ComPort.GetDispPositionFormat(Double.Parse(Replace(TxtPrmPulseScaleNumerationY.Text, ",", "")), Double.Parse(Replace(TxtPrmPulseScaleDenominationY.Text, ",", "")))
 
             ' Set the text box format
-            SetTextBoxFormat(2, TxtPrmSoftwareLimitPlusY, strDispFmt)
+            SetTextBoxFormat(FocusMode.Lostfocus, TxtPrmSoftwareLimitPlusY, strDispFmt)
 
         Catch ex As Exception
             System.Console.WriteLine(ex.Message + "::" + System.Reflection.MethodBase.GetCurrentMethod.Name())
@@ -191,7 +191,7 @@ Partial Public Class FrmConfiguration
             SetInputGuide("PRM5", "Y")
 
             ' Set the text box format
-            SetTextBoxFormat(1, TxtPrmSoftwareLimitMinusY, strDispFmt)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtPrmSoftwareLimitMinusY, strDispFmt)
 
         Catch ex As Exception
             System.Console.WriteLine(ex.Message + "::" + System.Reflection.MethodInfo.GetCurrentMethod.Name())
@@ -217,7 +217,7 @@ Partial Public Class FrmConfiguration
             Dim strDispFmt As String = ComPort.GetDispPositionFormat(Double.Parse(Replace(TxtPrmPulseScaleNumerationY.Text, ",", "")), Double.Parse(Replace(TxtPrmPulseScaleDenominationY.Text, ",", "")))
 
             ' Set the text box format
-            SetTextBoxFormat(2, TxtPrmSoftwareLimitMinusY, strDispFmt)
+            SetTextBoxFormat(FocusMode.Lostfocus, TxtPrmSoftwareLimitMinusY, strDispFmt)
 
         Catch ex As Exception
             System.Console.WriteLine(ex.Message + "::" + System.Reflection.MethodInfo.GetCurrentMethod.Name())
@@ -272,7 +272,7 @@ Partial Public Class FrmConfiguration
             SetInputGuide("PRM6", "")
 
             ' Set the text box format
-            SetTextBoxFormat(1, TxtPrmEndPulseWidthY)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtPrmEndPulseWidthY)
 
         Catch ex As Exception
             System.Console.WriteLine(ex.Message + "::" + System.Reflection.MethodInfo.GetCurrentMethod.Name())
@@ -307,7 +307,7 @@ Partial Public Class FrmConfiguration
     Private Sub TxtPrmEndPulseWidthY_Validated(sender As Object, e As EventArgs) Handles TxtPrmEndPulseWidthY.Validated
 
         ' Set the text box format
-        SetTextBoxFormat(2, TxtPrmEndPulseWidthY)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtPrmEndPulseWidthY)
 
     End Sub
 
@@ -425,7 +425,7 @@ Partial Public Class FrmConfiguration
     Private Sub TxtPrmPulseScaleNumerationY_Validated(sender As Object, e As EventArgs) Handles TxtPrmPulseScaleNumerationY.Validated
 
         ' Set the text box format
-        SetTextBoxFormat(2, TxtPrmPulseScaleNumerationY)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtPrmPulseScaleNumerationY)
 
     End Sub
 
@@ -540,7 +540,7 @@ Partial Public Class FrmConfiguration
     Private Sub TxtPrmPulseScaleDenominationY_Validated(sender As Object, e As EventArgs) Handles TxtPrmPulseScaleDenominationY.Validated
 
         ' Set the text box format
-        SetTextBoxFormat(2, TxtPrmPulseScaleDenominationY)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtPrmPulseScaleDenominationY)
 
     End Sub
 
@@ -590,7 +590,7 @@ Partial Public Class FrmConfiguration
             SetInputGuide("PRM9", "")
 
             ' Set the text box format
-            SetTextBoxFormat(1, TxtPrmEncoderScaleNumerationY)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtPrmEncoderScaleNumerationY)
 
         Catch ex As Exception
             System.Console.WriteLine(ex.Message + "::" + System.Reflection.MethodInfo.GetCurrentMethod.Name())
@@ -623,7 +623,7 @@ Partial Public Class FrmConfiguration
     Private Sub TxtPrmEncoderScaleNumerationY_Validated(sender As Object, e As EventArgs) Handles TxtPrmEncoderScaleNumerationY.Validated
 
         ' Set the text box format
-        SetTextBoxFormat(2, TxtPrmEncoderScaleNumerationY)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtPrmEncoderScaleNumerationY)
 
     End Sub
 
@@ -672,7 +672,7 @@ Partial Public Class FrmConfiguration
             SetInputGuide("PRMA", "")
 
             ' Set the text box format
-            SetTextBoxFormat(1, TxtPrmEncoderScaleDenominationY)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtPrmEncoderScaleDenominationY)
 
         Catch ex As Exception
             System.Console.WriteLine(ex.Message + "::" + System.Reflection.MethodInfo.GetCurrentMethod.Name())
@@ -704,7 +704,7 @@ Partial Public Class FrmConfiguration
     Private Sub TxtPrmEncoderScaleDenominationY_Validated(sender As Object, e As EventArgs) Handles TxtPrmEncoderScaleDenominationY.Validated
 
         ' Set the text box format
-        SetTextBoxFormat(2, TxtPrmEncoderScaleDenominationY)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtPrmEncoderScaleDenominationY)
 
     End Sub
 
@@ -753,7 +753,7 @@ Partial Public Class FrmConfiguration
             SetInputGuide("PRMB", "")
 
             ' Set the text box format
-            SetTextBoxFormat(1, TxtPrmStepOutDifferentialY)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtPrmStepOutDifferentialY)
 
         Catch ex As Exception
             System.Console.WriteLine(ex.Message + "::" + System.Reflection.MethodInfo.GetCurrentMethod.Name())
@@ -785,7 +785,7 @@ Partial Public Class FrmConfiguration
     Private Sub TxtPrmStepOutDifferentialY_Validated(sender As Object, e As EventArgs) Handles TxtPrmStepOutDifferentialY.Validated
 
         ' Set the text box format
-        SetTextBoxFormat(2, TxtPrmStepOutDifferentialY)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtPrmStepOutDifferentialY)
 
     End Sub
 
@@ -834,7 +834,7 @@ Partial Public Class FrmConfiguration
             SetInputGuide("PRMC", "")
 
             ' Set the text box format
-            SetTextBoxFormat(1, TxtPrmHomeSearchLowSpeedX)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtPrmHomeSearchLowSpeedX)
 
         Catch ex As Exception
             System.Console.WriteLine(ex.Message + "::" + System.Reflection.MethodInfo.GetCurrentMethod.Name())
@@ -866,7 +866,7 @@ Partial Public Class FrmConfiguration
     Private Sub TxtPrmHomeSearchLowSpeedX_Validated(sender As Object, e As EventArgs) Handles TxtPrmHomeSearchLowSpeedX.Validated
 
         ' Set the text box format
-        SetTextBoxFormat(2, TxtPrmHomeSearchLowSpeedX)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtPrmHomeSearchLowSpeedX)
 
     End Sub
 
@@ -915,7 +915,7 @@ Partial Public Class FrmConfiguration
             SetInputGuide("PRMC", "")
 
             ' Set the text box format
-            SetTextBoxFormat(1, TxtPrmHomeSearchLowSpeedY)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtPrmHomeSearchLowSpeedY)
 
         Catch ex As Exception
             System.Console.WriteLine(ex.Message + "::" + System.Reflection.MethodInfo.GetCurrentMethod.Name())
@@ -947,7 +947,7 @@ Partial Public Class FrmConfiguration
     Private Sub TxtPrmHomeSearchLowSpeedY_Validated(sender As Object, e As EventArgs) Handles TxtPrmHomeSearchLowSpeedY.Validated
 
         ' Set the text box format
-        SetTextBoxFormat(2, TxtPrmHomeSearchLowSpeedY)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtPrmHomeSearchLowSpeedY)
 
     End Sub
 
@@ -993,7 +993,7 @@ Partial Public Class FrmConfiguration
             SetInputGuide("SP10", "")
 
             ' Set the text box format
-            SetTextBoxFormat(1, TxtSpd1SplitLengthX)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtSpd1SplitLengthX)
 
         Catch ex As Exception
             System.Console.WriteLine(ex.Message + "::" + System.Reflection.MethodInfo.GetCurrentMethod.Name())
@@ -1023,7 +1023,7 @@ Partial Public Class FrmConfiguration
     Private Sub TxtSpd1SplitLengthX_Validated(sender As Object, e As EventArgs) Handles TxtSpd1SplitLengthX.Validated
 
         ' Set the text box format
-        SetTextBoxFormat(2, TxtSpd1SplitLengthX)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtSpd1SplitLengthX)
 
     End Sub
 
@@ -1065,7 +1065,7 @@ Partial Public Class FrmConfiguration
             SetInputGuide("SP11", "")
 
             ' Set the text box format
-            SetTextBoxFormat(1, TxtSpd1PulseWidthX)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtSpd1PulseWidthX)
 
         Catch ex As Exception
             System.Console.WriteLine(ex.Message + "::" + System.Reflection.MethodInfo.GetCurrentMethod.Name())
@@ -1096,7 +1096,7 @@ Partial Public Class FrmConfiguration
     Private Sub TxtSpd1PulseWidthX_Validated(sender As Object, e As EventArgs) Handles TxtSpd1PulseWidthX.Validated
 
         ' Set the text box format
-        SetTextBoxFormat(2, TxtSpd1PulseWidthX)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtSpd1PulseWidthX)
 
     End Sub
 

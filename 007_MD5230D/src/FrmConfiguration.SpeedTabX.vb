@@ -302,7 +302,7 @@ Partial Public Class FrmConfiguration
             SetSpeed1XEnable()
             ' Format 1 is applied when the box is entered, and format 2 in Validated when it is
             ' left. Every numeric box on this screen uses this pair.
-            SetTextBoxFormat(1, TxtDsd1StartSpeedX)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtDsd1StartSpeedX)
         Catch ex As Exception
             ' Errors go only to the console, with the handler name added. The user sees no
             ' message, and the focus change goes ahead.
@@ -336,7 +336,7 @@ Partial Public Class FrmConfiguration
     ''' format 2 is applied every time focus leaves the box.
     ''' </summary>
     Private Sub TxtDsd1StartSpeedX_Validated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TxtDsd1StartSpeedX.Validated
-        SetTextBoxFormat(2, TxtDsd1StartSpeedX)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtDsd1StartSpeedX)
     End Sub
     ''' <summary>
     ''' Left empty, so Cancel is never set. Any text that got through the key filter is accepted,
@@ -355,7 +355,7 @@ Partial Public Class FrmConfiguration
             SetInputGuide("DS12", "")
             ShowSpeedModeImage(CType(item.Id, Short))
             SetSpeed1XEnable()
-            SetTextBoxFormat(1, TxtDsd1DriveSpeedX)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtDsd1DriveSpeedX)
         Catch ex As Exception
             Console.WriteLine(ex.Message & "::" & System.Reflection.MethodBase.GetCurrentMethod().Name)
         End Try
@@ -372,7 +372,7 @@ Partial Public Class FrmConfiguration
     Private Sub TxtDsd1DriveSpeedX_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TxtDsd1DriveSpeedX.TextChanged
     End Sub
     Private Sub TxtDsd1DriveSpeedX_Validated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TxtDsd1DriveSpeedX.Validated
-        SetTextBoxFormat(2, TxtDsd1DriveSpeedX)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtDsd1DriveSpeedX)
     End Sub
     Private Sub TxtDsd1DriveSpeedX_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles TxtDsd1DriveSpeedX.Validating
     End Sub
@@ -386,7 +386,7 @@ Partial Public Class FrmConfiguration
             SetInputGuide("DS13", "")
             ShowSpeedModeImage(CType(item.Id, Short))
             SetSpeed1XEnable()
-            SetTextBoxFormat(1, TxtDsd1AccelerationTimeX)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtDsd1AccelerationTimeX)
         Catch ex As Exception
             Console.WriteLine(ex.Message & "::" & System.Reflection.MethodBase.GetCurrentMethod().Name)
         End Try
@@ -403,7 +403,7 @@ Partial Public Class FrmConfiguration
     Private Sub TxtDsd1AccelerationTimeX_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TxtDsd1AccelerationTimeX.TextChanged
     End Sub
     Private Sub TxtDsd1AccelerationTimeX_Validated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TxtDsd1AccelerationTimeX.Validated
-        SetTextBoxFormat(2, TxtDsd1AccelerationTimeX)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtDsd1AccelerationTimeX)
     End Sub
     Private Sub TxtDsd1AccelerationTimeX_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles TxtDsd1AccelerationTimeX.Validating
     End Sub
@@ -417,7 +417,7 @@ Partial Public Class FrmConfiguration
             SetInputGuide("DS14", "")
             ShowSpeedModeImage(CType(item.Id, Short))
             SetSpeed1XEnable()
-            SetTextBoxFormat(1, TxtDsd1DecelerationTimeX)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtDsd1DecelerationTimeX)
         Catch ex As Exception
             Console.WriteLine(ex.Message & "::" & System.Reflection.MethodBase.GetCurrentMethod().Name)
         End Try
@@ -434,7 +434,7 @@ Partial Public Class FrmConfiguration
     Private Sub TxtDsd1DecelerationTimeX_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TxtDsd1DecelerationTimeX.TextChanged
     End Sub
     Private Sub TxtDsd1DecelerationTimeX_Validated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TxtDsd1DecelerationTimeX.Validated
-        SetTextBoxFormat(2, TxtDsd1DecelerationTimeX)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtDsd1DecelerationTimeX)
     End Sub
     Private Sub TxtDsd1DecelerationTimeX_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles TxtDsd1DecelerationTimeX.Validating
     End Sub
@@ -450,7 +450,7 @@ Partial Public Class FrmConfiguration
             SetInputGuide("DS21", "")
             ShowSpeedModeImage(CType(item.Id, Short))
             SetSpeed2XEnable()
-            SetTextBoxFormat(1, TxtDsd2StartSpeedX)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtDsd2StartSpeedX)
         Catch ex As Exception
             Console.WriteLine(ex.Message & "::" & System.Reflection.MethodBase.GetCurrentMethod().Name)
         End Try
@@ -467,7 +467,7 @@ Partial Public Class FrmConfiguration
     Private Sub TxtDsd2StartSpeedX_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TxtDsd2StartSpeedX.TextChanged
     End Sub
     Private Sub TxtDsd2StartSpeedX_Validated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TxtDsd2StartSpeedX.Validated
-        SetTextBoxFormat(2, TxtDsd2StartSpeedX)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtDsd2StartSpeedX)
     End Sub
     Private Sub TxtDsd2StartSpeedX_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles TxtDsd2StartSpeedX.Validating
     End Sub
@@ -479,7 +479,7 @@ Partial Public Class FrmConfiguration
             SetInputGuide("DS22", "")
             ShowSpeedModeImage(CType(item.Id, Short))
             SetSpeed2XEnable()
-            SetTextBoxFormat(1, TxtDsd2DriveSpeedX)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtDsd2DriveSpeedX)
         Catch ex As Exception
             Console.WriteLine(ex.Message & "::" & System.Reflection.MethodBase.GetCurrentMethod().Name)
         End Try
@@ -496,7 +496,7 @@ Partial Public Class FrmConfiguration
     Private Sub TxtDsd2DriveSpeedX_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TxtDsd2DriveSpeedX.TextChanged
     End Sub
     Private Sub TxtDsd2DriveSpeedX_Validated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TxtDsd2DriveSpeedX.Validated
-        SetTextBoxFormat(2, TxtDsd2DriveSpeedX)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtDsd2DriveSpeedX)
     End Sub
     Private Sub TxtDsd2DriveSpeedX_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles TxtDsd2DriveSpeedX.Validating
     End Sub
@@ -508,7 +508,7 @@ Partial Public Class FrmConfiguration
             SetInputGuide("DS23", "")
             ShowSpeedModeImage(CType(item.Id, Short))
             SetSpeed2XEnable()
-            SetTextBoxFormat(1, TxtDsd2AccelerationTimeX)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtDsd2AccelerationTimeX)
         Catch ex As Exception
             Console.WriteLine(ex.Message & "::" & System.Reflection.MethodBase.GetCurrentMethod().Name)
         End Try
@@ -525,7 +525,7 @@ Partial Public Class FrmConfiguration
     Private Sub TxtDsd2AccelerationTimeX_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TxtDsd2AccelerationTimeX.TextChanged
     End Sub
     Private Sub TxtDsd2AccelerationTimeX_Validated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TxtDsd2AccelerationTimeX.Validated
-        SetTextBoxFormat(2, TxtDsd2AccelerationTimeX)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtDsd2AccelerationTimeX)
     End Sub
     Private Sub TxtDsd2AccelerationTimeX_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles TxtDsd2AccelerationTimeX.Validating
     End Sub
@@ -537,7 +537,7 @@ Partial Public Class FrmConfiguration
             SetInputGuide("DS24", "")
             ShowSpeedModeImage(CType(item.Id, Short))
             SetSpeed2XEnable()
-            SetTextBoxFormat(1, TxtDsd2DecelerationTimeX)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtDsd2DecelerationTimeX)
         Catch ex As Exception
             Console.WriteLine(ex.Message & "::" & System.Reflection.MethodBase.GetCurrentMethod().Name)
         End Try
@@ -554,7 +554,7 @@ Partial Public Class FrmConfiguration
     Private Sub TxtDsd2DecelerationTimeX_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TxtDsd2DecelerationTimeX.TextChanged
     End Sub
     Private Sub TxtDsd2DecelerationTimeX_Validated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TxtDsd2DecelerationTimeX.Validated
-        SetTextBoxFormat(2, TxtDsd2DecelerationTimeX)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtDsd2DecelerationTimeX)
     End Sub
     Private Sub TxtDsd2DecelerationTimeX_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles TxtDsd2DecelerationTimeX.Validating
     End Sub
@@ -569,7 +569,7 @@ Partial Public Class FrmConfiguration
             SetInputGuide("DS31", "")
             ShowSpeedModeImage(CType(item.Id, Short))
             SetSpeed3XEnable()
-            SetTextBoxFormat(1, TxtDsd3StartSpeedX)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtDsd3StartSpeedX)
         Catch ex As Exception
             Console.WriteLine(ex.Message & "::" & System.Reflection.MethodBase.GetCurrentMethod().Name)
         End Try
@@ -586,7 +586,7 @@ Partial Public Class FrmConfiguration
     Private Sub TxtDsd3StartSpeedX_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TxtDsd3StartSpeedX.TextChanged
     End Sub
     Private Sub TxtDsd3StartSpeedX_Validated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TxtDsd3StartSpeedX.Validated
-        SetTextBoxFormat(2, TxtDsd3StartSpeedX)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtDsd3StartSpeedX)
     End Sub
     Private Sub TxtDsd3StartSpeedX_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles TxtDsd3StartSpeedX.Validating
     End Sub
@@ -598,7 +598,7 @@ Partial Public Class FrmConfiguration
             SetInputGuide("DS32", "")
             ShowSpeedModeImage(CType(item.Id, Short))
             SetSpeed3XEnable()
-            SetTextBoxFormat(1, TxtDsd3DriveSpeedX)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtDsd3DriveSpeedX)
         Catch ex As Exception
             Console.WriteLine(ex.Message & "::" & System.Reflection.MethodBase.GetCurrentMethod().Name)
         End Try
@@ -615,7 +615,7 @@ Partial Public Class FrmConfiguration
     Private Sub TxtDsd3DriveSpeedX_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TxtDsd3DriveSpeedX.TextChanged
     End Sub
     Private Sub TxtDsd3DriveSpeedX_Validated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TxtDsd3DriveSpeedX.Validated
-        SetTextBoxFormat(2, TxtDsd3DriveSpeedX)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtDsd3DriveSpeedX)
     End Sub
     Private Sub TxtDsd3DriveSpeedX_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles TxtDsd3DriveSpeedX.Validating
     End Sub
@@ -631,7 +631,7 @@ Partial Public Class FrmConfiguration
             SetInputGuide("DS33", "")
             ShowSpeedModeImage(CType(item.Id, Short))
             SetSpeed3XEnable()
-            SetTextBoxFormat(1, TxtDsd3AccelerationTimeX)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtDsd3AccelerationTimeX)
         Catch ex As Exception
             Console.WriteLine(ex.Message & "::" & System.Reflection.MethodBase.GetCurrentMethod().Name)
         End Try

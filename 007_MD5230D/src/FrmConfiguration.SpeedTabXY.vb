@@ -33,7 +33,7 @@ Partial Public Class FrmConfiguration
     ''' Applies format 2 when the field is left; format 1 is the one applied on focus.
     ''' </summary>
     Private Sub TxtDsd3AccelerationTimeX_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtDsd3AccelerationTimeX.Validated
-        SetTextBoxFormat(2, TxtDsd3AccelerationTimeX)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtDsd3AccelerationTimeX)
     End Sub
     Private Sub TxtDsd3AccelerationTimeX_Validating(ByVal sender As System.Object, ByVal e As CancelEventArgs) Handles TxtDsd3AccelerationTimeX.Validating
 
@@ -59,7 +59,7 @@ Partial Public Class FrmConfiguration
             ' The raw Id string is passed here, without the minus 1 applied in SetSpeed3XEnable.
             ShowSpeedModeImage(mcbi.Id)
             Call SetSpeed3XEnable()
-            SetTextBoxFormat(1, TxtDsd3DecelerationTimeX)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtDsd3DecelerationTimeX)
         Catch ex As Exception
             ' Failures are written only to the console with the handler name; the user sees
             ' nothing.
@@ -90,7 +90,7 @@ Partial Public Class FrmConfiguration
     ''' never cancels, so format 2 is applied each time the field is left.
     ''' </summary>
     Private Sub TxtDsd3DecelerationTimeX_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtDsd3DecelerationTimeX.Validated
-        SetTextBoxFormat(2, TxtDsd3DecelerationTimeX)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtDsd3DecelerationTimeX)
     End Sub
     Private Sub TxtDsd3DecelerationTimeX_Validating(ByVal sender As System.Object, ByVal e As CancelEventArgs) Handles TxtDsd3DecelerationTimeX.Validating
 
@@ -114,7 +114,7 @@ Partial Public Class FrmConfiguration
             ' Re-applies the pattern-4 X mode table on every focus, so the enabled fields follow
             ' the current mode selection.
             Call SetSpeed4XEnable()
-            SetTextBoxFormat(1, TxtDsd4StartSpeedX)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtDsd4StartSpeedX)
         Catch ex As Exception
             Console.WriteLine(ex.Message & "::" & System.Reflection.MethodBase.GetCurrentMethod().Name)
         End Try
@@ -139,7 +139,7 @@ Partial Public Class FrmConfiguration
     End Sub
     Private Sub TxtDsd4StartSpeedX_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtDsd4StartSpeedX.Validated
         ' Format 2 on leaving the field, paired with format 1 applied on focus.
-        SetTextBoxFormat(2, TxtDsd4StartSpeedX)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtDsd4StartSpeedX)
     End Sub
     Private Sub TxtDsd4StartSpeedX_Validating(ByVal sender As System.Object, ByVal e As CancelEventArgs) Handles TxtDsd4StartSpeedX.Validating
 
@@ -157,7 +157,7 @@ Partial Public Class FrmConfiguration
             SetInputGuide("DS42", "")
             ShowSpeedModeImage(mcbi.Id)
             Call SetSpeed4XEnable()
-            SetTextBoxFormat(1, TxtDsd4DriveSpeedX)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtDsd4DriveSpeedX)
         Catch ex As Exception
             Console.WriteLine(ex.Message & "::" & System.Reflection.MethodBase.GetCurrentMethod().Name)
         End Try
@@ -179,7 +179,7 @@ Partial Public Class FrmConfiguration
 
     End Sub
     Private Sub TxtDsd4DriveSpeedX_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtDsd4DriveSpeedX.Validated
-        SetTextBoxFormat(2, TxtDsd4DriveSpeedX)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtDsd4DriveSpeedX)
     End Sub
     Private Sub TxtDsd4DriveSpeedX_Validating(ByVal sender As System.Object, ByVal e As CancelEventArgs) Handles TxtDsd4DriveSpeedX.Validating
 
@@ -197,7 +197,7 @@ Partial Public Class FrmConfiguration
             SetInputGuide("DS43", "")
             ShowSpeedModeImage(mcbi.Id)
             Call SetSpeed4XEnable()
-            SetTextBoxFormat(1, TxtDsd4AccelerationTimeX)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtDsd4AccelerationTimeX)
         Catch ex As Exception
             Console.WriteLine(ex.Message & "::" & System.Reflection.MethodBase.GetCurrentMethod().Name)
         End Try
@@ -220,7 +220,7 @@ Partial Public Class FrmConfiguration
 
     End Sub
     Private Sub TxtDsd4AccelerationTimeX_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtDsd4AccelerationTimeX.Validated
-        SetTextBoxFormat(2, TxtDsd4AccelerationTimeX)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtDsd4AccelerationTimeX)
     End Sub
     Private Sub TxtDsd4AccelerationTimeX_Validating(ByVal sender As System.Object, ByVal e As CancelEventArgs) Handles TxtDsd4AccelerationTimeX.Validating
 
@@ -238,7 +238,7 @@ Partial Public Class FrmConfiguration
             SetInputGuide("DS44", "")
             ShowSpeedModeImage(mcbi.Id)
             Call SetSpeed4XEnable()
-            SetTextBoxFormat(1, TxtDsd4DecelerationTimeX)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtDsd4DecelerationTimeX)
         Catch ex As Exception
             Console.WriteLine(ex.Message & "::" & System.Reflection.MethodBase.GetCurrentMethod().Name)
         End Try
@@ -261,7 +261,7 @@ Partial Public Class FrmConfiguration
 
     End Sub
     Private Sub TxtDsd4DecelerationTimeX_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtDsd4DecelerationTimeX.Validated
-        SetTextBoxFormat(2, TxtDsd4DecelerationTimeX)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtDsd4DecelerationTimeX)
     End Sub
     Private Sub TxtDsd4DecelerationTimeX_Validating(ByVal sender As System.Object, ByVal e As CancelEventArgs) Handles TxtDsd4DecelerationTimeX.Validating
 
@@ -465,7 +465,7 @@ Partial Public Class FrmConfiguration
             SetInputGuide("DS11", "")
             ShowSpeedModeImage(mcbi.Id)
             Call SetSpeed1YEnable()
-            SetTextBoxFormat(1, TxtDsd1StartSpeedY)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtDsd1StartSpeedY)
         Catch ex As Exception
             Console.WriteLine(ex.Message & "::" & System.Reflection.MethodBase.GetCurrentMethod().Name)
         End Try
@@ -488,7 +488,7 @@ Partial Public Class FrmConfiguration
     ''' Format 2 on leaving the field, paired with format 1 applied on focus.
     ''' </summary>
     Private Sub TxtDsd1StartSpeedY_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtDsd1StartSpeedY.Validated
-        SetTextBoxFormat(2, TxtDsd1StartSpeedY)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtDsd1StartSpeedY)
     End Sub
     Private Sub TxtDsd1StartSpeedY_Validating(ByVal sender As System.Object, ByVal e As CancelEventArgs) Handles TxtDsd1StartSpeedY.Validating
     End Sub
@@ -504,7 +504,7 @@ Partial Public Class FrmConfiguration
             SetInputGuide("DS12", "")
             ShowSpeedModeImage(mcbi.Id)
             Call SetSpeed1YEnable()
-            SetTextBoxFormat(1, TxtDsd1DriveSpeedY)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtDsd1DriveSpeedY)
         Catch ex As Exception
             Console.WriteLine(ex.Message & "::" & System.Reflection.MethodBase.GetCurrentMethod().Name)
         End Try
@@ -526,7 +526,7 @@ Partial Public Class FrmConfiguration
 
     End Sub
     Private Sub TxtDsd1DriveSpeedY_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtDsd1DriveSpeedY.Validated
-        SetTextBoxFormat(2, TxtDsd1DriveSpeedY)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtDsd1DriveSpeedY)
     End Sub
     Private Sub TxtDsd1DriveSpeedY_Validating(ByVal sender As System.Object, ByVal e As CancelEventArgs) Handles TxtDsd1DriveSpeedY.Validating
 
@@ -543,7 +543,7 @@ Partial Public Class FrmConfiguration
             SetInputGuide("DS13", "")
             ShowSpeedModeImage(mcbi.Id)
             Call SetSpeed1YEnable()
-            SetTextBoxFormat(1, TxtDsd1AccelerationTimeY)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtDsd1AccelerationTimeY)
         Catch ex As Exception
             Console.WriteLine(ex.Message & "::" & System.Reflection.MethodBase.GetCurrentMethod().Name)
         End Try
@@ -565,7 +565,7 @@ Partial Public Class FrmConfiguration
 
     End Sub
     Private Sub TxtDsd1AccelerationTimeY_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtDsd1AccelerationTimeY.Validated
-        SetTextBoxFormat(2, TxtDsd1AccelerationTimeY)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtDsd1AccelerationTimeY)
     End Sub
     Private Sub TxtDsd1AccelerationTimeY_Validating(ByVal sender As System.Object, ByVal e As CancelEventArgs) Handles TxtDsd1AccelerationTimeY.Validating
     End Sub
@@ -580,7 +580,7 @@ Partial Public Class FrmConfiguration
             SetInputGuide("DS14", "")
             ShowSpeedModeImage(mcbi.Id)
             Call SetSpeed1YEnable()
-            SetTextBoxFormat(1, TxtDsd1DecelerationTimeY)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtDsd1DecelerationTimeY)
         Catch ex As Exception
             Console.WriteLine(ex.Message & "::" & System.Reflection.MethodBase.GetCurrentMethod().Name)
         End Try
@@ -602,7 +602,7 @@ Partial Public Class FrmConfiguration
 
     End Sub
     Private Sub TxtDsd1DecelerationTimeY_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtDsd1DecelerationTimeY.Validated
-        SetTextBoxFormat(2, TxtDsd1DecelerationTimeY)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtDsd1DecelerationTimeY)
     End Sub
     Private Sub TxtDsd1DecelerationTimeY_Validating(ByVal sender As System.Object, ByVal e As CancelEventArgs) Handles TxtDsd1DecelerationTimeY.Validating
 
@@ -622,7 +622,7 @@ Partial Public Class FrmConfiguration
             SetInputGuide("DS21", "")
             ShowSpeedModeImage(mcbi.Id)
             Call SetSpeed2YEnable()
-            SetTextBoxFormat(1, TxtDsd2StartSpeedY)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtDsd2StartSpeedY)
         Catch ex As Exception
             Console.WriteLine(ex.Message & "::" & System.Reflection.MethodBase.GetCurrentMethod().Name)
         End Try
@@ -643,7 +643,7 @@ Partial Public Class FrmConfiguration
 
     End Sub
     Private Sub TxtDsd2StartSpeedY_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtDsd2StartSpeedY.Validated
-        SetTextBoxFormat(2, TxtDsd2StartSpeedY)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtDsd2StartSpeedY)
     End Sub
     Private Sub TxtDsd2StartSpeedY_Validating(ByVal sender As System.Object, ByVal e As CancelEventArgs) Handles TxtDsd2StartSpeedY.Validating
     End Sub
@@ -659,7 +659,7 @@ Partial Public Class FrmConfiguration
             SetInputGuide("DS22", "")
             ShowSpeedModeImage(mcbi.Id)
             Call SetSpeed2YEnable()
-            SetTextBoxFormat(1, TxtDsd2DriveSpeedY)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtDsd2DriveSpeedY)
         Catch ex As Exception
             Console.WriteLine(ex.Message & "::" & System.Reflection.MethodBase.GetCurrentMethod().Name)
         End Try
@@ -680,7 +680,7 @@ Partial Public Class FrmConfiguration
 
     End Sub
     Private Sub TxtDsd2DriveSpeedY_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtDsd2DriveSpeedY.Validated
-        SetTextBoxFormat(2, TxtDsd2DriveSpeedY)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtDsd2DriveSpeedY)
     End Sub
     Private Sub TxtDsd2DriveSpeedY_Validating(ByVal sender As System.Object, ByVal e As CancelEventArgs) Handles TxtDsd2DriveSpeedY.Validating
 
@@ -698,7 +698,7 @@ Partial Public Class FrmConfiguration
             SetInputGuide("DS23", "")
             ShowSpeedModeImage(mcbi.Id)
             Call SetSpeed2YEnable()
-            SetTextBoxFormat(1, TxtDsd2AccelerationTimeY)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtDsd2AccelerationTimeY)
         Catch ex As Exception
             Console.WriteLine(ex.Message & "::" & System.Reflection.MethodBase.GetCurrentMethod().Name)
         End Try
@@ -718,7 +718,7 @@ Partial Public Class FrmConfiguration
     Private Sub TxtDsd2AccelerationTimeY_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxtDsd2AccelerationTimeY.TextChanged
     End Sub
     Private Sub TxtDsd2AccelerationTimeY_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtDsd2AccelerationTimeY.Validated
-        SetTextBoxFormat(2, TxtDsd2AccelerationTimeY)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtDsd2AccelerationTimeY)
     End Sub
     Private Sub TxtDsd2AccelerationTimeY_Validating(ByVal sender As System.Object, ByVal e As CancelEventArgs) Handles TxtDsd2AccelerationTimeY.Validating
     End Sub
@@ -739,7 +739,7 @@ Partial Public Class FrmConfiguration
             SetInputGuide("DS24", "")
             ShowSpeedModeImage(mcbi.Id)
             Call SetSpeed2YEnable()
-            SetTextBoxFormat(1, TxtDsd2DecelerationTimeY)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtDsd2DecelerationTimeY)
         Catch ex As Exception
             Console.WriteLine(ex.Message & "::" & System.Reflection.MethodBase.GetCurrentMethod().Name)
         End Try

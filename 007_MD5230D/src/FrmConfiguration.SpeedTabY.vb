@@ -35,7 +35,7 @@ Partial Public Class FrmConfiguration
         ' Validated is raised only when Validating was not cancelled. The profile Validating
         ' handlers never cancel, so format 2 always follows leaving the box. Format 1 on focus and
         ' format 2 on leave are applied as a pair to the same box.
-        SetTextBoxFormat(2, TxtDsd2DecelerationTimeY)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtDsd2DecelerationTimeY)
     End Sub
 
     ''' <summary>
@@ -57,7 +57,7 @@ Partial Public Class FrmConfiguration
             SetInputGuide("DS31", "")
             ShowSpeedModeImage(CShort(Item.Id))
             SetSpeed3YEnable()
-            SetTextBoxFormat(1, TxtDsd3StartSpeedY)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtDsd3StartSpeedY)
         Catch ex As Exception
             System.Console.WriteLine(ex.Message + "::" + System.Reflection.MethodBase.GetCurrentMethod().Name)
         End Try
@@ -76,7 +76,7 @@ Partial Public Class FrmConfiguration
     End Sub
 
     Private Sub TxtDsd3StartSpeedY_Validated(sender As Object, e As System.EventArgs) Handles TxtDsd3StartSpeedY.Validated
-        SetTextBoxFormat(2, TxtDsd3StartSpeedY)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtDsd3StartSpeedY)
     End Sub
 
     Private Sub TxtDsd3StartSpeedY_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles TxtDsd3StartSpeedY.Validating
@@ -94,7 +94,7 @@ Partial Public Class FrmConfiguration
             ' The enabled state is refreshed from the current mode each time one of this profile's
             ' boxes gets focus, not only when the mode changes.
             SetSpeed3YEnable()
-            SetTextBoxFormat(1, TxtDsd3DriveSpeedY)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtDsd3DriveSpeedY)
         Catch ex As Exception
             System.Console.WriteLine(ex.Message + "::" + System.Reflection.MethodBase.GetCurrentMethod().Name)
         End Try
@@ -113,7 +113,7 @@ Partial Public Class FrmConfiguration
     End Sub
 
     Private Sub TxtDsd3DriveSpeedY_Validated(sender As Object, e As System.EventArgs) Handles TxtDsd3DriveSpeedY.Validated
-        SetTextBoxFormat(2, TxtDsd3DriveSpeedY)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtDsd3DriveSpeedY)
     End Sub
 
     Private Sub TxtDsd3DriveSpeedY_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles TxtDsd3DriveSpeedY.Validating
@@ -127,7 +127,7 @@ Partial Public Class FrmConfiguration
             SetInputGuide("DS33", "")
             ShowSpeedModeImage(CShort(Item.Id))
             SetSpeed3YEnable()
-            SetTextBoxFormat(1, TxtDsd3AccelerationTimeY)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtDsd3AccelerationTimeY)
         Catch ex As Exception
             System.Console.WriteLine(ex.Message + "::" + System.Reflection.MethodBase.GetCurrentMethod().Name)
         End Try
@@ -146,7 +146,7 @@ Partial Public Class FrmConfiguration
     End Sub
 
     Private Sub TxtDsd3AccelerationTimeY_Validated(sender As Object, e As System.EventArgs) Handles TxtDsd3AccelerationTimeY.Validated
-        SetTextBoxFormat(2, TxtDsd3AccelerationTimeY)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtDsd3AccelerationTimeY)
     End Sub
 
     Private Sub TxtDsd3AccelerationTimeY_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles TxtDsd3AccelerationTimeY.Validating
@@ -160,7 +160,7 @@ Partial Public Class FrmConfiguration
             SetInputGuide("DS34", "")
             ShowSpeedModeImage(CShort(Item.Id))
             SetSpeed3YEnable()
-            SetTextBoxFormat(1, TxtDsd3DecelerationTimeY)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtDsd3DecelerationTimeY)
         Catch ex As Exception
             System.Console.WriteLine(ex.Message + "::" + System.Reflection.MethodBase.GetCurrentMethod().Name)
         End Try
@@ -179,7 +179,7 @@ Partial Public Class FrmConfiguration
     End Sub
 
     Private Sub TxtDsd3DecelerationTimeY_Validated(sender As Object, e As System.EventArgs) Handles TxtDsd3DecelerationTimeY.Validated
-        SetTextBoxFormat(2, TxtDsd3DecelerationTimeY)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtDsd3DecelerationTimeY)
     End Sub
 
     Private Sub TxtDsd3DecelerationTimeY_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles TxtDsd3DecelerationTimeY.Validating
@@ -193,7 +193,7 @@ Partial Public Class FrmConfiguration
             SetInputGuide("DS41", "")
             ShowSpeedModeImage(CShort(Item.Id))
             SetSpeed4YEnable()
-            SetTextBoxFormat(1, TxtDsd4StartSpeedY)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtDsd4StartSpeedY)
         Catch ex As Exception
             System.Console.WriteLine(ex.Message + "::" + System.Reflection.MethodBase.GetCurrentMethod().Name)
         End Try
@@ -212,7 +212,7 @@ Partial Public Class FrmConfiguration
     End Sub
 
     Private Sub TxtDsd4StartSpeedY_Validated(sender As Object, e As System.EventArgs) Handles TxtDsd4StartSpeedY.Validated
-        SetTextBoxFormat(2, TxtDsd4StartSpeedY)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtDsd4StartSpeedY)
     End Sub
 
     Private Sub TxtDsd4StartSpeedY_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles TxtDsd4StartSpeedY.Validating
@@ -226,7 +226,7 @@ Partial Public Class FrmConfiguration
             SetInputGuide("DS42", "")
             ShowSpeedModeImage(CShort(Item.Id))
             SetSpeed4YEnable()
-            SetTextBoxFormat(1, TxtDsd4DriveSpeedY)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtDsd4DriveSpeedY)
         Catch ex As Exception
             System.Console.WriteLine(ex.Message + "::" + System.Reflection.MethodBase.GetCurrentMethod().Name)
         End Try
@@ -245,7 +245,7 @@ Partial Public Class FrmConfiguration
     End Sub
 
     Private Sub TxtDsd4DriveSpeedY_Validated(sender As Object, e As System.EventArgs) Handles TxtDsd4DriveSpeedY.Validated
-        SetTextBoxFormat(2, TxtDsd4DriveSpeedY)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtDsd4DriveSpeedY)
     End Sub
 
     Private Sub TxtDsd4DriveSpeedY_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles TxtDsd4DriveSpeedY.Validating
@@ -259,7 +259,7 @@ Partial Public Class FrmConfiguration
             SetInputGuide("DS43", "")
             ShowSpeedModeImage(CShort(Item.Id))
             SetSpeed4YEnable()
-            SetTextBoxFormat(1, TxtDsd4AccelerationTimeY)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtDsd4AccelerationTimeY)
         Catch ex As Exception
             System.Console.WriteLine(ex.Message + "::" + System.Reflection.MethodBase.GetCurrentMethod().Name)
         End Try
@@ -278,7 +278,7 @@ Partial Public Class FrmConfiguration
     End Sub
 
     Private Sub TxtDsd4AccelerationTimeY_Validated(sender As Object, e As System.EventArgs) Handles TxtDsd4AccelerationTimeY.Validated
-        SetTextBoxFormat(2, TxtDsd4AccelerationTimeY)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtDsd4AccelerationTimeY)
     End Sub
 
     Private Sub TxtDsd4AccelerationTimeY_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles TxtDsd4AccelerationTimeY.Validating
@@ -292,7 +292,7 @@ Partial Public Class FrmConfiguration
             SetInputGuide("DS44", "")
             ShowSpeedModeImage(CShort(Item.Id))
             SetSpeed4YEnable()
-            SetTextBoxFormat(1, TxtDsd4DecelerationTimeY)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtDsd4DecelerationTimeY)
         Catch ex As Exception
             System.Console.WriteLine(ex.Message + "::" + System.Reflection.MethodBase.GetCurrentMethod().Name)
         End Try
@@ -311,7 +311,7 @@ Partial Public Class FrmConfiguration
     End Sub
 
     Private Sub TxtDsd4DecelerationTimeY_Validated(sender As Object, e As System.EventArgs) Handles TxtDsd4DecelerationTimeY.Validated
-        SetTextBoxFormat(2, TxtDsd4DecelerationTimeY)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtDsd4DecelerationTimeY)
     End Sub
 
     Private Sub TxtDsd4DecelerationTimeY_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles TxtDsd4DecelerationTimeY.Validating
@@ -456,7 +456,7 @@ Partial Public Class FrmConfiguration
         Try
             SetTextBoxGotFocus(TxtPrmPostTimer1X)
             SetInputGuide("PRM0", "")
-            SetTextBoxFormat(1, TxtPrmPostTimer1X)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtPrmPostTimer1X)
         Catch ex As Exception
             System.Console.WriteLine(ex.Message + "::" + System.Reflection.MethodBase.GetCurrentMethod().Name)
         End Try
@@ -473,7 +473,7 @@ Partial Public Class FrmConfiguration
 
     Private Sub TxtPrmPostTimer1X_Validated(sender As Object, e As System.EventArgs) Handles TxtPrmPostTimer1X.Validated
         ' This runs only after InputCheck accepted the text or the check was skipped.
-        SetTextBoxFormat(2, TxtPrmPostTimer1X)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtPrmPostTimer1X)
     End Sub
 
     Private Sub TxtPrmPostTimer1X_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles TxtPrmPostTimer1X.Validating
@@ -502,7 +502,7 @@ Partial Public Class FrmConfiguration
         Try
             SetTextBoxGotFocus(TxtPrmPostTimer2X)
             SetInputGuide("PRM1", "")
-            SetTextBoxFormat(1, TxtPrmPostTimer2X)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtPrmPostTimer2X)
         Catch ex As Exception
             System.Console.WriteLine(ex.Message + "::" + System.Reflection.MethodBase.GetCurrentMethod().Name)
         End Try
@@ -518,7 +518,7 @@ Partial Public Class FrmConfiguration
     End Sub
 
     Private Sub TxtPrmPostTimer2X_Validated(sender As Object, e As System.EventArgs) Handles TxtPrmPostTimer2X.Validated
-        SetTextBoxFormat(2, TxtPrmPostTimer2X)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtPrmPostTimer2X)
     End Sub
 
     Private Sub TxtPrmPostTimer2X_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles TxtPrmPostTimer2X.Validating
@@ -538,7 +538,7 @@ Partial Public Class FrmConfiguration
         Try
             SetTextBoxGotFocus(TxtPrmPostTimer3X)
             SetInputGuide("PRM2", "")
-            SetTextBoxFormat(1, TxtPrmPostTimer3X)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtPrmPostTimer3X)
         Catch ex As Exception
             System.Console.WriteLine(ex.Message + "::" + System.Reflection.MethodBase.GetCurrentMethod().Name)
         End Try
@@ -554,7 +554,7 @@ Partial Public Class FrmConfiguration
     End Sub
 
     Private Sub TxtPrmPostTimer3X_Validated(sender As Object, e As System.EventArgs) Handles TxtPrmPostTimer3X.Validated
-        SetTextBoxFormat(2, TxtPrmPostTimer3X)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtPrmPostTimer3X)
     End Sub
 
     Private Sub TxtPrmPostTimer3X_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles TxtPrmPostTimer3X.Validating
@@ -590,7 +590,7 @@ Partial Public Class FrmConfiguration
             SetInputGuide("PRM3", "X")
             ' The pulse scale is read only when this box gets focus. An edit to the numerator or
             ' denominator takes effect here the next time the offset box is entered.
-            SetTextBoxFormat(1, TxtPrmHomeSearchOffsetX, Format)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtPrmHomeSearchOffsetX, Format)
 
         Catch ex As Exception
             System.Console.WriteLine(ex.Message + "::" + System.Reflection.MethodBase.GetCurrentMethod().Name)

@@ -25,7 +25,7 @@ Partial Public Class FrmConfiguration
             Call SetInputGuide("SP12", String.Empty)
             ' This runs after the guide call, so an exception in the guide call skips the display
             ' switch for this focus.
-            Call SetTextBoxFormat(1, TxtSpd1PulseCountX)
+            Call SetTextBoxFormat(FocusMode.Gotfocus, TxtSpd1PulseCountX)
 
         Catch ex As Exception
 
@@ -70,7 +70,7 @@ Partial Public Class FrmConfiguration
         ' Validated is raised only when Validating did not set e.Cancel. Mode 2 is therefore
         ' applied only to text that passed InputCheck or whose check was skipped. This call has no
         ' Try, so an exception from SetTextBoxFormat is not caught here.
-        Call SetTextBoxFormat(2, TxtSpd1PulseCountX)
+        Call SetTextBoxFormat(FocusMode.Lostfocus, TxtSpd1PulseCountX)
 
     End Sub
 
@@ -130,7 +130,7 @@ Partial Public Class FrmConfiguration
             ' "SP20" means table 2, field 0. Width in this table uses "SP21" and count uses
             ' "SP22".
             Call SetInputGuide("SP20", String.Empty)
-            Call SetTextBoxFormat(1, TxtSpd2SplitLengthX)
+            Call SetTextBoxFormat(FocusMode.Gotfocus, TxtSpd2SplitLengthX)
         Catch ex As Exception
 
             Console.WriteLine(ex.Message & "::" & System.Reflection.MethodBase.GetCurrentMethod.Name)
@@ -169,7 +169,7 @@ Partial Public Class FrmConfiguration
     Private Sub TxtSpd2SplitLengthX_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtSpd2SplitLengthX.Validated
 
         ' Reached only when the Validating check below did not cancel.
-        Call SetTextBoxFormat(2, TxtSpd2SplitLengthX)
+        Call SetTextBoxFormat(FocusMode.Lostfocus, TxtSpd2SplitLengthX)
 
     End Sub
 
@@ -217,7 +217,7 @@ Partial Public Class FrmConfiguration
             Call SetTextBoxGotFocus(TxtSpd2PulseWidthX)
             ' "SP21" means table 2, field 1.
             Call SetInputGuide("SP21", String.Empty)
-            Call SetTextBoxFormat(1, TxtSpd2PulseWidthX)
+            Call SetTextBoxFormat(FocusMode.Gotfocus, TxtSpd2PulseWidthX)
         Catch ex As Exception
 
             Console.WriteLine(ex.Message & "::" & System.Reflection.MethodBase.GetCurrentMethod.Name)
@@ -255,7 +255,7 @@ Partial Public Class FrmConfiguration
     Private Sub TxtSpd2PulseWidthX_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtSpd2PulseWidthX.Validated
 
         ' Runs only after SP21 validation passed or was skipped.
-        Call SetTextBoxFormat(2, TxtSpd2PulseWidthX)
+        Call SetTextBoxFormat(FocusMode.Lostfocus, TxtSpd2PulseWidthX)
 
     End Sub
 
@@ -299,7 +299,7 @@ Partial Public Class FrmConfiguration
             Call SetTextBoxGotFocus(TxtSpd2PulseCountX)
             ' "SP22" means table 2, field 2, the last field index used in each table.
             Call SetInputGuide("SP22", String.Empty)
-            Call SetTextBoxFormat(1, TxtSpd2PulseCountX)
+            Call SetTextBoxFormat(FocusMode.Gotfocus, TxtSpd2PulseCountX)
         Catch ex As Exception
 
             Console.WriteLine(ex.Message & "::" & System.Reflection.MethodBase.GetCurrentMethod.Name)
@@ -337,7 +337,7 @@ Partial Public Class FrmConfiguration
     Private Sub TxtSpd2PulseCountX_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtSpd2PulseCountX.Validated
 
         ' Runs only when Validating did not cancel.
-        Call SetTextBoxFormat(2, TxtSpd2PulseCountX)
+        Call SetTextBoxFormat(FocusMode.Lostfocus, TxtSpd2PulseCountX)
 
     End Sub
 
@@ -385,7 +385,7 @@ Partial Public Class FrmConfiguration
             Call SetTextBoxGotFocus(TxtSpd3SplitLengthX)
             ' "SP30" means table 3, field 0.
             Call SetInputGuide("SP30", String.Empty)
-            Call SetTextBoxFormat(1, TxtSpd3SplitLengthX)
+            Call SetTextBoxFormat(FocusMode.Gotfocus, TxtSpd3SplitLengthX)
         Catch ex As Exception
 
             Console.WriteLine(ex.Message & "::" & System.Reflection.MethodBase.GetCurrentMethod.Name)
@@ -423,7 +423,7 @@ Partial Public Class FrmConfiguration
     Private Sub TxtSpd3SplitLengthX_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtSpd3SplitLengthX.Validated
 
         ' Runs only when Validating did not cancel.
-        Call SetTextBoxFormat(2, TxtSpd3SplitLengthX)
+        Call SetTextBoxFormat(FocusMode.Lostfocus, TxtSpd3SplitLengthX)
 
     End Sub
 
@@ -467,7 +467,7 @@ Partial Public Class FrmConfiguration
             Call SetTextBoxGotFocus(TxtSpd3PulseWidthX)
             ' "SP31" means table 3, field 1.
             Call SetInputGuide("SP31", String.Empty)
-            Call SetTextBoxFormat(1, TxtSpd3PulseWidthX)
+            Call SetTextBoxFormat(FocusMode.Gotfocus, TxtSpd3PulseWidthX)
         Catch ex As Exception
 
             Console.WriteLine(ex.Message & "::" & System.Reflection.MethodBase.GetCurrentMethod.Name)
@@ -505,7 +505,7 @@ Partial Public Class FrmConfiguration
     Private Sub TxtSpd3PulseWidthX_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtSpd3PulseWidthX.Validated
 
         ' Runs only when Validating did not cancel.
-        Call SetTextBoxFormat(2, TxtSpd3PulseWidthX)
+        Call SetTextBoxFormat(FocusMode.Lostfocus, TxtSpd3PulseWidthX)
 
     End Sub
 
@@ -549,7 +549,7 @@ Partial Public Class FrmConfiguration
             Call SetTextBoxGotFocus(TxtSpd3PulseCountX)
             ' "SP32" means table 3, field 2.
             Call SetInputGuide("SP32", String.Empty)
-            Call SetTextBoxFormat(1, TxtSpd3PulseCountX)
+            Call SetTextBoxFormat(FocusMode.Gotfocus, TxtSpd3PulseCountX)
         Catch ex As Exception
 
             Console.WriteLine(ex.Message & "::" & System.Reflection.MethodBase.GetCurrentMethod.Name)
@@ -587,7 +587,7 @@ Partial Public Class FrmConfiguration
     Private Sub TxtSpd3PulseCountX_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtSpd3PulseCountX.Validated
 
         ' Runs only when Validating did not cancel.
-        Call SetTextBoxFormat(2, TxtSpd3PulseCountX)
+        Call SetTextBoxFormat(FocusMode.Lostfocus, TxtSpd3PulseCountX)
 
     End Sub
 
@@ -635,7 +635,7 @@ Partial Public Class FrmConfiguration
             Call SetTextBoxGotFocus(TxtSpd4SplitLengthX)
             ' "SP40" means table 4, field 0.
             Call SetInputGuide("SP40", String.Empty)
-            Call SetTextBoxFormat(1, TxtSpd4SplitLengthX)
+            Call SetTextBoxFormat(FocusMode.Gotfocus, TxtSpd4SplitLengthX)
         Catch ex As Exception
 
             Console.WriteLine(ex.Message & "::" & System.Reflection.MethodBase.GetCurrentMethod.Name)
@@ -673,7 +673,7 @@ Partial Public Class FrmConfiguration
     Private Sub TxtSpd4SplitLengthX_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtSpd4SplitLengthX.Validated
 
         ' Runs only when Validating did not cancel.
-        Call SetTextBoxFormat(2, TxtSpd4SplitLengthX)
+        Call SetTextBoxFormat(FocusMode.Lostfocus, TxtSpd4SplitLengthX)
 
     End Sub
 
@@ -717,7 +717,7 @@ Partial Public Class FrmConfiguration
             Call SetTextBoxGotFocus(TxtSpd4PulseWidthX)
             ' "SP41" means table 4, field 1.
             Call SetInputGuide("SP41", String.Empty)
-            Call SetTextBoxFormat(1, TxtSpd4PulseWidthX)
+            Call SetTextBoxFormat(FocusMode.Gotfocus, TxtSpd4PulseWidthX)
 
         Catch ex As Exception
 
@@ -757,7 +757,7 @@ Partial Public Class FrmConfiguration
     Private Sub TxtSpd4PulseWidthX_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtSpd4PulseWidthX.Validated
 
         ' Runs only when Validating did not cancel.
-        Call SetTextBoxFormat(2, TxtSpd4PulseWidthX)    '非フォーマット処理
+        Call SetTextBoxFormat(FocusMode.Lostfocus, TxtSpd4PulseWidthX)    '非フォーマット処理
 
     End Sub
 
@@ -801,7 +801,7 @@ Partial Public Class FrmConfiguration
             Call SetTextBoxGotFocus(TxtSpd4PulseCountX)
             ' "SP42" means table 4, field 2.
             Call SetInputGuide("SP42", String.Empty)
-            Call SetTextBoxFormat(1, TxtSpd4PulseCountX)
+            Call SetTextBoxFormat(FocusMode.Gotfocus, TxtSpd4PulseCountX)
 
         Catch ex As Exception
 
@@ -840,7 +840,7 @@ Partial Public Class FrmConfiguration
     Private Sub TxtSpd4PulseCountX_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtSpd4PulseCountX.Validated
 
         ' Runs only when Validating did not cancel.
-        Call SetTextBoxFormat(2, TxtSpd4PulseCountX)
+        Call SetTextBoxFormat(FocusMode.Lostfocus, TxtSpd4PulseCountX)
 
     End Sub
 
@@ -894,7 +894,7 @@ Partial Public Class FrmConfiguration
             Call SetTextBoxGotFocus(TxtSpd1SplitLengthY)
             ' "SP10" means table 1, field 0.
             Call SetInputGuide("SP10", String.Empty)
-            Call SetTextBoxFormat(1, TxtSpd1SplitLengthY)
+            Call SetTextBoxFormat(FocusMode.Gotfocus, TxtSpd1SplitLengthY)
         Catch ex As Exception
 
             Console.WriteLine(ex.Message & "::" & System.Reflection.MethodBase.GetCurrentMethod.Name)
@@ -932,7 +932,7 @@ Partial Public Class FrmConfiguration
     Private Sub TxtSpd1SplitLengthY_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtSpd1SplitLengthY.Validated
 
         ' Runs only when Validating did not cancel.
-        Call SetTextBoxFormat(2, TxtSpd1SplitLengthY)
+        Call SetTextBoxFormat(FocusMode.Lostfocus, TxtSpd1SplitLengthY)
 
     End Sub
 
@@ -978,7 +978,7 @@ Partial Public Class FrmConfiguration
             Call SetTextBoxGotFocus(TxtSpd1PulseWidthY)
             ' "SP11" means table 1, field 1.
             Call SetInputGuide("SP11", String.Empty)
-            Call SetTextBoxFormat(1, TxtSpd1PulseWidthY)
+            Call SetTextBoxFormat(FocusMode.Gotfocus, TxtSpd1PulseWidthY)
 
         Catch ex As Exception
 
@@ -1017,7 +1017,7 @@ Partial Public Class FrmConfiguration
     Private Sub TxtSpd1PulseWidthY_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtSpd1PulseWidthY.Validated
 
         ' Runs only when Validating did not cancel.
-        Call SetTextBoxFormat(2, TxtSpd1PulseWidthY)    '非フォーマット処理
+        Call SetTextBoxFormat(FocusMode.Lostfocus, TxtSpd1PulseWidthY)    '非フォーマット処理
 
     End Sub
 
@@ -1061,7 +1061,7 @@ Partial Public Class FrmConfiguration
             ' This uses the same key, "SP12", as TxtSpd1PulseCountX, so both count boxes show the
             ' same guide. Changing the key here separates them.
             Call SetInputGuide("SP12", String.Empty)
-            Call SetTextBoxFormat(1, TxtSpd1PulseCountY)
+            Call SetTextBoxFormat(FocusMode.Gotfocus, TxtSpd1PulseCountY)
 
         Catch ex As Exception
 
@@ -1100,7 +1100,7 @@ Partial Public Class FrmConfiguration
     Private Sub TxtSpd1PulseCountY_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtSpd1PulseCountY.Validated
 
         ' Runs only when Validating did not cancel.
-        Call SetTextBoxFormat(2, TxtSpd1PulseCountY)  '非フォーマット処理
+        Call SetTextBoxFormat(FocusMode.Lostfocus, TxtSpd1PulseCountY)  '非フォーマット処理
 
     End Sub
 
@@ -1149,7 +1149,7 @@ Partial Public Class FrmConfiguration
             Call SetTextBoxGotFocus(TxtSpd2SplitLengthY)
             ' "SP20" is shared with TxtSpd2SplitLengthX, so both boxes show the same guide.
             Call SetInputGuide("SP20", String.Empty)
-            Call SetTextBoxFormat(1, TxtSpd2SplitLengthY)
+            Call SetTextBoxFormat(FocusMode.Gotfocus, TxtSpd2SplitLengthY)
 
         Catch ex As Exception
 
@@ -1187,7 +1187,7 @@ Partial Public Class FrmConfiguration
     Private Sub TxtSpd2SplitLengthY_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtSpd2SplitLengthY.Validated
 
         ' Runs only when Validating did not cancel.
-        Call SetTextBoxFormat(2, TxtSpd2SplitLengthY)  '非フォーマット処理
+        Call SetTextBoxFormat(FocusMode.Lostfocus, TxtSpd2SplitLengthY)  '非フォーマット処理
 
     End Sub
 
@@ -1232,7 +1232,7 @@ Partial Public Class FrmConfiguration
             Call SetTextBoxGotFocus(TxtSpd2PulseWidthY)
             ' "SP21" is shared with TxtSpd2PulseWidthX, so both boxes show the same guide.
             Call SetInputGuide("SP21", String.Empty)
-            Call SetTextBoxFormat(1, TxtSpd2PulseWidthY)
+            Call SetTextBoxFormat(FocusMode.Gotfocus, TxtSpd2PulseWidthY)
 
         Catch ex As Exception
 

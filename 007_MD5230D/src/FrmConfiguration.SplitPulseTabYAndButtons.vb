@@ -35,7 +35,7 @@ Partial Public Class FrmConfiguration
     Private Sub TxtSpd2PulseWidthY_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtSpd2PulseWidthY.Validated
         ' Validated runs only when Validating was not cancelled, so format 2 is applied only to
         ' text that passed InputCheck. GotFocus applies format 1 while editing.
-        SetTextBoxFormat(2, TxtSpd2PulseWidthY)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtSpd2PulseWidthY)
     End Sub
     Private Sub TxtSpd2PulseWidthY_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TxtSpd2PulseWidthY.Validating
         Dim checkResult As Integer
@@ -56,7 +56,7 @@ Partial Public Class FrmConfiguration
         Try
             SetTextBoxGotFocus(TxtSpd2PulseCountY)
             SetInputGuide("SP22", "")
-            SetTextBoxFormat(1, TxtSpd2PulseCountY)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtSpd2PulseCountY)
         Catch ex As Exception
             Console.WriteLine(ex.Message & "::" & MethodBase.GetCurrentMethod.Name)
         End Try
@@ -73,7 +73,7 @@ Partial Public Class FrmConfiguration
     Private Sub TxtSpd2PulseCountY_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtSpd2PulseCountY.TextChanged
     End Sub
     Private Sub TxtSpd2PulseCountY_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtSpd2PulseCountY.Validated
-        SetTextBoxFormat(2, TxtSpd2PulseCountY)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtSpd2PulseCountY)
     End Sub
     Private Sub TxtSpd2PulseCountY_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TxtSpd2PulseCountY.Validating
         Dim checkResult As Integer
@@ -90,7 +90,7 @@ Partial Public Class FrmConfiguration
         Try
             SetTextBoxGotFocus(TxtSpd3SplitLengthY)
             SetInputGuide("SP30", "")
-            SetTextBoxFormat(1, TxtSpd3SplitLengthY)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtSpd3SplitLengthY)
         Catch ex As Exception
             Console.WriteLine(ex.Message & "::" & MethodBase.GetCurrentMethod.Name)
         End Try
@@ -107,7 +107,7 @@ Partial Public Class FrmConfiguration
     Private Sub TxtSpd3SplitLengthY_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtSpd3SplitLengthY.TextChanged
     End Sub
     Private Sub TxtSpd3SplitLengthY_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtSpd3SplitLengthY.Validated
-        SetTextBoxFormat(2, TxtSpd3SplitLengthY)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtSpd3SplitLengthY)
     End Sub
     Private Sub TxtSpd3SplitLengthY_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TxtSpd3SplitLengthY.Validating
         Dim checkResult As Integer
@@ -124,7 +124,7 @@ Partial Public Class FrmConfiguration
         Try
             SetTextBoxGotFocus(TxtSpd3PulseWidthY)
             SetInputGuide("SP31", "")
-            SetTextBoxFormat(1, TxtSpd3PulseWidthY)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtSpd3PulseWidthY)
         Catch ex As Exception
             Console.WriteLine(ex.Message & "::" & MethodBase.GetCurrentMethod.Name)
         End Try
@@ -141,7 +141,7 @@ Partial Public Class FrmConfiguration
     Private Sub TxtSpd3PulseWidthY_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtSpd3PulseWidthY.TextChanged
     End Sub
     Private Sub TxtSpd3PulseWidthY_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtSpd3PulseWidthY.Validated
-        SetTextBoxFormat(2, TxtSpd3PulseWidthY)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtSpd3PulseWidthY)
     End Sub
     Private Sub TxtSpd3PulseWidthY_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TxtSpd3PulseWidthY.Validating
         Dim checkResult As Integer
@@ -158,7 +158,7 @@ Partial Public Class FrmConfiguration
         Try
             SetTextBoxGotFocus(TxtSpd3PulseCountY)
             SetInputGuide("SP32", "")
-            SetTextBoxFormat(1, TxtSpd3PulseCountY)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtSpd3PulseCountY)
         Catch ex As Exception
             Console.WriteLine(ex.Message & "::" & MethodBase.GetCurrentMethod.Name)
         End Try
@@ -175,7 +175,7 @@ Partial Public Class FrmConfiguration
     Private Sub TxtSpd3PulseCountY_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtSpd3PulseCountY.TextChanged
     End Sub
     Private Sub TxtSpd3PulseCountY_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtSpd3PulseCountY.Validated
-        SetTextBoxFormat(2, TxtSpd3PulseCountY)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtSpd3PulseCountY)
     End Sub
     Private Sub TxtSpd3PulseCountY_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TxtSpd3PulseCountY.Validating
         Dim checkResult As Integer
@@ -194,7 +194,7 @@ Partial Public Class FrmConfiguration
         Try
             SetTextBoxGotFocus(TxtSpd4SplitLengthY)
             SetInputGuide("SP40", "")
-            SetTextBoxFormat(1, TxtSpd4SplitLengthY)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtSpd4SplitLengthY)
         Catch ex As Exception
             Console.WriteLine(ex.Message & "::" & MethodBase.GetCurrentMethod.Name)
         End Try
@@ -211,7 +211,7 @@ Partial Public Class FrmConfiguration
     Private Sub TxtSpd4SplitLengthY_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtSpd4SplitLengthY.TextChanged
     End Sub
     Private Sub TxtSpd4SplitLengthY_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtSpd4SplitLengthY.Validated
-        SetTextBoxFormat(2, TxtSpd4SplitLengthY)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtSpd4SplitLengthY)
     End Sub
     Private Sub TxtSpd4SplitLengthY_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TxtSpd4SplitLengthY.Validating
         Dim checkResult As Integer
@@ -228,7 +228,7 @@ Partial Public Class FrmConfiguration
         Try
             SetTextBoxGotFocus(TxtSpd4PulseWidthY)
             SetInputGuide("SP41", "")
-            SetTextBoxFormat(1, TxtSpd4PulseWidthY)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtSpd4PulseWidthY)
         Catch ex As Exception
             Console.WriteLine(ex.Message & "::" & MethodBase.GetCurrentMethod.Name)
         End Try
@@ -245,7 +245,7 @@ Partial Public Class FrmConfiguration
     Private Sub TxtSpd4PulseWidthY_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtSpd4PulseWidthY.TextChanged
     End Sub
     Private Sub TxtSpd4PulseWidthY_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtSpd4PulseWidthY.Validated
-        SetTextBoxFormat(2, TxtSpd4PulseWidthY)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtSpd4PulseWidthY)
     End Sub
     Private Sub TxtSpd4PulseWidthY_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TxtSpd4PulseWidthY.Validating
         Dim checkResult As Integer
@@ -262,7 +262,7 @@ Partial Public Class FrmConfiguration
         Try
             SetTextBoxGotFocus(TxtSpd4PulseCountY)
             SetInputGuide("SP42", "")
-            SetTextBoxFormat(1, TxtSpd4PulseCountY)
+            SetTextBoxFormat(FocusMode.Gotfocus, TxtSpd4PulseCountY)
         Catch ex As Exception
             Console.WriteLine(ex.Message & "::" & MethodBase.GetCurrentMethod.Name)
         End Try
@@ -279,7 +279,7 @@ Partial Public Class FrmConfiguration
     Private Sub TxtSpd4PulseCountY_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtSpd4PulseCountY.TextChanged
     End Sub
     Private Sub TxtSpd4PulseCountY_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtSpd4PulseCountY.Validated
-        SetTextBoxFormat(2, TxtSpd4PulseCountY)
+        SetTextBoxFormat(FocusMode.Lostfocus, TxtSpd4PulseCountY)
     End Sub
     Private Sub TxtSpd4PulseCountY_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TxtSpd4PulseCountY.Validating
         Dim checkResult As Integer
