@@ -740,7 +740,7 @@ Public Class ComPort
                         result = True
                     End If
                 Case ActionContition.ConnectPrgmDrive
-                Case 20
+                Case ActionContition.NoConnect
                     '切断されている時
                     If gConnectFlg = False Then
                         result = True
@@ -750,7 +750,7 @@ Public Class ComPort
                     If gDriveFlg = True Then
                         result = True
                     End If
-                Case 21
+                Case ActionContition.NoConnectNoprgmNoDrive
                     '切断されている時、駆動中でもプログラム実行処理中でもない時
                     If gConnectFlg = False AndAlso gDriveFlg = False AndAlso gProgramExecFlg = False Then
                         result = True

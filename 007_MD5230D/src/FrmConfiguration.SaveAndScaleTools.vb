@@ -33,11 +33,11 @@ Partial Public Class FrmConfiguration
 
             '入力値チェック
             '1軸軸目（初期値０）にアクセスする
-            If ComPort.CheckActionConditions(0) Then
+            If ComPort.CheckActionConditions(SharedEnum.ActionContition.Connect) Then
 
                 ' Condition 2 must also hold before sending. It shows the same popup 807 as the
                 ' outer Else, so the user cannot tell which condition failed.
-                If Not ComPort.CheckActionConditions(2) Then
+                If Not ComPort.CheckActionConditions(SharedEnum.ActionContition.ConnectNoPrgmNoDrive) Then
                     Dim mMessage As String
                     mMessage = PoPUpJpnEngNameTable.GetPopUpMsg(807)
                     System.Windows.Forms.MessageBox.Show(mMessage, Globals.gApplicationNameShort, _

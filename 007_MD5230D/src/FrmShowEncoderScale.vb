@@ -284,7 +284,7 @@ Public Class FrmShowEncoderScale
 
         ' Nothing is sent unless CheckActionConditions(2) passes, the program form is not in
         ' operation mode 1, and at least one axis is in edit mode.
-        If ComPort.CheckActionConditions(2) = False Then
+        If ComPort.CheckActionConditions(SharedEnum.ActionContition.ConnectNoPrgmNoDrive) = False Then
             Label1.Focus()
             Exit Sub
         End If
@@ -439,7 +439,7 @@ Public Class FrmShowEncoderScale
                 Exit Sub
             End If
 
-            If ComPort.CheckActionConditions(2) = False Then
+            If ComPort.CheckActionConditions(SharedEnum.ActionContition.ConnectNoPrgmNoDrive) = False Then
                 ChkEncoderPositionX.Checked = False
                 mEncoderPositionEditX = True
                 EncoderPositionEditSelectAxis("X", 0)
@@ -494,7 +494,7 @@ Public Class FrmShowEncoderScale
                 Exit Sub
             End If
 
-            If ComPort.CheckActionConditions(2) = False Then
+            If ComPort.CheckActionConditions(SharedEnum.ActionContition.ConnectNoPrgmNoDrive) = False Then
                 ChkEncoderPositionY.Checked = False
                 mEncoderPositionEditY = True
                 EncoderPositionEditSelectAxis("Y", 0)
@@ -545,7 +545,7 @@ Public Class FrmShowEncoderScale
             End If
         End If
 
-        If ComPort.CheckActionConditions(2) = False Then Exit Sub
+        If ComPort.CheckActionConditions(SharedEnum.ActionContition.ConnectNoPrgmNoDrive) = False Then Exit Sub
         ' 同時刻表示の軸が変更可の時はフラグをクリア
         mEncoderPositionEditX = True
         EncoderPositionEditSelectAxis("X", 0)
@@ -700,7 +700,7 @@ Public Class FrmShowEncoderScale
 
                 ' Enter sends the X value the same way as the Set button, with the same guards and
                 ' range check, but for X alone.
-                If ComPort.CheckActionConditions(2) = False Then
+                If ComPort.CheckActionConditions(SharedEnum.ActionContition.ConnectNoPrgmNoDrive) = False Then
                     Label1.Focus()
                     Exit Sub
                 End If
@@ -824,7 +824,7 @@ Public Class FrmShowEncoderScale
                 Exit Sub
             End If
 
-            If ComPort.CheckActionConditions(2) = False Then
+            If ComPort.CheckActionConditions(SharedEnum.ActionContition.ConnectNoPrgmNoDrive) = False Then
                 ChkEncoderPositionX.Checked = False
                 mEncoderPositionEditX = True
                 EncoderPositionEditSelectAxis("X", 0)
@@ -877,7 +877,7 @@ Public Class FrmShowEncoderScale
 
         ' A locked box, or one whose action conditions fail, passes focus on to Label1 instead of
         ' taking input.
-        If ComPort.CheckActionConditions(2) = False Then
+        If ComPort.CheckActionConditions(SharedEnum.ActionContition.ConnectNoPrgmNoDrive) = False Then
             Label1.Focus()
             Exit Sub
         End If
@@ -926,7 +926,7 @@ Public Class FrmShowEncoderScale
         Console.WriteLine("TxtEncoderPositionY_Enter")
 
 
-        If ComPort.CheckActionConditions(2) = False Then
+        If ComPort.CheckActionConditions(SharedEnum.ActionContition.ConnectNoPrgmNoDrive) = False Then
             Label1.Focus()
             Exit Sub
         End If
@@ -1044,7 +1044,7 @@ Public Class FrmShowEncoderScale
                 End If
             ElseIf e.KeyCode = Keys.Enter Then
 
-                If ComPort.CheckActionConditions(2) = False Then
+                If ComPort.CheckActionConditions(SharedEnum.ActionContition.ConnectNoPrgmNoDrive) = False Then
                     Label1.Focus()
                     Exit Sub
                 End If
@@ -1152,7 +1152,7 @@ Public Class FrmShowEncoderScale
                 Exit Sub
             End If
 
-            If ComPort.CheckActionConditions(2) = False Then
+            If ComPort.CheckActionConditions(SharedEnum.ActionContition.ConnectNoPrgmNoDrive) = False Then
                 ChkEncoderPositionY.Checked = False
                 mEncoderPositionEditY = True
                 EncoderPositionEditSelectAxis("Y", 0)

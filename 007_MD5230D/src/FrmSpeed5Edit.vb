@@ -90,7 +90,7 @@ Public Class FrmSpeed5Edit
     Private Sub FrmSpeed5Edit_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         Try
             '現在の入力されている値にスケーリング値を更新する(画面消されたとき）
-            If CheckActionConditions(20) Then
+            If CheckActionConditions(SharedEnum.ActionContition.NoConnect) Then
 
                 Dsd5DriveSpeedX = CInt(Replace(TxtDsd5DriveSpeedX.Text, ",", ""))
 
@@ -206,11 +206,11 @@ Public Class FrmSpeed5Edit
                 SpdMode = 5
                 gDriveSpeed5X = Integer.Parse(aSpeedValue)
 
-                If CheckActionConditions(1) Then
+                If CheckActionConditions(SharedEnum.ActionContition.ConnectNoPrgm) Then
                     ExecuteSpdCommand("X", aSpeedValue)
                 End If
 
-                If CheckActionConditions(20) Then
+                If CheckActionConditions(SharedEnum.ActionContition.NoConnect) Then
                     ShowDriveSpeedFive()
                 End If
 
@@ -298,11 +298,11 @@ Public Class FrmSpeed5Edit
                 SpdMode = 6
                 gDriveSpeed5Y = Integer.Parse(aSpeedValue)
 
-                If CheckActionConditions(1) Then
+                If CheckActionConditions(SharedEnum.ActionContition.ConnectNoPrgm) Then
                     ExecuteSpdCommand("Y", aSpeedValue)
                 End If
 
-                If CheckActionConditions(20) Then
+                If CheckActionConditions(SharedEnum.ActionContition.NoConnect) Then
                     ShowDriveSpeedFive()
                 End If
             End If
@@ -386,14 +386,14 @@ Public Class FrmSpeed5Edit
             ' Cleared before each send.
             SpdCommandReturn = False
 
-            If CheckActionConditions(1) Then
+            If CheckActionConditions(SharedEnum.ActionContition.ConnectNoPrgm) Then
                 TimerCalc.Enabled = True
 
                 Me.ExecuteSpdCommand("X", aSpeedValue1.ToString)
 
             End If
 
-            If CheckActionConditions(20) Then
+            If CheckActionConditions(SharedEnum.ActionContition.NoConnect) Then
                 TimerCalc.Enabled = True
 
                 Me.ShowDriveSpeedFive()
@@ -461,14 +461,14 @@ Public Class FrmSpeed5Edit
 
             SpdCommandReturn = False
 
-            If CheckActionConditions(1) Then
+            If CheckActionConditions(SharedEnum.ActionContition.ConnectNoPrgm) Then
                 TimerCalc.Enabled = True
 
                 Me.ExecuteSpdCommand("X", aSpeedValue1.ToString)
 
             End If
 
-            If CheckActionConditions(20) Then
+            If CheckActionConditions(SharedEnum.ActionContition.NoConnect) Then
                 TimerCalc.Enabled = True
 
                 Me.ShowDriveSpeedFive()
@@ -533,14 +533,14 @@ Public Class FrmSpeed5Edit
 
             SpdCommandReturn = False
 
-            If CheckActionConditions(1) Then
+            If CheckActionConditions(SharedEnum.ActionContition.ConnectNoPrgm) Then
                 TimerCalc.Enabled = True
 
                 Me.ExecuteSpdCommand("Y", aSpeedValue1.ToString)
 
             End If
 
-            If CheckActionConditions(20) Then
+            If CheckActionConditions(SharedEnum.ActionContition.NoConnect) Then
                 TimerCalc.Enabled = True
 
                 Me.ShowDriveSpeedFive()
@@ -607,14 +607,14 @@ Public Class FrmSpeed5Edit
 
             SpdCommandReturn = False
 
-            If CheckActionConditions(1) Then
+            If CheckActionConditions(SharedEnum.ActionContition.ConnectNoPrgm) Then
                 TimerCalc.Enabled = True
 
                 Me.ExecuteSpdCommand("Y", aSpeedValue1.ToString)
 
             End If
 
-            If CheckActionConditions(20) Then
+            If CheckActionConditions(SharedEnum.ActionContition.NoConnect) Then
                 TimerCalc.Enabled = True
 
                 Me.ShowDriveSpeedFive()
@@ -650,7 +650,7 @@ Public Class FrmSpeed5Edit
     ''' </summary>
     Private Sub TimerCalc_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerCalc.Tick
 
-        If (CheckActionConditions(1) = True) Then
+        If (CheckActionConditions(SharedEnum.ActionContition.ConnectNoPrgm) = True) Then
             Dim aStrDriveSpeedX, aStrDriveSpeedY As String
 
 
@@ -727,7 +727,7 @@ Public Class FrmSpeed5Edit
         End If
 
         ' Shows the committed value and puts the next stepped value into the box.
-        If CheckActionConditions(20) Then
+        If CheckActionConditions(SharedEnum.ActionContition.NoConnect) Then
             Me.ShowDriveSpeedFive()
         End If
     End Sub
@@ -878,7 +878,7 @@ Public Class FrmSpeed5Edit
         Dim aRtn As Integer = 0
         Dim aCommand As String
 
-        If CheckActionConditions(1) = False Then
+        If CheckActionConditions(SharedEnum.ActionContition.ConnectNoPrgm) = False Then
             Exit Function
         End If
 
