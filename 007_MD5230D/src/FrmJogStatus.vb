@@ -159,7 +159,7 @@ Public Class FrmJogStatus
             LblConnect.Text = "Connected (" & gUnit(1).ComNo & ")"
         Else
             gUnitIndex = 0
-            gExecMode = 2
+            gExecMode = SharedEnum.ExecMode.TwoAxes
             LblConnect.Text = "Not connected"
         End If
         ComPort.SetApplicationName(CStr(gExecMode))
@@ -194,7 +194,7 @@ Public Class FrmJogStatus
     Private Sub LoadOperationInformation()
         Dim objFileAccess As New FileAccess
         Try
-            Dim folder As String = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\Sample Devices\" & If(gExecMode = 1, "OperationMD51", "OperationMD52") & "\"
+            Dim folder As String = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\Sample Devices\" & If(gExecMode = SharedEnum.ExecMode.AnAxis, "OperationMD51", "OperationMD52") & "\"
             Dim fileName As String = folder & "id" & ComPort.GetUnitIdFromIndex(gUnitIndex) & ".xml"
             If File.Exists(fileName) Then
                 objFileAccess.LoadOperationInformation(fileName)
@@ -248,7 +248,7 @@ Public Class FrmJogStatus
     ''' </summary>
     Private Sub SetAxisControls()
         Dim online As Boolean = gConnectFlg
-        Dim twoAxes As Boolean = (gExecMode = 2)
+        Dim twoAxes As Boolean = (gExecMode = SharedEnum.ExecMode.TwoAxes)
         For Each ctl As Control In New Control() {BtnJogLeft, BtnJogRight, BtnJogStopX, BtnHomeSearchRun, BtnHomeSearchStop,
                                                   BtnPositionClear, BtnJogAbsPositionSetX, ChkJogSplutPulseX, ChkJogMotorFreeX,
                                                   BtnJogRevolutionLeft, BtnJogRevolutionRight, BtnJogPositionSetting}
@@ -363,7 +363,7 @@ Public Class FrmJogStatus
         Try
             ComPort.SendCommand(gSerialPort, CmdCommRlp & CmdCommRrp & CmdCommRdr & CmdCommRin)
             'プログラム運転モード中は運転状態と実行行も読む（RPE は引数付きなので最後に送る）
-            If PFrmProgram IsNot Nothing AndAlso PFrmProgram.OperationMode = SharedEnum.ProgramMode.Run Then ComPort.SendCommand(gSerialPort, CmdCommRpe & " " & If(gExecMode = 2, CmdXAxis & "," & CmdYAxis, CmdXAxis))
+            If PFrmProgram IsNot Nothing AndAlso PFrmProgram.OperationMode = SharedEnum.ProgramMode.Run Then ComPort.SendCommand(gSerialPort, CmdCommRpe & " " & If(gExecMode = SharedEnum.ExecMode.TwoAxes, CmdXAxis & "," & CmdYAxis, CmdXAxis))
         Catch ex As Exception
             Console.WriteLine(ex.Message & " " & Me.GetType.Name & "::" & System.Reflection.MethodBase.GetCurrentMethod.Name)
         End Try
@@ -591,7 +591,7 @@ Public Class FrmJogStatus
     Private Sub ShowEncoderPosition(ByVal Axis As String, ByVal Pulse As Integer)
         Dim frm As FrmShowEncoderScale = mfrmShowEncoderScale
         If frm Is Nothing OrElse frm.IsDisposed Then Exit Sub
-        If (Axis = CmdXAxis AndAlso frm.mEncoderPositionEditX) OrElse (Axis = CmdYAxis AndAlso (frm.mEncoderPositionEditY OrElse gExecMode <> 2)) Then Exit Sub
+        If (Axis = CmdXAxis AndAlso frm.mEncoderPositionEditX) OrElse (Axis = CmdYAxis AndAlso (frm.mEncoderPositionEditY OrElse gExecMode <> SharedEnum.ExecMode.TwoAxes)) Then Exit Sub
         Dim box As TextBox = If(Axis = CmdYAxis, frm.TxtEncoderPositionY, frm.TxtEncoderPositionX)
         Select Case frm.CmbIndicateScale.SelectedIndex
             Case 1
@@ -782,7 +782,7 @@ Public Class FrmJogStatus
             gDriveSpeed5X = x
             gDriveSpeed5Y = y
         End If
-        If gExecMode = 2 AndAlso y > 0 Then
+        If gExecMode = SharedEnum.ExecMode.TwoAxes AndAlso y > 0 Then
             SendJogCommand(CmdCommSpd, CmdXAxis, x.ToString, CmdYAxis, y.ToString)
         Else
             SendJogCommand(CmdCommSpd, CmdXAxis, x.ToString)
@@ -931,7 +931,7 @@ Public Class FrmJogStatus
             SendJogCommand(CmdCommSst, CmdXAxis, "")
         ElseIf sender Is BtnJogStopY Then
             SendJogCommand(CmdCommSst, CmdYAxis, "")
-        ElseIf gExecMode = 2 Then
+        ElseIf gExecMode = SharedEnum.ExecMode.TwoAxes Then
             SendJogCommand(CmdCommSst, CmdXAxis, "", CmdYAxis, "")
         Else
             SendJogCommand(CmdCommSst, CmdXAxis, "")
@@ -940,7 +940,7 @@ Public Class FrmJogStatus
 
     Private Sub BtnHomeSearchRun_Click(sender As Object, e As EventArgs) Handles BtnHomeSearchRun.Click
         Dim x As Boolean = ChkHomeSearchX.Checked
-        Dim y As Boolean = ChkHomeSearchY.Checked AndAlso gExecMode = 2
+        Dim y As Boolean = ChkHomeSearchY.Checked AndAlso gExecMode = SharedEnum.ExecMode.TwoAxes
         SendAxes(CmdCommHom, If(x, 1, 0), If(y, 1, 0), "", "")
     End Sub
 
@@ -948,7 +948,7 @@ Public Class FrmJogStatus
     ''' 論理位置を 0 にする（SLP）
     ''' </summary>
     Private Sub BtnPositionClear_Click(sender As Object, e As EventArgs) Handles BtnPositionClear.Click
-        SendAxes(CmdCommSlp, 1, If(gExecMode = 2, 1, 0), "0", "0")
+        SendAxes(CmdCommSlp, 1, If(gExecMode = SharedEnum.ExecMode.TwoAxes, 1, 0), "0", "0")
     End Sub
 
     ''' <summary>
@@ -1118,7 +1118,7 @@ Public Class FrmJogStatus
                     If reply.Substring(4, 1) = CmdYAxis Then AnalyzeGetProgramCommandY(reply) Else AnalyzeGetProgramCommandX(reply)
                     gCommandCount += 1
                 ElseIf reply.StartsWith(CmdCommPrg & " " & CmdGet & " " & axis & " " & CmdPrgmCmp) Then
-                    If axis = CmdXAxis AndAlso gExecMode = 2 Then
+                    If axis = CmdXAxis AndAlso gExecMode = SharedEnum.ExecMode.TwoAxes Then
                         axis = CmdYAxis
                         ComPort.SendCommand(gSerialPort, CmdPRG_GET_Y)
                     Else
@@ -1136,7 +1136,7 @@ Public Class FrmJogStatus
                     gCommandCount += 1
                     ComPort.SendCommand(gSerialPort, CmdCommPar & " " & CmdConfAck & " " & axis)
                 ElseIf reply.StartsWith(CmdCommPar & " " & CmdConfGet & " " & axis & " " & CmdConfComp) Then
-                    If axis = CmdXAxis AndAlso gExecMode = 2 Then
+                    If axis = CmdXAxis AndAlso gExecMode = SharedEnum.ExecMode.TwoAxes Then
                         axis = CmdYAxis
                         GetConfigurationValues(CmdYAxis, gResponseMode)
                     ElseIf mTransferMode = SharedEnum.Response.ConfigurationGet Then
@@ -1174,7 +1174,7 @@ Public Class FrmJogStatus
         Dim nextCommand As String = Nothing
         If gCommandCount < countX Then
             nextCommand = commandsX(gCommandCount)
-        ElseIf gExecMode = 2 AndAlso gCommandCount - countX < CountCommands(commandsY) Then
+        ElseIf gExecMode = SharedEnum.ExecMode.TwoAxes AndAlso gCommandCount - countX < CountCommands(commandsY) Then
             axis = CmdYAxis
             nextCommand = commandsY(gCommandCount - countX)
         End If
@@ -1224,7 +1224,7 @@ Public Class FrmJogStatus
                     PFrmProgram.EventCencelFlg = True
                     Dim grid As New ProgramGrid
                     grid.ShowProgram(PFrmProgram)
-                    If gExecMode = 2 Then grid.ShowProgramY(PFrmProgram)
+                    If gExecMode = SharedEnum.ExecMode.TwoAxes Then grid.ShowProgramY(PFrmProgram)
                     PFrmProgram.EventCencelFlg = saveCancel
                 End If
             End If

@@ -127,8 +127,8 @@ Partial Public Class FrmMDIMain
             If gSerialPort.IsOpen = True Then
                 gSerialPort.Close()
                 gSerialPort.Dispose()
-                Me.mFrmProgram.RunModeStatus = 4
-                Me.mFrmProgram.RunModeStatusY = 4
+                Me.mFrmProgram.RunModeStatus = SharedEnum.RunMode.NoRun
+                Me.mFrmProgram.RunModeStatusY = SharedEnum.RunMode.NoRun
                 Me.mFrmProgram.OperationMode = SharedEnum.ProgramMode.Run
             End If
         Catch ex As System.Exception

@@ -65,7 +65,7 @@ Partial Public Class FrmMDIMain
 
             ' OperationMode 1 means running, and download is refused then. This test comes after
             ' the program and settings forms have already been created and shown.
-            If mFrmJogStatus.PFrmProgram.OperationMode = 1 Then
+            If mFrmJogStatus.PFrmProgram.OperationMode = SharedEnum.ProgramMode.Run Then
                 Exit Sub
             End If
 
@@ -137,7 +137,7 @@ Partial Public Class FrmMDIMain
             End If
             ' The Y axis steps run only when gExecMode is 2. Otherwise
             ' gConfigurationPulseScaleEditFlgY is not reset and keeps its previous value.
-            If gExecMode = 2 Then
+            If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                 gConfigurationPulseScaleEditFlgY = False
 
                 If Long.Parse(FrmJogStatus.mFrmConfiguration.TxtPrmPulseScaleNumerationY.Text.Replace(",", "")) <> PrmPulseScaleNumerationY OrElse
@@ -280,7 +280,7 @@ Partial Public Class FrmMDIMain
                 End If
                 '----------------------------------------------------------
 
-                If gExecMode = 2 Then
+                If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                     'データ作成
                     mFrmProgram.ExecuteCommandProgram("X")
                 Else
@@ -299,7 +299,7 @@ Partial Public Class FrmMDIMain
 
                 mFrmProgram.ExecuteCommandSet("X", "COMP", sumX)
 
-                If gExecMode = 2 Then
+                If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                     ' Only mCommandCount restarts for Y; gCommandCount keeps whatever the X pass
                     ' left in it.
                     mFrmProgram.mCommandCount = 0
@@ -412,7 +412,7 @@ Partial Public Class FrmMDIMain
                                 MessageBoxButtons.OK, MessageBoxIcon.None)
                 Exit Sub
             End If
-            If gExecMode = 2 Then
+            If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                 If mFrmJogStatus.mJogMotorFreeActiveY = True Then
                     'モータFRE中 ：終了ボタンは効かない
                     retStr = PoPUpJpnEngNameTable.GetPopUpMsg(830)
@@ -429,9 +429,9 @@ Partial Public Class FrmMDIMain
 
             'プログラム編集画面に設定するので選択ができなくなり、
             '編集画面：ファイル→新規作成してもメッセージは表示されず選択画面になる
-            mFrmProgram.RunModeStatus = 4
-            mFrmProgram.RunModeStatusY = 4
-            mFrmProgram.OperationMode = 2
+            mFrmProgram.RunModeStatus = SharedEnum.RunMode.NoRun
+            mFrmProgram.RunModeStatusY = SharedEnum.RunMode.NoRun
+            mFrmProgram.OperationMode = SharedEnum.ProgramMode.Edit
 
             ' This is set before Me.Close because Close raises FormClosing synchronously, so
             ' closing handlers already see 1.
@@ -512,7 +512,7 @@ Partial Public Class FrmMDIMain
 
             'ｵﾍﾟﾚｰｼｮﾝモード：実行中：の場合、開く、上書き保存、名前を付けて保存を使用不可とし、文字色を灰色表示にする
             '0:編集可1:実行中:RUN() ： (運転中)     2:一時停止中:PAUSE() ： (一時停止中)
-            If Me.mFrmJogStatus.PFrmProgram.OperationMode = 1 Then
+            If Me.mFrmJogStatus.PFrmProgram.OperationMode = SharedEnum.ProgramMode.Run Then
 
                 '開く
                 Me.TsmiOpen.Enabled = False

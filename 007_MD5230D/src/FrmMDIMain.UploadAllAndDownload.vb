@@ -27,7 +27,7 @@ Partial Public Class FrmMDIMain
         ' download handler sets it to 4, and both catch blocks set it back to 0.
         If gResponseMode <> 0 Then Exit Sub
 
-        If mFrmProgram.OperationMode = 1 Then Exit Sub
+        If mFrmProgram.OperationMode = SharedEnum.ProgramMode.Run Then Exit Sub
         If Not mFrmProgram.ConfirmProgramSave() Then Exit Sub
 
         If FrmJogStatus.mFrmConfiguration.Visible = True Then
@@ -85,7 +85,7 @@ Partial Public Class FrmMDIMain
 
             ' The Y columns are cleared only in two-axis mode (gExecMode = 2). In any other mode
             ' the Y data is left as it was.
-            If gExecMode = 2 Then
+            If gExecMode = SharedEnum.ExecMode.TwoAxes Then
 
                 'Y Setting Command清空
                 Dim i2 As Integer
@@ -162,7 +162,7 @@ Partial Public Class FrmMDIMain
                 Thread.Sleep(100) 'Programフォームのロード完了まで待つ
             Else
 
-                If mFrmProgram.OperationMode = 1 Then Exit Sub
+                If mFrmProgram.OperationMode = SharedEnum.ProgramMode.Run Then Exit Sub
 
             End If
 
@@ -221,7 +221,7 @@ Partial Public Class FrmMDIMain
 
                 ' Two-axis mode uses ExecuteCommandProgram. Any other mode uses the MD5130D
                 ' variant.
-                If gExecMode = 2 Then
+                If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                     mFrmProgram.ExecuteCommandProgram("X")
                 Else
                     mFrmProgram.ExecuteCommandProgram_MD5130D("X")
@@ -237,7 +237,7 @@ Partial Public Class FrmMDIMain
                 mFrmProgram.ExecuteCommandSet("X", "COMP", WrkCheckSum)
 
                 'Y Parameter Set
-                If gExecMode = 2 Then
+                If gExecMode = SharedEnum.ExecMode.TwoAxes Then
 
                     ' The Y list is built in its own array, so its command counter starts again at
                     ' 0.
@@ -355,7 +355,7 @@ Partial Public Class FrmMDIMain
 
             End If
 
-            If gExecMode = 2 Then
+            If gExecMode = SharedEnum.ExecMode.TwoAxes Then
 
                 'PULSE SCALE 編集設定初期化2020.8.11 ADD FOR PULSE SCALE SET PROGRAM FOR PULSE SCALE NUMERATOR/DENOMINATION
                 gConfigurationPulseScaleEditFlgY = False

@@ -311,51 +311,51 @@ NextCheck:
             ret = CheckPrgLabelInFirstRow(t)
             ' Y checks run only when gExecMode is 2. CreateCheckTable adds the Y columns only in
             ' that mode, so both conditions must stay the same.
-            If ret.No = 0 And gExecMode = 2 Then ret = CheckPrgLabelInFirstRowY(t)
+            If ret.No = 0 And gExecMode = SharedEnum.ExecMode.TwoAxes Then ret = CheckPrgLabelInFirstRowY(t)
 
             'プログラムコマンド(LneableとCmd1)が存在するか確認
             If ret.No = 0 Then ret = CheckNoPrgmCommandLabel("X", t)
-            If ret.No = 0 And gExecMode = 2 Then ret = CheckNoPrgmCommandLabel("Y", t)
+            If ret.No = 0 And gExecMode = SharedEnum.ExecMode.TwoAxes Then ret = CheckNoPrgmCommandLabel("Y", t)
 
             'ENDコマンドは存在するか確認
             If ret.No = 0 Then ret = CheckNoEndCommand("X", t)
-            If ret.No = 0 And gExecMode = 2 Then ret = CheckNoEndCommand("Y", t)
+            If ret.No = 0 And gExecMode = SharedEnum.ExecMode.TwoAxes Then ret = CheckNoEndCommand("Y", t)
 
 
             'JMPコマンドでJMP先のラベルが存在するか確認（JMPxxxとなっているか）
             If ret.No = 0 Then ret = CheckJumpCommand("X", t)
-            If ret.No = 0 And gExecMode = 2 Then ret = CheckJumpCommand("Y", t)
+            If ret.No = 0 And gExecMode = SharedEnum.ExecMode.TwoAxes Then ret = CheckJumpCommand("Y", t)
 
             'JMPコマンドでジャンプ先のラベルが存在するか確認（プログラムコマンドにラベル名があるか）
             If ret.No = 0 Then ret = CheckExistsJumpLabel("X", t)
-            If ret.No = 0 And gExecMode = 2 Then ret = CheckExistsJumpLabel("Y", t)
+            If ret.No = 0 And gExecMode = SharedEnum.ExecMode.TwoAxes Then ret = CheckExistsJumpLabel("Y", t)
 
             'JSRコマンドでジャンプ先のラベルが存在するか確認（ラベル名があるか）
             If ret.No = 0 Then ret = CheckExistsSubLabel("X", t)
-            If ret.No = 0 And gExecMode = 2 Then ret = CheckExistsSubLabel("Y", t)
+            If ret.No = 0 And gExecMode = SharedEnum.ExecMode.TwoAxes Then ret = CheckExistsSubLabel("Y", t)
 
             'JMPで指定するLNabelが複数存在していないか確認
             If ret.No = 0 Then ret = CheckDuplicateJumpLabel("X", t)
-            If ret.No = 0 And gExecMode = 2 Then ret = CheckDuplicateJumpLabel("Y", t)
+            If ret.No = 0 And gExecMode = SharedEnum.ExecMode.TwoAxes Then ret = CheckDuplicateJumpLabel("Y", t)
 
             'SUBコマンド - RTSコマンドは存在しているか確認
             If ret.No = 0 Then ret = CheckSubRet("X", t)
-            If ret.No = 0 And gExecMode = 2 Then ret = CheckSubRet("Y", t)
+            If ret.No = 0 And gExecMode = SharedEnum.ExecMode.TwoAxes Then ret = CheckSubRet("Y", t)
 
             If ret.No = 0 Then ret = CheckSubLabel("X", t)
-            If ret.No = 0 And gExecMode = 2 Then ret = CheckSubLabel("Y", t)
+            If ret.No = 0 And gExecMode = SharedEnum.ExecMode.TwoAxes Then ret = CheckSubLabel("Y", t)
 
             '上ラベルと下ラベルにおいてLabel名PRGxxx/PRRxxxが重複していないか確認
             If ret.No = 0 Then ret = CheckDuplicalteSubPrgmLabel("X", t)
-            If ret.No = 0 And gExecMode = 2 Then ret = CheckDuplicalteSubPrgmLabel("Y", t)
+            If ret.No = 0 And gExecMode = SharedEnum.ExecMode.TwoAxes Then ret = CheckDuplicalteSubPrgmLabel("Y", t)
 
             'REPコマンドは２つ以上存在していないか確認
             If ret.No = 0 Then ret = CheckLabelRepRedCount("X", t)
-            If ret.No = 0 And gExecMode = 2 Then ret = CheckLabelRepRedCount("Y", t)
+            If ret.No = 0 And gExecMode = SharedEnum.ExecMode.TwoAxes Then ret = CheckLabelRepRedCount("Y", t)
 
             '上ラベルと下ラベルにおいてREPコマンドが複数存在していないか確認
             If ret.No = 0 Then ret = CheckRepLevel("X", t)
-            If ret.No = 0 And gExecMode = 2 Then ret = CheckRepLevel("Y", t)
+            If ret.No = 0 And gExecMode = SharedEnum.ExecMode.TwoAxes Then ret = CheckRepLevel("Y", t)
 
         Catch ex As Exception
             Console.WriteLine(ex.Message & " " & Me.GetType.Name & "::" & System.Reflection.MethodInfo.GetCurrentMethod.Name)
@@ -396,7 +396,7 @@ NextCheck:
             t.Columns.Add("SpeedX", GetType(String))
             t.Columns.Add("TimerX", GetType(String))
             t.Columns.Add("EndX", GetType(String))
-            If gExecMode = 2 Then                                           'XY同期モードの時
+            If gExecMode = SharedEnum.ExecMode.TwoAxes Then                                           'XY同期モードの時
                 t.Columns.Add("LabelY", GetType(String))
                 t.Columns.Add("FirmLabelY", GetType(String))
                 t.Columns.Add("JumpLabelY", GetType(String))
@@ -451,7 +451,7 @@ NextCheck:
                     FLno += 1
                 End If
 
-                If gExecMode = 2 Then 'XY同期モードの時
+                If gExecMode = SharedEnum.ExecMode.TwoAxes Then 'XY同期モードの時
                     'Label2(Yデータのlabel）
                     LabelY = DgvProgram.Item("LabelY", RowIndex).Value
                     'cmd2
@@ -498,7 +498,7 @@ NextCheck:
                 row("TimerX") = DgvProgram.Item("TimerX", RowIndex).Value
                 row("EndX") = DgvProgram.Item("EndX", RowIndex).Value
 
-                If gExecMode = 2 Then 'XY同期モードの時
+                If gExecMode = SharedEnum.ExecMode.TwoAxes Then 'XY同期モードの時
                     row("LabelRowNoY") = FirmLnoY.ToString("000")                                   'LabelRowNoYに連番を
                     row("RowNoY") = RowIndex.ToString
                     row("LabelY") = DgvProgram.Item("LabelY", RowIndex).Value                              'LabelY

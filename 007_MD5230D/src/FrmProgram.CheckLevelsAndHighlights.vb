@@ -588,7 +588,7 @@ Partial Public Class FrmProgram
             Case Else
                 ' For Y, a value outside 1 to 4 gives the Window color only when gExecMode is 2,
                 ' and the Control color otherwise.
-                If gExecMode = 2 Then
+                If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                     LblDspSpeed1Y.BackColor = SystemColors.Window
                     LblDspSpeed2Y.BackColor = SystemColors.Window
                     LblDspSpeed3Y.BackColor = SystemColors.Window
@@ -640,7 +640,7 @@ Partial Public Class FrmProgram
                 LblDspTimer2Y.BackColor = SystemColors.Window
                 LblDspTimer3Y.BackColor = Color.Cyan
             Case Else
-                If gExecMode = 2 Then
+                If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                     LblDspTimer1Y.BackColor = SystemColors.Window
                     LblDspTimer2Y.BackColor = SystemColors.Window
                     LblDspTimer3Y.BackColor = SystemColors.Window

@@ -71,7 +71,7 @@ CONFIRM_SAVE:
                                 Globals.gConfigurationPulseScaleEditFlg = True
                             End If
                             ' The Y pulse scale is compared only in two-axis mode.
-                            If Globals.gExecMode = 2 Then
+                            If Globals.gExecMode = SharedEnum.ExecMode.TwoAxes Then
                                 'プルスケールY
                                 Globals.gConfigurationPulseScaleEditFlgY = False
                                 If (Long.Parse(FrmJogStatus.mFrmConfiguration.TxtPrmPulseScaleNumerationY.Text.Replace(",", Nothing)) <> Globals.PrmPulseScaleNumerationY OrElse _
@@ -383,7 +383,7 @@ CONFIRM_SAVE:
         Dim popMessage As String
 
         ' Runモードに移行中は何もしない 2012/06/15
-        If OperationMode = 1 Then
+        If OperationMode = SharedEnum.ProgramMode.Run Then
             ' OperationMode 1 means Run mode is already being entered, so a second click is
             ' ignored.
             Exit Sub ' Runモードに変更中
@@ -401,7 +401,7 @@ CONFIRM_SAVE:
             BtnRunRun.Enabled = False
         End If
 
-        If gExecMode = 2 Then
+        If gExecMode = SharedEnum.ExecMode.TwoAxes Then
             ' In two-axis mode Run is disabled on both paths, unless a Y parallel drive stops the
             ' change.
             If RunModeStatusY <> SharedEnum.RunMode.NoRun OrElse gProgramExecFlgY = False Then
@@ -475,7 +475,7 @@ CONFIRM_SAVE:
             ' JogStatus_ButtonInfoSave runs first, so the button states saved are the ones from
             ' before the mode change. Clearing mProgramTestModeFlag just above means a later
             ' switch to edit mode sends no TSM OF.
-            SelectProgramMode(1)
+            SelectProgramMode(SharedEnum.ProgramMode.Run)
 
             'Start、Pause、Step ボタン無効にする
             If (RunModeStatus = SharedEnum.RunMode.NoRun AndAlso gProgramExecFlg) AndAlso gParallelDriveFlgX Then
@@ -483,7 +483,7 @@ CONFIRM_SAVE:
                 BtnRunStep.Enabled = False
                 BtnRunPause.Enabled = False
             End If
-            If gExecMode = 2 Then
+            If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                 If (RunModeStatusY = SharedEnum.RunMode.NoRun AndAlso gProgramExecFlgY) AndAlso gParallelDriveFlgY Then
                     BtnRunRun.Enabled = False
                     BtnRunStep.Enabled = False
@@ -491,7 +491,7 @@ CONFIRM_SAVE:
                 End If
             End If
 
-            If gExecMode = 1 Then
+            If gExecMode = SharedEnum.ExecMode.AnAxis Then
                 If RunModeStatus = SharedEnum.RunMode.NoRun AndAlso gProgramExecFlg AndAlso gParallelDriveFlgX = False Then
                     ' In single-axis mode, a stopped but loaded program that is not in a parallel
                     ' drive is moved to manual jog status with Run and Step disabled.
@@ -565,7 +565,7 @@ CONFIRM_SAVE:
         Dim sendCommand As SharedEnum.CommandValues
 
         ' Runモードに移行中は何もしない 2012/06/15
-        If OperationMode = 1 Then
+        If OperationMode = SharedEnum.ProgramMode.Run Then
             Exit Sub ' Runモードに変更中
         End If
 
@@ -575,7 +575,7 @@ CONFIRM_SAVE:
             ' 並行動作中は、状態を変えない
             Exit Sub
         End If
-        If gExecMode = 2 Then
+        If gExecMode = SharedEnum.ExecMode.TwoAxes Then
             If gDriveFlgY OrElse gProgramExecFlgY OrElse gParallelDriveFlgY Then
                 ' 並行動作中は、状態を変えない
                 Exit Sub
@@ -612,7 +612,7 @@ CONFIRM_SAVE:
         End If
 
         'プログラムテストを行う事で本番データが上書きされるリスクを回避する為、メッセージを表示する
-        If gExecMode = 2 Then
+        If gExecMode = SharedEnum.ExecMode.TwoAxes Then
             ' In single-axis mode there is no confirmation and no TSM command, and
             ' mProgramTestModeFlag keeps its value.
             popMessage = PoPUpJpnEngNameTable.GetPopUpMsg(826)
@@ -676,7 +676,7 @@ CONFIRM_SAVE:
             'プログラムでボタン情報を変数に入れ、保存する
             JogStatus_ButtonInfoSave()
 
-            SelectTestProgramMode(1)
+            SelectTestProgramMode(SharedEnum.ProgramMode.Run)
 
             'Start、Pause、Step ボタン無効にする
             If (RunModeStatus = SharedEnum.RunMode.NoRun AndAlso gProgramExecFlg) AndAlso gParallelDriveFlgX Then
@@ -686,7 +686,7 @@ CONFIRM_SAVE:
                 ' Unlike Run mode, Stop is disabled too.
                 BtnRunStop.Enabled = False
             End If
-            If gExecMode = 2 Then
+            If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                 If (RunModeStatusY = SharedEnum.RunMode.NoRun AndAlso gProgramExecFlgY) AndAlso gParallelDriveFlgY Then
                     BtnRunRun.Enabled = False
                     BtnRunStep.Enabled = False
@@ -695,7 +695,7 @@ CONFIRM_SAVE:
                 End If
             End If
 
-            If gExecMode = 1 Then
+            If gExecMode = SharedEnum.ExecMode.AnAxis Then
                 If (RunModeStatus = SharedEnum.RunMode.NoRun AndAlso gProgramExecFlg AndAlso gParallelDriveFlgX = False) Then
                     RunModeStatus = SharedEnum.RunMode.ManualJogMode
                     BtnRunRun.Enabled = False
@@ -748,17 +748,17 @@ CONFIRM_SAVE:
         'EDITチェックボックス
         If Not gProgramExecFlg AndAlso Not gProgramExecFlgY Then
             'プログラム実行中でない時
-            If OperationMode <> 2 Then
+            If OperationMode <> SharedEnum.ProgramMode.Edit Then
                 ' 編集モードに移行
                 JogStatus_ButtonInfoReturn()
                 ' JogStatus_ButtonInfoReturn restores the buttons saved on entering Run or Test
                 ' mode. This path is taken only when no program is executing on either axis.
-                SelectProgramMode(2)
+                SelectProgramMode(SharedEnum.ProgramMode.Edit)
             End If
             ' TSM OF is sent only in two-axis mode with no parallel drive on either axis.
             ' Otherwise no command is sent and mProgramTestModeFlag stays set.
             If Not (gParallelDriveFlgX OrElse gParallelDriveFlgY) Then
-                If gExecMode = 2 Then
+                If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                     'TSM中か 2014/10/24
                     If mProgramTestModeFlag Then
                         ' The flag is cleared before sending, so a failed send is not retried on
@@ -782,10 +782,10 @@ CONFIRM_SAVE:
         Else
             ' Both axes are in parallel drive, so edit mode is entered without touching test mode.
             If gParallelDriveFlgX AndAlso gParallelDriveFlgY Then
-                If OperationMode <> 2 Then
+                If OperationMode <> SharedEnum.ProgramMode.Edit Then
                     ' 編集モードに移行
                     JogStatus_ButtonInfoReturn()
-                    SelectProgramMode(2)
+                    SelectProgramMode(SharedEnum.ProgramMode.Edit)
                 End If
             Else
                 If gParallelDriveFlgX OrElse gParallelDriveFlgY Then
@@ -793,17 +793,17 @@ CONFIRM_SAVE:
                     If (gParallelDriveFlgX AndAlso gProgramExecFlg) AndAlso (Not (gParallelDriveFlgY OrElse gProgramExecFlgY)) Then
                         ' Only one axis in parallel drive and executing, while the other axis is
                         ' neither, allows the switch. Any other mix leaves the mode unchanged.
-                        If OperationMode <> 2 Then
+                        If OperationMode <> SharedEnum.ProgramMode.Edit Then
                             ' 編集モードに移行
                             JogStatus_ButtonInfoReturn()
-                            SelectProgramMode(2)
+                            SelectProgramMode(SharedEnum.ProgramMode.Edit)
                         End If
                     Else
                         If (gParallelDriveFlgY AndAlso gProgramExecFlgY) AndAlso (Not (gParallelDriveFlgX OrElse gProgramExecFlg)) Then
-                            If OperationMode <> 2 Then
+                            If OperationMode <> SharedEnum.ProgramMode.Edit Then
                                 ' 編集モードに移行
                                 JogStatus_ButtonInfoReturn()
-                                SelectProgramMode(2)
+                                SelectProgramMode(SharedEnum.ProgramMode.Edit)
                             End If
                         End If
                     End If

@@ -180,8 +180,8 @@ Partial Public Class FrmProgram
 
             OperationMode = SelectProgramMode
             ' Every real mode change resets both start addresses to 4.
-            RunModeStatus = 4
-            RunModeStatusY = 4
+            RunModeStatus = SharedEnum.RunMode.NoRun
+            RunModeStatusY = SharedEnum.RunMode.NoRun
             ' This is called after OperationMode already holds the new mode.
             SetButtonEnable() '各種ボタンの使用可否を判定して指定
 
@@ -239,8 +239,8 @@ Partial Public Class FrmProgram
             Call TestJogModeChekBoxColor(CShort(OperationMode), False)
 
             OperationMode = SelectProgramMode
-            RunModeStatus = 4
-            RunModeStatusY = 4
+            RunModeStatus = SharedEnum.RunMode.NoRun
+            RunModeStatusY = SharedEnum.RunMode.NoRun
             SetButtonEnable() '各種ボタンの使用可否を判定して指定
 
             'ボタンカラーを選択に応じて切り替え

@@ -101,7 +101,7 @@ Partial Public Class FrmProgram
                     ' In mode 2 the table is saved as two halves under the same file name, the
                     ' lower (Y) half first and then the upper (X) half. Each half gets its own
                     ' configuration and its own end line.
-                    If gExecMode = 2 Then
+                    If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                         ' 原点復帰データを保存する
                         mFileAccess.SaveConfigurationFileY(gProgramFileName)       ' コンフィグレーション情報を保存する
                         ' This end line is used only for the lower half written on the next line.
@@ -190,7 +190,7 @@ Partial Public Class FrmProgram
 
                 ' The write order matches the overwrite path in FileSave: lower half, then upper
                 ' half, then the shared SaveProgramFile call.
-                If gExecMode = 2 Then
+                If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                     ' 原点復帰データを保存する
                     mFileAccess.SaveConfigurationFileY(FileName)       ' コンフィグレーション情報を保存する
                     RetVal = GetProgramEndLineY()                      ' プログラムの終了位置を取得する

@@ -34,31 +34,31 @@ Partial Public Class FrmProgram
                 cmdtable.Columns.Add("Value", GetType(System.String))
                 'まずMD5ベース
                 cmdtable.Rows.Add(New Object() {"ABA"})
-                If gExecMode = 2 Then
+                If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                     cmdtable.Rows.Add(New Object() {"ABB"})
                 End If
                 cmdtable.Rows.Add(New Object() {"ABS"})
                 cmdtable.Rows.Add(New Object() {"CNT"})
-                If gExecMode = 2 Then
+                If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                     cmdtable.Rows.Add(New Object() {"CEN"})
                     cmdtable.Rows.Add(New Object() {"CCW"})
                     cmdtable.Rows.Add(New Object() {"CWI"})
                 End If
                 cmdtable.Rows.Add(New Object() {"END"})
                 cmdtable.Rows.Add(New Object() {"HOM"})
-                If gExecMode = 2 Then
+                If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                     cmdtable.Rows.Add(New Object() {"HMB"})
                 End If
                 cmdtable.Rows.Add(New Object() {"ICA"})
                 cmdtable.Rows.Add(New Object() {"IJP"})
-                If gExecMode = 2 Then
+                If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                     cmdtable.Rows.Add(New Object() {"ICB"})
                 End If
                 cmdtable.Rows.Add(New Object() {"INC"})
                 cmdtable.Rows.Add(New Object() {"IST"})
                 cmdtable.Rows.Add(New Object() {"JMP"})
                 cmdtable.Rows.Add(New Object() {"JSR"})
-                If gExecMode = 2 Then
+                If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                     cmdtable.Rows.Add(New Object() {"LNI"})
                 End If
                 cmdtable.Rows.Add(New Object() {"NOP"})
@@ -71,7 +71,7 @@ Partial Public Class FrmProgram
                 cmdtable.Rows.Add(New Object() {"RED"})
                 cmdtable.Rows.Add(New Object() {"REP"})
                 cmdtable.Rows.Add(New Object() {"RET"})
-                If gExecMode = 2 Then
+                If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                     cmdtable.Rows.Add(New Object() {"RNY"})
                 End If
                 cmdtable.Rows.Add(New Object() {"SPD"})
@@ -80,14 +80,14 @@ Partial Public Class FrmProgram
                 cmdtable.Rows.Add(New Object() {"TIM"})
                 cmdtable.Rows.Add(New Object() {"WTE"})
                 cmdtable.Rows.Add(New Object() {"WTP"})
-                If gExecMode = 2 Then
+                If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                     cmdtable.Rows.Add(New Object() {"WTY"})
                 End If
 
                 ' Y command list. It is filled only when gExecMode is 2, since only then are the Y
                 ' columns added. It matches the two-axis X list, except that RNY and WTY are not
                 ' offered for Y.
-                If gExecMode = 2 Then
+                If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                     DbTable.Columns.Add("Value", GetType(System.String))
                     DbTable.Rows.Add(New Object() {"ABA"})
                     DbTable.Rows.Add(New Object() {"ABB"})
@@ -221,7 +221,7 @@ Partial Public Class FrmProgram
                 .Columns.Add(DgvData)
 
 
-                If gExecMode = 2 Then
+                If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                     'データグリッドビューコントロールからラベル列の設定
                     DgvData = New DataGridViewTextBoxColumn
                     DgvData.Name = "LabelY"
@@ -320,7 +320,7 @@ Partial Public Class FrmProgram
                 ' lookup would fail.
                 .Columns.Item("DataPulseX").Visible = False
 
-                If gExecMode = 2 Then
+                If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                     .Columns.Item("DataPulseY").Visible = False
                 End If
 
@@ -349,7 +349,7 @@ Partial Public Class FrmProgram
         ' gExecMode 2 is the two-axis layout: the mode panel grows to fit the X/Y run and test
         ' checkboxes. Otherwise those boxes are disabled, and their visibility is left as the
         ' designer set it.
-        If gExecMode = 2 Then
+        If gExecMode = SharedEnum.ExecMode.TwoAxes Then
             RunX_CheckBox.Visible = True
             RunY_CheckBox.Visible = True
             PnlMode.Width = 308
@@ -466,7 +466,7 @@ Partial Public Class FrmProgram
                 PFrmJogStatus.BtnJogAbsPositionSetX.ColorMode = 2
                 PFrmJogStatus.BtnJogAbsPositionSetX.BackColor = .GetUpButtonBackColor(2)
 
-                If gExecMode = 2 Then
+                If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                     PFrmJogStatus.BtnJogAbsPositionSetXY.ColorMode = 2
                     PFrmJogStatus.BtnJogAbsPositionSetXY.BackColor = .GetUpButtonBackColor(2)
 
@@ -477,7 +477,7 @@ Partial Public Class FrmProgram
             ElseIf Mode = 1 Then
                 PFrmJogStatus.BtnJogAbsPositionSetX.ColorMode = 6
                 PFrmJogStatus.BtnJogAbsPositionSetX.BackColor = .GetUpButtonBackColor(6)
-                If gExecMode = 2 Then
+                If gExecMode = SharedEnum.ExecMode.TwoAxes Then
 
                     PFrmJogStatus.BtnJogAbsPositionSetXY.ColorMode = 6
                     PFrmJogStatus.BtnJogAbsPositionSetXY.BackColor = .GetUpButtonBackColor(6)
@@ -500,7 +500,7 @@ Partial Public Class FrmProgram
 
         With Me
             Select Case OperationMode
-                Case 1
+                Case SharedEnum.ProgramMode.Run
 
                     .BtnRunRun.Enabled = True
                     .BtnRunStep.Enabled = True
@@ -521,7 +521,7 @@ Partial Public Class FrmProgram
                     .BtnFileClose.Enabled = False
                     PFrmJogStatus.BtnJogAbsPositionSetX.Enabled = False
 
-                Case 2
+                Case SharedEnum.ProgramMode.Edit
 
                     .BtnRunRun.Enabled = False
                     .BtnRunStep.Enabled = False
@@ -559,7 +559,7 @@ Partial Public Class FrmProgram
         Dim ret As Integer
 
         ''Run時閉じることは不可
-        If RunModeStatus = 4 AndAlso OperationMode = 2 Then
+        If RunModeStatus = SharedEnum.RunMode.NoRun AndAlso OperationMode = SharedEnum.ProgramMode.Edit Then
 
 
         Else

@@ -217,7 +217,7 @@ Partial Public Class FrmProgram
             End If
             ' gExecMode 1 slides with a single on/off end column. Any other mode uses the two-axis
             ' version with separate X and Y end columns.
-            If gExecMode = 1 Then
+            If gExecMode = SharedEnum.ExecMode.AnAxis Then
                 EndSlideClmn = GetInsDelSlideEndCol(Mode)
                 SlideRow(rowindex, StartEdge, ClipStr, EndSlideClmn)
             Else
@@ -237,7 +237,7 @@ Partial Public Class FrmProgram
             ' gExecMode is 2.
             For i As Integer = MinIndex To Me.DgvProgram.Rows.Count - 1
                 SetDgvCellStatus("X", CStr(Me.DgvProgram.Item(1, i).Value), i)
-                If gExecMode = 2 Then
+                If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                     SetDgvCellStatus("Y", CStr(Me.DgvProgram.Item(8, i).Value), i)
                 End If
             Next

@@ -70,7 +70,7 @@ Partial Public Class FrmProgram
                 PFrmJogStatus.ChkJogPositionX.Enabled = True
                 ' ChkJogPositionY is enabled only in two-axis mode. In other modes it is left as
                 ' it was, not disabled.
-                If gExecMode = 2 Then PFrmJogStatus.ChkJogPositionY.Enabled = True
+                If gExecMode = SharedEnum.ExecMode.TwoAxes Then PFrmJogStatus.ChkJogPositionY.Enabled = True
                 PFrmJogStatus.CmbDestination.Enabled = True
                 PFrmJogStatus.TxtJogPresetX.Enabled = Jog_Preset_Position_SaveInfo(1).StrEnabled
                 PFrmJogStatus.TxtJogPresetX.BackColor() = Jog_Preset_Position_SaveInfo(1).StrBackColor
@@ -246,9 +246,9 @@ Partial Public Class FrmProgram
             ' below go to a control that is not on the form.
             Dim ChkStatus As CheckBox = New CheckBox
             Select Case SelectProgramMode
-                Case 2 'EDIT
+                Case SharedEnum.ProgramMode.Edit 'EDIT
                     ChkStatus = ChkModeEdit
-                Case 1  'RUN
+                Case SharedEnum.ProgramMode.Run  'RUN
                     ChkStatus = ChkModeRun
             End Select
             With ChkStatus
@@ -261,7 +261,7 @@ Partial Public Class FrmProgram
                 End If
             End With
             ' The test-run checkbox is always left unchecked. It is enabled only in two-axis mode.
-            If gExecMode = 2 Then
+            If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                 ChkTestModeRun.Enabled = True '【試し運転】
                 ChkTestModeRun.Checked = False    '操作不可 
                 ChkTestModeRun.BackColor = SystemColors.Control '            【試し運転】
@@ -284,9 +284,9 @@ Partial Public Class FrmProgram
         Try
             Dim ChkStatus As CheckBox = New CheckBox
             Select Case SelectProgramMode
-                Case 2 'EDIT
+                Case SharedEnum.ProgramMode.Edit 'EDIT
                     ChkStatus = ChkModeEdit
-                Case 1  'RUN
+                Case SharedEnum.ProgramMode.Run  'RUN
                     ' Unlike SetJogModeChekBoxColor, RUN here targets the test-run checkbox rather
                     ' than ChkModeRun.
                     ChkStatus = ChkTestModeRun
@@ -319,7 +319,7 @@ Partial Public Class FrmProgram
         CmbXAxis.Text = "" '' X軸用のコンボボックスをクリアする。
         CmbYAxis.Text = "" '' Y軸用のコンボボックスをクリアする。
         ' Only single-axis mode (gExecMode = 1) disables the Y list. Any other value enables it.
-        If gExecMode = 1 Then
+        If gExecMode = SharedEnum.ExecMode.AnAxis Then
             CmbYAxis.Enabled = False
             CmbYAxis.BackColor = SystemColors.Control
         Else
@@ -347,7 +347,7 @@ Partial Public Class FrmProgram
         Me.LblDspTimer3X.Text = "3: " & PrmPostTimer3X.ToString("#,0")
         Me.LblDspEndPX.Text = "1: " & PrmEndPulseWidthX.ToString("#,0")
         'gExecModeがY軸使用でない場合
-        If gExecMode = 1 Then '1:X軸単独は
+        If gExecMode = SharedEnum.ExecMode.AnAxis Then '1:X軸単独は
             Me.LblDspSpeed1Y.Text = "" : Me.LblDspSpeed2Y.Text = "" : Me.LblDspSpeed3Y.Text = "" : Me.LblDspSpeed4Y.Text = ""
             Me.LblDspTimer1Y.Text = "" : Me.LblDspTimer2Y.Text = "" : Me.LblDspTimer3Y.Text = ""
             Me.LblDspEndPY.Text = ""
@@ -395,7 +395,7 @@ Partial Public Class FrmProgram
         getSpecifyRowProc("X", CmbXAxis)
         ' The Y list is filled only in two-axis mode, so in single-axis mode CmbYAxis keeps
         ' whatever items it held before.
-        If (gExecMode = 2) Then
+        If (gExecMode = SharedEnum.ExecMode.TwoAxes) Then
             getSpecifyRowProc("Y", CmbYAxis)
         End If
     End Sub
@@ -480,7 +480,7 @@ Partial Public Class FrmProgram
                         SetDgvCellStatus("X", DgvProgram("CmdX", ix).Value, ix)
                     Next
                     ' Y cells are processed only in two-axis mode (gExecMode = 2).
-                    If gExecMode = 2 Then
+                    If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                         For ix As Integer = 0 To 999
                             SetDgvCellStatus("Y", DgvProgram("CmdY", ix).Value, ix)
                         Next
@@ -564,9 +564,9 @@ Partial Public Class FrmProgram
             ' Configuration lines are stored before program lines. Y data is read only when
             ' gExecMode is 2.
             StrageOpenConfigurationData(strArray)
-            If gExecMode = 2 Then StrageOpenConfigurationDataY(strArray)
+            If gExecMode = SharedEnum.ExecMode.TwoAxes Then StrageOpenConfigurationDataY(strArray)
             OpenProgramDataReadingX(Mode, strArray)
-            If gExecMode = 2 Then OpenProgramDataReadingY(Mode, strArray)
+            If gExecMode = SharedEnum.ExecMode.TwoAxes Then OpenProgramDataReadingY(Mode, strArray)
         Catch ex As Exception
             Console.WriteLine(ex.Message & " " & Me.GetType.Name & "::" & System.Reflection.MethodBase.GetCurrentMethod().Name)
             ' The rethrow passes the failure on to FileOpen, which reports it. The lines assigned

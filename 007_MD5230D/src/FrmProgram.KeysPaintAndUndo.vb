@@ -19,7 +19,7 @@ Partial Public Class FrmProgram
     '// DataGridViewのキー、マウス操作イベント
     Private Sub DgvProgram_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DgvProgram.KeyDown
         Try
-            If (OperationMode = 1) Then
+            If (OperationMode = SharedEnum.ProgramMode.Run) Then
                 ' 操作禁止中は何もしない
                 Exit Sub
             End If
@@ -495,7 +495,7 @@ Partial Public Class FrmProgram
 
                 SetDgvCellStatus("X", DgvProgram.Item(1, lRowCol).Value, lRowCol)
                 ' Only in exec mode 2 are the Y columns set.
-                If (Globals.gExecMode = 2) Then
+                If (Globals.gExecMode = SharedEnum.ExecMode.TwoAxes) Then
                     SetDgvCellStatus("Y", DgvProgram.Item(8, lRowCol).Value, lRowCol)
                 End If
 

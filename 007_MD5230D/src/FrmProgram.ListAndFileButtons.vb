@@ -113,7 +113,7 @@ Partial Public Class FrmProgram
                 End If
             End If
             '実行モードにより自軸コマンド作成呼び分け
-            If Globals.gExecMode = 2 Then
+            If Globals.gExecMode = SharedEnum.ExecMode.TwoAxes Then
                 ExecuteCommandProgram("X")
             Else
                 ExecuteCommandProgram_MD5130D("X")
@@ -126,7 +126,7 @@ Partial Public Class FrmProgram
             ExecuteCommandSet("X", "COMP", sumCheck)
 
             'Y軸
-            If Globals.gExecMode = 2 Then
+            If Globals.gExecMode = SharedEnum.ExecMode.TwoAxes Then
                 'Y軸のプログラムセット作成
                 mCommandCount = 0
                 ' The Y buffer has 1002 slots (0 to 1001), one fewer than X.
@@ -455,7 +455,7 @@ Partial Public Class FrmProgram
                 End If
                 ' The Y axis is compared only in execution mode 2, the same mode that builds a Y
                 ' program on download.
-                If Globals.gExecMode = 2 Then
+                If Globals.gExecMode = SharedEnum.ExecMode.TwoAxes Then
                     'パルス1に対する移動量が存在した場合を見て、ConfigurationのPulseScale変更を確認
                     Globals.gConfigurationPulseScaleEditFlgY = False
                     If Long.Parse(FrmJogStatus.mFrmConfiguration.TxtPrmPulseScaleNumerationY.Text.Replace(",", "")) <> Globals.PrmPulseScaleNumerationY OrElse
@@ -534,7 +534,7 @@ Partial Public Class FrmProgram
             errInfo = CheckDuplicalteSubPrgmLabel("X", checkTable)
             ' Y is checked only when X passed and in mode 2, so at most one error, the first
             ' axis's, is reported.
-            If errInfo.No = 0 And gExecMode = 2 Then
+            If errInfo.No = 0 And gExecMode = SharedEnum.ExecMode.TwoAxes Then
                 errInfo = CheckDuplicalteSubPrgmLabel("Y", checkTable)
             End If
 
@@ -584,7 +584,7 @@ Partial Public Class FrmProgram
         ' Exceptions from the edit handlers are only logged to the console. The file handlers also
         ' show a message box.
         Try
-            If OperationMode = 2 Then
+            If OperationMode = SharedEnum.ProgramMode.Edit Then
                 '切り取り
                 CutDgv(True)
             End If
@@ -604,7 +604,7 @@ Partial Public Class FrmProgram
     '==============================================================================
     Private Sub TsmiCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TsmiCopy.Click
         Try
-            If OperationMode = 2 Then
+            If OperationMode = SharedEnum.ProgramMode.Edit Then
                 'コピー
                 Clipboard.SetDataObject(DgvProgram.GetClipboardContent)
             End If
@@ -624,7 +624,7 @@ Partial Public Class FrmProgram
     '==============================================================================
     Private Sub TsmiPaste_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TsmiPaste.Click
         Try
-            If OperationMode = 2 Then
+            If OperationMode = SharedEnum.ProgramMode.Edit Then
                 PasteDgv("All")
             End If
         Catch ex As Exception
@@ -643,7 +643,7 @@ Partial Public Class FrmProgram
     '==============================================================================
     Private Sub TsmiUndo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TsmiUndo.Click
         Try
-            If OperationMode = 2 Then
+            If OperationMode = SharedEnum.ProgramMode.Edit Then
                 DgvUndo()
             End If
         Catch ex As Exception
@@ -662,7 +662,7 @@ Partial Public Class FrmProgram
     '==============================================================================
     Private Sub TsmiDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TsmiDelete.Click
         Try
-            If OperationMode = 2 Then
+            If OperationMode = SharedEnum.ProgramMode.Edit Then
                 DeleteDgv()
             End If
         Catch ex As Exception
@@ -681,7 +681,7 @@ Partial Public Class FrmProgram
     '==============================================================================
     Private Sub TsmiInsert_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TsmiInsert.Click
         Try
-            If OperationMode = 2 Then
+            If OperationMode = SharedEnum.ProgramMode.Edit Then
                 InsertDgv()
             End If
         Catch ex As Exception
@@ -701,7 +701,7 @@ Partial Public Class FrmProgram
     Private Sub CmsProgram_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles CmsProgram.Opening
         ' Only mode 1 blocks the menu. In other modes besides 2 it opens, but its items do
         ' nothing.
-        If OperationMode = 1 Then
+        If OperationMode = SharedEnum.ProgramMode.Run Then
             e.Cancel = True
         End If
     End Sub

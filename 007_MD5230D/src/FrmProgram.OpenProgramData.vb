@@ -28,7 +28,7 @@ Partial Public Class FrmProgram
             ' Mode "0" fills only gPrgmTable. The grid is written only when Mode is "1".
             Call OpenProgramDataReadingX("0", ProgramData)
 
-            If gExecMode = 2 Then
+            If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                 Call OpenProgramDataReadingY("0", ProgramData)
             End If
 
@@ -238,7 +238,7 @@ Partial Public Class FrmProgram
                     tempCmd(0) = ""
                 End If
 
-                If (gExecMode = 2) Then
+                If (gExecMode = SharedEnum.ExecMode.TwoAxes) Then
                     Row("CmdX") = tempCmd(0)
                 Else
 

@@ -249,7 +249,7 @@ Partial Public Class FrmProgram
                 Exit Sub
             End If
             ' No dialog opens while OperationMode is 1.
-            If OperationMode = 1 Then
+            If OperationMode = SharedEnum.ProgramMode.Run Then
                 Exit Sub
             End If
             If e.ColumnIndex = 2 Then

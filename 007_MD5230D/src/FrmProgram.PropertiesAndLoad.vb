@@ -188,9 +188,9 @@ Partial Public Class FrmProgram
             ' line.
             Me.ProgramPauseLineNoX = -1
             Me.ProgramPauseLineNoY = -1
-            Me.OperationMode = 1
+            Me.OperationMode = SharedEnum.ProgramMode.Run
 
-            Call Drive_SelectProgramMode(2)
+            Call Drive_SelectProgramMode(SharedEnum.ProgramMode.Edit)
             Call JogStatus_ButtonInfoSave()
 
             Call SettingDataGridView()  'テーブルの設定をする
@@ -200,7 +200,7 @@ Partial Public Class FrmProgram
 
             ' The Y column is filled only in two-axis mode (gExecMode = 2). The Y status loop
             ' below uses the same test.
-            If (gExecMode = 2) Then
+            If (gExecMode = SharedEnum.ExecMode.TwoAxes) Then
                 Call showPrgm.ShowProgramY(Me)
             End If
 
@@ -217,7 +217,7 @@ Partial Public Class FrmProgram
                 Call SetDgvCellStatus("X", Me.DgvProgram.Item("CmdX", xIndex).Value, xIndex)
             Next
 
-            If gExecMode = 2 Then
+            If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                 For yIndex = 0 To 999
                     Call SetDgvCellStatus("Y", Me.DgvProgram.Item("CmdY", yIndex).Value, yIndex)
                 Next

@@ -36,11 +36,11 @@ Partial Public Class FrmProgram
         End If
         Try
 
-            If OperationMode = 2 Then
+            If OperationMode = SharedEnum.ProgramMode.Edit Then
                 Exit Sub
             End If
             '通信モードの場合
-            If gExecMode = 2 Then
+            If gExecMode = SharedEnum.ExecMode.TwoAxes Then
                 'AXIS判定
                 retstring = GetExecuteProgramCommandAxis()
                 'CHK AXIS
@@ -57,29 +57,29 @@ Partial Public Class FrmProgram
                 ElseIf retstring = "X" Then
                     ' Status 1 or 2, or status 4 while a program or drive flag is set, leaves the
                     ' X axis alone and sends nothing.
-                    If (RunModeStatus = 1 OrElse RunModeStatus = 2) Then
+                    If (RunModeStatus = SharedEnum.RunMode.Run OrElse RunModeStatus = SharedEnum.RunMode.StepRun) Then
                         Exit Sub
-                    ElseIf RunModeStatus = 4 AndAlso gProgramExecFlg Then
+                    ElseIf RunModeStatus = SharedEnum.RunMode.NoRun AndAlso gProgramExecFlg Then
                         Exit Sub
-                    ElseIf RunModeStatus = 4 And gDriveFlg Then
+                    ElseIf RunModeStatus = SharedEnum.RunMode.NoRun And gDriveFlg Then
                         Exit Sub
                     End If
                     ' The axis is marked as stepping (status 2 and run flag) before the command is
                     ' built and sent.
                     psecd.Axis1 = "X"
-                    RunModeStatus = 2
+                    RunModeStatus = SharedEnum.RunMode.StepRun
                     gProgramRunFlgX = True
                 ElseIf retstring = "Y" Then
                     ' Same rule as for X, using the Y status and flags.
-                    If (RunModeStatusY = 1 OrElse RunModeStatusY = 2) Then
+                    If (RunModeStatusY = SharedEnum.RunMode.Run OrElse RunModeStatusY = SharedEnum.RunMode.StepRun) Then
                         Exit Sub
-                    ElseIf RunModeStatusY = 4 AndAlso gProgramExecFlgY Then
+                    ElseIf RunModeStatusY = SharedEnum.RunMode.NoRun AndAlso gProgramExecFlgY Then
                         Exit Sub
-                    ElseIf RunModeStatusY = 4 And gDriveFlgY Then
+                    ElseIf RunModeStatusY = SharedEnum.RunMode.NoRun And gDriveFlgY Then
                         Exit Sub
                     End If
                     psecd.Axis1 = "Y"
-                    RunModeStatusY = 2
+                    RunModeStatusY = SharedEnum.RunMode.StepRun
                     gProgramRunFlgY = True
                 End If
 
@@ -88,17 +88,17 @@ Partial Public Class FrmProgram
 
             Else
                 '画面操作モードの場合
-                If RunModeStatus = 1 OrElse RunModeStatus = 2 Then
+                If RunModeStatus = SharedEnum.RunMode.Run OrElse RunModeStatus = SharedEnum.RunMode.StepRun Then
                     Exit Sub
-                ElseIf RunModeStatus = 4 AndAlso gProgramExecFlg Then
+                ElseIf RunModeStatus = SharedEnum.RunMode.NoRun AndAlso gProgramExecFlg Then
                     Exit Sub
-                ElseIf RunModeStatus = 4 And gDriveFlg Then
+                ElseIf RunModeStatus = SharedEnum.RunMode.NoRun And gDriveFlg Then
                     Exit Sub
                 End If
                 psecd.Axis1 = "X"
                 Me.BtnRunRun.Enabled = False
                 Me.BtnRunRun.BackColor = GetUpButtonBackColor(SharedEnum.BtnColorPattern.Blue)
-                RunModeStatus = 2
+                RunModeStatus = SharedEnum.RunMode.StepRun
                 gProgramRunFlgX = True
             End If
 
@@ -139,41 +139,41 @@ Partial Public Class FrmProgram
             Exit Sub
         End If
         Try
-            If OperationMode = 2 Then
+            If OperationMode = SharedEnum.ProgramMode.Edit Then
                 Exit Sub
-            ElseIf gExecMode = 2 Then
+            ElseIf gExecMode = SharedEnum.ExecMode.TwoAxes Then
                 'AXIS判定
                 Dim retstring As String = GetExecuteProgramCommandAxis()
 
                 ' Both axes at status 4 means there is nothing to pause.
-                If RunModeStatus = 4 AndAlso RunModeStatusY = 4 Then
+                If RunModeStatus = SharedEnum.RunMode.NoRun AndAlso RunModeStatusY = SharedEnum.RunMode.NoRun Then
                     Exit Sub
                 End If
 
                 '実行中で、pauseボタが押された場合
-                If RunModeStatus = 3 AndAlso RunModeStatusY = 3 Then
+                If RunModeStatus = SharedEnum.RunMode.Pause AndAlso RunModeStatusY = SharedEnum.RunMode.Pause Then
                     If (retstring = "X" OrElse retstring = "XY") Then
                         DgvProgram.CurrentCell = DgvProgram.Rows(ProgramPauseLineNoX).Cells("CmdX")
                     ElseIf (retstring = "Y") Then '2017-11-28 ADD
                         DgvProgram.CurrentCell = DgvProgram.Rows(ProgramPauseLineNoY).Cells("CmdY")
                     End If
                     Exit Sub
-                ElseIf (RunModeStatus = 3 AndAlso RunModeStatusY = 4) Then
+                ElseIf (RunModeStatus = SharedEnum.RunMode.Pause AndAlso RunModeStatusY = SharedEnum.RunMode.NoRun) Then
                     DgvProgram.CurrentCell = DgvProgram.Rows(ProgramPauseLineNoX).Cells("CmdX")
                     Exit Sub
-                ElseIf (RunModeStatus = 4 AndAlso RunModeStatusY = 3) Then
+                ElseIf (RunModeStatus = SharedEnum.RunMode.NoRun AndAlso RunModeStatusY = SharedEnum.RunMode.Pause) Then
                     DgvProgram.CurrentCell = DgvProgram.Rows(ProgramPauseLineNoY).Cells("CmdY")
                     Exit Sub
                 End If
 
             Else
                 '通信モードじゃない場合
-                If RunModeStatus = 4 Then
+                If RunModeStatus = SharedEnum.RunMode.NoRun Then
                     Exit Sub
                 End If
 
                 '実行中で、pauseボタが押された場合
-                If RunModeStatus = 3 Then
+                If RunModeStatus = SharedEnum.RunMode.Pause Then
                     DgvProgram.CurrentCell = DgvProgram.Rows(ProgramPauseLineNoX).Cells("CmdX")
                     Exit Sub
                 End If
@@ -181,15 +181,15 @@ Partial Public Class FrmProgram
 
             'COM port close check
             If (gSerialPort.IsOpen() = False) Then
-                If OperationMode = 1 Then
+                If OperationMode = SharedEnum.ProgramMode.Run Then
                     JogStatus_ButtonInfoReturn()
-                    SelectProgramMode(2)
+                    SelectProgramMode(SharedEnum.ProgramMode.Edit)
                 End If
                 Exit Sub
             End If
 
             '通信モードの場合
-            If (gExecMode = 2) Then
+            If (gExecMode = SharedEnum.ExecMode.TwoAxes) Then
                 'AXIS判定
                 Dim retstring As String = GetExecuteProgramCommandAxis()
 
@@ -201,22 +201,22 @@ Partial Public Class FrmProgram
                 'Add AXIS judge 2014_03_03
                 psecd.Command = "PSP"
                 'コマンド生成
-                If retstring = "X" And RunModeStatus = 1 Then
+                If retstring = "X" And RunModeStatus = SharedEnum.RunMode.Run Then
                     psecd.Axis1 = "X"
-                ElseIf retstring = "Y" And RunModeStatusY = 1 Then
+                ElseIf retstring = "Y" And RunModeStatusY = SharedEnum.RunMode.Run Then
                     psecd.Axis1 = "Y"
-                ElseIf (retstring = "Y" AndAlso RunModeStatusY = 4 AndAlso gProgramExecFlgY) Then
+                ElseIf (retstring = "Y" AndAlso RunModeStatusY = SharedEnum.RunMode.NoRun AndAlso gProgramExecFlgY) Then
                     'Y実行中（NCLのCCload命令より呼ばれたY実行）でstopしている場合Ｙも停止
                     psecd.Axis1 = "Y"
-                ElseIf (RunModeStatus = 1 AndAlso RunModeStatusY = 1 AndAlso retstring = "XY") Then
+                ElseIf (RunModeStatus = SharedEnum.RunMode.Run AndAlso RunModeStatusY = SharedEnum.RunMode.Run AndAlso retstring = "XY") Then
                     psecd.Axis1 = "X"
                     psecd.Axis2 = "Y"
-                ElseIf (RunModeStatus = 1 AndAlso RunModeStatusY = 4 AndAlso gProgramExecFlgY AndAlso retstring = "XY") Then
+                ElseIf (RunModeStatus = SharedEnum.RunMode.Run AndAlso RunModeStatusY = SharedEnum.RunMode.NoRun AndAlso gProgramExecFlgY AndAlso retstring = "XY") Then
                     psecd.Axis1 = "X"
                     psecd.Axis2 = "Y"
-                ElseIf (RunModeStatus = 1 AndAlso RunModeStatusY = 4 AndAlso gProgramExecFlgY = False AndAlso retstring = "XY") Then
+                ElseIf (RunModeStatus = SharedEnum.RunMode.Run AndAlso RunModeStatusY = SharedEnum.RunMode.NoRun AndAlso gProgramExecFlgY = False AndAlso retstring = "XY") Then
                     psecd.Axis1 = "X"
-                ElseIf (RunModeStatus = 4 AndAlso RunModeStatusY = 1 AndAlso retstring = "XY") Then
+                ElseIf (RunModeStatus = SharedEnum.RunMode.NoRun AndAlso RunModeStatusY = SharedEnum.RunMode.Run AndAlso retstring = "XY") Then
                     psecd.Axis2 = "Y"
                 Else
                     '念のため残してあります！！
@@ -225,7 +225,7 @@ Partial Public Class FrmProgram
 
             Else
                 '画面操作モードの場合
-                If RunModeStatus = 1 OrElse RunModeStatus = 2 Then
+                If RunModeStatus = SharedEnum.RunMode.Run OrElse RunModeStatus = SharedEnum.RunMode.StepRun Then
                     psecd.Command = "PSP"
                     psecd.Axis1 = "X"
                     'コマンド生成
@@ -242,9 +242,9 @@ Partial Public Class FrmProgram
             Console.WriteLine("Send" & writecommand)
 
         Catch ex As UnauthorizedAccessException
-            If OperationMode = 1 Then
+            If OperationMode = SharedEnum.ProgramMode.Run Then
                 JogStatus_ButtonInfoReturn()
-                SelectProgramMode(2)
+                SelectProgramMode(SharedEnum.ProgramMode.Edit)
             End If
             gDriveFlg = False
             gDriveFlgX = False
@@ -274,7 +274,7 @@ Partial Public Class FrmProgram
         '-----------------------------------------------
         '動作中の場合 ')を無視する
 
-        If gExecMode = 2 AndAlso RunModeStatus = 4 AndAlso RunModeStatusY = 4 Then
+        If gExecMode = SharedEnum.ExecMode.TwoAxes AndAlso RunModeStatus = SharedEnum.RunMode.NoRun AndAlso RunModeStatusY = SharedEnum.RunMode.NoRun Then
             If RunX_CheckBox.Checked Then
                 CmbXAxis.Enabled = True
             End If
@@ -284,8 +284,8 @@ Partial Public Class FrmProgram
         End If
 
         Try
-            If (gExecMode = 2) Then
-                If RunModeStatus = 4 AndAlso RunModeStatusY = 4 Then
+            If (gExecMode = SharedEnum.ExecMode.TwoAxes) Then
+                If RunModeStatus = SharedEnum.RunMode.NoRun AndAlso RunModeStatusY = SharedEnum.RunMode.NoRun Then
 
                     '単一駆動中にクリアするようにした。
                     If gDriveFlg AndAlso (gProgramExecFlg = False And gProgramExecFlgY = False) Then
@@ -306,9 +306,9 @@ Partial Public Class FrmProgram
 
                 ' Same closed-port handling as Pause, and program test mode is also cleared.
                 If Not gSerialPort.IsOpen() Then
-                    If OperationMode = 1 Then
+                    If OperationMode = SharedEnum.ProgramMode.Run Then
                         JogStatus_ButtonInfoReturn()
-                        SelectProgramMode(2)
+                        SelectProgramMode(SharedEnum.ProgramMode.Edit)
                         mProgramTestModeFlag = False
                     End If
                     Exit Sub
@@ -359,11 +359,11 @@ Partial Public Class FrmProgram
             Else
                 ' In screen mode at status 4, a parallel drive is handled by switching back to
                 ' mode 2 without a command. Any other drive gets SST on X.
-                If RunModeStatus = 4 Then
+                If RunModeStatus = SharedEnum.RunMode.NoRun Then
                     If ComPort.CheckActionConditions(SharedEnum.ActionContition.ConnectNoPrgmDrive) Then
                         If (gParallelDriveFlgX) Then
                             JogStatus_ButtonInfoReturn()
-                            SelectProgramMode(2)
+                            SelectProgramMode(SharedEnum.ProgramMode.Edit)
                         Else
                             'プログラムモード STOP Command
                             ProgramStop_SST_Command("X")
@@ -373,9 +373,9 @@ Partial Public Class FrmProgram
                 End If
 
                 If Not gSerialPort.IsOpen() Then
-                    If OperationMode = 1 Then
+                    If OperationMode = SharedEnum.ProgramMode.Run Then
                         JogStatus_ButtonInfoReturn()
-                        SelectProgramMode(2)
+                        SelectProgramMode(SharedEnum.ProgramMode.Edit)
                     End If
                     Exit Sub
                 End If
@@ -393,9 +393,9 @@ Partial Public Class FrmProgram
 
 
         Catch ex As UnauthorizedAccessException
-            If OperationMode = 1 Then
+            If OperationMode = SharedEnum.ProgramMode.Run Then
                 JogStatus_ButtonInfoReturn()
-                SelectProgramMode(2)
+                SelectProgramMode(SharedEnum.ProgramMode.Edit)
             End If
             gDriveFlg = False
             gDriveFlgX = False
