@@ -638,12 +638,12 @@ Partial Public Class FrmConfiguration
 
     Private Sub SetButtonBackColor()
         ' 適用ボタンの背景色を設定
-        BtnApply.ColorMode = 6
-        BtnApply.BackColor = GetUpButtonBackColor(6)
+        BtnApply.ColorMode = SharedEnum.BtnColorPattern.Gray
+        BtnApply.BackColor = GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
 
         ' 閉じるボタンの背景色を設定
-        BtnCancel.ColorMode = 6
-        BtnCancel.BackColor = GetUpButtonBackColor(6)
+        BtnCancel.ColorMode = SharedEnum.BtnColorPattern.Gray
+        BtnCancel.BackColor = GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
 
     End Sub
 #End Region

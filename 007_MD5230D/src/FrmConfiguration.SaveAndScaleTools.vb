@@ -496,17 +496,17 @@ Partial Public Class FrmConfiguration
     ''' </summary>
     Private Function GetUpButtonBackColor(ByVal ColorMode As Int16) As System.Drawing.Color
         Select Case ColorMode
-            Case 1
+            Case SharedEnum.BtnColorPattern.Red
                 GetUpButtonBackColor = System.Drawing.ColorTranslator.FromOle(RGB(251, 100, 96))
-            Case 2
+            Case SharedEnum.BtnColorPattern.Blue
                 GetUpButtonBackColor = System.Drawing.ColorTranslator.FromOle(RGB(149, 202, 255))
-            Case 3
+            Case SharedEnum.BtnColorPattern.Green
                 GetUpButtonBackColor = System.Drawing.ColorTranslator.FromOle(RGB(128, 255, 128))
-            Case 4
+            Case SharedEnum.BtnColorPattern.Orange
                 GetUpButtonBackColor = System.Drawing.ColorTranslator.FromOle(RGB(255, 165, 121))
-            Case 6
+            Case SharedEnum.BtnColorPattern.Gray
                 GetUpButtonBackColor = System.Drawing.Color.Empty
-            Case 5
+            Case SharedEnum.BtnColorPattern.Yellow
                 GetUpButtonBackColor = System.Drawing.ColorTranslator.FromOle(RGB(255, 255, 0))
         End Select
     End Function

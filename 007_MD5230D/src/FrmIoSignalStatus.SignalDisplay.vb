@@ -13,30 +13,30 @@ Partial Public Class FrmIoSignalStatus
             With Me
                 ' Every button gets mode 6 and the colour GetUpButtonBackColor returns for it,
                 ' which is Color.Empty.
-                .BtnOut0X.ColorMode = 6
-                .BtnOut0X.BackColor = GetUpButtonBackColor(6)
-                .BtnOut1X.ColorMode = 6
-                .BtnOut1X.BackColor = GetUpButtonBackColor(6)
-                .BtnOut0Y.ColorMode = 6
-                .BtnOut0Y.BackColor = GetUpButtonBackColor(6)
-                .BtnOut1Y.ColorMode = 6
-                .BtnOut1Y.BackColor = GetUpButtonBackColor(6)
-                .BtnXDriveControl.ColorMode = 6
-                .BtnXDriveControl.BackColor = GetUpButtonBackColor(6)
-                .BtnXErrorControl.ColorMode = 6
-                .BtnXErrorControl.BackColor = GetUpButtonBackColor(6)
-                .BtnYDriveControl.ColorMode = 6
-                .BtnYDriveControl.BackColor = GetUpButtonBackColor(6)
-                .BtnYErrorControl.ColorMode = 6
-                .BtnYErrorControl.BackColor = GetUpButtonBackColor(6)
-                .BtnPowerLed.ColorMode = 6
-                .BtnPowerLed.BackColor = GetUpButtonBackColor(6)
-                .BtnXDriveErrorLed.ColorMode = 6
-                .BtnXDriveErrorLed.BackColor = GetUpButtonBackColor(6)
-                .BtnYDriveErrorLed.ColorMode = 6
-                .BtnYDriveErrorLed.BackColor = GetUpButtonBackColor(6)
-                .BtnOk.ColorMode = 6
-                .BtnOk.BackColor = GetUpButtonBackColor(6)
+                .BtnOut0X.ColorMode = SharedEnum.BtnColorPattern.Gray
+                .BtnOut0X.BackColor = GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
+                .BtnOut1X.ColorMode = SharedEnum.BtnColorPattern.Gray
+                .BtnOut1X.BackColor = GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
+                .BtnOut0Y.ColorMode = SharedEnum.BtnColorPattern.Gray
+                .BtnOut0Y.BackColor = GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
+                .BtnOut1Y.ColorMode = SharedEnum.BtnColorPattern.Gray
+                .BtnOut1Y.BackColor = GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
+                .BtnXDriveControl.ColorMode = SharedEnum.BtnColorPattern.Gray
+                .BtnXDriveControl.BackColor = GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
+                .BtnXErrorControl.ColorMode = SharedEnum.BtnColorPattern.Gray
+                .BtnXErrorControl.BackColor = GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
+                .BtnYDriveControl.ColorMode = SharedEnum.BtnColorPattern.Gray
+                .BtnYDriveControl.BackColor = GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
+                .BtnYErrorControl.ColorMode = SharedEnum.BtnColorPattern.Gray
+                .BtnYErrorControl.BackColor = GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
+                .BtnPowerLed.ColorMode = SharedEnum.BtnColorPattern.Gray
+                .BtnPowerLed.BackColor = GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
+                .BtnXDriveErrorLed.ColorMode = SharedEnum.BtnColorPattern.Gray
+                .BtnXDriveErrorLed.BackColor = GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
+                .BtnYDriveErrorLed.ColorMode = SharedEnum.BtnColorPattern.Gray
+                .BtnYDriveErrorLed.BackColor = GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
+                .BtnOk.ColorMode = SharedEnum.BtnColorPattern.Gray
+                .BtnOk.BackColor = GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
             End With
 
         Catch ex As Exception
@@ -82,21 +82,21 @@ Partial Public Class FrmIoSignalStatus
 
         Try
             Select Case ColorMode
-                Case 1
+                Case SharedEnum.BtnColorPattern.Red
                     ' RGB packs red into the low byte, and FromOle reads that order back. For
                     ' example, RGB(251, 100, 96) = 96*65536 + 100*256 + 251 = 6317307.
                     TmpColor = ColorTranslator.FromOle(RGB(251, 100, 96))
-                Case 2
+                Case SharedEnum.BtnColorPattern.Blue
                     TmpColor = ColorTranslator.FromOle(RGB(149, 202, 255))
-                Case 3
+                Case SharedEnum.BtnColorPattern.Green
                     TmpColor = ColorTranslator.FromOle(RGB(128, 255, 128))
-                Case 4
+                Case SharedEnum.BtnColorPattern.Orange
                     TmpColor = ColorTranslator.FromOle(RGB(255, 165, 121))
-                Case 6
+                Case SharedEnum.BtnColorPattern.Gray
                     ' With Color.Empty as BackColor, the control falls back to its default or
                     ' inherited background instead of a fixed colour.
                     TmpColor = Color.Empty
-                Case 5
+                Case SharedEnum.BtnColorPattern.Yellow
                     TmpColor = ColorTranslator.FromOle(RGB(255, 255, 0))
             End Select
 

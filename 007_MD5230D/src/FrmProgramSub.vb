@@ -408,8 +408,8 @@ Public Class FrmProgramSub
         Try
 
             'Ok,Cancelボタン色エリアをセットする
-            BtnOk.ColorMode = 6
-            BtnCancel.ColorMode = 6
+            BtnOk.ColorMode = SharedEnum.BtnColorPattern.Gray
+            BtnCancel.ColorMode = SharedEnum.BtnColorPattern.Gray
 
             'コマンド編集
             Select Case Command
@@ -1117,9 +1117,9 @@ Public Class FrmProgramSub
     Private Sub SetButtonBackColor()
 
         'Ok,Cancelボタン色エリアをセットする
-        BtnOk.BackColor = GetUpButtonBackColor(6)
+        BtnOk.BackColor = GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
         ' Mode 6 maps to Color.Empty, which resets the button to its default background.
-        BtnCancel.BackColor = GetUpButtonBackColor(6)
+        BtnCancel.BackColor = GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
 
     End Sub
     '---------------------------------------------------------------------------
@@ -1133,17 +1133,17 @@ Public Class FrmProgramSub
     Private Function GetUpButtonBackColor(ByVal ColorMode As Short) As Color
         ' Modes not listed here, such as 0, return Color.Empty, the default value of Color.
         Select Case ColorMode
-            Case 1
+            Case SharedEnum.BtnColorPattern.Red
                 GetUpButtonBackColor = System.Drawing.ColorTranslator.FromOle(RGB(251, 100, 96))
-            Case 2
+            Case SharedEnum.BtnColorPattern.Blue
                 GetUpButtonBackColor = System.Drawing.ColorTranslator.FromOle(RGB(149, 202, 255))
-            Case 3
+            Case SharedEnum.BtnColorPattern.Green
                 GetUpButtonBackColor = System.Drawing.ColorTranslator.FromOle(RGB(128, 255, 128))
-            Case 4
+            Case SharedEnum.BtnColorPattern.Orange
                 GetUpButtonBackColor = System.Drawing.ColorTranslator.FromOle(RGB(255, 165, 121))
-            Case 6
+            Case SharedEnum.BtnColorPattern.Gray
                 GetUpButtonBackColor = Color.Empty
-            Case 5
+            Case SharedEnum.BtnColorPattern.Yellow
                 GetUpButtonBackColor = System.Drawing.ColorTranslator.FromOle(RGB(255, 255, 0))
         End Select
     End Function

@@ -122,10 +122,10 @@ Public Class FrmShowEncoderScale
 
                 ' In GetUpButtonBackColor, ColorMode 2 gives light blue and 6 gives the system
                 ' control color. Each pair of lines must use the same number.
-                .BtnPositionClear.ColorMode = 2
-                .BtnPositionClear.BackColor = GetUpButtonBackColor(2)
-                .BtnOk.ColorMode = 6
-                .BtnOk.BackColor = GetUpButtonBackColor(6)
+                .BtnPositionClear.ColorMode = SharedEnum.BtnColorPattern.Blue
+                .BtnPositionClear.BackColor = GetUpButtonBackColor(SharedEnum.BtnColorPattern.Blue)
+                .BtnOk.ColorMode = SharedEnum.BtnColorPattern.Gray
+                .BtnOk.BackColor = GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
             End With
 
         Catch ex As Exception
@@ -143,17 +143,17 @@ Public Class FrmShowEncoderScale
         Try
             'リリース状態をUpとする
             Select Case ColorMode
-                Case 1                              ' System Red(Amazon)
+                Case SharedEnum.BtnColorPattern.Red     ' System Red(Amazon)
                     ColorData = ColorTranslator.FromOle(RGB(251, 100, 96))
-                Case 2                              ' System Blue(パステルブルー)
+                Case SharedEnum.BtnColorPattern.Blue    ' System Blue(パステルブルー)
                     ColorData = ColorTranslator.FromOle(RGB(149, 202, 255))
-                Case 3                              ' System Green(屋外灰緑色)
+                Case SharedEnum.BtnColorPattern.Green   ' System Green(屋外灰緑色)
                     ColorData = ColorTranslator.FromOle(RGB(128, 255, 128))
-                Case 4                              ' System Orange(オレンジ)
+                Case SharedEnum.BtnColorPattern.Orange  ' System Orange(オレンジ)
                     ColorData = ColorTranslator.FromOle(RGB(255, 165, 121))
-                Case 6                              ' System Gray(コントロール)
+                Case SharedEnum.BtnColorPattern.Gray    ' System Gray(コントロール)
                     ColorData = SystemColors.Control
-                Case 5                              ' System Dummy(ダミー)
+                Case SharedEnum.BtnColorPattern.Yellow  ' System Dummy(ダミー)
                     ColorData = ColorTranslator.FromOle(RGB(255, 255, 0))
             End Select
 

@@ -773,7 +773,7 @@ Public Class FrmSpeed5Edit
             End If
 
             'ButtonEx.ButtonEx
-            BtnCancel.ColorMode = 6
+            BtnCancel.ColorMode = SharedEnum.BtnColorPattern.Gray
             BtnCancel.BackColor = Color.Empty
 
         Catch ex As Exception

@@ -13,7 +13,7 @@ Public Class FrmVersionInformation
 
     Private Sub FrmVersionInformation_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
         Me.Visible = True
-        BtnOk.ColorMode = CType(6, Short)
+        BtnOk.ColorMode = SharedEnum.BtnColorPattern.Gray
         BtnOk.BackColor = Drawing.Color.Empty
 
         'アプリケーションのバージョヨン設定
