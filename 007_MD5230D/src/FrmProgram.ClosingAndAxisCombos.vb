@@ -498,7 +498,7 @@ CONFIRM_SAVE:
                     RunModeStatus = SharedEnum.RunMode.ManualJogMode
                     BtnRunRun.Enabled = False
                     BtnRunStep.Enabled = False
-                    BtnRunStep.ColorMode = 6
+                    BtnRunStep.ColorMode = SharedEnum.BtnColorPattern.Gray
                     BtnRunStep.BackColor = GetUpButtonBackColor(BtnRunStep.ColorMode)
                 End If
 
@@ -516,7 +516,7 @@ CONFIRM_SAVE:
                             ' buttons change here, and the statuses are set by the two checks
                             ' below.
                             BtnRunStep.Enabled = False
-                            BtnRunStep.ColorMode = 6
+                            BtnRunStep.ColorMode = SharedEnum.BtnColorPattern.Gray
                             BtnRunStep.BackColor = GetUpButtonBackColor(BtnRunStep.ColorMode)
                         End If
                     End If
@@ -700,7 +700,7 @@ CONFIRM_SAVE:
                     RunModeStatus = SharedEnum.RunMode.ManualJogMode
                     BtnRunRun.Enabled = False
                     BtnRunStep.Enabled = False
-                    BtnRunStep.ColorMode = 6
+                    BtnRunStep.ColorMode = SharedEnum.BtnColorPattern.Gray
                     BtnRunStep.BackColor = GetUpButtonBackColor(BtnRunStep.ColorMode)
                 End If
             Else
@@ -714,7 +714,7 @@ CONFIRM_SAVE:
                             'Xは手動ジョグステータスに変える
                             BtnRunRun.Enabled = False
                             BtnRunStep.Enabled = False
-                            BtnRunStep.ColorMode = 6
+                            BtnRunStep.ColorMode = SharedEnum.BtnColorPattern.Gray
                             BtnRunStep.BackColor = GetUpButtonBackColor(BtnRunStep.ColorMode)
                         End If
                     End If

@@ -320,7 +320,7 @@ Partial Public Class FrmProgram
             PFrmJogStatus.BtnPositionClear.Enabled = False
             ' Buttons and split-pulse/motor-free controls get GetUpButtonBackColor(6). Check boxes
             ' in the speed, home search and key mode groups get SystemColors.Control.
-            PFrmJogStatus.BtnPositionClear.BackColor = GetUpButtonBackColor(6)
+            PFrmJogStatus.BtnPositionClear.BackColor = GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
 
             '-- ホームサーチ
             PFrmJogStatus.ChkHomeSearchX.Enabled = False
@@ -329,9 +329,9 @@ Partial Public Class FrmProgram
             PFrmJogStatus.ChkHomeSearchY.BackColor = SystemColors.Control
 
             PFrmJogStatus.BtnHomeSearchRun.Enabled = False
-            PFrmJogStatus.BtnHomeSearchRun.BackColor = GetUpButtonBackColor(6)
+            PFrmJogStatus.BtnHomeSearchRun.BackColor = GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
             PFrmJogStatus.BtnHomeSearchStop.Enabled = False
-            PFrmJogStatus.BtnHomeSearchStop.BackColor = GetUpButtonBackColor(6)
+            PFrmJogStatus.BtnHomeSearchStop.BackColor = GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
 
             '-- キーに割り当てられた操作モード
             PFrmJogStatus.ChkJogScan.Enabled = False
@@ -343,52 +343,52 @@ Partial Public Class FrmProgram
 
             '-- ジョグ駆動スタートボタン
             PFrmJogStatus.BtnJogUpperLeft.Enabled = False
-            PFrmJogStatus.BtnJogUpperLeft.BackColor = GetUpButtonBackColor(6)
+            PFrmJogStatus.BtnJogUpperLeft.BackColor = GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
             PFrmJogStatus.BtnJogUpper.Enabled = False
-            PFrmJogStatus.BtnJogUpper.BackColor = GetUpButtonBackColor(6)
+            PFrmJogStatus.BtnJogUpper.BackColor = GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
             PFrmJogStatus.BtnJogUpperRight.Enabled = False
-            PFrmJogStatus.BtnJogUpperRight.BackColor = GetUpButtonBackColor(6)
+            PFrmJogStatus.BtnJogUpperRight.BackColor = GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
             PFrmJogStatus.BtnJogRight.Enabled = False
-            PFrmJogStatus.BtnJogRight.BackColor = GetUpButtonBackColor(6)
+            PFrmJogStatus.BtnJogRight.BackColor = GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
             PFrmJogStatus.BtnJogLowerRight.Enabled = False
-            PFrmJogStatus.BtnJogLowerRight.BackColor = GetUpButtonBackColor(6)
+            PFrmJogStatus.BtnJogLowerRight.BackColor = GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
             PFrmJogStatus.BtnJogLower.Enabled = False
-            PFrmJogStatus.BtnJogLower.BackColor = GetUpButtonBackColor(6)
+            PFrmJogStatus.BtnJogLower.BackColor = GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
             PFrmJogStatus.BtnJogLowerLeft.Enabled = False
-            PFrmJogStatus.BtnJogLowerLeft.BackColor = GetUpButtonBackColor(6)
+            PFrmJogStatus.BtnJogLowerLeft.BackColor = GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
             PFrmJogStatus.BtnJogLeft.Enabled = False
-            PFrmJogStatus.BtnJogLeft.BackColor = GetUpButtonBackColor(6)
+            PFrmJogStatus.BtnJogLeft.BackColor = GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
 
             PFrmJogStatus.BtnJogStopX.Enabled = False
-            PFrmJogStatus.BtnJogStopX.BackColor = GetUpButtonBackColor(6)
+            PFrmJogStatus.BtnJogStopX.BackColor = GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
             PFrmJogStatus.BtnJogStopY.Enabled = False
-            PFrmJogStatus.BtnJogStopY.BackColor = GetUpButtonBackColor(6)
+            PFrmJogStatus.BtnJogStopY.BackColor = GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
             PFrmJogStatus.BtnJogStopXY.Enabled = False
-            PFrmJogStatus.BtnJogStopXY.BackColor = GetUpButtonBackColor(6)
+            PFrmJogStatus.BtnJogStopXY.BackColor = GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
 
             '-- ジョグ機械位置置き換え設定ボタン
             PFrmJogStatus.BtnJogAbsPositionSetX.Enabled = False
-            PFrmJogStatus.BtnJogAbsPositionSetX.BackColor = GetUpButtonBackColor(6)
+            PFrmJogStatus.BtnJogAbsPositionSetX.BackColor = GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
             PFrmJogStatus.BtnJogAbsPositionSetY.Enabled = False
-            PFrmJogStatus.BtnJogAbsPositionSetY.BackColor = GetUpButtonBackColor(6)
+            PFrmJogStatus.BtnJogAbsPositionSetY.BackColor = GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
             PFrmJogStatus.BtnJogAbsPositionSetXY.Enabled = False
-            PFrmJogStatus.BtnJogAbsPositionSetXY.BackColor = GetUpButtonBackColor(6)
+            PFrmJogStatus.BtnJogAbsPositionSetXY.BackColor = GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
 
             '-- ジョグ分割倍率選択
             PFrmJogStatus.ChkJogSplutPulseX.Enabled = False
-            PFrmJogStatus.ChkJogSplutPulseX.BackColor = GetUpButtonBackColor(6)
+            PFrmJogStatus.ChkJogSplutPulseX.BackColor = GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
             PFrmJogStatus.ChkJogSplutPulseY.Enabled = False
-            PFrmJogStatus.ChkJogSplutPulseY.BackColor = GetUpButtonBackColor(6)
+            PFrmJogStatus.ChkJogSplutPulseY.BackColor = GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
             PFrmJogStatus.CmbSplitPulse.Enabled = False
-            PFrmJogStatus.CmbSplitPulse.BackColor = GetUpButtonBackColor(6)
+            PFrmJogStatus.CmbSplitPulse.BackColor = GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
             PFrmJogStatus.CmbSplitPulseY.Enabled = False
-            PFrmJogStatus.CmbSplitPulseY.BackColor = GetUpButtonBackColor(6)
+            PFrmJogStatus.CmbSplitPulseY.BackColor = GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
 
             '-- ジョグ免熱Onの設定
             PFrmJogStatus.ChkJogMotorFreeX.Enabled = False
-            PFrmJogStatus.ChkJogMotorFreeX.BackColor = GetUpButtonBackColor(6)
+            PFrmJogStatus.ChkJogMotorFreeX.BackColor = GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
             PFrmJogStatus.ChkJogMotorFreeY.Enabled = False
-            PFrmJogStatus.ChkJogMotorFreeY.BackColor = GetUpButtonBackColor(6)
+            PFrmJogStatus.ChkJogMotorFreeY.BackColor = GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
         End SyncLock
     End Sub
     '-----------------------------------------------------------------------------------

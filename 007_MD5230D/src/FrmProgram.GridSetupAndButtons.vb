@@ -381,31 +381,31 @@ Partial Public Class FrmProgram
     Private Sub SetButtonBackColor()
 
         With Me
-            .BtnEditCut.ColorMode = 6
-            .BtnEditCut.BackColor = .GetUpButtonBackColor(6)
-            .BtnEditCopy.ColorMode = 6
-            .BtnEditCopy.BackColor = .GetUpButtonBackColor(6)
-            .BtnEditPaste.ColorMode = 6
-            .BtnEditPaste.BackColor = .GetUpButtonBackColor(6)
+            .BtnEditCut.ColorMode = SharedEnum.BtnColorPattern.Gray
+            .BtnEditCut.BackColor = .GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
+            .BtnEditCopy.ColorMode = SharedEnum.BtnColorPattern.Gray
+            .BtnEditCopy.BackColor = .GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
+            .BtnEditPaste.ColorMode = SharedEnum.BtnColorPattern.Gray
+            .BtnEditPaste.BackColor = .GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
 
-            .BtnEditUndo.ColorMode = 6
-            .BtnEditUndo.BackColor = .GetUpButtonBackColor(6)
-            .BtnEditDelete.ColorMode = 6
-            .BtnEditDelete.BackColor = .GetUpButtonBackColor(6)
-            .BtnEditInsert.ColorMode = 6
-            .BtnEditInsert.BackColor = .GetUpButtonBackColor(6)
+            .BtnEditUndo.ColorMode = SharedEnum.BtnColorPattern.Gray
+            .BtnEditUndo.BackColor = .GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
+            .BtnEditDelete.ColorMode = SharedEnum.BtnColorPattern.Gray
+            .BtnEditDelete.BackColor = .GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
+            .BtnEditInsert.ColorMode = SharedEnum.BtnColorPattern.Gray
+            .BtnEditInsert.BackColor = .GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
 
-            .BtnListCheck.ColorMode = 6
-            .BtnListCheck.BackColor = .GetUpButtonBackColor(6)
-            .BtnListDownload.ColorMode = 6
-            .BtnListDownload.BackColor = .GetUpButtonBackColor(6)
-            .BtnListUpload.ColorMode = 6
-            .BtnListUpload.BackColor = .GetUpButtonBackColor(6)
+            .BtnListCheck.ColorMode = SharedEnum.BtnColorPattern.Gray
+            .BtnListCheck.BackColor = .GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
+            .BtnListDownload.ColorMode = SharedEnum.BtnColorPattern.Gray
+            .BtnListDownload.BackColor = .GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
+            .BtnListUpload.ColorMode = SharedEnum.BtnColorPattern.Gray
+            .BtnListUpload.BackColor = .GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
 
-            .BtnFileOpen.ColorMode = 6
-            .BtnFileOpen.BackColor = .GetUpButtonBackColor(6)
-            .BtnFileSave.ColorMode = 6
-            .BtnFileSave.BackColor = .GetUpButtonBackColor(6)
+            .BtnFileOpen.ColorMode = SharedEnum.BtnColorPattern.Gray
+            .BtnFileOpen.BackColor = .GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
+            .BtnFileSave.ColorMode = SharedEnum.BtnColorPattern.Gray
+            .BtnFileSave.BackColor = .GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
 
         End With
 
@@ -422,30 +422,30 @@ Partial Public Class FrmProgram
 
         With Me
             If Mode = 2 Then
-                .BtnRunRun.ColorMode = 6
-                .BtnRunRun.BackColor = .GetUpButtonBackColor(6)
-                .BtnRunStep.ColorMode = 6
-                .BtnRunStep.BackColor = .GetUpButtonBackColor(6)
-                .BtnRunPause.ColorMode = 6
-                .BtnRunPause.BackColor = .GetUpButtonBackColor(6)
-                .BtnRunStop.ColorMode = 6
-                .BtnRunStop.BackColor = .GetUpButtonBackColor(6)
+                .BtnRunRun.ColorMode = SharedEnum.BtnColorPattern.Gray
+                .BtnRunRun.BackColor = .GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
+                .BtnRunStep.ColorMode = SharedEnum.BtnColorPattern.Gray
+                .BtnRunStep.BackColor = .GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
+                .BtnRunPause.ColorMode = SharedEnum.BtnColorPattern.Gray
+                .BtnRunPause.BackColor = .GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
+                .BtnRunStop.ColorMode = SharedEnum.BtnColorPattern.Gray
+                .BtnRunStop.BackColor = .GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
 
-                .BtnFileClose.ColorMode = 6
-                .BtnFileClose.BackColor = .GetUpButtonBackColor(6)
+                .BtnFileClose.ColorMode = SharedEnum.BtnColorPattern.Gray
+                .BtnFileClose.BackColor = .GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
                 Call SetButtonBackColorAbsPositionSet(Mode)
             ElseIf Mode = 1 Then
-                .BtnRunRun.ColorMode = 3
-                .BtnRunRun.BackColor = .GetUpButtonBackColor(3)
-                .BtnRunStep.ColorMode = 2
-                .BtnRunStep.BackColor = .GetUpButtonBackColor(2)
-                .BtnRunPause.ColorMode = 4
-                .BtnRunPause.BackColor = .GetUpButtonBackColor(4)
-                .BtnRunStop.ColorMode = 1
-                .BtnRunStop.BackColor = .GetUpButtonBackColor(1)
+                .BtnRunRun.ColorMode = SharedEnum.BtnColorPattern.Green
+                .BtnRunRun.BackColor = .GetUpButtonBackColor(SharedEnum.BtnColorPattern.Green)
+                .BtnRunStep.ColorMode = SharedEnum.BtnColorPattern.Blue
+                .BtnRunStep.BackColor = .GetUpButtonBackColor(SharedEnum.BtnColorPattern.Blue)
+                .BtnRunPause.ColorMode = SharedEnum.BtnColorPattern.Orange
+                .BtnRunPause.BackColor = .GetUpButtonBackColor(SharedEnum.BtnColorPattern.Orange)
+                .BtnRunStop.ColorMode = SharedEnum.BtnColorPattern.Red
+                .BtnRunStop.BackColor = .GetUpButtonBackColor(SharedEnum.BtnColorPattern.Red)
 
-                .BtnFileClose.ColorMode = 6
-                .BtnFileClose.BackColor = .GetUpButtonBackColor(6)
+                .BtnFileClose.ColorMode = SharedEnum.BtnColorPattern.Gray
+                .BtnFileClose.BackColor = .GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
 
                 Call SetButtonBackColorAbsPositionSet(Mode)
             End If
@@ -463,27 +463,27 @@ Partial Public Class FrmProgram
         With Me
             If Mode = 2 Then
 
-                PFrmJogStatus.BtnJogAbsPositionSetX.ColorMode = 2
-                PFrmJogStatus.BtnJogAbsPositionSetX.BackColor = .GetUpButtonBackColor(2)
+                PFrmJogStatus.BtnJogAbsPositionSetX.ColorMode = SharedEnum.BtnColorPattern.Blue
+                PFrmJogStatus.BtnJogAbsPositionSetX.BackColor = .GetUpButtonBackColor(SharedEnum.BtnColorPattern.Blue)
 
                 If gExecMode = SharedEnum.ExecMode.TwoAxes Then
-                    PFrmJogStatus.BtnJogAbsPositionSetXY.ColorMode = 2
-                    PFrmJogStatus.BtnJogAbsPositionSetXY.BackColor = .GetUpButtonBackColor(2)
+                    PFrmJogStatus.BtnJogAbsPositionSetXY.ColorMode = SharedEnum.BtnColorPattern.Blue
+                    PFrmJogStatus.BtnJogAbsPositionSetXY.BackColor = .GetUpButtonBackColor(SharedEnum.BtnColorPattern.Blue)
 
-                    PFrmJogStatus.BtnJogAbsPositionSetY.ColorMode = 2
-                    PFrmJogStatus.BtnJogAbsPositionSetY.BackColor = .GetUpButtonBackColor(2)
+                    PFrmJogStatus.BtnJogAbsPositionSetY.ColorMode = SharedEnum.BtnColorPattern.Blue
+                    PFrmJogStatus.BtnJogAbsPositionSetY.BackColor = .GetUpButtonBackColor(SharedEnum.BtnColorPattern.Blue)
                 End If
 
             ElseIf Mode = 1 Then
-                PFrmJogStatus.BtnJogAbsPositionSetX.ColorMode = 6
-                PFrmJogStatus.BtnJogAbsPositionSetX.BackColor = .GetUpButtonBackColor(6)
+                PFrmJogStatus.BtnJogAbsPositionSetX.ColorMode = SharedEnum.BtnColorPattern.Gray
+                PFrmJogStatus.BtnJogAbsPositionSetX.BackColor = .GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
                 If gExecMode = SharedEnum.ExecMode.TwoAxes Then
 
-                    PFrmJogStatus.BtnJogAbsPositionSetXY.ColorMode = 6
-                    PFrmJogStatus.BtnJogAbsPositionSetXY.BackColor = .GetUpButtonBackColor(6)
+                    PFrmJogStatus.BtnJogAbsPositionSetXY.ColorMode = SharedEnum.BtnColorPattern.Gray
+                    PFrmJogStatus.BtnJogAbsPositionSetXY.BackColor = .GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
 
-                    PFrmJogStatus.BtnJogAbsPositionSetY.ColorMode = 6
-                    PFrmJogStatus.BtnJogAbsPositionSetY.BackColor = .GetUpButtonBackColor(6)
+                    PFrmJogStatus.BtnJogAbsPositionSetY.ColorMode = SharedEnum.BtnColorPattern.Gray
+                    PFrmJogStatus.BtnJogAbsPositionSetY.BackColor = .GetUpButtonBackColor(SharedEnum.BtnColorPattern.Gray)
                 End If
             End If
         End With
