@@ -725,7 +725,7 @@ Public Class FrmJogStatus
     ''' コンフィグレーション画面をロードして設定値を読み込ませる
     ''' </summary>
     Public Sub DispSetConfigurationData(ByVal UnitId As String)
-        mFrmMDIMain.ShowFrmConfiguration(0)
+        mFrmMDIMain.ShowFrmConfiguration(SharedEnum.ConfigTab.Mode)
         mFrmConfiguration.UnitId = UnitId
     End Sub
 
@@ -790,7 +790,7 @@ Public Class FrmJogStatus
     End Sub
 
     Private Sub BtnSpeedSelectEdit_Click(sender As Object, e As EventArgs) Handles BtnSpeedSelectEdit.Click
-        mFrmMDIMain.ShowFrmConfiguration(1)
+        mFrmMDIMain.ShowFrmConfiguration(SharedEnum.ConfigTab.Speed)
     End Sub
 
     Private Sub ShowSpeed5Edit()

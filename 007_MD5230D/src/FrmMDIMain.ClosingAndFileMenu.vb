@@ -152,7 +152,7 @@ Partial Public Class FrmMDIMain
                 ' confirmation also aborts the open.
                 If Me.mFrmProgram.OperationMode = SharedEnum.ProgramMode.Edit Then Exit Sub
                 If Me.mFrmProgram.Drive_ConfirmProgramSave() Then
-                    ShowMinimizedFrmConfiguration(0)
+                    ShowMinimizedFrmConfiguration(FrmConfigTab.Mode)
                     System.Windows.Forms.Application.DoEvents()             'パラメータ			の読込が完了する前に他の処理をしないように一旦処理をする
                     System.Threading.Thread.Sleep(100)
                     System.Windows.Forms.Application.DoEvents()             'パラメータ			の読込が完了する前に他の処理をしないように一旦処理をする
@@ -188,7 +188,7 @@ Partial Public Class FrmMDIMain
                 ' example, Left 100 and width 800 give Left 900.
                 Me.mFrmProgram.Left = Me.Left + Me.Size.Width
                 Me.mFrmProgram.Show()
-                ShowMinimizedFrmConfiguration(0)
+                ShowMinimizedFrmConfiguration(FrmConfigTab.Mode)
                 System.Windows.Forms.Application.DoEvents()             'パラメータ			の読込が完了する前に他の処理をしないように一旦処理をする
                 System.Threading.Thread.Sleep(100)
                 System.Windows.Forms.Application.DoEvents()             'パラメータ			の読込が完了する前に他の処理をしないように一旦処理をする

@@ -40,7 +40,7 @@ Partial Public Class FrmMDIMain
             If FrmJogStatus.mFrmConfiguration.Visible = False Then
                 '非表示の場合のみ処理
                 '一旦、表示︙最小化
-                Me.ShowFrmConfiguration(0)
+                Me.ShowFrmConfiguration(FrmConfigTab.Mode)
                 FrmJogStatus.mFrmConfiguration.WindowState = FormWindowState.Minimized
             End If
 
@@ -595,7 +595,7 @@ Partial Public Class FrmMDIMain
 
             ' Page index 0; the handlers below pass 1 to 5 for speed, parameter, home search,
             ' split pulse and unit name. The download also opens page 0.
-            Me.ShowFrmConfiguration(0)
+            Me.ShowFrmConfiguration(FrmConfigTab.Mode)
         Catch e1 As Exception
             Console.WriteLine(e1.Message & " " & Me.GetType().Name & "::" & System.Reflection.MethodBase.GetCurrentMethod.Name)
 
@@ -611,7 +611,7 @@ Partial Public Class FrmMDIMain
     Private Sub TsmiSpeed_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TsmiSpeed.Click
         Try
 
-            Me.ShowFrmConfiguration(1)
+            Me.ShowFrmConfiguration(FrmConfigTab.Speed)
         Catch e1 As Exception
             Console.WriteLine(e1.Message & " " & Me.GetType().Name & "::" & System.Reflection.MethodBase.GetCurrentMethod.Name)
 
@@ -621,7 +621,7 @@ Partial Public Class FrmMDIMain
     End Sub
     Private Sub TsmiParameter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TsmiParameter.Click
         Try
-            Me.ShowFrmConfiguration(2)
+            Me.ShowFrmConfiguration(FrmConfigTab.Parameter)
         Catch e1 As Exception
             Console.WriteLine(e1.Message & " " & Me.GetType().Name & "::" & System.Reflection.MethodBase.GetCurrentMethod.Name)
 
@@ -631,7 +631,7 @@ Partial Public Class FrmMDIMain
     End Sub
     Private Sub TsmiHomeSearchMode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TsmiHomeSearchMode.Click
         Try
-            Me.ShowFrmConfiguration(3)
+            Me.ShowFrmConfiguration(FrmConfigTab.HomeSearChMode)
         Catch e1 As Exception
             Console.WriteLine(e1.Message & " " & Me.GetType().Name & "::" & System.Reflection.MethodBase.GetCurrentMethod.Name)
 
@@ -642,7 +642,7 @@ Partial Public Class FrmMDIMain
 
     Private Sub TsmiSplitPulse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TsmiSplitPulse.Click
         Try
-            Me.ShowFrmConfiguration(4)
+            Me.ShowFrmConfiguration(FrmConfigTab.SplitPulse)
         Catch e1 As Exception
             Console.WriteLine(e1.Message & " " & Me.GetType().Name & "::" & System.Reflection.MethodBase.GetCurrentMethod.Name)
 
@@ -654,7 +654,7 @@ Partial Public Class FrmMDIMain
     Private Sub TsmiUnitName_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TsmiUnitName.Click
         Try
             'UNIT NAME
-            Me.ShowFrmConfiguration(5)
+            Me.ShowFrmConfiguration(FrmConfigTab.UnitName)
         Catch e1 As Exception
             Console.WriteLine(e1.Message & " " & Me.GetType().Name & "::" & System.Reflection.MethodBase.GetCurrentMethod.Name)
 

@@ -307,7 +307,7 @@ Partial Public Class FrmMDIMain
 
         Try
             If FrmJogStatus.mFrmConfiguration.Visible = False Then
-                Call ShowFrmConfiguration(0)
+                Call ShowFrmConfiguration(FrmConfigTab.Mode)
                 ' The configuration form is kept loaded but minimized, so its fields can be read
                 ' without showing it.
                 FrmJogStatus.mFrmConfiguration.WindowState = FormWindowState.Minimized 'PULSE SCALE Form非表示
