@@ -26,43 +26,43 @@ Partial Public Class FrmIoSignalStatus
                     ' A shorter string makes Substring throw ArgumentOutOfRangeException, and a
                     ' non-digit character makes Integer.Parse throw FormatException. Either one
                     ' ends the whole pass in the Catch below.
-                    Call ShowSignalStatusImage(.LblZpXRed, .LblZpXGray, Integer.Parse(gInSignalStatusX.Substring(15, 1)))
+                    Call ShowSignalStatusImage(.LblZpXRed, .LblZpXGray, Integer.Parse(gInSignalStatusX.Substring(SharedEnum.InSignalPos.Zp, 1)))
                 End If
                 If mMainTimer Is Nothing Then Exit Sub
                 If String.IsNullOrEmpty(gInSignalStatusX) = False AndAlso gInSignalStatusX <> "" Then
-                    Call ShowSignalStatusImage(.LblHomeXRed, .LblHomeXGray, Integer.Parse(gInSignalStatusX.Substring(14, 1)))
+                    Call ShowSignalStatusImage(.LblHomeXRed, .LblHomeXGray, Integer.Parse(gInSignalStatusX.Substring(SharedEnum.InSignalPos.Home, 1)))
                 End If
                 If mMainTimer Is Nothing Then Exit Sub
                 If String.IsNullOrEmpty(gInSignalStatusX) = False AndAlso gInSignalStatusX <> "" Then
-                    Call ShowSignalStatusImage(.LblIn0XRed, .LblIn0XGray, Integer.Parse(gInSignalStatusX.Substring(10, 1)))
+                    Call ShowSignalStatusImage(.LblIn0XRed, .LblIn0XGray, Integer.Parse(gInSignalStatusX.Substring(SharedEnum.InSignalPos.In0, 1)))
                 End If
                 If mMainTimer Is Nothing Then Exit Sub
                 If String.IsNullOrEmpty(gInSignalStatusX) = False AndAlso gInSignalStatusX <> "" Then
-                    Call ShowSignalStatusImage(.LblIn1XRed, .LblIn1XGray, Integer.Parse(gInSignalStatusX.Substring(9, 1)))
+                    Call ShowSignalStatusImage(.LblIn1XRed, .LblIn1XGray, Integer.Parse(gInSignalStatusX.Substring(SharedEnum.InSignalPos.In1, 1)))
                 End If
                 If mMainTimer Is Nothing Then Exit Sub
                 If String.IsNullOrEmpty(gInSignalStatusX) = False AndAlso gInSignalStatusX <> "" Then
-                    Call ShowSignalStatusImage(.LblEcaXRed, .LblEcaXGray, Integer.Parse(gInSignalStatusX.Substring(12, 1)))
+                    Call ShowSignalStatusImage(.LblEcaXRed, .LblEcaXGray, Integer.Parse(gInSignalStatusX.Substring(SharedEnum.InSignalPos.Eca, 1)))
                 End If
                 If mMainTimer Is Nothing Then Exit Sub
                 If String.IsNullOrEmpty(gInSignalStatusX) = False AndAlso gInSignalStatusX <> "" Then
-                    Call ShowSignalStatusImage(.LblEcbXRed, .LblEcbXGray, Integer.Parse(gInSignalStatusX.Substring(11, 1)))
+                    Call ShowSignalStatusImage(.LblEcbXRed, .LblEcbXGray, Integer.Parse(gInSignalStatusX.Substring(SharedEnum.InSignalPos.Ecb, 1)))
                 End If
                 If mMainTimer Is Nothing Then Exit Sub
                 If String.IsNullOrEmpty(gInSignalStatusX) = False AndAlso gInSignalStatusX <> "" Then
-                    Call ShowSignalStatusImage(.LblEczXRed, .LblEczXGray, Integer.Parse(gInSignalStatusX.Substring(13, 1)))
+                    Call ShowSignalStatusImage(.LblEczXRed, .LblEczXGray, Integer.Parse(gInSignalStatusX.Substring(SharedEnum.InSignalPos.Ecz, 1)))
                 End If
                 If mMainTimer Is Nothing Then Exit Sub
                 If String.IsNullOrEmpty(gInSignalStatusX) = False AndAlso gInSignalStatusX <> "" Then
-                    Call ShowSignalStatusImage(.LblLmtpXRed, .LblLmtpXGray, Integer.Parse(gInSignalStatusX.Substring(8, 1)))
+                    Call ShowSignalStatusImage(.LblLmtpXRed, .LblLmtpXGray, Integer.Parse(gInSignalStatusX.Substring(SharedEnum.InSignalPos.Lmtp, 1)))
                 End If
                 If mMainTimer Is Nothing Then Exit Sub
                 If String.IsNullOrEmpty(gInSignalStatusX) = False AndAlso gInSignalStatusX <> "" Then
-                    Call ShowSignalStatusImage(.LblLmtmXRed, .LblLmtmXGray, Integer.Parse(gInSignalStatusX.Substring(7, 1)))
+                    Call ShowSignalStatusImage(.LblLmtmXRed, .LblLmtmXGray, Integer.Parse(gInSignalStatusX.Substring(SharedEnum.InSignalPos.Lmtm, 1)))
                 End If
                 If mMainTimer Is Nothing Then Exit Sub
                 If String.IsNullOrEmpty(gInSignalStatusX) = False AndAlso gInSignalStatusX <> "" Then
-                    Call ShowSignalStatusImage(.LblEmgXRed, .LblEmgXGray, Integer.Parse(gInSignalStatusX.Substring(6, 1)))
+                    Call ShowSignalStatusImage(.LblEmgXRed, .LblEmgXGray, Integer.Parse(gInSignalStatusX.Substring(SharedEnum.InSignalPos.Emg, 1)))
                 End If
                 If mMainTimer Is Nothing Then Exit Sub
                 If String.IsNullOrEmpty(gInSignalStatusX) = False AndAlso gInSignalStatusX <> "" Then
@@ -70,47 +70,47 @@ Partial Public Class FrmIoSignalStatus
                     ' at least 16 digits. Position 15 is Home, 14 Start, 13 Stop, 12 down to 7 are
                     ' PgSel0 to PgSel5, 6 is Mode0 and 5 is Mode1. These labels are shared with
                     ' ShowSignalStatusAllY, so whichever refresh runs last decides what they show.
-                    Call ShowSignalStatusImage(.LblHomeControlRed, .LblHomeControlGray, Integer.Parse(gInSignalStatusControl.Substring(15, 1)))
+                    Call ShowSignalStatusImage(.LblHomeControlRed, .LblHomeControlGray, Integer.Parse(gInSignalStatusControl.Substring(SharedEnum.CtrlSignalPos.Home, 1)))
                 End If
                 If mMainTimer Is Nothing Then Exit Sub
                 If String.IsNullOrEmpty(gInSignalStatusX) = False AndAlso gInSignalStatusX <> "" Then
-                    Call ShowSignalStatusImage(.LblStartControlRed, .LblStartControlGray, Integer.Parse(gInSignalStatusControl.Substring(14, 1)))
+                    Call ShowSignalStatusImage(.LblStartControlRed, .LblStartControlGray, Integer.Parse(gInSignalStatusControl.Substring(SharedEnum.CtrlSignalPos.Start, 1)))
                 End If
                 If mMainTimer Is Nothing Then Exit Sub
                 If String.IsNullOrEmpty(gInSignalStatusX) = False AndAlso gInSignalStatusX <> "" Then
-                    Call ShowSignalStatusImage(.LblStopControlRed, .LblStopControlGray, Integer.Parse(gInSignalStatusControl.Substring(13, 1)))
+                    Call ShowSignalStatusImage(.LblStopControlRed, .LblStopControlGray, Integer.Parse(gInSignalStatusControl.Substring(SharedEnum.CtrlSignalPos.Stop, 1)))
                 End If
                 If mMainTimer Is Nothing Then Exit Sub
                 If String.IsNullOrEmpty(gInSignalStatusX) = False AndAlso gInSignalStatusX <> "" Then
-                    Call ShowSignalStatusImage(.LblPgSel0ControlRed, .LblPgSel0ControlGray, Integer.Parse(gInSignalStatusControl.Substring(12, 1)))
+                    Call ShowSignalStatusImage(.LblPgSel0ControlRed, .LblPgSel0ControlGray, Integer.Parse(gInSignalStatusControl.Substring(SharedEnum.CtrlSignalPos.Pgsel0, 1)))
                 End If
                 If mMainTimer Is Nothing Then Exit Sub
                 If String.IsNullOrEmpty(gInSignalStatusX) = False AndAlso gInSignalStatusX <> "" Then
-                    Call ShowSignalStatusImage(.LblPgSel1ControlRed, .LblPgSel1ControlGray, Integer.Parse(gInSignalStatusControl.Substring(11, 1)))
+                    Call ShowSignalStatusImage(.LblPgSel1ControlRed, .LblPgSel1ControlGray, Integer.Parse(gInSignalStatusControl.Substring(SharedEnum.CtrlSignalPos.Pgsel1, 1)))
                 End If
                 If mMainTimer Is Nothing Then Exit Sub
                 If String.IsNullOrEmpty(gInSignalStatusX) = False AndAlso gInSignalStatusX <> "" Then
-                    Call ShowSignalStatusImage(.LblPgSel2ControlRed, .LblPgSel2ControlGray, Integer.Parse(gInSignalStatusControl.Substring(10, 1)))
+                    Call ShowSignalStatusImage(.LblPgSel2ControlRed, .LblPgSel2ControlGray, Integer.Parse(gInSignalStatusControl.Substring(SharedEnum.CtrlSignalPos.Pgsel2, 1)))
                 End If
                 If mMainTimer Is Nothing Then Exit Sub
                 If String.IsNullOrEmpty(gInSignalStatusX) = False AndAlso gInSignalStatusX <> "" Then
-                    Call ShowSignalStatusImage(.LblPgSel3ControlRed, .LblPgSel3ControlGray, Integer.Parse(gInSignalStatusControl.Substring(9, 1)))
+                    Call ShowSignalStatusImage(.LblPgSel3ControlRed, .LblPgSel3ControlGray, Integer.Parse(gInSignalStatusControl.Substring(SharedEnum.CtrlSignalPos.Pgsel3, 1)))
                 End If
                 If mMainTimer Is Nothing Then Exit Sub
                 If String.IsNullOrEmpty(gInSignalStatusX) = False AndAlso gInSignalStatusX <> "" Then
-                    Call ShowSignalStatusImage(.LblPgSel4ControlRed, .LblPgSel4ControlGray, Integer.Parse(gInSignalStatusControl.Substring(8, 1)))
+                    Call ShowSignalStatusImage(.LblPgSel4ControlRed, .LblPgSel4ControlGray, Integer.Parse(gInSignalStatusControl.Substring(SharedEnum.CtrlSignalPos.Pgsel4, 1)))
                 End If
                 If mMainTimer Is Nothing Then Exit Sub
                 If String.IsNullOrEmpty(gInSignalStatusX) = False AndAlso gInSignalStatusX <> "" Then
-                    Call ShowSignalStatusImage(.LblPgSel5ControlRed, .LblPgSel5ControlGray, Integer.Parse(gInSignalStatusControl.Substring(7, 1)))
+                    Call ShowSignalStatusImage(.LblPgSel5ControlRed, .LblPgSel5ControlGray, Integer.Parse(gInSignalStatusControl.Substring(SharedEnum.CtrlSignalPos.Pgsel5, 1)))
                 End If
                 If mMainTimer Is Nothing Then Exit Sub
                 If String.IsNullOrEmpty(gInSignalStatusX) = False AndAlso gInSignalStatusX <> "" Then
-                    Call ShowSignalStatusImage(.LblMode0ControlRed, .LblMode0ControlGray, Integer.Parse(gInSignalStatusControl.Substring(6, 1)))
+                    Call ShowSignalStatusImage(.LblMode0ControlRed, .LblMode0ControlGray, Integer.Parse(gInSignalStatusControl.Substring(SharedEnum.CtrlSignalPos.Mode0, 1)))
                 End If
                 If mMainTimer Is Nothing Then Exit Sub
                 If String.IsNullOrEmpty(gInSignalStatusX) = False AndAlso gInSignalStatusX <> "" Then
-                    Call ShowSignalStatusImage(.LblMode1ControlRed, .LblMode1ControlGray, Integer.Parse(gInSignalStatusControl.Substring(5, 1)))
+                    Call ShowSignalStatusImage(.LblMode1ControlRed, .LblMode1ControlGray, Integer.Parse(gInSignalStatusControl.Substring(SharedEnum.CtrlSignalPos.Mode1, 1)))
                 End If
 
                 If mMainTimer Is Nothing Then Exit Sub
@@ -119,25 +119,25 @@ Partial Public Class FrmIoSignalStatus
                 ' uses 2, 3, 5, 7 and 10, so the array needs at least 11 elements. Each value is
                 ' shown and then kept in the matching Signal property, so the property always
                 ' holds what the lamp was last given.
-                Call ShowSignalStatusImage(.LblOut0XRed, .LblOut0XGray, gOutSignalStatus(0))
-                .SignalOut0X = gOutSignalStatus(0)
+                Call ShowSignalStatusImage(.LblOut0XRed, .LblOut0XGray, gOutSignalStatus(SharedEnum.OutSignalIndex.XOut0))
+                .SignalOut0X = gOutSignalStatus(SharedEnum.OutSignalIndex.XOut0)
                 If mMainTimer Is Nothing Then Exit Sub
-                Call ShowSignalStatusImage(.LblOut1XRed, .LblOut1XGray, gOutSignalStatus(1))
-                .SignalOut1X = gOutSignalStatus(1)
+                Call ShowSignalStatusImage(.LblOut1XRed, .LblOut1XGray, gOutSignalStatus(SharedEnum.OutSignalIndex.XOut1))
+                .SignalOut1X = gOutSignalStatus(SharedEnum.OutSignalIndex.XOut1)
                 If mMainTimer Is Nothing Then Exit Sub
-                Call ShowSignalStatusImage(.LblXDriveControlRed, .LblXDriveControlGray, gOutSignalStatus(4))
-                .SignalDriveX = gOutSignalStatus(4)
+                Call ShowSignalStatusImage(.LblXDriveControlRed, .LblXDriveControlGray, gOutSignalStatus(SharedEnum.OutSignalIndex.XDrive))
+                .SignalDriveX = gOutSignalStatus(SharedEnum.OutSignalIndex.XDrive)
                 If mMainTimer Is Nothing Then Exit Sub
-                Call ShowSignalStatusImage(.LblXErrorControlRed, .LblXErrorControlGray, gOutSignalStatus(6))
-                .SignalErrorX = gOutSignalStatus(6)
+                Call ShowSignalStatusImage(.LblXErrorControlRed, .LblXErrorControlGray, gOutSignalStatus(SharedEnum.OutSignalIndex.XError))
+                .SignalErrorX = gOutSignalStatus(SharedEnum.OutSignalIndex.XError)
                 If mMainTimer Is Nothing Then Exit Sub
                 ' Index 8 is the power lamp. It is set only in the X refresh, so while only the Y
                 ' timer runs, SignalPower and its lamp are not updated.
-                Call ShowSignalStatusImage(.LblPowerLedRed, .LblPowerLedGray, gOutSignalStatus(8))
-                .SignalPower = gOutSignalStatus(8)
+                Call ShowSignalStatusImage(.LblPowerLedRed, .LblPowerLedGray, gOutSignalStatus(SharedEnum.OutSignalIndex.XPower))
+                .SignalPower = gOutSignalStatus(SharedEnum.OutSignalIndex.XPower)
                 If mMainTimer Is Nothing Then Exit Sub
-                Call ShowSignalStatusImage(.LblXDriveErrorLedRed, .LblXDriveErrorLedGray, gOutSignalStatus(9))
-                .SignalDriveErrorX = gOutSignalStatus(9)
+                Call ShowSignalStatusImage(.LblXDriveErrorLedRed, .LblXDriveErrorLedGray, gOutSignalStatus(SharedEnum.OutSignalIndex.XDriveError))
+                .SignalDriveErrorX = gOutSignalStatus(SharedEnum.OutSignalIndex.XDriveError)
 
             End With
         Catch ex As Exception
@@ -165,117 +165,117 @@ Partial Public Class FrmIoSignalStatus
                 ' gInSignalStatusY uses the same character layout as the X string. It needs at
                 ' least 16 digits, with position 15 Zp down to position 6 Emg.
                 If String.IsNullOrEmpty(gInSignalStatusY) = False AndAlso gInSignalStatusY <> "" Then
-                    Call ShowSignalStatusImage(.LblZpYRed, .LblZpYGray, Integer.Parse(gInSignalStatusY.Substring(15, 1)))
+                    Call ShowSignalStatusImage(.LblZpYRed, .LblZpYGray, Integer.Parse(gInSignalStatusY.Substring(SharedEnum.InSignalPos.Zp, 1)))
                 End If
                 If mMainTimerY Is Nothing Then Exit Sub
                 If String.IsNullOrEmpty(gInSignalStatusY) = False AndAlso gInSignalStatusY <> "" Then
-                    Call ShowSignalStatusImage(.LblHomeYRed, .LblHomeYGray, Integer.Parse(gInSignalStatusY.Substring(14, 1)))
+                    Call ShowSignalStatusImage(.LblHomeYRed, .LblHomeYGray, Integer.Parse(gInSignalStatusY.Substring(SharedEnum.InSignalPos.Home, 1)))
                 End If
                 If mMainTimerY Is Nothing Then Exit Sub
                 If String.IsNullOrEmpty(gInSignalStatusY) = False AndAlso gInSignalStatusY <> "" Then
-                    Call ShowSignalStatusImage(.LblIn0YRed, .LblIn0YGray, Integer.Parse(gInSignalStatusY.Substring(10, 1)))
+                    Call ShowSignalStatusImage(.LblIn0YRed, .LblIn0YGray, Integer.Parse(gInSignalStatusY.Substring(SharedEnum.InSignalPos.In0, 1)))
                 End If
                 If mMainTimerY Is Nothing Then Exit Sub
                 If String.IsNullOrEmpty(gInSignalStatusY) = False AndAlso gInSignalStatusY <> "" Then
-                    Call ShowSignalStatusImage(.LblIn1YRed, .LblIn1YGray, Integer.Parse(gInSignalStatusY.Substring(9, 1)))
+                    Call ShowSignalStatusImage(.LblIn1YRed, .LblIn1YGray, Integer.Parse(gInSignalStatusY.Substring(SharedEnum.InSignalPos.In1, 1)))
                 End If
                 If mMainTimerY Is Nothing Then Exit Sub
                 If String.IsNullOrEmpty(gInSignalStatusY) = False AndAlso gInSignalStatusY <> "" Then
-                    Call ShowSignalStatusImage(.LblEcaYRed, .LblEcaYGray, Integer.Parse(gInSignalStatusY.Substring(12, 1)))
+                    Call ShowSignalStatusImage(.LblEcaYRed, .LblEcaYGray, Integer.Parse(gInSignalStatusY.Substring(SharedEnum.InSignalPos.Eca, 1)))
                 End If
                 If mMainTimerY Is Nothing Then Exit Sub
                 If String.IsNullOrEmpty(gInSignalStatusY) = False AndAlso gInSignalStatusY <> "" Then
-                    Call ShowSignalStatusImage(.LblEcbYRed, .LblEcbYGray, Integer.Parse(gInSignalStatusY.Substring(11, 1)))
+                    Call ShowSignalStatusImage(.LblEcbYRed, .LblEcbYGray, Integer.Parse(gInSignalStatusY.Substring(SharedEnum.InSignalPos.Ecb, 1)))
                 End If
                 If mMainTimerY Is Nothing Then Exit Sub
                 If String.IsNullOrEmpty(gInSignalStatusY) = False AndAlso gInSignalStatusY <> "" Then
-                    Call ShowSignalStatusImage(.LblEczYRed, .LblEczYGray, Integer.Parse(gInSignalStatusY.Substring(13, 1)))
+                    Call ShowSignalStatusImage(.LblEczYRed, .LblEczYGray, Integer.Parse(gInSignalStatusY.Substring(SharedEnum.InSignalPos.Ecz, 1)))
                 End If
                 If mMainTimerY Is Nothing Then Exit Sub
                 If String.IsNullOrEmpty(gInSignalStatusY) = False AndAlso gInSignalStatusY <> "" Then
-                    Call ShowSignalStatusImage(.LblLmtpYRed, .LblLmtpYGray, Integer.Parse(gInSignalStatusY.Substring(8, 1)))
+                    Call ShowSignalStatusImage(.LblLmtpYRed, .LblLmtpYGray, Integer.Parse(gInSignalStatusY.Substring(SharedEnum.InSignalPos.Lmtp, 1)))
                 End If
                 If mMainTimerY Is Nothing Then Exit Sub
                 If String.IsNullOrEmpty(gInSignalStatusY) = False AndAlso gInSignalStatusY <> "" Then
-                    Call ShowSignalStatusImage(.LblLmtmYRed, .LblLmtmYGray, Integer.Parse(gInSignalStatusY.Substring(7, 1)))
+                    Call ShowSignalStatusImage(.LblLmtmYRed, .LblLmtmYGray, Integer.Parse(gInSignalStatusY.Substring(SharedEnum.InSignalPos.Lmtm, 1)))
                 End If
                 If mMainTimerY Is Nothing Then Exit Sub
                 If String.IsNullOrEmpty(gInSignalStatusY) = False AndAlso gInSignalStatusY <> "" Then
-                    Call ShowSignalStatusImage(.LblEmgYRed, .LblEmgYGray, Integer.Parse(gInSignalStatusY.Substring(6, 1)))
+                    Call ShowSignalStatusImage(.LblEmgYRed, .LblEmgYGray, Integer.Parse(gInSignalStatusY.Substring(SharedEnum.InSignalPos.Emg, 1)))
                 End If
                 If mMainTimerY Is Nothing Then Exit Sub
                 If String.IsNullOrEmpty(gInSignalStatusY) = False AndAlso gInSignalStatusY <> "" Then
                     ' These parallel-control lamps are the same labels the X refresh sets, read
                     ' from the same positions of gInSignalStatusControl.
-                    Call ShowSignalStatusImage(.LblHomeControlRed, .LblHomeControlGray, Integer.Parse(gInSignalStatusControl.Substring(15, 1)))
+                    Call ShowSignalStatusImage(.LblHomeControlRed, .LblHomeControlGray, Integer.Parse(gInSignalStatusControl.Substring(SharedEnum.CtrlSignalPos.Home, 1)))
                 End If
                 If mMainTimerY Is Nothing Then Exit Sub
                 If String.IsNullOrEmpty(gInSignalStatusY) = False AndAlso gInSignalStatusY <> "" Then
-                    Call ShowSignalStatusImage(.LblStartControlRed, .LblStartControlGray, Integer.Parse(gInSignalStatusControl.Substring(14, 1)))
+                    Call ShowSignalStatusImage(.LblStartControlRed, .LblStartControlGray, Integer.Parse(gInSignalStatusControl.Substring(SharedEnum.CtrlSignalPos.Start, 1)))
                 End If
                 If mMainTimerY Is Nothing Then Exit Sub
                 If String.IsNullOrEmpty(gInSignalStatusY) = False AndAlso gInSignalStatusY <> "" Then
-                    Call ShowSignalStatusImage(.LblStopControlRed, .LblStopControlGray, Integer.Parse(gInSignalStatusControl.Substring(13, 1)))
+                    Call ShowSignalStatusImage(.LblStopControlRed, .LblStopControlGray, Integer.Parse(gInSignalStatusControl.Substring(SharedEnum.CtrlSignalPos.Stop, 1)))
                 End If
                 If mMainTimerY Is Nothing Then Exit Sub
                 If String.IsNullOrEmpty(gInSignalStatusY) = False AndAlso gInSignalStatusY <> "" Then
-                    Call ShowSignalStatusImage(.LblPgSel0ControlRed, .LblPgSel0ControlGray, Integer.Parse(gInSignalStatusControl.Substring(12, 1)))
+                    Call ShowSignalStatusImage(.LblPgSel0ControlRed, .LblPgSel0ControlGray, Integer.Parse(gInSignalStatusControl.Substring(SharedEnum.CtrlSignalPos.Pgsel0, 1)))
                 End If
                 If mMainTimerY Is Nothing Then Exit Sub
                 If String.IsNullOrEmpty(gInSignalStatusY) = False AndAlso gInSignalStatusY <> "" Then
-                    Call ShowSignalStatusImage(.LblPgSel1ControlRed, .LblPgSel1ControlGray, Integer.Parse(gInSignalStatusControl.Substring(11, 1)))
+                    Call ShowSignalStatusImage(.LblPgSel1ControlRed, .LblPgSel1ControlGray, Integer.Parse(gInSignalStatusControl.Substring(SharedEnum.CtrlSignalPos.Pgsel1, 1)))
                 End If
                 If mMainTimerY Is Nothing Then Exit Sub
                 If String.IsNullOrEmpty(gInSignalStatusY) = False AndAlso gInSignalStatusY <> "" Then
-                    Call ShowSignalStatusImage(.LblPgSel2ControlRed, .LblPgSel2ControlGray, Integer.Parse(gInSignalStatusControl.Substring(10, 1)))
+                    Call ShowSignalStatusImage(.LblPgSel2ControlRed, .LblPgSel2ControlGray, Integer.Parse(gInSignalStatusControl.Substring(SharedEnum.CtrlSignalPos.Pgsel2, 1)))
                 End If
                 If mMainTimerY Is Nothing Then Exit Sub
                 If String.IsNullOrEmpty(gInSignalStatusY) = False AndAlso gInSignalStatusY <> "" Then
-                    Call ShowSignalStatusImage(.LblPgSel3ControlRed, .LblPgSel3ControlGray, Integer.Parse(gInSignalStatusControl.Substring(9, 1)))
+                    Call ShowSignalStatusImage(.LblPgSel3ControlRed, .LblPgSel3ControlGray, Integer.Parse(gInSignalStatusControl.Substring(SharedEnum.CtrlSignalPos.Pgsel3, 1)))
                 End If
                 If mMainTimerY Is Nothing Then Exit Sub
                 If String.IsNullOrEmpty(gInSignalStatusY) = False AndAlso gInSignalStatusY <> "" Then
-                    Call ShowSignalStatusImage(.LblPgSel4ControlRed, .LblPgSel4ControlGray, Integer.Parse(gInSignalStatusControl.Substring(8, 1)))
+                    Call ShowSignalStatusImage(.LblPgSel4ControlRed, .LblPgSel4ControlGray, Integer.Parse(gInSignalStatusControl.Substring(SharedEnum.CtrlSignalPos.Pgsel4, 1)))
                 End If
                 If mMainTimerY Is Nothing Then Exit Sub
                 If String.IsNullOrEmpty(gInSignalStatusY) = False AndAlso gInSignalStatusY <> "" Then
-                    Call ShowSignalStatusImage(.LblPgSel5ControlRed, .LblPgSel5ControlGray, Integer.Parse(gInSignalStatusControl.Substring(7, 1)))
+                    Call ShowSignalStatusImage(.LblPgSel5ControlRed, .LblPgSel5ControlGray, Integer.Parse(gInSignalStatusControl.Substring(SharedEnum.CtrlSignalPos.Pgsel5, 1)))
                 End If
                 If mMainTimerY Is Nothing Then Exit Sub
                 If String.IsNullOrEmpty(gInSignalStatusY) = False AndAlso gInSignalStatusY <> "" Then
-                    Call ShowSignalStatusImage(.LblMode0ControlRed, .LblMode0ControlGray, Integer.Parse(gInSignalStatusControl.Substring(6, 1)))
+                    Call ShowSignalStatusImage(.LblMode0ControlRed, .LblMode0ControlGray, Integer.Parse(gInSignalStatusControl.Substring(SharedEnum.CtrlSignalPos.Mode0, 1)))
                 End If
                 If mMainTimerY Is Nothing Then Exit Sub
                 If String.IsNullOrEmpty(gInSignalStatusY) = False AndAlso gInSignalStatusY <> "" Then
-                    Call ShowSignalStatusImage(.LblMode1ControlRed, .LblMode1ControlGray, Integer.Parse(gInSignalStatusControl.Substring(5, 1)))
+                    Call ShowSignalStatusImage(.LblMode1ControlRed, .LblMode1ControlGray, Integer.Parse(gInSignalStatusControl.Substring(SharedEnum.CtrlSignalPos.Mode1, 1)))
                 End If
                 If mMainTimerY Is Nothing Then Exit Sub
                 If String.IsNullOrEmpty(gInSignalStatusY) = False AndAlso gInSignalStatusY <> "" Then
                     ' Only the Y refresh reads positions 0 and 1 of the control string, for the X
                     ' and Y control lamps. The X refresh never updates these two lamps.
-                    Call ShowSignalStatusImage(.LblXControlRed, .LblXControlGray, Integer.Parse(gInSignalStatusControl.Substring(0, 1)))
+                    Call ShowSignalStatusImage(.LblXControlRed, .LblXControlGray, Integer.Parse(gInSignalStatusControl.Substring(SharedEnum.CtrlSignalPos.X, 1)))
                 End If
                 If mMainTimerY Is Nothing Then Exit Sub
                 If String.IsNullOrEmpty(gInSignalStatusY) = False AndAlso gInSignalStatusY <> "" Then
-                    Call ShowSignalStatusImage(.LblYControlRed, .LblYControlGray, Integer.Parse(gInSignalStatusControl.Substring(1, 1)))
+                    Call ShowSignalStatusImage(.LblYControlRed, .LblYControlGray, Integer.Parse(gInSignalStatusControl.Substring(SharedEnum.CtrlSignalPos.Y, 1)))
                 End If
                 If mMainTimerY Is Nothing Then Exit Sub
                 ' The Y outputs use indices 2, 3, 5, 7 and 10 of gOutSignalStatus. Each value is
                 ' shown and then kept in the matching Signal property, as on the X side.
-                Call ShowSignalStatusImage(.LblOut0YRed, .LblOut0YGray, gOutSignalStatus(2))
-                .SignalOut0Y = gOutSignalStatus(2)
+                Call ShowSignalStatusImage(.LblOut0YRed, .LblOut0YGray, gOutSignalStatus(SharedEnum.OutSignalIndex.YOut0))
+                .SignalOut0Y = gOutSignalStatus(SharedEnum.OutSignalIndex.YOut0)
                 If mMainTimerY Is Nothing Then Exit Sub
-                Call ShowSignalStatusImage(.LblOut1YRed, .LblOut1YGray, gOutSignalStatus(3))
-                .SignalOut1Y = gOutSignalStatus(3)
+                Call ShowSignalStatusImage(.LblOut1YRed, .LblOut1YGray, gOutSignalStatus(SharedEnum.OutSignalIndex.YOut1))
+                .SignalOut1Y = gOutSignalStatus(SharedEnum.OutSignalIndex.YOut1)
                 If mMainTimerY Is Nothing Then Exit Sub
-                Call ShowSignalStatusImage(.LblYDriveControlRed, .LblYDriveControlGray, gOutSignalStatus(5))
-                .SignalDriveY = gOutSignalStatus(5)
+                Call ShowSignalStatusImage(.LblYDriveControlRed, .LblYDriveControlGray, gOutSignalStatus(SharedEnum.OutSignalIndex.YDrive))
+                .SignalDriveY = gOutSignalStatus(SharedEnum.OutSignalIndex.YDrive)
                 If mMainTimerY Is Nothing Then Exit Sub
-                Call ShowSignalStatusImage(.LblYErrorControlRed, .LblYErrorControlGray, gOutSignalStatus(7))
-                .SignalErrorY = gOutSignalStatus(7)
+                Call ShowSignalStatusImage(.LblYErrorControlRed, .LblYErrorControlGray, gOutSignalStatus(SharedEnum.OutSignalIndex.YError))
+                .SignalErrorY = gOutSignalStatus(SharedEnum.OutSignalIndex.YError)
                 If mMainTimerY Is Nothing Then Exit Sub
-                Call ShowSignalStatusImage(.LblYDriveErrorLedRed, .LblYDriveErrorLedGray, gOutSignalStatus(10))
-                .SignalDriveErrorY = gOutSignalStatus(10)
+                Call ShowSignalStatusImage(.LblYDriveErrorLedRed, .LblYDriveErrorLedGray, gOutSignalStatus(SharedEnum.OutSignalIndex.YDriveError))
+                .SignalDriveErrorY = gOutSignalStatus(SharedEnum.OutSignalIndex.YDriveError)
             End With
         Catch ex As Exception
             ' Logged with type and method name and rethrown unchanged, as in the X refresh.
