@@ -215,7 +215,7 @@ Partial Public Class FrmMDIMain
 
             ' When CheckProgram(1) is nonzero nothing is sent. The parameters are already saved
             ' and the trace already cleared by then, and gResponseMode stays 0.
-            If mFrmProgram.CheckProgram(1) = 0 Then
+            If mFrmProgram.CheckProgram(SharedEnum.ProgramCheckMode.Download) = 0 Then
 
                 '---------------------
                 'コマンド受信用のコマンド送信することで内部でプログレスバーを表示して待つ

@@ -182,7 +182,7 @@ Partial Public Class FrmMDIMain
 
             ' The transfer runs only when the program check returns 0. Otherwise the handler ends
             ' without touching the timer or the port.
-            If mFrmProgram.CheckProgram(1) = 0 Then
+            If mFrmProgram.CheckProgram(SharedEnum.ProgramCheckMode.Download) = 0 Then
 
                 'Program Down Load Mode
                 gResponseMode = SharedEnum.Response.ProgramSet

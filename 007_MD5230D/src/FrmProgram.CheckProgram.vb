@@ -131,7 +131,7 @@ Partial Public Class FrmProgram
             If ret.No = 0 Then
                 ' The confirmation popup appears only in mode 0. In send mode a successful check
                 ' stays silent.
-                If Mode = 0 Then
+                If Mode = SharedEnum.ProgramCheckMode.Check Then
                     PopUpText = PoPUpJpnEngNameTable.GetPopUpMsg(572)
                     MessageBox.Show(PopUpText, gApplicationNameShort, MessageBoxButtons.OK, MessageBoxIcon.None)
                 End If

@@ -61,7 +61,7 @@ Partial Public Class FrmProgram
             ' (ii)名前をつけて保存
             '  基本的には上書き保存。保存方法変更により内容が変
 
-            If Mode = 1 Then
+            If Mode = SharedEnum.FileSaveMode.Save Then
                 Dim LoadFile As Boolean
                 ' LoadFile is True only when a program file name is already known. A program that
                 ' has never been saved goes to the dialog.

@@ -64,7 +64,7 @@ Partial Public Class FrmProgram
 
         Try
             'プログラムチェック
-            If CheckProgram(1) <> 0 Then
+            If CheckProgram(SharedEnum.ProgramCheckMode.Download) <> 0 Then
                 Exit Sub
             End If
 

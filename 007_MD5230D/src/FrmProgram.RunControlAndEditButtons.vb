@@ -585,7 +585,7 @@ Partial Public Class FrmProgram
                 LblPrg_FileName.Focus()
                 Exit Sub
             End If
-            CheckProgram(0)
+            CheckProgram(SharedEnum.ProgramCheckMode.Check)
         Catch ex As Exception
             Console.WriteLine(ex.Message & " " & Me.GetType().Name & "::" & Reflection.MethodBase.GetCurrentMethod().Name)
             MessageBox.Show(ex.Message & vbCrLf & Me.GetType().Name & "::" & Reflection.MethodBase.GetCurrentMethod().Name)
