@@ -19,7 +19,7 @@ Partial Public Class FrmConfiguration
             modeItem = CType(.CmbDsd1ModeX.SelectedItem, MyComboBoxItem)
             ' Each combo box must have a selection; otherwise modeItem is Nothing and reading Id
             ' throws. The start speed is checked only in modes 3, 4 and 6.
-            If CShort(modeItem.Id) = 3 OrElse CShort(modeItem.Id) = 4 OrElse CShort(modeItem.Id) = 6 Then
+            If CShort(modeItem.Id) = SharedEnum.SpeedMode.Trapezoid2 OrElse CShort(modeItem.Id) = SharedEnum.SpeedMode.Trapezoid3 OrElse CShort(modeItem.Id) = SharedEnum.SpeedMode.SCurve2 Then
                 ' Field keys follow "DS", then the profile digit, then the field digit: 1 start, 2
                 ' drive, 3 acceleration, 4 deceleration.
                 If InputCheck("DS11", .TxtDsd1StartSpeedX.Text, "X") <> 0 Then .TxtDsd1StartSpeedX.Focus() : Exit Function
@@ -27,7 +27,7 @@ Partial Public Class FrmConfiguration
             ' The drive speed is checked in every mode.
             If InputCheck("DS12", .TxtDsd1DriveSpeedX.Text, "X") <> 0 Then .TxtDsd1DriveSpeedX.Focus() : Exit Function
             'DSD1の運転パターン確認
-            If CShort(modeItem.Id) = 3 OrElse CShort(modeItem.Id) = 4 OrElse CShort(modeItem.Id) = 6 Then
+            If CShort(modeItem.Id) = SharedEnum.SpeedMode.Trapezoid2 OrElse CShort(modeItem.Id) = SharedEnum.SpeedMode.Trapezoid3 OrElse CShort(modeItem.Id) = SharedEnum.SpeedMode.SCurve2 Then
                 ' Both texts already passed InputCheck, so only the thousands separators are
                 ' stripped before CInt. The start speed must be strictly below the drive speed:
                 ' "1,000" against "1,000" is rejected, as is "1,200" against "1,000".
@@ -39,21 +39,21 @@ Partial Public Class FrmConfiguration
                 End If
             End If
             ' The acceleration time is checked in every mode except 1.
-            If CShort(modeItem.Id) <> 1 Then
+            If CShort(modeItem.Id) <> SharedEnum.SpeedMode.Constant Then
                 If InputCheck("DS13", .TxtDsd1AccelerationTimeX.Text, "X") <> 0 Then .TxtDsd1AccelerationTimeX.Focus() : Exit Function
             End If
             ' The deceleration time is checked only in mode 4.
-            If CShort(modeItem.Id) = 4 Then
+            If CShort(modeItem.Id) = SharedEnum.SpeedMode.Trapezoid3 Then
                 If InputCheck("DS14", .TxtDsd1DecelerationTimeX.Text, "X") <> 0 Then .TxtDsd1DecelerationTimeX.Focus() : Exit Function
             End If
 
             modeItem = CType(.CmbDsd2ModeX.SelectedItem, MyComboBoxItem)
-            If CShort(modeItem.Id) = 3 OrElse CShort(modeItem.Id) = 4 OrElse CShort(modeItem.Id) = 6 Then
+            If CShort(modeItem.Id) = SharedEnum.SpeedMode.Trapezoid2 OrElse CShort(modeItem.Id) = SharedEnum.SpeedMode.Trapezoid3 OrElse CShort(modeItem.Id) = SharedEnum.SpeedMode.SCurve2 Then
                 If InputCheck("DS21", .TxtDsd2StartSpeedX.Text, "X") <> 0 Then .TxtDsd2StartSpeedX.Focus() : Exit Function
             End If
             If InputCheck("DS22", .TxtDsd2DriveSpeedX.Text, "X") <> 0 Then .TxtDsd2DriveSpeedX.Focus() : Exit Function
             'DSD2の運転パターン確認
-            If CShort(modeItem.Id) = 3 OrElse CShort(modeItem.Id) = 4 OrElse CShort(modeItem.Id) = 6 Then
+            If CShort(modeItem.Id) = SharedEnum.SpeedMode.Trapezoid2 OrElse CShort(modeItem.Id) = SharedEnum.SpeedMode.Trapezoid3 OrElse CShort(modeItem.Id) = SharedEnum.SpeedMode.SCurve2 Then
                 If CInt(TxtDsd2StartSpeedX.Text.Replace(",", "")) >= CInt(TxtDsd2DriveSpeedX.Text.Replace(",", "")) Then
                     resulet = PoPUpJpnEngNameTable.GetPopUpMsg(821)
                     MessageBox.Show(resulet, gApplicationNameShort, MessageBoxButtons.OK, MessageBoxIcon.None)
@@ -61,20 +61,20 @@ Partial Public Class FrmConfiguration
                     Exit Function
                 End If
             End If
-            If CShort(modeItem.Id) <> 1 Then
+            If CShort(modeItem.Id) <> SharedEnum.SpeedMode.Constant Then
                 If InputCheck("DS23", .TxtDsd2AccelerationTimeX.Text, "X") <> 0 Then .TxtDsd2AccelerationTimeX.Focus() : Exit Function
             End If
-            If CShort(modeItem.Id) = 4 Then
+            If CShort(modeItem.Id) = SharedEnum.SpeedMode.Trapezoid3 Then
                 If InputCheck("DS24", .TxtDsd2DecelerationTimeX.Text, "X") <> 0 Then .TxtDsd2DecelerationTimeX.Focus() : Exit Function
             End If
 
             modeItem = CType(.CmbDsd3ModeX.SelectedItem, MyComboBoxItem)
-            If CShort(modeItem.Id) = 3 OrElse CShort(modeItem.Id) = 4 OrElse CShort(modeItem.Id) = 6 Then
+            If CShort(modeItem.Id) = SharedEnum.SpeedMode.Trapezoid2 OrElse CShort(modeItem.Id) = SharedEnum.SpeedMode.Trapezoid3 OrElse CShort(modeItem.Id) = SharedEnum.SpeedMode.SCurve2 Then
                 If InputCheck("DS31", .TxtDsd3StartSpeedX.Text, "X") <> 0 Then .TxtDsd3StartSpeedX.Focus() : Exit Function
             End If
             If InputCheck("DS32", .TxtDsd3DriveSpeedX.Text, "X") <> 0 Then .TxtDsd3DriveSpeedX.Focus() : Exit Function
             'DSD3の運転パターン確認
-            If CShort(modeItem.Id) = 3 OrElse CShort(modeItem.Id) = 4 OrElse CShort(modeItem.Id) = 6 Then
+            If CShort(modeItem.Id) = SharedEnum.SpeedMode.Trapezoid2 OrElse CShort(modeItem.Id) = SharedEnum.SpeedMode.Trapezoid3 OrElse CShort(modeItem.Id) = SharedEnum.SpeedMode.SCurve2 Then
                 If CInt(TxtDsd3StartSpeedX.Text.Replace(",", "")) >= CInt(TxtDsd3DriveSpeedX.Text.Replace(",", "")) Then
                     resulet = PoPUpJpnEngNameTable.GetPopUpMsg(821)
                     MessageBox.Show(resulet, gApplicationNameShort, MessageBoxButtons.OK, MessageBoxIcon.None)
@@ -82,20 +82,20 @@ Partial Public Class FrmConfiguration
                     Exit Function
                 End If
             End If
-            If CShort(modeItem.Id) <> 1 Then
+            If CShort(modeItem.Id) <> SharedEnum.SpeedMode.Constant Then
                 If InputCheck("DS33", .TxtDsd3AccelerationTimeX.Text, "X") <> 0 Then .TxtDsd3AccelerationTimeX.Focus() : Exit Function
             End If
-            If CShort(modeItem.Id) = 4 Then
+            If CShort(modeItem.Id) = SharedEnum.SpeedMode.Trapezoid3 Then
                 If InputCheck("DS34", .TxtDsd3DecelerationTimeX.Text, "X") <> 0 Then .TxtDsd3DecelerationTimeX.Focus() : Exit Function
             End If
 
             modeItem = CType(.CmbDsd4ModeX.SelectedItem, MyComboBoxItem)
-            If CShort(modeItem.Id) = 3 OrElse CShort(modeItem.Id) = 4 OrElse CShort(modeItem.Id) = 6 Then
+            If CShort(modeItem.Id) = SharedEnum.SpeedMode.Trapezoid2 OrElse CShort(modeItem.Id) = SharedEnum.SpeedMode.Trapezoid3 OrElse CShort(modeItem.Id) = SharedEnum.SpeedMode.SCurve2 Then
                 If InputCheck("DS41", .TxtDsd4StartSpeedX.Text, "X") <> 0 Then .TxtDsd4StartSpeedX.Focus() : Exit Function
             End If
             If InputCheck("DS42", .TxtDsd4DriveSpeedX.Text, "X") <> 0 Then .TxtDsd4DriveSpeedX.Focus() : Exit Function
             'DSD4の運転パターン確認
-            If CShort(modeItem.Id) = 3 OrElse CShort(modeItem.Id) = 4 OrElse CShort(modeItem.Id) = 6 Then
+            If CShort(modeItem.Id) = SharedEnum.SpeedMode.Trapezoid2 OrElse CShort(modeItem.Id) = SharedEnum.SpeedMode.Trapezoid3 OrElse CShort(modeItem.Id) = SharedEnum.SpeedMode.SCurve2 Then
                 If CInt(TxtDsd4StartSpeedX.Text.Replace(",", "")) >= CInt(TxtDsd4DriveSpeedX.Text.Replace(",", "")) Then
                     resulet = PoPUpJpnEngNameTable.GetPopUpMsg(821)
                     MessageBox.Show(resulet, gApplicationNameShort, MessageBoxButtons.OK, MessageBoxIcon.None)
@@ -103,10 +103,10 @@ Partial Public Class FrmConfiguration
                     Exit Function
                 End If
             End If
-            If CShort(modeItem.Id) <> 1 Then
+            If CShort(modeItem.Id) <> SharedEnum.SpeedMode.Constant Then
                 If InputCheck("DS43", .TxtDsd4AccelerationTimeX.Text, "X") <> 0 Then .TxtDsd4AccelerationTimeX.Focus() : Exit Function
             End If
-            If CShort(modeItem.Id) = 4 Then
+            If CShort(modeItem.Id) = SharedEnum.SpeedMode.Trapezoid3 Then
                 If InputCheck("DS44", .TxtDsd4DecelerationTimeX.Text, "X") <> 0 Then .TxtDsd4DecelerationTimeX.Focus() : Exit Function
             End If
 
@@ -128,50 +128,50 @@ Partial Public Class FrmConfiguration
             'Apply Data check
             '*************************************************************************
             modeItem = CType(.CmbDsd1ModeY.SelectedItem, MyComboBoxItem)
-            If CShort(modeItem.Id) = 3 OrElse CShort(modeItem.Id) = 4 OrElse CShort(modeItem.Id) = 6 Then
+            If CShort(modeItem.Id) = SharedEnum.SpeedMode.Trapezoid2 OrElse CShort(modeItem.Id) = SharedEnum.SpeedMode.Trapezoid3 OrElse CShort(modeItem.Id) = SharedEnum.SpeedMode.SCurve2 Then
                 If InputCheck("DS11", .TxtDsd1StartSpeedY.Text, "X") <> 0 Then .TxtDsd1StartSpeedY.Focus() : Exit Function
             End If
             If InputCheck("DS12", .TxtDsd1DriveSpeedY.Text, "X") <> 0 Then .TxtDsd1DriveSpeedY.Focus() : Exit Function
-            If CShort(modeItem.Id) <> 1 Then
+            If CShort(modeItem.Id) <> SharedEnum.SpeedMode.Constant Then
                 If InputCheck("DS13", .TxtDsd1AccelerationTimeY.Text, "X") <> 0 Then .TxtDsd1AccelerationTimeY.Focus() : Exit Function
             End If
-            If CShort(modeItem.Id) = 4 Then
+            If CShort(modeItem.Id) = SharedEnum.SpeedMode.Trapezoid3 Then
                 If InputCheck("DS14", .TxtDsd1DecelerationTimeY.Text, "X") <> 0 Then .TxtDsd1DecelerationTimeY.Focus() : Exit Function
             End If
 
             modeItem = CType(.CmbDsd2ModeY.SelectedItem, MyComboBoxItem)
-            If CShort(modeItem.Id) = 3 OrElse CShort(modeItem.Id) = 4 OrElse CShort(modeItem.Id) = 6 Then
+            If CShort(modeItem.Id) = SharedEnum.SpeedMode.Trapezoid2 OrElse CShort(modeItem.Id) = SharedEnum.SpeedMode.Trapezoid3 OrElse CShort(modeItem.Id) = SharedEnum.SpeedMode.SCurve2 Then
                 If InputCheck("DS21", .TxtDsd2StartSpeedY.Text, "X") <> 0 Then .TxtDsd2StartSpeedY.Focus() : Exit Function
             End If
             If InputCheck("DS22", .TxtDsd2DriveSpeedY.Text, "X") <> 0 Then .TxtDsd2DriveSpeedY.Focus() : Exit Function
-            If CShort(modeItem.Id) <> 1 Then
+            If CShort(modeItem.Id) <> SharedEnum.SpeedMode.Constant Then
                 If InputCheck("DS23", .TxtDsd2AccelerationTimeY.Text, "X") <> 0 Then .TxtDsd2AccelerationTimeY.Focus() : Exit Function
             End If
-            If CShort(modeItem.Id) = 4 Then
+            If CShort(modeItem.Id) = SharedEnum.SpeedMode.Trapezoid3 Then
                 If InputCheck("DS24", .TxtDsd2DecelerationTimeY.Text, "X") <> 0 Then .TxtDsd2DecelerationTimeY.Focus() : Exit Function
             End If
 
             modeItem = CType(.CmbDsd3ModeY.SelectedItem, MyComboBoxItem)
-            If CShort(modeItem.Id) = 3 OrElse CShort(modeItem.Id) = 4 OrElse CShort(modeItem.Id) = 6 Then
+            If CShort(modeItem.Id) = SharedEnum.SpeedMode.Trapezoid2 OrElse CShort(modeItem.Id) = SharedEnum.SpeedMode.Trapezoid3 OrElse CShort(modeItem.Id) = SharedEnum.SpeedMode.SCurve2 Then
                 If InputCheck("DS31", .TxtDsd3StartSpeedY.Text, "X") <> 0 Then .TxtDsd3StartSpeedY.Focus() : Exit Function
             End If
             If InputCheck("DS32", .TxtDsd3DriveSpeedY.Text, "X") <> 0 Then .TxtDsd3DriveSpeedY.Focus() : Exit Function
-            If CShort(modeItem.Id) <> 1 Then
+            If CShort(modeItem.Id) <> SharedEnum.SpeedMode.Constant Then
                 If InputCheck("DS33", .TxtDsd3AccelerationTimeY.Text, "X") <> 0 Then .TxtDsd3AccelerationTimeY.Focus() : Exit Function
             End If
-            If CShort(modeItem.Id) = 4 Then
+            If CShort(modeItem.Id) = SharedEnum.SpeedMode.Trapezoid3 Then
                 If InputCheck("DS34", .TxtDsd3DecelerationTimeY.Text, "X") <> 0 Then .TxtDsd3DecelerationTimeY.Focus() : Exit Function
             End If
 
             modeItem = CType(.CmbDsd4ModeY.SelectedItem, MyComboBoxItem)
-            If CShort(modeItem.Id) = 3 OrElse CShort(modeItem.Id) = 4 OrElse CShort(modeItem.Id) = 6 Then
+            If CShort(modeItem.Id) = SharedEnum.SpeedMode.Trapezoid2 OrElse CShort(modeItem.Id) = SharedEnum.SpeedMode.Trapezoid3 OrElse CShort(modeItem.Id) = SharedEnum.SpeedMode.SCurve2 Then
                 If InputCheck("DS41", .TxtDsd4StartSpeedY.Text, "X") <> 0 Then .TxtDsd4StartSpeedY.Focus() : Exit Function
             End If
             If InputCheck("DS42", .TxtDsd4DriveSpeedY.Text, "X") <> 0 Then .TxtDsd4DriveSpeedY.Focus() : Exit Function
-            If CShort(modeItem.Id) <> 1 Then
+            If CShort(modeItem.Id) <> SharedEnum.SpeedMode.Constant Then
                 If InputCheck("DS43", .TxtDsd4AccelerationTimeY.Text, "X") <> 0 Then .TxtDsd4AccelerationTimeY.Focus() : Exit Function
             End If
-            If CShort(modeItem.Id) = 4 Then
+            If CShort(modeItem.Id) = SharedEnum.SpeedMode.Trapezoid3 Then
                 If InputCheck("DS44", .TxtDsd4DecelerationTimeY.Text, "X") <> 0 Then .TxtDsd4DecelerationTimeY.Focus() : Exit Function
             End If
 

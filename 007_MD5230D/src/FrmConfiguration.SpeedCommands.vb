@@ -381,7 +381,7 @@ Partial Public Class FrmConfiguration
             ' In mode 1 the text box is ignored and 1 is always sent. In any other mode the typed
             ' value is used, and 1 is sent when the box is empty. For example, mode 2 with "1,500"
             ' sends 1500.
-            If SpeedModeAfter = 1 Then
+            If SpeedModeAfter = SharedEnum.SpeedMode.Constant Then
                 lAccelerationTime = 1
             Else
                 If Ctl.Text <> "" Then
@@ -434,7 +434,7 @@ Partial Public Class FrmConfiguration
         Try
             ' Only mode 4 reads the text box. Every other mode sends 1, as does mode 4 with an
             ' empty box. For example, mode 4 with "800" sends 800, and mode 2 with "800" sends 1.
-            If SpeedModeAfter = 4 Then
+            If SpeedModeAfter = SharedEnum.SpeedMode.Trapezoid3 Then
                 If Ctl.Text <> "" Then
                     lDecelerationTime = Int32.Parse(Ctl.Text.Replace(",", ""))
                 Else

@@ -331,22 +331,22 @@ Partial Public Class FrmConfiguration
             ' their previous enabled state and nothing is logged. An Id outside 1 to 6 matches no
             ' Case and likewise changes nothing.
             Select Case Short.Parse(Item.Id)
-                Case 1
+                Case SharedEnum.SpeedMode.Constant
                     SetTextBoxDisable(TxtDsd1StartSpeedY)
                     SetTextBoxEnable(TxtDsd1DriveSpeedY)
                     SetTextBoxDisable(TxtDsd1AccelerationTimeY)
                     SetTextBoxDisable(TxtDsd1DecelerationTimeY)
-                Case 2, 5
+                Case SharedEnum.SpeedMode.Trapezoid1, SharedEnum.SpeedMode.SCurve1
                     SetTextBoxDisable(TxtDsd1StartSpeedY)
                     SetTextBoxEnable(TxtDsd1DriveSpeedY)
                     SetTextBoxEnable(TxtDsd1AccelerationTimeY)
                     SetTextBoxDisable(TxtDsd1DecelerationTimeY)
-                Case 3, 6
+                Case SharedEnum.SpeedMode.Trapezoid2, SharedEnum.SpeedMode.SCurve2
                     SetTextBoxEnable(TxtDsd1StartSpeedY)
                     SetTextBoxEnable(TxtDsd1DriveSpeedY)
                     SetTextBoxEnable(TxtDsd1AccelerationTimeY)
                     SetTextBoxDisable(TxtDsd1DecelerationTimeY)
-                Case 4
+                Case SharedEnum.SpeedMode.Trapezoid3
                     SetTextBoxEnable(TxtDsd1StartSpeedY)
                     SetTextBoxEnable(TxtDsd1DriveSpeedY)
                     SetTextBoxEnable(TxtDsd1AccelerationTimeY)
@@ -361,22 +361,22 @@ Partial Public Class FrmConfiguration
         Try
             Dim Item As MyComboBoxItem = CmbDsd2ModeY.SelectedItem
             Select Case Short.Parse(Item.Id)
-                Case 1
+                Case SharedEnum.SpeedMode.Constant
                     SetTextBoxDisable(TxtDsd2StartSpeedY)
                     SetTextBoxEnable(TxtDsd2DriveSpeedY)
                     SetTextBoxDisable(TxtDsd2AccelerationTimeY)
                     SetTextBoxDisable(TxtDsd2DecelerationTimeY)
-                Case 2, 5
+                Case SharedEnum.SpeedMode.Trapezoid1, SharedEnum.SpeedMode.SCurve1
                     SetTextBoxDisable(TxtDsd2StartSpeedY)
                     SetTextBoxEnable(TxtDsd2DriveSpeedY)
                     SetTextBoxEnable(TxtDsd2AccelerationTimeY)
                     SetTextBoxDisable(TxtDsd2DecelerationTimeY)
-                Case 3, 6
+                Case SharedEnum.SpeedMode.Trapezoid2, SharedEnum.SpeedMode.SCurve2
                     SetTextBoxEnable(TxtDsd2StartSpeedY)
                     SetTextBoxEnable(TxtDsd2DriveSpeedY)
                     SetTextBoxEnable(TxtDsd2AccelerationTimeY)
                     SetTextBoxDisable(TxtDsd2DecelerationTimeY)
-                Case 4
+                Case SharedEnum.SpeedMode.Trapezoid3
                     SetTextBoxEnable(TxtDsd2StartSpeedY)
                     SetTextBoxEnable(TxtDsd2DriveSpeedY)
                     SetTextBoxEnable(TxtDsd2AccelerationTimeY)
@@ -391,22 +391,22 @@ Partial Public Class FrmConfiguration
         Try
             Dim Item As MyComboBoxItem = CmbDsd3ModeY.SelectedItem
             Select Case Short.Parse(Item.Id)
-                Case 1
+                Case SharedEnum.SpeedMode.Constant
                     SetTextBoxDisable(TxtDsd3StartSpeedY)
                     SetTextBoxEnable(TxtDsd3DriveSpeedY)
                     SetTextBoxDisable(TxtDsd3AccelerationTimeY)
                     SetTextBoxDisable(TxtDsd3DecelerationTimeY)
-                Case 2, 5
+                Case SharedEnum.SpeedMode.Trapezoid1, SharedEnum.SpeedMode.SCurve1
                     SetTextBoxDisable(TxtDsd3StartSpeedY)
                     SetTextBoxEnable(TxtDsd3DriveSpeedY)
                     SetTextBoxEnable(TxtDsd3AccelerationTimeY)
                     SetTextBoxDisable(TxtDsd3DecelerationTimeY)
-                Case 3, 6
+                Case SharedEnum.SpeedMode.Trapezoid2, SharedEnum.SpeedMode.SCurve2
                     SetTextBoxEnable(TxtDsd3StartSpeedY)
                     SetTextBoxEnable(TxtDsd3DriveSpeedY)
                     SetTextBoxEnable(TxtDsd3AccelerationTimeY)
                     SetTextBoxDisable(TxtDsd3DecelerationTimeY)
-                Case 4
+                Case SharedEnum.SpeedMode.Trapezoid3
                     SetTextBoxEnable(TxtDsd3StartSpeedY)
                     SetTextBoxEnable(TxtDsd3DriveSpeedY)
                     SetTextBoxEnable(TxtDsd3AccelerationTimeY)
@@ -421,22 +421,22 @@ Partial Public Class FrmConfiguration
         Try
             Dim Item As MyComboBoxItem = CmbDsd4ModeY.SelectedItem
             Select Case Short.Parse(Item.Id)
-                Case 1
+                Case SharedEnum.SpeedMode.Constant
                     SetTextBoxDisable(TxtDsd4StartSpeedY)
                     SetTextBoxEnable(TxtDsd4DriveSpeedY)
                     SetTextBoxDisable(TxtDsd4AccelerationTimeY)
                     SetTextBoxDisable(TxtDsd4DecelerationTimeY)
-                Case 2, 5
+                Case SharedEnum.SpeedMode.Trapezoid1, SharedEnum.SpeedMode.SCurve1
                     SetTextBoxDisable(TxtDsd4StartSpeedY)
                     SetTextBoxEnable(TxtDsd4DriveSpeedY)
                     SetTextBoxEnable(TxtDsd4AccelerationTimeY)
                     SetTextBoxDisable(TxtDsd4DecelerationTimeY)
-                Case 3, 6
+                Case SharedEnum.SpeedMode.Trapezoid2, SharedEnum.SpeedMode.SCurve2
                     SetTextBoxEnable(TxtDsd4StartSpeedY)
                     SetTextBoxEnable(TxtDsd4DriveSpeedY)
                     SetTextBoxEnable(TxtDsd4AccelerationTimeY)
                     SetTextBoxDisable(TxtDsd4DecelerationTimeY)
-                Case 4
+                Case SharedEnum.SpeedMode.Trapezoid3
                     SetTextBoxEnable(TxtDsd4StartSpeedY)
                     SetTextBoxEnable(TxtDsd4DriveSpeedY)
                     SetTextBoxEnable(TxtDsd4AccelerationTimeY)
