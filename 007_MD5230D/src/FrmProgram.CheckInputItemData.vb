@@ -534,7 +534,7 @@ NextCheck:
             ' "", so an empty first label fails here. Error 554 leaves Row and Col at 0.
             Dim Label As String = t.Rows(0).Item("Label").ToString
             If Label = "" OrElse Not Label.Substring(0, 1) = "P" Then
-                CheckPrgLabelInFirstRow.No = 554
+                CheckPrgLabelInFirstRow.No = SharedEnum.InputStatus.FirstRowNoLabelError
                 CheckPrgLabelInFirstRow.Axis = "X"
                 Exit Function
             End If
@@ -542,7 +542,7 @@ NextCheck:
             ' 554 is returned.
             Label = t.Rows(0).Item("CmdX").ToString
             If Label = "" Then             'Programラベルの次の行にコマンドがない時
-                CheckPrgLabelInFirstRow.No = 554
+                CheckPrgLabelInFirstRow.No = SharedEnum.InputStatus.FirstRowNoLabelError
                 CheckPrgLabelInFirstRow.Axis = "X"
                 Exit Function
             End If

@@ -36,7 +36,7 @@ Partial Public Class FrmProgram
             ' step and goes on to the per-label check.
             If dr.Length = 0 Then
                 If Axis = "X" Then
-                    st.No = 555
+                    st.No = SharedEnum.InputStatus.NoEndCommand
                     st.Row = 0
                     st.Col = startCol
                     GoTo PrgExit
@@ -56,7 +56,7 @@ Partial Public Class FrmProgram
                         dr = Nothing
                         dr = t.Select(LabelColumn & "='" & l & "'" & " And " & CmdColumn & "='END'")
                         If dr.Length = 0 Then
-                            st.No = 555
+                            st.No = SharedEnum.InputStatus.NoEndCommand
                             BadRowNo = True
                             Exit For
                         End If
@@ -136,10 +136,10 @@ PrgExit:
             ' whose target starts with J gives No 567, Row 4.
             If statusFlag Then
                 If strCommand = "JSR" Then
-                    st.No = 567
+                    st.No = SharedEnum.InputStatus.SubCommandLabel
                 ElseIf strCommand = "JMP" OrElse strCommand = "IJP" _
                        OrElse strCommand = "PJP" Then
-                    st.No = 566
+                    st.No = SharedEnum.InputStatus.JmpCommandLabel
                 End If
                 st.Row = i
                 st.Col = startCol
@@ -202,7 +202,7 @@ PrgExit:
             Next
 
             If Not blFind Then
-                st.No = 557
+                st.No = SharedEnum.InputStatus.NoJmpLabel
                 st.Row = i
                 st.Col = startCol
             End If
@@ -266,7 +266,7 @@ PrgExit:
             Next
 
             If Not blFind Then
-                st.No = 558
+                st.No = SharedEnum.InputStatus.NoSubLabel
                 st.Row = i
                 st.Col = startCol
             End If
@@ -309,7 +309,7 @@ PrgExit:
             Next
 
             If blFind Then
-                st.No = 559
+                st.No = SharedEnum.InputStatus.LabelDuplicate
                 st.Row = i
                 st.Col = startCol
             End If
@@ -354,7 +354,7 @@ PrgExit:
 
             If blFind Then
                 st.Axis = Axis
-                st.No = 550
+                st.No = SharedEnum.InputStatus.NoPrgmCommand
                 st.Row = i
                 st.Col = startCol
             End If
@@ -447,11 +447,11 @@ PrgExit:
             If blFind Then
                 ' Both errors report the row of the S label, not the row where the scan stopped.
                 If blEnd Then
-                    st.No = 560
+                    st.No = SharedEnum.InputStatus.EndInSubLabel
                     st.Row = i
                     st.Col = StartCol
                 ElseIf Not blJumpFind Then
-                    st.No = 561
+                    st.No = SharedEnum.InputStatus.NoRetInSubLabel
                     st.Row = i
                     st.Col = StartCol
                 End If
@@ -515,7 +515,7 @@ PrgExit:
                 End If
             Next
             If blFind Then
-                st.No = 562
+                st.No = SharedEnum.InputStatus.NoJmpLabelInMyLabel
                 st.Row = i
                 st.Col = startCol
             End If
@@ -576,7 +576,7 @@ PrgExit:
             Next
 
             If blFind Then
-                st.No = 559
+                st.No = SharedEnum.InputStatus.LabelDuplicate
                 st.Row = k
                 st.Col = startCol
             End If

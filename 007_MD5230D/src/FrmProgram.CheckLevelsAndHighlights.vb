@@ -77,7 +77,7 @@ Partial Public Class FrmProgram
             Next
 
             If dc > 3 Then
-                err.No = 563 '//'[Sub]分岐階層数のチェック
+                err.No = SharedEnum.InputStatus.SubLevelError '//'[Sub]分岐階層数のチェック
                 err.Row = i
                 err.Col = LabelNo
             End If
@@ -200,7 +200,7 @@ Partial Public Class FrmProgram
                     If rtn = "REP" Then
                         cnt = cnt + 1
                         If cnt > 3 Then
-                            err.No = 564 '//CHECK_STATUS_TABLE[564] = "Repレベル数はL3までです";
+                            err.No = SharedEnum.InputStatus.RepLevelError '//CHECK_STATUS_TABLE[564] = "Repレベル数はL3までです";
                             err.Row = i
                             err.Col = LabelIndex
                             Exit For
@@ -212,14 +212,14 @@ Partial Public Class FrmProgram
                         cnt = cnt - 1
                     ElseIf rtn = "END" Then
                         If cnt > 0 Then
-                            err.No = 564 '//CHECK_STATUS_TABLE[564] = "Repレベル数はL3までです";
+                            err.No = SharedEnum.InputStatus.RepLevelError '//CHECK_STATUS_TABLE[564] = "Repレベル数はL3までです";
                             err.Row = i
                             err.Col = LabelIndex
                             Exit For
                         End If
                     ElseIf rtn = "RET" Then
                         If cnt > 0 Then
-                            err.No = 564 '//CHECK_STATUS_TABLE[564] = "Repレベル数はL3までです";
+                            err.No = SharedEnum.InputStatus.RepLevelError '//CHECK_STATUS_TABLE[564] = "Repレベル数はL3までです";
                             err.Row = i
                             err.Col = LabelIndex
                             Exit For
@@ -237,7 +237,7 @@ Partial Public Class FrmProgram
             Next
 
             If cnt > 0 Then
-                err.No = 564
+                err.No = SharedEnum.InputStatus.RepLevelError
                 err.Col = LabelIndex
                 ' After a full pass the For counter ends one past the last row, so the row is
                 ' clamped. With 10 rows, i is 10 and the error points at row 9. After Exit For, i
@@ -408,7 +408,7 @@ Partial Public Class FrmProgram
             End If
 
             If bError Then
-                err.No = 568
+                err.No = SharedEnum.InputStatus.RepRedCount_568
                 err.Row = 0
                 ' CmdCol is the command column index: 0 for X, 7 for Y. The row is always 0
                 ' because no single row is at fault.
@@ -509,7 +509,7 @@ Partial Public Class FrmProgram
             Next
 
             If bError Then
-                err.No = 568
+                err.No = SharedEnum.InputStatus.RepRedCount_568
                 err.Row = i
                 err.Col = CmdCol
             End If

@@ -132,7 +132,7 @@ Partial Public Class FrmProgram
                 ' The confirmation popup appears only in mode 0. In send mode a successful check
                 ' stays silent.
                 If Mode = SharedEnum.ProgramCheckMode.Check Then
-                    PopUpText = PoPUpJpnEngNameTable.GetPopUpMsg(572)
+                    PopUpText = PoPUpJpnEngNameTable.GetPopUpMsg(SharedEnum.InputStatus.ProgramCheckOK)
                     MessageBox.Show(PopUpText, gApplicationNameShort, MessageBoxButtons.OK, MessageBoxIcon.None)
                 End If
             Else

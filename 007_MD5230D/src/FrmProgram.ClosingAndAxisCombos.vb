@@ -34,7 +34,7 @@ Partial Public Class FrmProgram
                 Globals.mProgramFileOpenFlag = True) Then ' EditFlg = TrueかDgvProgramの変更されたか確認する
 CONFIRM_SAVE:
                 ' 保存確認のメッセージ表示
-                frm.MessageText = PoPUpJpnEngNameTable.GetPopUpMsg(531)
+                frm.MessageText = PoPUpJpnEngNameTable.GetPopUpMsg(SharedEnum.InputStatus.ConfirmSaveData)
                 frm.ShowDialog()
 
                 If frm.PushButton = 1 Then

@@ -103,7 +103,7 @@ Partial Public Class FrmProgram
                         Exit Sub
                     End If
                     If Microsoft.VisualBasic.Left(SelectedText, 1) = "S" Then
-                        mMessage.ShowMessageBox(521, "", "")
+                        mMessage.ShowMessageBox(SharedEnum.InputStatus.NoSubExecute_521, "", "")
                         Exit Sub
                     End If
                     mSendData.NoParam1 = SelectedText
@@ -121,7 +121,7 @@ Partial Public Class FrmProgram
                         Exit Sub
                     End If
                     If Microsoft.VisualBasic.Left(SelectedText, 1) = "S" Then
-                        mMessage.ShowMessageBox(521, "", "")
+                        mMessage.ShowMessageBox(SharedEnum.InputStatus.NoSubExecute_521, "", "")
                         Exit Sub
                     End If
                     mSendData.NoParam1 = SelectedText
@@ -164,7 +164,7 @@ Partial Public Class FrmProgram
                         Return
                     End If
                     If Microsoft.VisualBasic.Left(SelectedText, 1) = "S" Then
-                        mMessage.ShowMessageBox(521, "", "")
+                        mMessage.ShowMessageBox(SharedEnum.InputStatus.NoSubExecute_521, "", "")
                         Exit Sub
                     End If
 
@@ -186,7 +186,7 @@ Partial Public Class FrmProgram
                     End If
 
                     If Microsoft.VisualBasic.Left(SelectedText, 1) = "S" Then
-                        mMessage.ShowMessageBox(521, "", "")
+                        mMessage.ShowMessageBox(SharedEnum.InputStatus.NoSubExecute_521, "", "")
                         Exit Sub
                     End If
                     ' Both axes go into one command, sent by the shared send after the If block.
@@ -210,7 +210,7 @@ Partial Public Class FrmProgram
                         Exit Sub
                     End If
                     If Microsoft.VisualBasic.Left(SelectedText, 1) = "S" Then
-                        mMessage.ShowMessageBox(521, "", "")
+                        mMessage.ShowMessageBox(SharedEnum.InputStatus.NoSubExecute_521, "", "")
                         Exit Sub
                     End If
                     mSendData.NoParam1 = SelectedText
@@ -230,7 +230,7 @@ Partial Public Class FrmProgram
                         Exit Sub
                     End If
                     If Microsoft.VisualBasic.Left(SelectedText, 1) = "S" Then
-                        mMessage.ShowMessageBox(521, "", "")
+                        mMessage.ShowMessageBox(SharedEnum.InputStatus.NoSubExecute_521, "", "")
                         Exit Sub
                     End If
                     mSendData.NoParam1 = SelectedText
@@ -249,7 +249,7 @@ Partial Public Class FrmProgram
                         Exit Sub
                     End If
                     If Microsoft.VisualBasic.Left(SelectedText, 1) = "S" Then
-                        mMessage.ShowMessageBox(521, "", "")
+                        mMessage.ShowMessageBox(SharedEnum.InputStatus.NoSubExecute_521, "", "")
                         Exit Sub
                     End If
                     mSendData.NoParam1 = SelectedText
@@ -275,7 +275,7 @@ Partial Public Class FrmProgram
                         Exit Sub
                     End If
                     If Microsoft.VisualBasic.Left(SelectedText, 1) = "S" Then
-                        mMessage.ShowMessageBox(521, "", "")
+                        mMessage.ShowMessageBox(SharedEnum.InputStatus.NoSubExecute_521, "", "")
                         Exit Sub
                     End If
 
@@ -311,7 +311,7 @@ Partial Public Class FrmProgram
                         Exit Sub
                     End If
                     If Microsoft.VisualBasic.Left(SelectedText, 1) = "S" Then
-                        mMessage.ShowMessageBox(521, "", "")
+                        mMessage.ShowMessageBox(SharedEnum.InputStatus.NoSubExecute_521, "", "")
                         Exit Sub
                     End If
                     mSendData.NoParam1 = SelectedText
@@ -342,7 +342,7 @@ Partial Public Class FrmProgram
                         Exit Sub
                     End If
                     If Microsoft.VisualBasic.Left(SelectedText, 1) = "S" Then
-                        mMessage.ShowMessageBox(521, "", "")
+                        mMessage.ShowMessageBox(SharedEnum.InputStatus.NoSubExecute_521, "", "")
                         Exit Sub
                     End If
                     mSendData.NoParam1 = SelectedText
@@ -417,7 +417,7 @@ Partial Public Class FrmProgram
                         Exit Sub
                     End If
                     If Microsoft.VisualBasic.Left(SelectedText, 1) = "S" Then
-                        mMessage.ShowMessageBox(521, "", "")
+                        mMessage.ShowMessageBox(SharedEnum.InputStatus.NoSubExecute_521, "", "")
                         Exit Sub
                     End If
                     mSendData.NoParam1 = SelectedText

@@ -46,7 +46,7 @@ Partial Public Class FrmProgram
                 'CHK AXIS
                 If retstring = "" Then
                     ' No axis selected: popup 508 is shown and no step is sent.
-                    dlgmsg = PoPUpJpnEngNameTable.GetPopUpMsg(508)
+                    dlgmsg = PoPUpJpnEngNameTable.GetPopUpMsg(SharedEnum.InputStatus.SelectAxis_508)
                     result = MessageBox.Show(dlgmsg, gApplicationNameShort, MessageBoxButtons.OK)
                     Exit Sub
                 ElseIf retstring = "XY" Then
