@@ -9,7 +9,7 @@ Partial Public Class FrmConfiguration
     ''' difference. Once one field differs, the later fields are not examined.
     ''' </summary>
     Private Function CheckInputModifiedDsdY() As Integer
-        Dim ret As Integer = 9
+        Dim ret As Integer = SharedEnum.CheckNumericValueCode.AllInputSuccessful
         Dim cmbitem As MyComboBoxItem
         Try
             ' With Option Strict Off the selected item is cast to MyComboBoxItem implicitly. An
@@ -153,13 +153,13 @@ Partial Public Class FrmConfiguration
     ''' is unchanged, since one difference on either axis is enough to report 0.
     ''' </summary>
     Private Function CheckInputModifiedPrm() As Integer
-        Dim ret As Integer = 9
-        Dim X_ret As Integer = 9
+        Dim ret As Integer = SharedEnum.CheckNumericValueCode.AllInputSuccessful
+        Dim X_ret As Integer = SharedEnum.CheckNumericValueCode.AllInputSuccessful
         Try
             X_ret = CheckInputModifiedPrmX()
             ' VB's And does not short-circuit, but both operands are plain comparisons, so
             ' evaluating both has no side effect.
-            If (gExecMode = SharedEnum.ExecMode.TwoAxes) And (X_ret = 9) Then
+            If (gExecMode = SharedEnum.ExecMode.TwoAxes) And (X_ret = SharedEnum.CheckNumericValueCode.AllInputSuccessful) Then
                 X_ret = CheckInputModifiedPrmY()
             End If
             ret = X_ret
@@ -180,7 +180,7 @@ Partial Public Class FrmConfiguration
         Dim clComPort As New ComPort()
         ' The X display format is fetched once and reused for the three position fields below.
         Dim strDispFormat As String = clComPort.GetDispPositionFormat("X")
-        ret = 9
+        ret = SharedEnum.CheckNumericValueCode.AllInputSuccessful
         Try
             If ((Integer.Parse(TxtPrmPostTimer1X.Text.Replace(",", "")) <> PrmPostTimer1X)) Then
                 ret = 0
@@ -262,7 +262,7 @@ Partial Public Class FrmConfiguration
         Dim clComPort As New ComPort()
         ' The Y axis uses its own display format, which may differ from the X format.
         Dim strDispFormat As String = clComPort.GetDispPositionFormat("Y")
-        ret = 9
+        ret = SharedEnum.CheckNumericValueCode.AllInputSuccessful
         Try
             If ((Integer.Parse(TxtPrmPostTimer1Y.Text.Replace(",", "")) <> PrmPostTimer1Y)) Then
                 ret = 0
@@ -335,11 +335,11 @@ Partial Public Class FrmConfiguration
     ''' reports no change. Otherwise the X result is returned.
     ''' </summary>
     Private Function CheckInputModifiedHom() As Integer
-        Dim ret As Integer = 9
-        Dim X_ret As Integer = 9
+        Dim ret As Integer = SharedEnum.CheckNumericValueCode.AllInputSuccessful
+        Dim X_ret As Integer = SharedEnum.CheckNumericValueCode.AllInputSuccessful
         Try
             X_ret = CheckInputModifiedHomX()
-            If (gExecMode = SharedEnum.ExecMode.TwoAxes) And (X_ret = 9) Then
+            If (gExecMode = SharedEnum.ExecMode.TwoAxes) And (X_ret = SharedEnum.CheckNumericValueCode.AllInputSuccessful) Then
                 ret = CheckInputModifiedHomY()
             Else
                 ret = X_ret
@@ -356,7 +356,7 @@ Partial Public Class FrmConfiguration
     ''' compared with the stored setting. Returns 9 if all match, 0 at the first difference.
     ''' </summary>
     Private Function CheckInputModifiedHomX() As Integer
-        Dim ret As Integer = 9
+        Dim ret As Integer = SharedEnum.CheckNumericValueCode.AllInputSuccessful
         Dim cmbitem As MyComboBoxItem
         Try
             cmbitem = CmbHomSenserSignalX.SelectedItem
@@ -432,7 +432,7 @@ Partial Public Class FrmConfiguration
     ''' missing selection throws here just as it does on X.
     ''' </summary>
     Private Function CheckInputModifiedHomY() As Integer
-        Dim ret As Integer = 9
+        Dim ret As Integer = SharedEnum.CheckNumericValueCode.AllInputSuccessful
         Dim cmbitem As MyComboBoxItem
         Try
             cmbitem = CmbHomSenserSignalY.SelectedItem
@@ -509,11 +509,11 @@ Partial Public Class FrmConfiguration
     ''' the X table is unchanged.
     ''' </summary>
     Private Function CheckInputModifiedSpd() As Integer
-        Dim ret As Integer = 9
-        Dim X_ret As Integer = 9
+        Dim ret As Integer = SharedEnum.CheckNumericValueCode.AllInputSuccessful
+        Dim X_ret As Integer = SharedEnum.CheckNumericValueCode.AllInputSuccessful
         Try
             X_ret = CheckInputModifiedSpdX()
-            If (gExecMode = SharedEnum.ExecMode.TwoAxes) And (X_ret = 9) Then
+            If (gExecMode = SharedEnum.ExecMode.TwoAxes) And (X_ret = SharedEnum.CheckNumericValueCode.AllInputSuccessful) Then
                 ret = CheckInputModifiedSpdY()
             Else
                 ret = X_ret
@@ -531,7 +531,7 @@ Partial Public Class FrmConfiguration
     ''' skipped.
     ''' </summary>
     Private Function CheckInputModifiedSpdX() As Integer
-        Dim ret As Integer = 9
+        Dim ret As Integer = SharedEnum.CheckNumericValueCode.AllInputSuccessful
         Try
             If ((Integer.Parse(TxtSpd1SplitLengthX.Text.Replace(",", "")) <> Spd1SplitLengthX)) Then
                 ret = 0
@@ -592,7 +592,7 @@ Partial Public Class FrmConfiguration
     ''' table is unchanged.
     ''' </summary>
     Private Function CheckInputModifiedSpdY() As Integer
-        Dim ret As Integer = 9
+        Dim ret As Integer = SharedEnum.CheckNumericValueCode.AllInputSuccessful
         Try
             If ((Integer.Parse(TxtSpd1SplitLengthY.Text.Replace(",", "")) <> Spd1SplitLengthY)) Then
                 ret = 0

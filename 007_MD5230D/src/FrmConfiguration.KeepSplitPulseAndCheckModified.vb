@@ -126,8 +126,8 @@ Partial Public Class FrmConfiguration
     Public Function CheckInputModified() As Integer
         ' 9 is the "no change" value shared by every check below, so a new group must return 9
         ' when it finds nothing.
-        Dim ret As Integer = 9
-        Dim retMod As Integer = 9
+        Dim ret As Integer = SharedEnum.CheckNumericValueCode.AllInputSuccessful
+        Dim retMod As Integer = SharedEnum.CheckNumericValueCode.AllInputSuccessful
         Try
             ' The Mod checks read SelectedItem from every combo, so before the combos are filled
             ' there is nothing to compare. This case reports 9, the same as "no change".
@@ -135,12 +135,12 @@ Partial Public Class FrmConfiguration
                 ''中断処理
                 Return retMod
             Else
-                retMod = CheckInputModifiedMod() : If retMod <> 9 Then Return retMod
+                retMod = CheckInputModifiedMod() : If retMod <> SharedEnum.CheckNumericValueCode.AllInputSuccessful Then Return retMod
 
-                retMod = CheckInputModifiedDsd() : If retMod <> 9 Then Return retMod
-                retMod = CheckInputModifiedPrm() : If retMod <> 9 Then Return retMod
-                retMod = CheckInputModifiedHom() : If retMod <> 9 Then Return retMod
-                retMod = CheckInputModifiedSpd() : If retMod <> 9 Then Return retMod
+                retMod = CheckInputModifiedDsd() : If retMod <> SharedEnum.CheckNumericValueCode.AllInputSuccessful Then Return retMod
+                retMod = CheckInputModifiedPrm() : If retMod <> SharedEnum.CheckNumericValueCode.AllInputSuccessful Then Return retMod
+                retMod = CheckInputModifiedHom() : If retMod <> SharedEnum.CheckNumericValueCode.AllInputSuccessful Then Return retMod
+                retMod = CheckInputModifiedSpd() : If retMod <> SharedEnum.CheckNumericValueCode.AllInputSuccessful Then Return retMod
                 ret = retMod
             End If
 
@@ -157,12 +157,12 @@ Partial Public Class FrmConfiguration
     ''' unreported in any other mode.
     ''' </summary>
     Private Function CheckInputModifiedMod() As Integer
-        Dim ret As Integer = 9
-        Dim retMod As Integer = 9
+        Dim ret As Integer = SharedEnum.CheckNumericValueCode.AllInputSuccessful
+        Dim retMod As Integer = SharedEnum.CheckNumericValueCode.AllInputSuccessful
         Try
-            retMod = CheckInputModifiedModX() : If retMod <> 9 Then Return retMod
+            retMod = CheckInputModifiedModX() : If retMod <> SharedEnum.CheckNumericValueCode.AllInputSuccessful Then Return retMod
             If Globals.gExecMode = SharedEnum.ExecMode.TwoAxes Then
-                retMod = CheckInputModifiedModY() : If retMod <> 9 Then Return retMod
+                retMod = CheckInputModifiedModY() : If retMod <> SharedEnum.CheckNumericValueCode.AllInputSuccessful Then Return retMod
             End If
             ret = retMod
         Catch ex As Exception
@@ -178,7 +178,7 @@ Partial Public Class FrmConfiguration
     ''' throws, and the exception is logged and rethrown.
     ''' </summary>
     Private Function CheckInputModifiedModX() As Integer
-        Dim ret As Integer = 9
+        Dim ret As Integer = SharedEnum.CheckNumericValueCode.AllInputSuccessful
         Dim itm As MyComboBoxItem
 
         Try
@@ -209,7 +209,7 @@ Partial Public Class FrmConfiguration
     ''' at the first mismatch and 9 when all match.
     ''' </summary>
     Private Function CheckInputModifiedModY() As Integer
-        Dim ret As Integer = 9
+        Dim ret As Integer = SharedEnum.CheckNumericValueCode.AllInputSuccessful
         Dim itm As MyComboBoxItem
 
         Try
@@ -238,12 +238,12 @@ Partial Public Class FrmConfiguration
     ''' Follows the same rule as the Mod group: X always, Y only when Globals.gExecMode is 2.
     ''' </summary>
     Private Function CheckInputModifiedDsd() As Integer
-        Dim ret As Integer = 9
-        Dim retMod As Integer = 9
+        Dim ret As Integer = SharedEnum.CheckNumericValueCode.AllInputSuccessful
+        Dim retMod As Integer = SharedEnum.CheckNumericValueCode.AllInputSuccessful
         Try
-            retMod = CheckInputModifiedDsdX() : If retMod <> 9 Then Return retMod
+            retMod = CheckInputModifiedDsdX() : If retMod <> SharedEnum.CheckNumericValueCode.AllInputSuccessful Then Return retMod
             If Globals.gExecMode = SharedEnum.ExecMode.TwoAxes Then
-                retMod = CheckInputModifiedDsdY() : If retMod <> 9 Then Return retMod
+                retMod = CheckInputModifiedDsdY() : If retMod <> SharedEnum.CheckNumericValueCode.AllInputSuccessful Then Return retMod
             End If
             ret = retMod
         Catch ex As Exception
@@ -259,7 +259,7 @@ Partial Public Class FrmConfiguration
     ''' compares equal to a stored 1500.
     ''' </summary>
     Private Function CheckInputModifiedDsdX() As Integer
-        Dim ret As Integer = 9
+        Dim ret As Integer = SharedEnum.CheckNumericValueCode.AllInputSuccessful
         Dim itm As MyComboBoxItem
 
         Try
