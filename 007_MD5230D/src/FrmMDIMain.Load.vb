@@ -26,12 +26,12 @@ Partial Public Class FrmMDIMain
     Private Sub MDIMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' This is the width in pixels of the primary monitor only, not of the whole desktop across
         ' several monitors.
-        Me.SM_CXSCREENE_size = GetSystemMetrics(0) ''#define SM_CXSCREEN             0
+        Me.SM_CXSCREENE_size = GetSystemMetrics(SM_CXSCREEN) ''#define SM_CXSCREEN             0
         ' These are the thicknesses of the sizing border, read separately for the horizontal and
         ' vertical sides.
         Me.SM_CXFRAME_size = GetSystemMetrics(SM_CXFRAME) ''#define SM_CXFRAME             32
         Me.SM_CYFRAME_size = GetSystemMetrics(SM_CYFRAME) ''#define SM_CYFRAME             33
-        Me.SM_CYCAPTION_size = GetSystemMetrics(4) ''#define SM_CYCAPTION            4   /* height of caption */
+        Me.SM_CYCAPTION_size = GetSystemMetrics(SM_CYCAPTION) ''#define SM_CYCAPTION            4   /* height of caption */
         Me.SM_CYMENU_size = GetSystemMetrics(SM_CYMENU) ''#define SM_CYMENU              15
         ' A failure in InitializeForm is shown to the user and not rethrown, so the window still
         ' opens, possibly partly set up.

@@ -193,7 +193,7 @@ Partial Public Class FrmProgram
                 DgvArcTimer = New DataGridViewComboBoxColumn
                 DgvArcTimer.Name = "TimerX"
                 DgvArcTimer.HeaderText = "Timer"
-                DgvArcTimer.Width = 40 'プログラミングマニュアル
+                DgvArcTimer.Width = DgvTimerWidth 'プログラミングマニュアル
                 DgvArcTimer.DataPropertyName = "TimerX"
                 DgvArcTimer.DataSource = DbTimerTable
                 DgvArcTimer.DisplayMember = "Value"
@@ -263,7 +263,7 @@ Partial Public Class FrmProgram
                     DgvArcTimer = New DataGridViewComboBoxColumn
                     DgvArcTimer.Name = "TimerY"
                     DgvArcTimer.HeaderText = "Timer"
-                    DgvArcTimer.Width = 40 'プログラミングマニュアル
+                    DgvArcTimer.Width = DgvTimerWidth 'プログラミングマニュアル
                     DgvArcTimer.DataPropertyName = "TimerY"
                     DgvArcTimer.DataSource = DbTimerTable
                     DgvArcTimer.DisplayMember = "Value"
@@ -313,7 +313,7 @@ Partial Public Class FrmProgram
                 .ColumnHeadersDefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
                 ' Copied text holds cell values only, without the header row.
                 .ClipboardCopyMode = DataGridViewClipboardCopyMode.EnableWithoutHeaderText
-                .RowHeadersWidth = 40
+                .RowHeadersWidth = DgvRowHeaderWidth
 
                 ' The pulse columns are hidden only after every column exists. The Y column is
                 ' looked up only in two-axis mode, because it does not exist otherwise and the
