@@ -386,7 +386,7 @@ Partial Public Class FrmMDIMain
         If FrmJogStatus.mFrmConfiguration.Visible Then
             ' Any result other than 9 asks for confirmation with message 806. Answering No keeps
             ' the form's inputs and cancels the upload.
-            If Not FrmJogStatus.mFrmConfiguration.CheckInputModified() = 9 Then
+            If Not FrmJogStatus.mFrmConfiguration.CheckInputModified() = SharedEnum.CheckNumericValueCode.AllInputSuccessful Then
                 message = PoPUpJpnEngNameTable.GetPopUpMsg(806)
                 dialogStatus = MessageBox.Show(message, gApplicationNameShort, MessageBoxButtons.YesNo, MessageBoxIcon.None)
                 If dialogStatus = DialogResult.No Then Exit Sub

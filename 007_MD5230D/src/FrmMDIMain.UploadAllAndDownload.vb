@@ -33,7 +33,7 @@ Partial Public Class FrmMDIMain
         If FrmJogStatus.mFrmConfiguration.Visible = True Then
             ' Any result other than 9 asks the user to confirm. Answering No leaves before any
             ' transfer state has changed.
-            If FrmJogStatus.mFrmConfiguration.CheckInputModified() <> 9 Then
+            If FrmJogStatus.mFrmConfiguration.CheckInputModified() <> SharedEnum.CheckNumericValueCode.AllInputSuccessful Then
                 WrkString = GetPopUpMsg(806)
                 answer = MessageBox.Show(WrkString, gApplicationNameShort, MessageBoxButtons.YesNo)
                 If answer = System.Windows.Forms.DialogResult.No Then Exit Sub
