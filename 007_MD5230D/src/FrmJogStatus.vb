@@ -665,16 +665,16 @@ Public Class FrmJogStatus
     ''' </summary>
     Public Sub ShowSpeedInformation()
         Select Case mSpeedPattern
-            Case 2
+            Case SharedEnum.SpeedPattern.Two
                 LblSpeedDriveSpeedX.Text = Dsd2DriveSpeedX.ToString("#,##0")
                 LblSpeedDriveSpeedY.Text = Dsd2DriveSpeedY.ToString("#,##0")
-            Case 3
+            Case SharedEnum.SpeedPattern.Three
                 LblSpeedDriveSpeedX.Text = Dsd3DriveSpeedX.ToString("#,##0")
                 LblSpeedDriveSpeedY.Text = Dsd3DriveSpeedY.ToString("#,##0")
-            Case 4
+            Case SharedEnum.SpeedPattern.Four
                 LblSpeedDriveSpeedX.Text = Dsd4DriveSpeedX.ToString("#,##0")
                 LblSpeedDriveSpeedY.Text = Dsd4DriveSpeedY.ToString("#,##0")
-            Case 5
+            Case SharedEnum.SpeedPattern.Five
                 LblSpeedDriveSpeedX.Text = Dsd5DriveSpeedX.ToString("#,##0")
                 LblSpeedDriveSpeedY.Text = Dsd5DriveSpeedY.ToString("#,##0")
             Case Else

@@ -56,7 +56,7 @@ Partial Public Class FrmMDIMain
                 e.Cancel = True
                 Exit Sub
             End If
-            If Me.mFrmJogStatus.mSpeedPattern = 5 Then
+            If Me.mFrmJogStatus.mSpeedPattern = SharedEnum.SpeedPattern.Five Then
                 e.Cancel = True
                 Exit Sub
             End If

@@ -395,7 +395,7 @@ Partial Public Class FrmMDIMain
 
             ' Exit is refused with a message while mSpeedPattern is 5 or either axis motor is free
             ' (Y only when gExecMode is 2). In program test mode it is refused with no message.
-            If mFrmJogStatus.mSpeedPattern = 5 Then
+            If mFrmJogStatus.mSpeedPattern = SharedEnum.SpeedPattern.Five Then
                 'ジョグスピード強制指定中 ：終了ボタンは効かない
                 retStr = PoPUpJpnEngNameTable.GetPopUpMsg(829)
 

@@ -449,7 +449,7 @@ CONFIRM_SAVE:
         End If
 
         '連続動作中の時は、イベントキャンセルを解除する
-        If PFrmJogStatus.mSpeedPattern = 5 Then
+        If PFrmJogStatus.mSpeedPattern = SharedEnum.SpeedPattern.Five Then
             PFrmJogStatus.FrmSpeed5Edit_Close()
         End If
         'RUNボタン状態
@@ -658,7 +658,7 @@ CONFIRM_SAVE:
         End If
 
         '連続動作中の時は、イベントキャンセルを解除する
-        If PFrmJogStatus.mSpeedPattern = 5 Then
+        If PFrmJogStatus.mSpeedPattern = SharedEnum.SpeedPattern.Five Then
             PFrmJogStatus.FrmSpeed5Edit_Close()
         End If
         'Testモード  RUNボタン状態
