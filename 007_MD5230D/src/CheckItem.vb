@@ -175,10 +175,10 @@ Public Class CheckItem
                 ' Double.TryParse accepts passes, including a sign or a decimal point, so "1.5"
                 ' gives 0.
                 If Not Double.TryParse(Data, Value) Then
-                    Err = 502
+                    Err = SharedEnum.InputStatus.NumericError
                 End If
             Catch oex As OverflowException
-                Err = 502
+                Err = SharedEnum.InputStatus.NumericError
             End Try
 
         Catch ex As Exception
@@ -325,7 +325,7 @@ Public Class CheckItem
             Err = 0
 
             If Me.Value = "" Then
-                Err = 504
+                Err = SharedEnum.InputStatus.MandatoryStringError
             End If
 
         Catch ex As Exception
@@ -383,12 +383,12 @@ Public Class CheckItem
             If Me.Axis = "X" Then
                 If Val = "01" OrElse Val = "02" OrElse Val = "11" OrElse Val = "12" OrElse Val = "21" OrElse Val = "22" OrElse Val = "31" OrElse Val = "32" Then
                 Else
-                    Err = 504
+                    Err = SharedEnum.InputStatus.MandatoryStringError
                 End If
             ElseIf Me.Axis = "Y" Then
                 If Val = "01" OrElse Val = "02" OrElse Val = "11" OrElse Val = "12" OrElse Val = "23" OrElse Val = "24" OrElse Val = "23" OrElse Val = "33" Then
                 Else
-                    Err = 504
+                    Err = SharedEnum.InputStatus.MandatoryStringError
                 End If
             End If
 
@@ -411,12 +411,12 @@ Public Class CheckItem
             If Me.Axis = "X" Then
                 If Val.Equals("01") OrElse Val.Equals("02") Then
                 Else
-                    Err = 504
+                    Err = SharedEnum.InputStatus.MandatoryStringError
                 End If
             ElseIf Me.Axis = "Y" Then
                 If Val.Equals("11") OrElse Val.Equals("12") Then
                 Else
-                    Err = 504
+                    Err = SharedEnum.InputStatus.MandatoryStringError
                 End If
             End If
 
@@ -444,7 +444,7 @@ Public Class CheckItem
             ' The match is case-sensitive, so "ON" or "off" gives 504.
             If Me.Value = "On" OrElse Me.Value = "Off" Then
             Else
-                Err = 504
+                Err = SharedEnum.InputStatus.MandatoryStringError
             End If
 
 
@@ -501,7 +501,7 @@ Public Class CheckItem
             ' The match is case-sensitive, so "HI" or "low" gives 504.
             If Me.Value = "Hi" OrElse Me.Value = "Low" Then
             Else
-                Err = 504
+                Err = SharedEnum.InputStatus.MandatoryStringError
             End If
 
 
@@ -534,7 +534,7 @@ Public Class CheckItem
             OrElse Me.Value = "11" OrElse Me.Value = "12" OrElse Me.Value = "13" OrElse Me.Value = "14" OrElse Me.Value = "15" OrElse Me.Value = "16" _
             OrElse Me.Value = "21" OrElse Me.Value = "22" OrElse Me.Value = "23" OrElse Me.Value = "24" OrElse Me.Value = "25" OrElse Me.Value = "26" Then
             Else
-                Err = 504
+                Err = SharedEnum.InputStatus.MandatoryStringError
             End If
 
 
@@ -566,7 +566,7 @@ Public Class CheckItem
             OrElse Me.Value = "11" OrElse Me.Value = "12" OrElse Me.Value = "13" OrElse Me.Value = "14" OrElse Me.Value = "15" OrElse Me.Value = "16" _
             OrElse Me.Value = "21" OrElse Me.Value = "22" OrElse Me.Value = "23" OrElse Me.Value = "24" OrElse Me.Value = "25" OrElse Me.Value = "26" Then
             Else
-                Err = 504
+                Err = SharedEnum.InputStatus.MandatoryStringError
             End If
 
 
@@ -604,14 +604,14 @@ Public Class CheckItem
             ' passes. The two characters after the letter are checked by the label-specific
             ' methods.
             If Not Me.Value.Length = 3 Then
-                Err = 504
+                Err = SharedEnum.InputStatus.MandatoryStringError
             End If
 
             If Err = 0 Then
                 Val = Me.Value.Substring(0, 1).ToUpper
 
                 If Not Val = "J" And Not Val = "P" And Not Val = "S" Then
-                    Err = 504
+                    Err = SharedEnum.InputStatus.MandatoryStringError
                 End If
 
             End If
@@ -646,7 +646,7 @@ Public Class CheckItem
             Val = Me.Value.Substring(0, 1).ToUpper
 
             If Val <> "J" Then
-                Err = 553
+                Err = SharedEnum.InputStatus.JLabelInputError
             End If
 
 
@@ -681,7 +681,7 @@ Public Class CheckItem
 
 
             If Not Me.Value.Length = 3 Then
-                Err = 504
+                Err = SharedEnum.InputStatus.MandatoryStringError
             End If
 
             If Err = 0 Then
@@ -697,7 +697,7 @@ Public Class CheckItem
 
                     Err = CheckInputItemMandatoryNumeric(Val2)
                     If Err <> 0 Then
-                        Err = 553
+                        Err = SharedEnum.InputStatus.JLabelInputError
                     End If
 
                 End If
@@ -708,7 +708,7 @@ Public Class CheckItem
                     ' 63 range.
                     If Integer.Parse(Val2) >= 1 AndAlso Integer.Parse(Val2) <= 63 Then
                     Else
-                        Err = 553
+                        Err = SharedEnum.InputStatus.JLabelInputError
                     End If
 
                 End If
@@ -747,7 +747,7 @@ Public Class CheckItem
 
 
             If Not Me.Value.Length = 3 Then
-                Err = 504
+                Err = SharedEnum.InputStatus.MandatoryStringError
             End If
 
             If Err = 0 Then
@@ -761,7 +761,7 @@ Public Class CheckItem
 
                     Err = CheckInputItemMandatoryNumeric(Val2)
                     If Err <> 0 Then
-                        Err = 552
+                        Err = SharedEnum.InputStatus.SLabelInputError
                     End If
 
                 End If
@@ -772,7 +772,7 @@ Public Class CheckItem
                     ' 552.
                     If Integer.Parse(Val2) >= 1 AndAlso Integer.Parse(Val2) <= 19 Then
                     Else
-                        Err = 552
+                        Err = SharedEnum.InputStatus.SLabelInputError
                     End If
 
                 End If
@@ -811,7 +811,7 @@ Public Class CheckItem
 
 
             If Not Me.Value.Length = 3 Then
-                Err = 504
+                Err = SharedEnum.InputStatus.MandatoryStringError
             End If
 
             If Err = 0 Then
@@ -825,7 +825,7 @@ Public Class CheckItem
 
                     Err = CheckInputItemMandatoryNumeric(Val2)
                     If Err <> 0 Then
-                        Err = 551
+                        Err = SharedEnum.InputStatus.PLabelInputError
                     End If
 
                 End If
@@ -835,7 +835,7 @@ Public Class CheckItem
                     ' Same rule as jump labels with range 1 to 63 and code 551.
                     If Integer.Parse(Val2) >= 1 AndAlso Integer.Parse(Val2) <= 63 Then
                     Else
-                        Err = 551
+                        Err = SharedEnum.InputStatus.PLabelInputError
                     End If
 
                 End If
@@ -998,12 +998,12 @@ Public Class CheckItem
                 ' The upper-casing above makes the match case-insensitive. The X axis accepts
                 ' these 31 commands only.
                 If Not Value.Equals("ABS") AndAlso Not Value.Equals("INC") AndAlso Not Value.Equals("ABB") AndAlso Not Value.Equals("ICB") AndAlso Not Value.Equals("HMB") AndAlso Not Value.Equals("ABA") AndAlso Not Value.Equals("ICA") AndAlso Not Value.Equals("CNT") AndAlso Not Value.Equals("SST") AndAlso Not Value.Equals("IST") AndAlso Not Value.Equals("HOM") AndAlso Not Value.Equals("OUT") AndAlso Not Value.Equals("OTP") AndAlso Not Value.Equals("IJP") AndAlso Not Value.Equals("PJP") AndAlso Not Value.Equals("JMP") AndAlso Not Value.Equals("JSR") AndAlso Not Value.Equals("RET") AndAlso Not Value.Equals("REP") AndAlso Not Value.Equals("RED") AndAlso Not Value.Equals("END") AndAlso Not Value.Equals("NOP") AndAlso Not Value.Equals("TIM") AndAlso Not Value.Equals("SPD") AndAlso Not Value.Equals("POS") AndAlso Not Value.Equals("SSP") AndAlso Not Value.Equals("PST") AndAlso Not Value.Equals("WTE") AndAlso Not Value.Equals("WTP") AndAlso Not Value.Equals("RNY") AndAlso Not Value.Equals("WTY") Then
-                    Err = 569
+                    Err = SharedEnum.InputStatus.InputCommandError
                 End If
             Else
                 ' Any Axis other than "X", Y included, also accepts LNI, CEN, CWI and CCW.
                 If Not Value.Equals("ABS") AndAlso Not Value.Equals("INC") AndAlso Not Value.Equals("ABB") AndAlso Not Value.Equals("ICB") AndAlso Not Value.Equals("HMB") AndAlso Not Value.Equals("ABA") AndAlso Not Value.Equals("ICA") AndAlso Not Value.Equals("CNT") AndAlso Not Value.Equals("SST") AndAlso Not Value.Equals("IST") AndAlso Not Value.Equals("HOM") AndAlso Not Value.Equals("OUT") AndAlso Not Value.Equals("OTP") AndAlso Not Value.Equals("IJP") AndAlso Not Value.Equals("PJP") AndAlso Not Value.Equals("JMP") AndAlso Not Value.Equals("JSR") AndAlso Not Value.Equals("RET") AndAlso Not Value.Equals("REP") AndAlso Not Value.Equals("RED") AndAlso Not Value.Equals("END") AndAlso Not Value.Equals("NOP") AndAlso Not Value.Equals("TIM") AndAlso Not Value.Equals("SPD") AndAlso Not Value.Equals("POS") AndAlso Not Value.Equals("SSP") AndAlso Not Value.Equals("PST") AndAlso Not Value.Equals("WTE") AndAlso Not Value.Equals("WTP") AndAlso Not Value.Equals("RNY") AndAlso Not Value.Equals("WTY") AndAlso Not Value.Equals("LNI") AndAlso Not Value.Equals("CEN") AndAlso Not Value.Equals("CWI") AndAlso Not Value.Equals("CCW") Then
-                    Err = 569
+                    Err = SharedEnum.InputStatus.InputCommandError
                 End If
             End If
 

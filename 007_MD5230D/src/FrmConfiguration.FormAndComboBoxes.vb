@@ -74,18 +74,18 @@ Partial Public Class FrmConfiguration
         '--------------------------------------------------------------
         'パラメータ Ctrl + 1
         '--------------------------------------------------------------
-        SetMsg = PoPUpJpnEngNameTable.GetPopUpMsg_NoneMsgNo(702)
+        SetMsg = PoPUpJpnEngNameTable.GetPopUpMsg_NoneMsgNo(SharedEnum.InputStatus.GuidanceMessage_Caution)
         ' Message 702 is the group box title and 701 is its label. Keep each number matched to its
         ' control.
         Me.GbxInformationPrm.Text = SetMsg
 
-        SetMsg = PoPUpJpnEngNameTable.GetPopUpMsg_NoneMsgNo(701)
+        SetMsg = PoPUpJpnEngNameTable.GetPopUpMsg_NoneMsgNo(SharedEnum.InputStatus.GuidanceMessage_PulseScale)
         Me.LblPrmInformation.Text = SetMsg
 
         '--------------------------------------------------------------
         'Ctrl + 2 原点復帰
         '--------------------------------------------------------------
-        SetMsg = PoPUpJpnEngNameTable.GetPopUpMsg_NoneMsgNo(700)
+        SetMsg = PoPUpJpnEngNameTable.GetPopUpMsg_NoneMsgNo(SharedEnum.InputStatus.GuidanceMessage_Home)
         Me.LblHomInformation.Text = SetMsg
 
         ' プログラムファイル名表示

@@ -28,32 +28,32 @@ Partial Public Class FrmConfiguration
                 Case "DS11", "DS21", "DS31", "DS41",
                      "DS12", "DS22", "DS32", "DS42"
                     If Integer.TryParse(Value, wLen) = False Then
-                        ret = 522
+                        ret = SharedEnum.InputStatus.ConfigSpeedNumericError
                     Else
                         ' The allowed range is 1 to 500000. Both ends are allowed.
                         If Integer.Parse(Value) < 1 Or Integer.Parse(Value) > 500000 Then
-                            ret = 523
+                            ret = SharedEnum.InputStatus.ConfigSpeeRangeError
                         End If
                     End If
                 Case "DS13", "DS23", "DS33", "DS43",
                      "DS14", "DS24", "DS34", "DS44"
 
                     If Integer.TryParse(Value, wLen) = False Then
-                        ret = 522
+                        ret = SharedEnum.InputStatus.ConfigSpeedNumericError
                     Else
                         ' The allowed range is 1 to 10000. Both ends are allowed.
                         If Integer.Parse(Value) < 1 Or Integer.Parse(Value) > 10000 Then
-                            ret = 523
+                            ret = SharedEnum.InputStatus.ConfigSpeeRangeError
                         End If
                     End If
                 Case "PRM0", "PRM1", "PRM2",
                      "PRM6", "PRM9", "PRMA", "PRMB"
                     If Integer.TryParse(Value, wLen) = False Then
-                        ret = 502
+                        ret = SharedEnum.InputStatus.NumericError
                     Else
                         ' The allowed range is 1 to 65535. Both ends are allowed.
                         If Integer.Parse(Value) < 1 Or Integer.Parse(Value) > 65535 Then
-                            ret = 503
+                            ret = SharedEnum.InputStatus.RangeError
                         End If
                     End If
                 Case "PRM7", "PRM8"
@@ -61,10 +61,10 @@ Partial Public Class FrmConfiguration
                     ' as out of range (503) and not as "not a number" (502).
                     Dim wLenLong As Long = 0
                     If Long.TryParse(Value, wLenLong) = False Then
-                        ret = 502
+                        ret = SharedEnum.InputStatus.NumericError
                     Else
                         If Long.Parse(Value) < 1 Or Long.Parse(Value) > 2147483647 Then
-                            ret = 503
+                            ret = SharedEnum.InputStatus.RangeError
                         End If
                     End If
                 Case "PRM4", "PRM5"
@@ -109,43 +109,43 @@ Partial Public Class FrmConfiguration
 
                 Case "PRMC"
                     If Integer.TryParse(Value, wLen) = False Then
-                        ret = 502
+                        ret = SharedEnum.InputStatus.NumericError
                     Else
                         If Integer.Parse(Value) < 1 Or Integer.Parse(Value) > 500000 Then
-                            ret = 503
+                            ret = SharedEnum.InputStatus.RangeError
                         End If
                     End If
                 Case "SP10", "SP20", "SP30", "SP40"
                     If Integer.TryParse(Value, wLen) = False Then
-                        ret = 502
+                        ret = SharedEnum.InputStatus.NumericError
                     Else
                         ' The lowest allowed value here is 2, not 1. The range is 2 to 65535.
                         If Integer.Parse(Value) < 2 Or Integer.Parse(Value) > 65535 Then
-                            ret = 503
+                            ret = SharedEnum.InputStatus.RangeError
                         End If
                     End If
                 Case "SP11", "SP21", "SP31", "SP41"
                     If Integer.TryParse(Value, wLen) = False Then
-                        ret = 502
+                        ret = SharedEnum.InputStatus.NumericError
                     Else
                         ' The highest allowed value here is 65534, not 65535. The range is 1 to
                         ' 65534.
                         If Integer.Parse(Value) < 1 Or Integer.Parse(Value) > 65534 Then
-                            ret = 503
+                            ret = SharedEnum.InputStatus.RangeError
                         End If
                     End If
                 Case "SP12", "SP22", "SP32", "SP42"
                     If Integer.TryParse(Value, wLen) = False Then
-                        ret = 502
+                        ret = SharedEnum.InputStatus.NumericError
                     Else
                         ' 0 is accepted for this group. The range is 0 to 65535.
                         If Integer.Parse(Value) < 0 Or Integer.Parse(Value) > 65535 Then
-                            ret = 503
+                            ret = SharedEnum.InputStatus.RangeError
                         End If
                     End If
                 ' An unknown item code is rejected and never treated as valid.
                 Case Else
-                    ret = 501
+                    ret = SharedEnum.InputStatus.ParameterError
             End Select
         Catch ex As Exception
             'Do Nothing

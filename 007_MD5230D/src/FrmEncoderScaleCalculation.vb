@@ -125,7 +125,7 @@ Public Class FrmEncoderScaleCalculation
                 Txt_EncoderScaleNumerationX.Text = ""
                 Txt_EncoderScaleDenominationX.Text = ""
                 Txt_EncoderScale_CountX.Focus()
-                RetMessage = 503
+                RetMessage = SharedEnum.InputStatus.RangeError
                 Exit Try
             Else
                 mTemp = Double.Parse(Txt_EncoderScale_CountX.Text)
@@ -134,7 +134,7 @@ Public Class FrmEncoderScaleCalculation
                 If mTemp = 0 Then
                     Txt_EncoderScale_CountX.ForeColor = Color.Red
                     Txt_EncoderScale_CountX.Focus()
-                    RetMessage = 503
+                    RetMessage = SharedEnum.InputStatus.RangeError
                     Exit Try
                 End If
             End If
@@ -143,7 +143,7 @@ Public Class FrmEncoderScaleCalculation
                 Txt_EncoderScaleNumerationX.Text = ""
                 Txt_EncoderScaleDenominationX.Text = ""
                 Txt_EncoderScale_StepX.Focus()
-                RetMessage = 503
+                RetMessage = SharedEnum.InputStatus.RangeError
                 Exit Try
             End If
 
@@ -197,7 +197,7 @@ Public Class FrmEncoderScaleCalculation
                 Txt_EncoderScaleNumerationX.ForeColor = Color.Red
                 Txt_EncoderScaleDenominationX.ForeColor = Color.Red
                 Txt_EncoderScaleNumerationX.Focus()
-                RetMessage = 503
+                RetMessage = SharedEnum.InputStatus.RangeError
                 Exit Try
             End If
 
@@ -313,14 +313,14 @@ Public Class FrmEncoderScaleCalculation
                 Txt_EncoderScaleNumerationY.Text = ""
                 Txt_EncoderScaleDenominationY.Text = ""
                 Txt_EncoderScale_CountY.Focus()
-                RetMessage = 503
+                RetMessage = SharedEnum.InputStatus.RangeError
                 Exit Try
             Else
                 mTemp = Double.Parse(Txt_EncoderScale_CountY.Text)
                 If mTemp = 0 Then
                     Txt_EncoderScale_CountY.ForeColor = Color.Red
                     Txt_EncoderScale_CountY.Focus()
-                    RetMessage = 503
+                    RetMessage = SharedEnum.InputStatus.RangeError
                     Exit Try
                 End If
             End If
@@ -329,7 +329,7 @@ Public Class FrmEncoderScaleCalculation
                 Txt_EncoderScaleNumerationY.Text = ""
                 Txt_EncoderScaleDenominationY.Text = ""
                 Txt_EncoderScale_StepY.Focus()
-                RetMessage = 503
+                RetMessage = SharedEnum.InputStatus.RangeError
                 Exit Try
             End If
 
@@ -367,7 +367,7 @@ Public Class FrmEncoderScaleCalculation
                 Txt_EncoderScaleNumerationY.ForeColor = Color.Red
                 Txt_EncoderScaleDenominationY.ForeColor = Color.Red
                 Txt_EncoderScaleNumerationY.Focus()
-                RetMessage = 503
+                RetMessage = SharedEnum.InputStatus.RangeError
                 Exit Try
             End If
 

@@ -144,7 +144,7 @@ Partial Public Class FrmPulseScaleCalculation
 
                 Txt_PulseScale_PitchX.Focus()
 
-                wMessage = 503
+                wMessage = SharedEnum.InputStatus.RangeError
                 Exit Try
             End If
 
@@ -156,7 +156,7 @@ Partial Public Class FrmPulseScaleCalculation
                 Txt_PulseScale_PitchX.ForeColor = Color.Red
                 Txt_PulseScale_PitchX.Focus()
 
-                wMessage = 503
+                wMessage = SharedEnum.InputStatus.RangeError
                 Exit Try
             End If
 
@@ -219,7 +219,7 @@ Partial Public Class FrmPulseScaleCalculation
                 Txt_PulseScaleNumerationX.ForeColor = Color.Red
                 Txt_PulseScaleDenominationX.ForeColor = Color.Red
                 Txt_PulseScaleNumerationX.Focus()
-                wMessage = 503
+                wMessage = SharedEnum.InputStatus.RangeError
                 Exit Try
             End If
 
@@ -342,7 +342,7 @@ Partial Public Class FrmPulseScaleCalculation
 
                 Txt_PulseScale_PitchY.Focus()
 
-                wMessage = 503
+                wMessage = SharedEnum.InputStatus.RangeError
                 Exit Try
             End If
 
@@ -353,7 +353,7 @@ Partial Public Class FrmPulseScaleCalculation
                 Txt_PulseScale_PitchY.ForeColor = Color.Red
                 Txt_PulseScale_PitchY.Focus()
 
-                wMessage = 503
+                wMessage = SharedEnum.InputStatus.RangeError
                 Exit Try
             End If
 
@@ -401,7 +401,7 @@ Partial Public Class FrmPulseScaleCalculation
                 Txt_PulseScaleNumerationY.ForeColor = Color.Red
                 Txt_PulseScaleDenominationY.ForeColor = Color.Red
                 Txt_PulseScaleNumerationY.Focus()
-                wMessage = 503
+                wMessage = SharedEnum.InputStatus.RangeError
                 Exit Try
             End If
 

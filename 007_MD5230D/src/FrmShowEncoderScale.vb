@@ -343,7 +343,7 @@ Public Class FrmShowEncoderScale
                 If wValue < MinData OrElse MaxData < wValue Then
                     ' Message 507 receives the lower and upper limits as text. Nothing is sent,
                     ' and focus goes back to the box.
-                    Call mMessage.ShowMessageBox(507, CStr(MinData), CStr(MaxData))
+                    Call mMessage.ShowMessageBox(SharedEnum.InputStatus.RangeError2, CStr(MinData), CStr(MaxData))
                     TxtEncoderPositionX.Focus()
                     Exit Sub
                 End If
@@ -390,7 +390,7 @@ Public Class FrmShowEncoderScale
                 MinData = wSerial.GetPositionDispValue2(-2147483648, PrmPulseScaleNumerationY, PrmPulseScaleDenominationY)
                 MaxData = wSerial.GetPositionDispValue2(2147483647, PrmPulseScaleNumerationY, PrmPulseScaleDenominationY)
                 If wValue < MinData OrElse MaxData < wValue Then
-                    Call mMessage.ShowMessageBox(507, CStr(MinData), CStr(MaxData))
+                    Call mMessage.ShowMessageBox(SharedEnum.InputStatus.RangeError2, CStr(MinData), CStr(MaxData))
                     TxtEncoderPositionY.Focus()
                     Exit Sub
                 End If
@@ -740,7 +740,7 @@ Public Class FrmShowEncoderScale
                 Min = wSerial.GetPositionDispValue2(-2147483648, PrmPulseScaleNumerationX, PrmPulseScaleDenominationX)
                 Max = wSerial.GetPositionDispValue2(2147483647, PrmPulseScaleNumerationX, PrmPulseScaleDenominationX)
                 If wValue < Min OrElse Max < wValue Then
-                    Call mMessage.ShowMessageBox(507, CStr(Min), CStr(Max))
+                    Call mMessage.ShowMessageBox(SharedEnum.InputStatus.RangeError2, CStr(Min), CStr(Max))
                     TxtEncoderPositionX.Focus()
                     Exit Sub
                 End If
@@ -1083,7 +1083,7 @@ Public Class FrmShowEncoderScale
                 Min = wSerial.GetPositionDispValue2(-2147483648, PrmPulseScaleNumerationY, PrmPulseScaleDenominationY)
                 Max = wSerial.GetPositionDispValue2(2147483647, PrmPulseScaleNumerationY, PrmPulseScaleDenominationY)
                 If wValue < Min OrElse Max < wValue Then
-                    Call mMessage.ShowMessageBox(507, CStr(Min), CStr(Max))
+                    Call mMessage.ShowMessageBox(SharedEnum.InputStatus.RangeError2, CStr(Min), CStr(Max))
                     TxtEncoderPositionY.Focus()
                     Exit Sub
                 End If

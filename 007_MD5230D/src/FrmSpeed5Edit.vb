@@ -363,7 +363,7 @@ Public Class FrmSpeed5Edit
             ' the next press is accepted.
             If aSpeedValue1 > 500000 Then
                 mButtonDownFlg = False
-                mMessage.ShowMessageBox(503, 1, 500000)
+                mMessage.ShowMessageBox(SharedEnum.InputStatus.RangeError, 1, 500000)
 
                 Return
             End If
@@ -435,7 +435,7 @@ Public Class FrmSpeed5Edit
 
             If aSpeedValue1 > 500000 Then
                 mButtonDownFlg = False
-                mMessage.ShowMessageBox(503, 1, 500000)
+                mMessage.ShowMessageBox(SharedEnum.InputStatus.RangeError, 1, 500000)
 
                 Return
             End If
@@ -513,7 +513,7 @@ Public Class FrmSpeed5Edit
 
             If aSpeedValue1 > 500000 Then
                 mButtonDownFlg = False
-                mMessage.ShowMessageBox(503, 1, 500000)
+                mMessage.ShowMessageBox(SharedEnum.InputStatus.RangeError, 1, 500000)
 
                 Return
             End If
@@ -582,7 +582,7 @@ Public Class FrmSpeed5Edit
 
             If aSpeedValue1 > 500000 Then
                 mButtonDownFlg = False
-                mMessage.ShowMessageBox(503, 1, 500000)
+                mMessage.ShowMessageBox(SharedEnum.InputStatus.RangeError, 1, 500000)
 
                 Return
             End If
