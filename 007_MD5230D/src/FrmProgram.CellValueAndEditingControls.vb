@@ -125,13 +125,13 @@ Partial Public Class FrmProgram
             Dim CopySpeedIndex As Integer
             Dim CopyTimerIndex As Integer
             If Col = 1 Then
-                CopySpeedIndex = 3
-                CopyTimerIndex = 4
-                CopyEndPIndex = 5
+                CopySpeedIndex = SharedEnum.DgvColIndex.SpeedX
+                CopyTimerIndex = SharedEnum.DgvColIndex.TimerX
+                CopyEndPIndex = SharedEnum.DgvColIndex.EndPX
             Else
-                CopySpeedIndex = 10
-                CopyTimerIndex = 11
-                CopyEndPIndex = 12
+                CopySpeedIndex = SharedEnum.DgvColIndex.SpeedY
+                CopyTimerIndex = SharedEnum.DgvColIndex.TimerY
+                CopyEndPIndex = SharedEnum.DgvColIndex.EndPY
             End If
             Dim prevCommand As String = ""
             Dim prevCommandIndex As Integer

@@ -414,11 +414,11 @@ Partial Public Class FrmProgram
         ' The X axis reads its command from column 1 and its position from column 0. The Y axis
         ' uses columns 8 and 7. These indexes must match the grid's column layout.
         If Axis = "X" Then '' X軸の場合。
-            cmdinf = 1 '' コマンドは、'1'
-            labelCol = 0 '' 座標は、"空白”
+            cmdinf = SharedEnum.DgvColIndex.CmdX '' コマンドは、'1'
+            labelCol = SharedEnum.DgvColIndex.Label '' 座標は、"空白”
         Else '' Y軸の場合
-            cmdinf = 8 '' コマンドは、'8'
-            labelCol = 7 '' 座標は、G
+            cmdinf = SharedEnum.DgvColIndex.CmdY '' コマンドは、'8'
+            labelCol = SharedEnum.DgvColIndex.LabelY '' 座標は、G
         End If
         Dim cnt As Integer = 0
         ' The scan always covers rows 0 to 999, so the grid must hold at least 1000 rows. A row
