@@ -209,7 +209,7 @@ Public Class CheckItem
             ' Double.Parse throws on empty or non-numeric text and the exception is rethrown, so
             ' the caller must run a numeric check first. The limits are the Int32 range,
             ' inclusive.
-            If Double.Parse(Value) < -2147483648.0R Or Double.Parse(Value) > 2147483647.0R Then
+            If Double.Parse(Value) < CmdPrgmPositionMinValue Or Double.Parse(Value) > CmdPrgmPositionMaxValue Then
                 Err = SharedEnum.InputStatus.RangeError
             End If
 
@@ -706,7 +706,7 @@ Public Class CheckItem
 
                     ' Val2 is the two characters after the letter. "-1" parses but fails the 1 to
                     ' 63 range.
-                    If Integer.Parse(Val2) >= 1 AndAlso Integer.Parse(Val2) <= 63 Then
+                    If Integer.Parse(Val2) >= CmdPrgmJmpLabelMin AndAlso Integer.Parse(Val2) <= CmdPrgmJmpLabelMax Then
                     Else
                         Err = SharedEnum.InputStatus.JLabelInputError
                     End If
@@ -770,7 +770,7 @@ Public Class CheckItem
 
                     ' Same rule as jump labels with range 1 to 19: "S19" passes and "S20" gives
                     ' 552.
-                    If Integer.Parse(Val2) >= 1 AndAlso Integer.Parse(Val2) <= 19 Then
+                    If Integer.Parse(Val2) >= CmdPrgmSubLabelMin AndAlso Integer.Parse(Val2) <= CmdPrgmSubLabelMax Then
                     Else
                         Err = SharedEnum.InputStatus.SLabelInputError
                     End If
@@ -833,7 +833,7 @@ Public Class CheckItem
                 If Err = 0 Then
 
                     ' Same rule as jump labels with range 1 to 63 and code 551.
-                    If Integer.Parse(Val2) >= 1 AndAlso Integer.Parse(Val2) <= 63 Then
+                    If Integer.Parse(Val2) >= CmdPrgmPrgLabelMin AndAlso Integer.Parse(Val2) <= CmdPrgmPrgLabelMax Then
                     Else
                         Err = SharedEnum.InputStatus.PLabelInputError
                     End If
@@ -867,7 +867,7 @@ Public Class CheckItem
 
             ' Double.Parse lets fractions through, so "1.5" passes. A Mode other than 1 or 2
             ' returns 0 even when the value is out of range.
-            If Double.Parse(Value) < 1 OrElse Double.Parse(Value) > 255 Then
+            If Double.Parse(Value) < CmdPrgmRepMin OrElse Double.Parse(Value) > CmdPrgmRepMax Then
                 If Mode = 1 Then
                     Err = SharedEnum.InputStatus.RangeError
                 ElseIf Mode = 2 Then
@@ -961,7 +961,7 @@ Public Class CheckItem
 
             ' Integer.Parse throws on fractions instead of returning a code. A Mode other than 1
             ' or 2 returns 0 when out of range.
-            If Integer.Parse(Value) < 1 Or Integer.Parse(Value) > 4 Then
+            If Integer.Parse(Value) < CmdPrgmSpdCategoryMin Or Integer.Parse(Value) > CmdPrgmSpdCategoryMax Then
                 If Mode = 1 Then
                     Err = SharedEnum.InputStatus.RangeError
                 ElseIf Mode = 2 Then
@@ -1031,30 +1031,30 @@ Public Class CheckItem
                 Case "ABS", "INC", "ABA", "ICA", "ABB", "ICB"
                     If Axis = "X" Then
                         If Mode = 1 Then
-                            Rtn = ComPort.GetPositionDispValue2(-2147483646, PrmPulseScaleNumerationX, PrmPulseScaleDenominationX)
+                            Rtn = ComPort.GetPositionDispValue2(CmdMovingPulseMinValue, PrmPulseScaleNumerationX, PrmPulseScaleDenominationX)
                         ElseIf Mode = 2 Then
-                            Rtn = ComPort.GetPositionDispValue2(2147483646, PrmPulseScaleNumerationX, PrmPulseScaleDenominationX)
+                            Rtn = ComPort.GetPositionDispValue2(CmdMovingPulseMaxValue, PrmPulseScaleNumerationX, PrmPulseScaleDenominationX)
                         End If
                     ElseIf Axis = "Y" Then
                         If Mode = 1 Then
-                            Rtn = ComPort.GetPositionDispValue2(-2147483646, PrmPulseScaleNumerationY, PrmPulseScaleDenominationY)
+                            Rtn = ComPort.GetPositionDispValue2(CmdMovingPulseMinValue, PrmPulseScaleNumerationY, PrmPulseScaleDenominationY)
                         ElseIf Mode = 2 Then
-                            Rtn = ComPort.GetPositionDispValue2(2147483646, PrmPulseScaleNumerationY, PrmPulseScaleDenominationY)
+                            Rtn = ComPort.GetPositionDispValue2(CmdMovingPulseMaxValue, PrmPulseScaleNumerationY, PrmPulseScaleDenominationY)
                         End If
                     End If
 
                 Case "POS", "WTP"
                     If Axis = "X" Then
                         If Mode = 1 Then
-                            Rtn = ComPort.GetPositionDispValue2(-2147483648, PrmPulseScaleNumerationX, PrmPulseScaleDenominationX)
+                            Rtn = ComPort.GetPositionDispValue2(CmdPrgmPositionMinValue, PrmPulseScaleNumerationX, PrmPulseScaleDenominationX)
                         ElseIf Mode = 2 Then
-                            Rtn = ComPort.GetPositionDispValue2(2147483647, PrmPulseScaleNumerationX, PrmPulseScaleDenominationX)
+                            Rtn = ComPort.GetPositionDispValue2(CmdPrgmPositionMaxValue, PrmPulseScaleNumerationX, PrmPulseScaleDenominationX)
                         End If
                     ElseIf Axis = "Y" Then
                         If Mode = 1 Then
-                            Rtn = ComPort.GetPositionDispValue2(-2147483648, PrmPulseScaleNumerationY, PrmPulseScaleDenominationY)
+                            Rtn = ComPort.GetPositionDispValue2(CmdPrgmPositionMinValue, PrmPulseScaleNumerationY, PrmPulseScaleDenominationY)
                         ElseIf Mode = 2 Then
-                            Rtn = ComPort.GetPositionDispValue2(2147483647, PrmPulseScaleNumerationY, PrmPulseScaleDenominationY)
+                            Rtn = ComPort.GetPositionDispValue2(CmdPrgmPositionMaxValue, PrmPulseScaleNumerationY, PrmPulseScaleDenominationY)
                         End If
                     End If
 
@@ -1062,15 +1062,15 @@ Public Class CheckItem
                     ' IW4
                     If Axis = "X" Then
                         If Mode = 1 Then
-                            Rtn = ComPort.GetPositionDispValue2(-268435455, PrmPulseScaleNumerationX, PrmPulseScaleDenominationX)
+                            Rtn = ComPort.GetPositionDispValue2(CmdIpConfPrmLimitMinValue, PrmPulseScaleNumerationX, PrmPulseScaleDenominationX)
                         ElseIf Mode = 2 Then
-                            Rtn = ComPort.GetPositionDispValue2(268435455, PrmPulseScaleNumerationX, PrmPulseScaleDenominationX)
+                            Rtn = ComPort.GetPositionDispValue2(CmdIpConfPrmLimitMaxValue, PrmPulseScaleNumerationX, PrmPulseScaleDenominationX)
                         End If
                     ElseIf Axis = "Y" Then
                         If Mode = 1 Then
-                            Rtn = ComPort.GetPositionDispValue2(-268435455, PrmPulseScaleNumerationY, PrmPulseScaleDenominationY)
+                            Rtn = ComPort.GetPositionDispValue2(CmdIpConfPrmLimitMinValue, PrmPulseScaleNumerationY, PrmPulseScaleDenominationY)
                         ElseIf Mode = 2 Then
-                            Rtn = ComPort.GetPositionDispValue2(268435455, PrmPulseScaleNumerationY, PrmPulseScaleDenominationY)
+                            Rtn = ComPort.GetPositionDispValue2(CmdIpConfPrmLimitMaxValue, PrmPulseScaleNumerationY, PrmPulseScaleDenominationY)
                         End If
                     End If
 
@@ -1078,15 +1078,15 @@ Public Class CheckItem
                     ' IW4
                     If Axis = "X" Then
                         If Mode = 1 Then
-                            Rtn = ComPort.GetPositionDispValue2(-134217728, PrmPulseScaleNumerationX, PrmPulseScaleDenominationX)
+                            Rtn = ComPort.GetPositionDispValue2(CmdLniIpConfPrmLimitMinValue, PrmPulseScaleNumerationX, PrmPulseScaleDenominationX)
                         ElseIf Mode = 2 Then
-                            Rtn = ComPort.GetPositionDispValue2(134217728, PrmPulseScaleNumerationX, PrmPulseScaleDenominationX)
+                            Rtn = ComPort.GetPositionDispValue2(CmdLniIpConfPrmLimitMaxValue, PrmPulseScaleNumerationX, PrmPulseScaleDenominationX)
                         End If
                     ElseIf Axis = "Y" Then
                         If Mode = 1 Then
-                            Rtn = ComPort.GetPositionDispValue2(-134217728, PrmPulseScaleNumerationY, PrmPulseScaleDenominationY)
+                            Rtn = ComPort.GetPositionDispValue2(CmdLniIpConfPrmLimitMinValue, PrmPulseScaleNumerationY, PrmPulseScaleDenominationY)
                         ElseIf Mode = 2 Then
-                            Rtn = ComPort.GetPositionDispValue2(134217728, PrmPulseScaleNumerationY, PrmPulseScaleDenominationY)
+                            Rtn = ComPort.GetPositionDispValue2(CmdLniIpConfPrmLimitMaxValue, PrmPulseScaleNumerationY, PrmPulseScaleDenominationY)
                         End If
                     End If
 
@@ -1102,15 +1102,15 @@ Public Class CheckItem
                     End If
                 Case "REP"
                     If Mode = 1 Then
-                        Rtn = 1
+                        Rtn = CmdPrgmRepMin
                     ElseIf Mode = 2 Then
-                        Rtn = 255
+                        Rtn = CmdPrgmRepMax
                     End If
                 Case "SSP"
                     If Mode = 1 Then
-                        Rtn = 1
+                        Rtn = CmdPrgmSpdCategoryMin
                     ElseIf Mode = 2 Then
-                        Rtn = 4
+                        Rtn = CmdPrgmSpdCategoryMax
                     End If
                 Case "TIM"
                     If Mode = 1 Then

@@ -31,7 +31,7 @@ Partial Public Class FrmConfiguration
                         ret = SharedEnum.InputStatus.ConfigSpeedNumericError
                     Else
                         ' The allowed range is 1 to 500000. Both ends are allowed.
-                        If Integer.Parse(Value) < 1 Or Integer.Parse(Value) > 500000 Then
+                        If Integer.Parse(Value) < CmdConfDsdSpeedMinValue Or Integer.Parse(Value) > CmdConfDsdSpeedMaxValue Then
                             ret = SharedEnum.InputStatus.ConfigSpeeRangeError
                         End If
                     End If
@@ -42,7 +42,7 @@ Partial Public Class FrmConfiguration
                         ret = SharedEnum.InputStatus.ConfigSpeedNumericError
                     Else
                         ' The allowed range is 1 to 10000. Both ends are allowed.
-                        If Integer.Parse(Value) < 1 Or Integer.Parse(Value) > 10000 Then
+                        If Integer.Parse(Value) < CmdConfDsdTimeMinValue Or Integer.Parse(Value) > CmdConfDsdTimeMaxValue Then
                             ret = SharedEnum.InputStatus.ConfigSpeeRangeError
                         End If
                     End If
@@ -52,7 +52,7 @@ Partial Public Class FrmConfiguration
                         ret = SharedEnum.InputStatus.NumericError
                     Else
                         ' The allowed range is 1 to 65535. Both ends are allowed.
-                        If Integer.Parse(Value) < 1 Or Integer.Parse(Value) > 65535 Then
+                        If Integer.Parse(Value) < CmdConfPrmMinValue Or Integer.Parse(Value) > CmdConfPrmMaxValue Then
                             ret = SharedEnum.InputStatus.RangeError
                         End If
                     End If
@@ -63,7 +63,7 @@ Partial Public Class FrmConfiguration
                     If Long.TryParse(Value, wLenLong) = False Then
                         ret = SharedEnum.InputStatus.NumericError
                     Else
-                        If Long.Parse(Value) < 1 Or Long.Parse(Value) > 2147483647 Then
+                        If Long.Parse(Value) < CmdConfPrmPulseScaleMinValue Or Long.Parse(Value) > CmdConfPrmPulseScaleMaxValue Then
                             ret = SharedEnum.InputStatus.RangeError
                         End If
                     End If
@@ -75,11 +75,11 @@ Partial Public Class FrmConfiguration
                     ' The scale text boxes must therefore hold numbers, or Long.Parse throws
                     ' before any check runs.
                     If Axis = "X" Then
-                        min = comPort.GetPositionDispValue2(-2147483647, Long.Parse(TxtPrmPulseScaleNumerationX.Text.Replace(",", "")), Long.Parse(TxtPrmPulseScaleDenominationX.Text.Replace(",", "")))
-                        max = comPort.GetPositionDispValue2(2147483647, Long.Parse(TxtPrmPulseScaleNumerationX.Text.Replace(",", "")), Long.Parse(TxtPrmPulseScaleDenominationX.Text.Replace(",", "")))
+                        min = comPort.GetPositionDispValue2(CmdConfPrmSoftwareLimitMinValue, Long.Parse(TxtPrmPulseScaleNumerationX.Text.Replace(",", "")), Long.Parse(TxtPrmPulseScaleDenominationX.Text.Replace(",", "")))
+                        max = comPort.GetPositionDispValue2(CmdConfPrmSoftwareLimitMaxValue, Long.Parse(TxtPrmPulseScaleNumerationX.Text.Replace(",", "")), Long.Parse(TxtPrmPulseScaleDenominationX.Text.Replace(",", "")))
                     Else
-                        min = comPort.GetPositionDispValue(-2147483647, CInt(Long.Parse(TxtPrmPulseScaleNumerationY.Text.Replace(",", ""))), CInt(Long.Parse(TxtPrmPulseScaleDenominationY.Text.Replace(",", ""))))
-                        max = comPort.GetPositionDispValue(2147483647, CInt(Long.Parse(TxtPrmPulseScaleNumerationY.Text.Replace(",", ""))), CInt(Long.Parse(TxtPrmPulseScaleDenominationY.Text.Replace(",", ""))))
+                        min = comPort.GetPositionDispValue(CmdConfPrmSoftwareLimitMinValue, CInt(Long.Parse(TxtPrmPulseScaleNumerationY.Text.Replace(",", ""))), CInt(Long.Parse(TxtPrmPulseScaleDenominationY.Text.Replace(",", ""))))
+                        max = comPort.GetPositionDispValue(CmdConfPrmSoftwareLimitMaxValue, CInt(Long.Parse(TxtPrmPulseScaleNumerationY.Text.Replace(",", ""))), CInt(Long.Parse(TxtPrmPulseScaleDenominationY.Text.Replace(",", ""))))
                     End If
                     checkItem.Value = Value
                     ' The position range is only checked once the mandatory-and-numeric check has
@@ -95,11 +95,11 @@ Partial Public Class FrmConfiguration
                     ' Same as PRM4 and PRM5, but the pulse limit is one smaller: plus or minus
                     ' 2147483646.
                     If Axis = "X" Then
-                        min = comPort.GetPositionDispValue2(-2147483646, Long.Parse(TxtPrmPulseScaleNumerationX.Text.Replace(",", "")), Long.Parse(TxtPrmPulseScaleDenominationX.Text.Replace(",", "")))
-                        max = comPort.GetPositionDispValue2(2147483646, Long.Parse(TxtPrmPulseScaleNumerationX.Text.Replace(",", "")), Long.Parse(TxtPrmPulseScaleDenominationX.Text.Replace(",", "")))
+                        min = comPort.GetPositionDispValue2(CmdConfPrmHomeSearchOffsetMinValue, Long.Parse(TxtPrmPulseScaleNumerationX.Text.Replace(",", "")), Long.Parse(TxtPrmPulseScaleDenominationX.Text.Replace(",", "")))
+                        max = comPort.GetPositionDispValue2(CmdConfPrmHomeSearchOffsetMaxValue, Long.Parse(TxtPrmPulseScaleNumerationX.Text.Replace(",", "")), Long.Parse(TxtPrmPulseScaleDenominationX.Text.Replace(",", "")))
                     Else
-                        min = comPort.GetPositionDispValue2(-2147483646, Long.Parse(TxtPrmPulseScaleNumerationY.Text.Replace(",", "")), Long.Parse(TxtPrmPulseScaleDenominationY.Text.Replace(",", "")))
-                        max = comPort.GetPositionDispValue2(2147483646, Long.Parse(TxtPrmPulseScaleNumerationY.Text.Replace(",", "")), Long.Parse(TxtPrmPulseScaleDenominationY.Text.Replace(",", "")))
+                        min = comPort.GetPositionDispValue2(CmdConfPrmHomeSearchOffsetMinValue, Long.Parse(TxtPrmPulseScaleNumerationY.Text.Replace(",", "")), Long.Parse(TxtPrmPulseScaleDenominationY.Text.Replace(",", "")))
+                        max = comPort.GetPositionDispValue2(CmdConfPrmHomeSearchOffsetMaxValue, Long.Parse(TxtPrmPulseScaleNumerationY.Text.Replace(",", "")), Long.Parse(TxtPrmPulseScaleDenominationY.Text.Replace(",", "")))
                     End If
                     checkItem.Value = Value
                     ret = checkItem.CheckInputItemMandatoryNumeric("")
@@ -120,7 +120,7 @@ Partial Public Class FrmConfiguration
                         ret = SharedEnum.InputStatus.NumericError
                     Else
                         ' The lowest allowed value here is 2, not 1. The range is 2 to 65535.
-                        If Integer.Parse(Value) < 2 Or Integer.Parse(Value) > 65535 Then
+                        If Integer.Parse(Value) < CmdConfSpdSplitLengthMin Or Integer.Parse(Value) > CmdConfSpdSplitLengthMax Then
                             ret = SharedEnum.InputStatus.RangeError
                         End If
                     End If
@@ -130,7 +130,7 @@ Partial Public Class FrmConfiguration
                     Else
                         ' The highest allowed value here is 65534, not 65535. The range is 1 to
                         ' 65534.
-                        If Integer.Parse(Value) < 1 Or Integer.Parse(Value) > 65534 Then
+                        If Integer.Parse(Value) < CmdConfSpdPulseWidthMin Or Integer.Parse(Value) > CmdConfSpdPulseWidthMax Then
                             ret = SharedEnum.InputStatus.RangeError
                         End If
                     End If
@@ -139,7 +139,7 @@ Partial Public Class FrmConfiguration
                         ret = SharedEnum.InputStatus.NumericError
                     Else
                         ' 0 is accepted for this group. The range is 0 to 65535.
-                        If Integer.Parse(Value) < 0 Or Integer.Parse(Value) > 65535 Then
+                        If Integer.Parse(Value) < CmdConfSpdPulseCountMin Or Integer.Parse(Value) > CmdConfSpdPulseCountMax Then
                             ret = SharedEnum.InputStatus.RangeError
                         End If
                     End If

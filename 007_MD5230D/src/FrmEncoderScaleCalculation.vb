@@ -191,8 +191,8 @@ Public Class FrmEncoderScaleCalculation
 
             ' The numerator must be 1..65535. It becomes 0 when the ratio rounds below 0.00005,
             ' and too large when encoder counts are small against step x resolution.
-            If Int32.Parse(Txt_EncoderScaleNumerationX.Text) >= 1 AndAlso _
-               Int32.Parse(Txt_EncoderScaleNumerationX.Text) <= 65535 Then
+            If Int32.Parse(Txt_EncoderScaleNumerationX.Text) >= CmdConfPrmMinValue AndAlso _
+               Int32.Parse(Txt_EncoderScaleNumerationX.Text) <= CmdConfPrmMaxValue Then
             Else
                 Txt_EncoderScaleNumerationX.ForeColor = Color.Red
                 Txt_EncoderScaleDenominationX.ForeColor = Color.Red
@@ -361,8 +361,8 @@ Public Class FrmEncoderScaleCalculation
                 End If
             End If
 
-            If Int32.Parse(Txt_EncoderScaleNumerationY.Text) >= 1 AndAlso _
-               Int32.Parse(Txt_EncoderScaleNumerationY.Text) <= 65535 Then
+            If Int32.Parse(Txt_EncoderScaleNumerationY.Text) >= CmdConfPrmMinValue AndAlso _
+               Int32.Parse(Txt_EncoderScaleNumerationY.Text) <= CmdConfPrmMaxValue Then
             Else
                 Txt_EncoderScaleNumerationY.ForeColor = Color.Red
                 Txt_EncoderScaleDenominationY.ForeColor = Color.Red

@@ -287,11 +287,11 @@ Public Class FrmProgramSub
                     ' The limits are the full signed 32-bit pulse range converted to display units
                     ' with the axis's pulse scale numerator and denominator. They change whenever
                     ' those scale parameters change.
-                    pulse_min = comport.GetPositionDispValue2(-2147483648L, PrmPulseScaleNumerationX, PrmPulseScaleDenominationX)
-                    pulse_max = comport.GetPositionDispValue2(2147483647L, PrmPulseScaleNumerationX, PrmPulseScaleDenominationX)
+                    pulse_min = comport.GetPositionDispValue2(CmdPrgmPositionMinValue, PrmPulseScaleNumerationX, PrmPulseScaleDenominationX)
+                    pulse_max = comport.GetPositionDispValue2(CmdPrgmPositionMaxValue, PrmPulseScaleNumerationX, PrmPulseScaleDenominationX)
                 Else                                        ' Ｙ軸
-                    pulse_min = comport.GetPositionDispValue2(-2147483648L, PrmPulseScaleNumerationY, PrmPulseScaleDenominationY)
-                    pulse_max = comport.GetPositionDispValue2(2147483647L, PrmPulseScaleNumerationY, PrmPulseScaleDenominationY)
+                    pulse_min = comport.GetPositionDispValue2(CmdPrgmPositionMinValue, PrmPulseScaleNumerationY, PrmPulseScaleDenominationY)
+                    pulse_max = comport.GetPositionDispValue2(CmdPrgmPositionMaxValue, PrmPulseScaleNumerationY, PrmPulseScaleDenominationY)
                 End If
 
             ElseIf Command = "OTP" Then

@@ -214,7 +214,7 @@ Partial Public Class FrmPulseScaleCalculation
 
             ' The numerator must fit a positive Int32 (1 to 2147483647); otherwise both results
             ' are shown red and message 503 is raised.
-            If Long.Parse(Txt_PulseScaleNumerationX.Text) >= 1 AndAlso Long.Parse(Txt_PulseScaleNumerationX.Text) <= 2147483647 Then
+            If Long.Parse(Txt_PulseScaleNumerationX.Text) >= CmdConfPrmPulseScaleMinValue AndAlso Long.Parse(Txt_PulseScaleNumerationX.Text) <= CmdConfPrmPulseScaleMaxValue Then
             Else
                 Txt_PulseScaleNumerationX.ForeColor = Color.Red
                 Txt_PulseScaleDenominationX.ForeColor = Color.Red
@@ -396,7 +396,7 @@ Partial Public Class FrmPulseScaleCalculation
             End If
 
             ' Same Int32 range rule as the X numerator.
-            If Long.Parse(Txt_PulseScaleNumerationY.Text) >= 1 AndAlso Long.Parse(Txt_PulseScaleNumerationY.Text) <= 2147483647 Then
+            If Long.Parse(Txt_PulseScaleNumerationY.Text) >= CmdConfPrmPulseScaleMinValue AndAlso Long.Parse(Txt_PulseScaleNumerationY.Text) <= CmdConfPrmPulseScaleMaxValue Then
             Else
                 Txt_PulseScaleNumerationY.ForeColor = Color.Red
                 Txt_PulseScaleDenominationY.ForeColor = Color.Red
