@@ -266,7 +266,7 @@ Partial Public Class FrmConfiguration
                     WriteLineBuff = dr("JumpLabel").ToString
                 End If
                 WriteStrData = WriteLineBuff & "," & dr("CmdX").ToString & "," & _
-                                                PGD.EditProgramGridDataField(("X"), dr, 1) & "," & _
+                                                PGD.EditProgramGridDataField(("X"), dr, SharedEnum.GetPosDataMode.Pulse) & "," & _
                                                 dr("SpeedX").ToString & "," & _
                                                 dr("TimerX").ToString & "," & _
                                                 dr("EndX").ToString
@@ -323,7 +323,7 @@ Partial Public Class FrmConfiguration
                 End If
                 WriteStrData = WriteLineBuff & "," & _
                                                 dr("CmdY").ToString & "," & _
-                                                PGD.EditProgramGridDataField(("Y"), dr, 1) & "," & _
+                                                PGD.EditProgramGridDataField(("Y"), dr, SharedEnum.GetPosDataMode.Pulse) & "," & _
                                                 dr("SpeedY").ToString & "," & _
                                                 dr("TimerY").ToString & "," & _
                                                 dr("EndY").ToString

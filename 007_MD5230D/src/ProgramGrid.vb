@@ -128,11 +128,11 @@ Public Class ProgramGrid : Implements IDisposable
 
             Else
                 f.DgvProgram.Item("CmdX", cnt).Value = r("CmdX").ToString
-                f.DgvProgram.Item("DataX", cnt).Value = EditProgramGridDataField("X", r, 2)
+                f.DgvProgram.Item("DataX", cnt).Value = EditProgramGridDataField("X", r, SharedEnum.GetPosDataMode.Disp)
                 f.DgvProgram.Item("SpeedX", cnt).Value = r("SpeedX").ToString
                 f.DgvProgram.Item("TimerX", cnt).Value = r("TimerX").ToString
                 f.DgvProgram.Item("EndX", cnt).Value = r("EndX").ToString
-                f.DgvProgram.Item("DataPulseX", cnt).Value = EditProgramGridDataField("X", r, 1)
+                f.DgvProgram.Item("DataPulseX", cnt).Value = EditProgramGridDataField("X", r, SharedEnum.GetPosDataMode.Pulse)
             End If
             '--------------------------------------------------
             cnt += 1
@@ -188,11 +188,11 @@ Public Class ProgramGrid : Implements IDisposable
 
             Else
                 f.DgvProgram.Item("CmdY", cnt).Value = r("CmdY").ToString
-                f.DgvProgram.Item("DataY", cnt).Value = EditProgramGridDataField("Y", r, 2)
+                f.DgvProgram.Item("DataY", cnt).Value = EditProgramGridDataField("Y", r, SharedEnum.GetPosDataMode.Disp)
                 f.DgvProgram.Item("SpeedY", cnt).Value = r("SpeedY").ToString
                 f.DgvProgram.Item("TimerY", cnt).Value = r("TimerY").ToString
                 f.DgvProgram.Item("EndY", cnt).Value = r("EndY").ToString
-                f.DgvProgram.Item("DataPulseY", cnt).Value = EditProgramGridDataField("Y", r, 1)
+                f.DgvProgram.Item("DataPulseY", cnt).Value = EditProgramGridDataField("Y", r, SharedEnum.GetPosDataMode.Pulse)
             End If
             '--------------------------------------------------
             cnt += 1
@@ -263,7 +263,7 @@ Public Class ProgramGrid : Implements IDisposable
                     Dim DispPositionFormat As String = ComPort1.GetDispPositionFormat(Axis)
                     Dim DispPositionData As Double
                     ' In mode 1 the PJP position is the stored text before " ;", not converted.
-                    If ModePosData = 2 Then
+                    If ModePosData = SharedEnum.GetPosDataMode.Disp Then
                         DispPositionData = ComPort1.GetPositionDispValue2(Axis, Double.Parse(StrLine))
                         ' Commas are removed so the cell never holds group separators, e.g.
                         ' "1,234.5" becomes "1234.5".
@@ -277,7 +277,7 @@ Public Class ProgramGrid : Implements IDisposable
                     Dim ComPort1 As New ComPort
                     Dim DispPositionFormat As String = ComPort1.GetDispPositionFormat(Axis)
                     Dim DispPositionData As Double
-                    If ModePosData = 2 Then
+                    If ModePosData = SharedEnum.GetPosDataMode.Disp Then
                         DispPositionData = ComPort1.GetPositionDispValue2(Axis, Double.Parse(r(tcol.Data).ToString))
                         getData.Append(Replace(DispPositionData.ToString(DispPositionFormat), ",", ""))
                     Else
