@@ -308,7 +308,7 @@ Partial Public Class FrmConfiguration
         Try
             'Movingの時はなにもしない
             If mfrmJogStatus.PFrmProgram.Visible = True Then
-                If mfrmJogStatus.PFrmProgram.OperationMode = 1 Then
+                If mfrmJogStatus.PFrmProgram.OperationMode = SharedEnum.ProgramMode.Run Then
                     '運転中
                     popmsg = PoPUpJpnEngNameTable.GetPopUpMsg(800)
                     MessageBox.Show(popmsg,
@@ -504,14 +504,14 @@ Partial Public Class FrmConfiguration
             'ADD 2012/09/27 コミュニケーション禁止中のボタン操作は行わない
             'コミュニケーション禁止中フラグチェック
             'クリアされたときのみ操作を行う
-            If gResponseMode <> 0 Then
+            If gResponseMode <> SharedEnum.Response.None Then
                 Exit Sub
             End If
 
             'パルスorエンコーダースケール登録処理(最終処理にて、ON-LINEコマンド発行)
             '運転中(移動中)にLAPID_PITCHの登録を行った場合、移動中の登録は反映しない
             If mfrmJogStatus.PFrmProgram.Visible = True Then
-                If mfrmJogStatus.PFrmProgram.OperationMode = 1 Then
+                If mfrmJogStatus.PFrmProgram.OperationMode = SharedEnum.ProgramMode.Run Then
                     '運転中
                     strMsg = PoPUpJpnEngNameTable.GetPopUpMsg(800)
                     MessageBox.Show(strMsg,

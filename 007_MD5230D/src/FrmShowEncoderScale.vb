@@ -289,7 +289,7 @@ Public Class FrmShowEncoderScale
             Exit Sub
         End If
 
-        If mfrmProgram.OperationMode = 1 Then
+        If mfrmProgram.OperationMode = SharedEnum.ProgramMode.Run Then
             ' MDI_MANUAL モードの場合、実行を許可しない
             Exit Sub
         End If
@@ -317,14 +317,14 @@ Public Class FrmShowEncoderScale
                 ' parsed in the display-position format, turned into pulses, then into encoder
                 ' units.
                 Select Case wMode
-                    Case 0
+                    Case SharedEnum.IndicateEncoder.Enocder
                         wFormat = "#,0"
                         wValue = wCheck.GetTextBoxDispData(TxtEncoderPositionX, wFormat)
-                    Case 1
+                    Case SharedEnum.IndicateEncoder.EncoderEScale
                         wFormat = "#,0"
                         wValue = wCheck.GetTextBoxDispData(TxtEncoderPositionX, wFormat)
                         wValue = wSerial.GetDispEncoderToPositionValue("X", wValue)
-                    Case 2
+                    Case SharedEnum.IndicateEncoder.EncoderEScalePScale
                         ' The text is reformatted twice. The display-position format, applied
                         ' last, is the one the value is parsed with.
                         wFormat = wSerial.GetJogPresetDispPositionFormat("X")
@@ -371,14 +371,14 @@ Public Class FrmShowEncoderScale
                 wFormat = "#,0"
                 wValue = wCheck.GetTextBoxDispData(TxtEncoderPositionY, wFormat)
                 Select Case wMode
-                    Case 0
+                    Case SharedEnum.IndicateEncoder.Enocder
                         wFormat = "#,0"
                         wValue = wCheck.GetTextBoxDispData(TxtEncoderPositionY, wFormat)
-                    Case 1
+                    Case SharedEnum.IndicateEncoder.EncoderEScale
                         wFormat = "#,0"
                         wValue = wCheck.GetTextBoxDispData(TxtEncoderPositionY, wFormat)
                         wValue = wSerial.GetDispEncoderToPositionValue("Y", wValue)
-                    Case 2
+                    Case SharedEnum.IndicateEncoder.EncoderEScalePScale
                         wFormat = wSerial.GetJogPresetDispPositionFormat("Y")
                         wCheck.SetTextBoxGotFocus(TxtEncoderPositionY, wFormat)
                         wFormat = wSerial.GetDispPositionFormat("Y")
@@ -431,7 +431,7 @@ Public Class FrmShowEncoderScale
 
         Try
             ' Blocked cases still run the lock sequence, so the toggle does not stay pressed.
-            If mfrmProgram.OperationMode = 1 Then
+            If mfrmProgram.OperationMode = SharedEnum.ProgramMode.Run Then
                 ' MDI_MANUAL モードの場合、実行を許可しない
                 ChkEncoderPositionX.Checked = False
                 mEncoderPositionEditX = True
@@ -450,14 +450,14 @@ Public Class FrmShowEncoderScale
             wFormat = "#,0"
             mREncoderPosition = wCheck.GetTextBoxDispData(TxtEncoderPositionX, wFormat)
             Select Case wMode
-                Case 0
+                Case SharedEnum.IndicateEncoder.Enocder
                     wFormat = "#,0"
                     mREncoderPosition = wCheck.GetTextBoxDispData(TxtEncoderPositionX, wFormat)
-                Case 1
+                Case SharedEnum.IndicateEncoder.EncoderEScale
                     wFormat = "#,0"
                     mREncoderPosition = wCheck.GetTextBoxDispData(TxtEncoderPositionX, wFormat)
                     mREncoderPosition = wSerial.GetDispEncoderToPositionValue("X", mREncoderPosition)
-                Case 2
+                Case SharedEnum.IndicateEncoder.EncoderEScalePScale
                     wFormat = wSerial.GetDispPositionFormat("X")
                     mREncoderPosition = wCheck.GetTextBoxDispData(TxtEncoderPositionX, wFormat)
                     mREncoderPosition = wSerial.GetPositionPulseValue("X", mREncoderPosition)
@@ -486,7 +486,7 @@ Public Class FrmShowEncoderScale
         Dim wMode As Integer
 
         Try
-            If mfrmProgram.OperationMode = 1 Then
+            If mfrmProgram.OperationMode = SharedEnum.ProgramMode.Run Then
                 ' MDI_MANUAL モードの場合、実行を許可しない
                 ChkEncoderPositionY.Checked = False
                 mEncoderPositionEditY = True
@@ -505,14 +505,14 @@ Public Class FrmShowEncoderScale
             wFormat = "#,0"
             mREncoderPositionY = wCheck.GetTextBoxDispData(TxtEncoderPositionY, wFormat)
             Select Case wMode
-                Case 0
+                Case SharedEnum.IndicateEncoder.Enocder
                     wFormat = "#,0"
                     mREncoderPositionY = wCheck.GetTextBoxDispData(TxtEncoderPositionY, wFormat)
-                Case 1
+                Case SharedEnum.IndicateEncoder.EncoderEScale
                     wFormat = "#,0"
                     mREncoderPositionY = wCheck.GetTextBoxDispData(TxtEncoderPositionY, wFormat)
                     mREncoderPositionY = wSerial.GetDispEncoderToPositionValue("Y", mREncoderPositionY)
-                Case 2
+                Case SharedEnum.IndicateEncoder.EncoderEScalePScale
                     wFormat = wSerial.GetDispPositionFormat("Y")
                     mREncoderPositionY = wCheck.GetTextBoxDispData(TxtEncoderPositionY, wFormat)
                     mREncoderPositionY = wSerial.GetPositionPulseValue("Y", mREncoderPositionY)
@@ -540,7 +540,7 @@ Public Class FrmShowEncoderScale
         ' Operation mode 1 blocks the clear only while the program form is visible. The other send
         ' paths check it regardless of visibility.
         If mfrmProgram.Visible Then
-            If mfrmProgram.OperationMode = 1 Then
+            If mfrmProgram.OperationMode = SharedEnum.ProgramMode.Run Then
                 Exit Sub
             End If
         End If
@@ -704,7 +704,7 @@ Public Class FrmShowEncoderScale
                     Label1.Focus()
                     Exit Sub
                 End If
-                If mfrmProgram.OperationMode = 1 Then
+                If mfrmProgram.OperationMode = SharedEnum.ProgramMode.Run Then
                     ' MDI_MANUAL モードの場合、実行を許可しない
                     Exit Sub
                 End If
@@ -721,14 +721,14 @@ Public Class FrmShowEncoderScale
 
                 wValue = WCheck.GetTextBoxDispData(TxtEncoderPositionX, wFormat)
                 Select Case wMode
-                    Case 0
+                    Case SharedEnum.IndicateEncoder.Enocder
                         wFormat = "#,0"
                         wValue = WCheck.GetTextBoxDispData(TxtEncoderPositionX, wFormat)
-                    Case 1
+                    Case SharedEnum.IndicateEncoder.EncoderEScale
                         wFormat = "#,0"
                         wValue = WCheck.GetTextBoxDispData(TxtEncoderPositionX, wFormat)
                         wValue = wSerial.GetDispEncoderToPositionValue("X", wValue)
-                    Case 2
+                    Case SharedEnum.IndicateEncoder.EncoderEScalePScale
                         wFormat = wSerial.GetJogPresetDispPositionFormat("X")
                         WCheck.SetTextBoxGotFocus(TxtEncoderPositionX, wFormat)
                         wFormat = wSerial.GetDispPositionFormat("X")
@@ -816,7 +816,7 @@ Public Class FrmShowEncoderScale
                 Exit Sub
             End If
 
-            If mfrmProgram.OperationMode = 1 Then
+            If mfrmProgram.OperationMode = SharedEnum.ProgramMode.Run Then
                 ' MDI_MANUAL モードの場合、実行を許可しない
                 ChkEncoderPositionX.Checked = False
                 mEncoderPositionEditX = True
@@ -840,14 +840,14 @@ Public Class FrmShowEncoderScale
             mREncoderPosition = wCheck.GetTextBoxDispData(TxtEncoderPositionX, wFormat)
 
             Select Case wMode
-                Case 0
+                Case SharedEnum.IndicateEncoder.Enocder
                     wFormat = "#,0"
                     mREncoderPosition = wCheck.GetTextBoxDispData(TxtEncoderPositionX, wFormat)
-                Case 1
+                Case SharedEnum.IndicateEncoder.EncoderEScale
                     wFormat = "#,0"
                     mREncoderPosition = wCheck.GetTextBoxDispData(TxtEncoderPositionX, wFormat)
                     mREncoderPosition = wSerial.GetDispEncoderToPositionValue("X", mREncoderPosition)
-                Case 2
+                Case SharedEnum.IndicateEncoder.EncoderEScalePScale
                     wFormat = wSerial.GetDispPositionFormat("X")
                     mREncoderPosition = wCheck.GetTextBoxDispData(TxtEncoderPositionX, wFormat)
                     mREncoderPosition = wSerial.GetPositionPulseValue("X", mREncoderPosition)
@@ -893,18 +893,18 @@ Public Class FrmShowEncoderScale
             wMode = CmbIndicateScale.SelectedIndex
             wFormat = "#,0"
             Select Case wMode
-                Case 0
+                Case SharedEnum.IndicateEncoder.Enocder
                     wFormat = "#,0"
                     ' Scale 0 shows the stored value as it is, without rounding.
                     wValue = mREncoderPosition
                     TxtEncoderPositionX.Text = wValue.ToString
                     wCheck.SetTextBoxGotFocus(TxtEncoderPositionX, wFormat)
-                Case 1
+                Case SharedEnum.IndicateEncoder.EncoderEScale
                     wFormat = "#,0"
                     wValue = wSerial.GetPositionDispEncoderValue("X", CLng(mREncoderPosition))
                     TxtEncoderPositionX.Text = wValue.ToString
                     wCheck.SetTextBoxGotFocus(TxtEncoderPositionX, wFormat)
-                Case 2
+                Case SharedEnum.IndicateEncoder.EncoderEScalePScale
                     wValue = wSerial.GetPositionDispEncoderValue("X", CLng(mREncoderPosition))
                     wValue = wSerial.GetPositionDispValue2("X", wValue)
                     TxtEncoderPositionX.Text = wValue.ToString
@@ -941,17 +941,17 @@ Public Class FrmShowEncoderScale
 
             wFormat = "#,0"
             Select Case wMode
-                Case 0
+                Case SharedEnum.IndicateEncoder.Enocder
                     wFormat = "#,0"
                     wValue = mREncoderPositionY
                     TxtEncoderPositionY.Text = wValue.ToString
                     wCheck.SetTextBoxGotFocus(TxtEncoderPositionY, wFormat)
-                Case 1
+                Case SharedEnum.IndicateEncoder.EncoderEScale
                     wFormat = "#,0"
                     wValue = wSerial.GetPositionDispEncoderValue("Y", CLng(mREncoderPositionY))
                     TxtEncoderPositionY.Text = wValue.ToString
                     wCheck.SetTextBoxGotFocus(TxtEncoderPositionY, wFormat)
-                Case 2
+                Case SharedEnum.IndicateEncoder.EncoderEScalePScale
                     wValue = wSerial.GetPositionDispEncoderValue("Y", CLng(mREncoderPositionY))
                     wValue = wSerial.GetPositionDispValue2("Y", wValue)
                     TxtEncoderPositionY.Text = wValue.ToString
@@ -1048,7 +1048,7 @@ Public Class FrmShowEncoderScale
                     Label1.Focus()
                     Exit Sub
                 End If
-                If mfrmProgram.OperationMode = 1 Then
+                If mfrmProgram.OperationMode = SharedEnum.ProgramMode.Run Then
                     ' MDI_MANUAL モードの場合、実行を許可しない
                     Exit Sub
                 End If
@@ -1064,14 +1064,14 @@ Public Class FrmShowEncoderScale
 
                 wValue = WCheck.GetTextBoxDispData(TxtEncoderPositionY, wFormat)
                 Select Case wMode
-                    Case 0
+                    Case SharedEnum.IndicateEncoder.Enocder
                         wFormat = "#,0"
                         wValue = WCheck.GetTextBoxDispData(TxtEncoderPositionY, wFormat)
-                    Case 1
+                    Case SharedEnum.IndicateEncoder.EncoderEScale
                         wFormat = "#,0"
                         wValue = WCheck.GetTextBoxDispData(TxtEncoderPositionY, wFormat)
                         wValue = wSerial.GetDispEncoderToPositionValue("Y", wValue)
-                    Case 2
+                    Case SharedEnum.IndicateEncoder.EncoderEScalePScale
                         wFormat = wSerial.GetJogPresetDispPositionFormat("Y")
                         WCheck.SetTextBoxGotFocus(TxtEncoderPositionY, wFormat)
                         wFormat = wSerial.GetDispPositionFormat("Y")
@@ -1144,7 +1144,7 @@ Public Class FrmShowEncoderScale
                 Exit Sub
             End If
 
-            If mfrmProgram.OperationMode = 1 Then
+            If mfrmProgram.OperationMode = SharedEnum.ProgramMode.Run Then
                 ' MDI_MANUAL モードの場合、実行を許可しない
                 ChkEncoderPositionY.Checked = False
                 mEncoderPositionEditY = True
@@ -1166,14 +1166,14 @@ Public Class FrmShowEncoderScale
             mREncoderPositionY = wCheck.GetTextBoxDispData(TxtEncoderPositionY, wFormat)
 
             Select Case wMode
-                Case 0
+                Case SharedEnum.IndicateEncoder.Enocder
                     wFormat = "#,0"
                     mREncoderPositionY = wCheck.GetTextBoxDispData(TxtEncoderPositionY, wFormat)
-                Case 1
+                Case SharedEnum.IndicateEncoder.EncoderEScale
                     wFormat = "#,0"
                     mREncoderPositionY = wCheck.GetTextBoxDispData(TxtEncoderPositionY, wFormat)
                     mREncoderPositionY = wSerial.GetDispEncoderToPositionValue("Y", mREncoderPositionY)
-                Case 2
+                Case SharedEnum.IndicateEncoder.EncoderEScalePScale
                     wFormat = wSerial.GetDispPositionFormat("Y")
                     mREncoderPositionY = wCheck.GetTextBoxDispData(TxtEncoderPositionY, wFormat)
                     mREncoderPositionY = wSerial.GetPositionPulseValue("Y", mREncoderPositionY)
