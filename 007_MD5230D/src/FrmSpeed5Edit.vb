@@ -203,7 +203,7 @@ Public Class FrmSpeed5Edit
             ' CheckInputDriveSpeed has already shown the error message for a nonzero result, so
             ' nothing is sent then.
             If CheckInputDriveSpeed(aSpeedValue) = 0 Then
-                SpdMode = 5
+                SpdMode = SharedEnum.SpdExecMode.EnterX
                 gDriveSpeed5X = Integer.Parse(aSpeedValue)
 
                 If CheckActionConditions(SharedEnum.ActionContition.ConnectNoPrgm) Then
@@ -295,7 +295,7 @@ Public Class FrmSpeed5Edit
             aSpeedValue = Replace(TxtDsd5DriveSpeedY.Text, ",", "")
 
             If CheckInputDriveSpeed(aSpeedValue) = 0 Then
-                SpdMode = 6
+                SpdMode = SharedEnum.SpdExecMode.EnterY
                 gDriveSpeed5Y = Integer.Parse(aSpeedValue)
 
                 If CheckActionConditions(SharedEnum.ActionContition.ConnectNoPrgm) Then
@@ -381,7 +381,7 @@ Public Class FrmSpeed5Edit
 
             gDriveSpeed5X = aSpeedValue1
 
-            SpdMode = 1
+            SpdMode = SharedEnum.SpdExecMode.PlusX
 
             ' Cleared before each send.
             SpdCommandReturn = False
@@ -457,7 +457,7 @@ Public Class FrmSpeed5Edit
 
             gDriveSpeed5X = aSpeedValue1
 
-            SpdMode = 2
+            SpdMode = SharedEnum.SpdExecMode.MinusX
 
             SpdCommandReturn = False
 
@@ -529,7 +529,7 @@ Public Class FrmSpeed5Edit
 
             gDriveSpeed5Y = aSpeedValue1
 
-            SpdMode = 3
+            SpdMode = SharedEnum.SpdExecMode.PlusY
 
             SpdCommandReturn = False
 
@@ -603,7 +603,7 @@ Public Class FrmSpeed5Edit
 
             gDriveSpeed5Y = aSpeedValue1
 
-            SpdMode = 4
+            SpdMode = SharedEnum.SpdExecMode.MinusY
 
             SpdCommandReturn = False
 
@@ -636,7 +636,7 @@ Public Class FrmSpeed5Edit
             'UP/DOWNボタン解放時にTimerクリア
             TimerCalc.Enabled = False
             mButtonDownFlg = False
-            Me.SpdMode = 0
+            Me.SpdMode = SharedEnum.SpdExecMode.None
 
         Catch ex As Exception
             Console.WriteLine(ex.Message & " " & Me.GetType().Name & "::" & System.Reflection.MethodBase.GetCurrentMethod().Name)
@@ -659,18 +659,18 @@ Public Class FrmSpeed5Edit
                 aStrDriveSpeedY = Replace(.TxtDsd5DriveSpeedY.Text, ",", "")
 
                 ' The typed modes 5 and 6 are committed here too but never stepped.
-                If .SpdMode = 1 OrElse .SpdMode = 2 OrElse .SpdMode = 5 Then
+                If .SpdMode = SharedEnum.SpdExecMode.PlusX OrElse .SpdMode = SharedEnum.SpdExecMode.MinusX OrElse .SpdMode = SharedEnum.SpdExecMode.EnterX Then
                     Dsd5DriveSpeedX = Integer.Parse(aStrDriveSpeedX)
 
                     gOperationManagement.Speed5ValueX = aStrDriveSpeedX
 
-                ElseIf .SpdMode = 3 OrElse .SpdMode = 4 OrElse .SpdMode = 6 Then
+                ElseIf .SpdMode = SharedEnum.SpdExecMode.PlusY OrElse .SpdMode = SharedEnum.SpdExecMode.MinusY OrElse .SpdMode = SharedEnum.SpdExecMode.EnterY Then
                     Dsd5DriveSpeedY = Integer.Parse(aStrDriveSpeedY)
 
                     gOperationManagement.Speed5ValueY = aStrDriveSpeedY
                 End If
 
-                If (.SpdMode = 1) AndAlso (aStrDriveSpeedX < 500000) Then
+                If (.SpdMode = SharedEnum.SpdExecMode.PlusX) AndAlso (aStrDriveSpeedX < 500000) Then
                     ' The value only advances when the last reply code is "00". Otherwise the same
                     ' value is sent again on this tick.
                     If .SpdCommandReturnCode = "00" Then
@@ -686,7 +686,7 @@ Public Class FrmSpeed5Edit
                     End If
 
                     Me.ExecuteSpdCommand("X", aStrDriveSpeedX)
-                ElseIf (.SpdMode = 2) AndAlso (aStrDriveSpeedX > 1) Then
+                ElseIf (.SpdMode = SharedEnum.SpdExecMode.MinusX) AndAlso (aStrDriveSpeedX > 1) Then
                     If SpdCommandReturnCode = "00" Then
                         aStrDriveSpeedX = aStrDriveSpeedX - Integer.Parse(.CmbDsdSpeed5RateX.Text)
 
@@ -699,7 +699,7 @@ Public Class FrmSpeed5Edit
                     End If
 
                     Me.ExecuteSpdCommand("X", aStrDriveSpeedX)
-                ElseIf (.SpdMode = 3) AndAlso (aStrDriveSpeedY < 500000) Then
+                ElseIf (.SpdMode = SharedEnum.SpdExecMode.PlusY) AndAlso (aStrDriveSpeedY < 500000) Then
                     If SpdCommandReturnCode = "00" Then
                         aStrDriveSpeedY = aStrDriveSpeedY + Integer.Parse(.CmbDsdSpeed5RateY.Text)
 
@@ -711,7 +711,7 @@ Public Class FrmSpeed5Edit
                     End If
 
                     Me.ExecuteSpdCommand("Y", aStrDriveSpeedY)
-                ElseIf (.SpdMode = 4) AndAlso (aStrDriveSpeedY > 1) Then
+                ElseIf (.SpdMode = SharedEnum.SpdExecMode.MinusY) AndAlso (aStrDriveSpeedY > 1) Then
                     If SpdCommandReturnCode = "00" Then
                         aStrDriveSpeedY = aStrDriveSpeedY - Integer.Parse(.CmbDsdSpeed5RateY.Text)
                         If aStrDriveSpeedY < 1 Then
@@ -934,13 +934,13 @@ Public Class FrmSpeed5Edit
             rValue = GetDriveSpeedFiveRate()
 
             With Me
-                If .SpdMode = 1 OrElse .SpdMode = 2 OrElse .SpdMode = 5 Then
+                If .SpdMode = SharedEnum.SpdExecMode.PlusX OrElse .SpdMode = SharedEnum.SpdExecMode.MinusX OrElse .SpdMode = SharedEnum.SpdExecMode.EnterX Then
                     Dsd5DriveSpeedX = dValue
 
                     gOperationManagement.Speed5ValueX = CStr(dValue)
                     mFrmJogStatus.LblSpeedDriveSpeedX.Text = dValue.ToString("#,##0")
 
-                ElseIf .SpdMode = 3 OrElse .SpdMode = 4 OrElse .SpdMode = 6 Then
+                ElseIf .SpdMode = SharedEnum.SpdExecMode.PlusY OrElse .SpdMode = SharedEnum.SpdExecMode.MinusY OrElse .SpdMode = SharedEnum.SpdExecMode.EnterY Then
                     Dsd5DriveSpeedY = dValue
 
                     gOperationManagement.Speed5ValueY = CStr(dValue)
@@ -948,19 +948,19 @@ Public Class FrmSpeed5Edit
                 End If
 
                 ' The step is clamped to 1 to 500,000, as in the tick.
-                If (.SpdMode = 1) AndAlso (dValue < 500000) Then
+                If (.SpdMode = SharedEnum.SpdExecMode.PlusX) AndAlso (dValue < 500000) Then
                     dValue = dValue + rValue
                     If dValue > 500000 Then dValue = 500000
                     .TxtDsd5DriveSpeedX.Text = dValue.ToString("#,##0")
-                ElseIf (.SpdMode = 2) AndAlso (dValue > 1) Then
+                ElseIf (.SpdMode = SharedEnum.SpdExecMode.MinusX) AndAlso (dValue > 1) Then
                     dValue = dValue - rValue
                     If dValue < 1 Then dValue = 1
                     .TxtDsd5DriveSpeedX.Text = dValue.ToString("#,##0")
-                ElseIf (.SpdMode = 3) AndAlso (dValue < 500000) Then
+                ElseIf (.SpdMode = SharedEnum.SpdExecMode.PlusY) AndAlso (dValue < 500000) Then
                     dValue = dValue + rValue
                     If dValue > 500000 Then dValue = 500000
                     .TxtDsd5DriveSpeedY.Text = dValue.ToString("#,##0")
-                ElseIf (.SpdMode = 4) AndAlso (dValue > 1) Then
+                ElseIf (.SpdMode = SharedEnum.SpdExecMode.MinusY) AndAlso (dValue > 1) Then
                     dValue = dValue - rValue
                     If dValue < 1 Then dValue = 1
                     .TxtDsd5DriveSpeedY.Text = dValue.ToString("#,##0")
@@ -982,9 +982,9 @@ Public Class FrmSpeed5Edit
         Try
             With Me
                 Select Case .SpdMode
-                    Case 1, 2, 5
+                    Case SharedEnum.SpdExecMode.PlusX, SharedEnum.SpdExecMode.MinusX, SharedEnum.SpdExecMode.EnterX
                         aResult = CInt(Replace(.TxtDsd5DriveSpeedX.Text, ",", ""))
-                    Case 3, 4, 6
+                    Case SharedEnum.SpdExecMode.PlusY, SharedEnum.SpdExecMode.MinusY, SharedEnum.SpdExecMode.EnterY
                         aResult = CInt(Replace(.TxtDsd5DriveSpeedY.Text, ",", ""))
                 End Select
 
@@ -1010,10 +1010,10 @@ Public Class FrmSpeed5Edit
 
             With Me
                 Select Case .SpdMode
-                    Case 1, 2
+                    Case SharedEnum.SpdExecMode.PlusX, SharedEnum.SpdExecMode.MinusX
                         aMyComboBoxItem = CType(.CmbDsdSpeed5RateX.SelectedItem, MyComboBoxItem)
                         aResult = Integer.Parse(aMyComboBoxItem.Value1)
-                    Case 3, 4
+                    Case SharedEnum.SpdExecMode.PlusY, SharedEnum.SpdExecMode.MinusY
                         aMyComboBoxItem = CType(.CmbDsdSpeed5RateY.SelectedItem, MyComboBoxItem)
                         aResult = Integer.Parse(aMyComboBoxItem.Value1)
                 End Select
