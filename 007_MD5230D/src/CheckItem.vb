@@ -1030,30 +1030,30 @@ Public Class CheckItem
                 ' WTP use below.
                 Case "ABS", "INC", "ABA", "ICA", "ABB", "ICB"
                     If Axis = "X" Then
-                        If Mode = 1 Then
+                        If Mode = SharedEnum.GetMinMax.Min Then
                             Rtn = ComPort.GetPositionDispValue2(CmdMovingPulseMinValue, PrmPulseScaleNumerationX, PrmPulseScaleDenominationX)
-                        ElseIf Mode = 2 Then
+                        ElseIf Mode = SharedEnum.GetMinMax.Max Then
                             Rtn = ComPort.GetPositionDispValue2(CmdMovingPulseMaxValue, PrmPulseScaleNumerationX, PrmPulseScaleDenominationX)
                         End If
                     ElseIf Axis = "Y" Then
-                        If Mode = 1 Then
+                        If Mode = SharedEnum.GetMinMax.Min Then
                             Rtn = ComPort.GetPositionDispValue2(CmdMovingPulseMinValue, PrmPulseScaleNumerationY, PrmPulseScaleDenominationY)
-                        ElseIf Mode = 2 Then
+                        ElseIf Mode = SharedEnum.GetMinMax.Max Then
                             Rtn = ComPort.GetPositionDispValue2(CmdMovingPulseMaxValue, PrmPulseScaleNumerationY, PrmPulseScaleDenominationY)
                         End If
                     End If
 
                 Case "POS", "WTP"
                     If Axis = "X" Then
-                        If Mode = 1 Then
+                        If Mode = SharedEnum.GetMinMax.Min Then
                             Rtn = ComPort.GetPositionDispValue2(CmdPrgmPositionMinValue, PrmPulseScaleNumerationX, PrmPulseScaleDenominationX)
-                        ElseIf Mode = 2 Then
+                        ElseIf Mode = SharedEnum.GetMinMax.Max Then
                             Rtn = ComPort.GetPositionDispValue2(CmdPrgmPositionMaxValue, PrmPulseScaleNumerationX, PrmPulseScaleDenominationX)
                         End If
                     ElseIf Axis = "Y" Then
-                        If Mode = 1 Then
+                        If Mode = SharedEnum.GetMinMax.Min Then
                             Rtn = ComPort.GetPositionDispValue2(CmdPrgmPositionMinValue, PrmPulseScaleNumerationY, PrmPulseScaleDenominationY)
-                        ElseIf Mode = 2 Then
+                        ElseIf Mode = SharedEnum.GetMinMax.Max Then
                             Rtn = ComPort.GetPositionDispValue2(CmdPrgmPositionMaxValue, PrmPulseScaleNumerationY, PrmPulseScaleDenominationY)
                         End If
                     End If
@@ -1061,15 +1061,15 @@ Public Class CheckItem
                 Case "CEN", "CCW", "CWI"
                     ' IW4
                     If Axis = "X" Then
-                        If Mode = 1 Then
+                        If Mode = SharedEnum.GetMinMax.Min Then
                             Rtn = ComPort.GetPositionDispValue2(CmdIpConfPrmLimitMinValue, PrmPulseScaleNumerationX, PrmPulseScaleDenominationX)
-                        ElseIf Mode = 2 Then
+                        ElseIf Mode = SharedEnum.GetMinMax.Max Then
                             Rtn = ComPort.GetPositionDispValue2(CmdIpConfPrmLimitMaxValue, PrmPulseScaleNumerationX, PrmPulseScaleDenominationX)
                         End If
                     ElseIf Axis = "Y" Then
-                        If Mode = 1 Then
+                        If Mode = SharedEnum.GetMinMax.Min Then
                             Rtn = ComPort.GetPositionDispValue2(CmdIpConfPrmLimitMinValue, PrmPulseScaleNumerationY, PrmPulseScaleDenominationY)
-                        ElseIf Mode = 2 Then
+                        ElseIf Mode = SharedEnum.GetMinMax.Max Then
                             Rtn = ComPort.GetPositionDispValue2(CmdIpConfPrmLimitMaxValue, PrmPulseScaleNumerationY, PrmPulseScaleDenominationY)
                         End If
                     End If
@@ -1077,15 +1077,15 @@ Public Class CheckItem
                 Case "LNI"
                     ' IW4
                     If Axis = "X" Then
-                        If Mode = 1 Then
+                        If Mode = SharedEnum.GetMinMax.Min Then
                             Rtn = ComPort.GetPositionDispValue2(CmdLniIpConfPrmLimitMinValue, PrmPulseScaleNumerationX, PrmPulseScaleDenominationX)
-                        ElseIf Mode = 2 Then
+                        ElseIf Mode = SharedEnum.GetMinMax.Max Then
                             Rtn = ComPort.GetPositionDispValue2(CmdLniIpConfPrmLimitMaxValue, PrmPulseScaleNumerationX, PrmPulseScaleDenominationX)
                         End If
                     ElseIf Axis = "Y" Then
-                        If Mode = 1 Then
+                        If Mode = SharedEnum.GetMinMax.Min Then
                             Rtn = ComPort.GetPositionDispValue2(CmdLniIpConfPrmLimitMinValue, PrmPulseScaleNumerationY, PrmPulseScaleDenominationY)
-                        ElseIf Mode = 2 Then
+                        ElseIf Mode = SharedEnum.GetMinMax.Max Then
                             Rtn = ComPort.GetPositionDispValue2(CmdLniIpConfPrmLimitMaxValue, PrmPulseScaleNumerationY, PrmPulseScaleDenominationY)
                         End If
                     End If
@@ -1095,27 +1095,27 @@ Public Class CheckItem
                 ' CheckInputItemRpt (1 to 255), CheckInputItemSpdCategory (1 to 4) and
                 ' CheckInputItemTimer (1 to 65535). Change both places together.
                 Case "SPD"
-                    If Mode = 1 Then
+                    If Mode = SharedEnum.GetMinMax.Min Then
                         Rtn = 1
-                    ElseIf Mode = 2 Then
+                    ElseIf Mode = SharedEnum.GetMinMax.Max Then
                         Rtn = 500000
                     End If
                 Case "REP"
-                    If Mode = 1 Then
+                    If Mode = SharedEnum.GetMinMax.Min Then
                         Rtn = CmdPrgmRepMin
-                    ElseIf Mode = 2 Then
+                    ElseIf Mode = SharedEnum.GetMinMax.Max Then
                         Rtn = CmdPrgmRepMax
                     End If
                 Case "SSP"
-                    If Mode = 1 Then
+                    If Mode = SharedEnum.GetMinMax.Min Then
                         Rtn = CmdPrgmSpdCategoryMin
-                    ElseIf Mode = 2 Then
+                    ElseIf Mode = SharedEnum.GetMinMax.Max Then
                         Rtn = CmdPrgmSpdCategoryMax
                     End If
                 Case "TIM"
-                    If Mode = 1 Then
+                    If Mode = SharedEnum.GetMinMax.Min Then
                         Rtn = 1
-                    ElseIf Mode = 2 Then
+                    ElseIf Mode = SharedEnum.GetMinMax.Max Then
                         Rtn = 65535
                     End If
                 Case Else
