@@ -285,7 +285,7 @@ Public Class FileAccess
 
             For Row As Integer = 0 To dgv.Rows.Count - 1
 
-                For Column As Integer = 0 To 6
+                For Column As Integer = SharedEnum.DgvColIndex.Label To SharedEnum.DgvColIndex.DataPulseX
 
                     OutStr = ""
                     curValue = dgv.Item(Column, Row).Value
@@ -295,7 +295,7 @@ Public Class FileAccess
                     ' label get an empty label. Nothing compares equal to "" in VB, so a cell left
                     ' as Nothing takes the empty path. Example: labels "1", "", "J5", "" are
                     ' written as "1", "1", "J5", "1".
-                    If Column = 0 Then
+                    If Column = SharedEnum.DgvColIndex.Label Then
                         If Not curValue = "" Then
                             OutStr = curValue
                         ElseIf curValue = "" Then
@@ -304,7 +304,7 @@ Public Class FileAccess
                         If Not curValue = "" AndAlso Not curValue.Substring(0, 1) = "J" Then
                             MemLine = curValue '行指定がブランクまたはの行は無視
                         End If
-                    ElseIf Column = 2 Then
+                    ElseIf Column = SharedEnum.DgvColIndex.DataX Then
 
                         ' The conversion rule depends on the command in the CmdX cell of the same
                         ' row, so the same DATA text can be written converted or as entered.
@@ -353,7 +353,7 @@ Public Class FileAccess
                             Case Else
                                 OutStr = curValue
                         End Select
-                    ElseIf Column = 6 Then
+                    ElseIf Column = SharedEnum.DgvColIndex.DataPulseX Then
                         Exit For
                     Else
                         OutStr = curValue
@@ -629,12 +629,12 @@ Public Class FileAccess
 
                 ' Columns 7 to 13 hold the Y program in the same layout as X columns 0 to 6.
                 ' Column 7 is the label, 9 is DATA, and 13 is read but not written.
-                For Column As Integer = 7 To 13
+                For Column As Integer = SharedEnum.DgvColIndex.LabelY To SharedEnum.DgvColIndex.DataPulseY
 
                     OutStr = ""
                     curValue = dgv.Item(Column, Row).Value
 
-                    If Column = 7 Then
+                    If Column = SharedEnum.DgvColIndex.LabelY Then
                         If Not curValue = "" Then
                             OutStr = curValue
                         ElseIf curValue = "" Then
@@ -643,7 +643,7 @@ Public Class FileAccess
                         If Not curValue = "" AndAlso Not curValue.Substring(0, 1) = "J" Then
                             MemLine = curValue '行指定がブランクまたはの行は無視
                         End If
-                    ElseIf Column = 9 Then
+                    ElseIf Column = SharedEnum.DgvColIndex.DataY Then
 
                         curCommand = dgv.Item("CmdY", Row).Value
                         Select Case curCommand
@@ -678,7 +678,7 @@ Public Class FileAccess
                             Case Else
                                 OutStr = curValue
                         End Select
-                    ElseIf Column = 13 Then
+                    ElseIf Column = SharedEnum.DgvColIndex.DataPulseY Then
                         Exit For
                     Else
                         OutStr = curValue

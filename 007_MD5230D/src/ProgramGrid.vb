@@ -368,7 +368,7 @@ Public Class ProgramGrid : Implements IDisposable
     Public Function GetTargetCol(ByVal Axis As String) As SharedEnum.TargetColString
         GetTargetCol = New SharedEnum.TargetColString
         If Axis = "X" Then
-            GetTargetCol.LabelNo = 0
+            GetTargetCol.LabelNo = SharedEnum.DgvColIndex.Label
             GetTargetCol.Cmd = "CmdX"
             GetTargetCol.Data = "DataX"
             GetTargetCol.Speed = "SpeedX"
@@ -376,7 +376,7 @@ Public Class ProgramGrid : Implements IDisposable
             GetTargetCol.Endp = "EndX"
             GetTargetCol.Pulse = "DataPulseX"
         Else
-            GetTargetCol.LabelNo = 7
+            GetTargetCol.LabelNo = SharedEnum.DgvColIndex.LabelY
             GetTargetCol.Cmd = "CmdY"
             GetTargetCol.Data = "DataY"
             GetTargetCol.Speed = "SpeedY"
