@@ -86,7 +86,7 @@ Partial Public Class FrmConfiguration
                        ByVal e As System.Windows.Forms.TabControlEventArgs) _
                        Handles TabConfig.Selected
 
-        If (e.TabPageIndex = 5) Then
+        If (e.TabPageIndex = SharedEnum.ConfigTab.UnitName) Then
             BtnApply.Enabled = False
             BtnApply.Visible = False
         Else

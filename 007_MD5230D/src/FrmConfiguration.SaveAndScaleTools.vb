@@ -174,7 +174,7 @@ Partial Public Class FrmConfiguration
             ' When the program screen is open, that screen writes the file itself and no dialog is
             ' shown.
             If mfrmJogStatus.PFrmProgram.Visible Then
-                mfrmJogStatus.PFrmProgram.FileSave(2)
+                mfrmJogStatus.PFrmProgram.FileSave(SharedEnum.FileSaveMode.SaveAs)
                 ConfigurationProgramFileSave = True
                 Exit Function
             End If
