@@ -451,7 +451,7 @@ Partial Public Class MD5130D_AP_Sample_main
                         End If
                     End If
                 ElseIf (e.KeyCode = Keys.C) Then
-                    If Clipboard.ContainsText Then
+                    If Txt_ABS_Screen_No1.Text <> "" Then
                         Clipboard.SetText(Txt_ABS_Screen_No1.Text)
                     End If
                 End If
@@ -506,9 +506,13 @@ Partial Public Class MD5130D_AP_Sample_main
             Exit Sub
         End If
         ' Commas from the "#,0" display are stripped first. Example: "1,234" -> 1234. Empty text
-        ' is skipped so Long.Parse is never given "". If the check fails the text is left
-        ' unformatted.
-        If Not CheckMovingPulseValue(Long.Parse(Txt_ABS_Screen_No1.Text.Replace(",", ""))) Then
+        ' is skipped, and text that is not a whole number is left as it is. If the check fails
+        ' the text is left unformatted.
+        Dim PulseValue As Long
+        If Not Long.TryParse(Txt_ABS_Screen_No1.Text.Replace(",", ""), PulseValue) Then
+            Exit Sub
+        End If
+        If Not CheckMovingPulseValue(PulseValue) Then
             Exit Sub
         End If
         SetTextBoxLostFocus(Txt_ABS_Screen_No1, FormattingConst)
