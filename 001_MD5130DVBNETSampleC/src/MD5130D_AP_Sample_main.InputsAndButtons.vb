@@ -90,9 +90,7 @@ Partial Public Class MD5130D_AP_Sample_main
                         Txt_INC_Screen_No1.Text = Temp2
                     End If
                 ElseIf e.KeyCode = Keys.C Then
-                    ' Copy runs only when the clipboard already holds text. With an empty or
-                    ' non-text clipboard, Ctrl+C does nothing here.
-                    If Clipboard.ContainsText Then 'クリップボード監視
+                    If Txt_INC_Screen_No1.Text <> "" Then
                         Clipboard.SetText(Txt_INC_Screen_No1.Text) 'クリップボード値の取得
                     End If
                 End If
@@ -160,7 +158,9 @@ Partial Public Class MD5130D_AP_Sample_main
         ' Commas are stripped first because the text may already carry "#,0" formatting, e.g.
         ' "12,345" parses as 12345. The text is reformatted only when the check passes; otherwise
         ' it stays as typed.
-        If CheckMovingPulseValue(Long.Parse(Txt_INC_Screen_No1.Text.Replace(",", ""))) = False Then
+        Dim MovingPulse As Long
+        If Not Long.TryParse(Txt_INC_Screen_No1.Text.Replace(",", ""), MovingPulse) Then Exit Sub
+        If CheckMovingPulseValue(MovingPulse) = False Then
             Exit Sub
         Else
             ' With "#,0", 1234567 shows as "1,234,567" and 0 shows as "0".
@@ -235,7 +235,7 @@ Partial Public Class MD5130D_AP_Sample_main
                         Txt_RSD_Screen_No1.Text = Temp2
                     End If
                 ElseIf e.KeyCode = Keys.C Then
-                    If Clipboard.ContainsText Then 'クリップボード監視
+                    If Txt_RSD_Screen_No1.Text <> "" Then
                         Clipboard.SetText(Txt_RSD_Screen_No1.Text) 'クリップボード値の取得
                     End If
                 End If
@@ -294,6 +294,7 @@ Partial Public Class MD5130D_AP_Sample_main
     Private Sub Txt_RSD_Screen_No1_Validated(ByVal sender As System.Object, ByVal e As System.EventArgs) _
     Handles Txt_RSD_Screen_No1.Validated
         Const UnitNo As Integer = 1
+        Dim Speed As Long
         Try
             If Txt_RSD_Screen_No1.Text = "" Then
                 ' Leaving the box empty ends speed editing. A valid value leaves SpeedEditFlag as
@@ -301,12 +302,12 @@ Partial Public Class MD5130D_AP_Sample_main
                 gUnit(UnitNo).SpeedEditFlag = False
                 Exit Sub
             End If
-            If Long.Parse(Txt_RSD_Screen_No1.Text) >= 1L AndAlso Long.Parse(Txt_RSD_Screen_No1.Text) <= 500000L Then
+            If Long.TryParse(Txt_RSD_Screen_No1.Text, Speed) AndAlso Speed >= 1L AndAlso Speed <= 500000L Then
             Else
                 Txt_RSD_Screen_No1.SelectionStart = 0
                 Txt_RSD_Screen_No1.SelectionLength = Txt_RSD_Screen_No1.TextLength
-                ' An out-of-range value selects the text and pulls focus back into the box.
-                ' Unparsable text throws instead and is only logged, so focus is not pulled back.
+                ' An out-of-range or unparsable value selects the text and pulls focus back into
+                ' the box.
                 Txt_RSD_Screen_No1.Focus()
             End If
         Catch ex As Exception
