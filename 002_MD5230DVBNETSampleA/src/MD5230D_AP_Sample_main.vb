@@ -267,6 +267,7 @@ Public Class MD5230D_AP_Sample_main
         Dim i As Integer = 0
         Dim com As System.IO.Ports.SerialPort
         Dim n As Integer
+        Dim handlerRemoved As Boolean = False
         Try
             com = CType(sender, System.IO.Ports.SerialPort)
             i = 1  '１軸目
@@ -287,6 +288,7 @@ Public Class MD5230D_AP_Sample_main
             ' raised DataReceived and keeps reading until the port closes or ThreadEnd is set, so
             ' the event is removed to stop further raises.
             RemoveHandler gUnit(i).gSerialPort.DataReceived, AddressOf StartOnDataReceivedDev1 '受信時にイベントが発生しなくなる。
+            handlerRemoved = True
 
             Do
                 If gUnit(i).gSerialPort.IsOpen = False Then
@@ -313,10 +315,12 @@ Public Class MD5230D_AP_Sample_main
             ErrMsg = ex.Message & " " & Me.GetType().Name & "::" & MethodBase.GetCurrentMethod().Name
             Console.WriteLine(ErrMsg)
             Me.ThreadEnd = False
+            If handlerRemoved AndAlso gUnit(i).gSerialPort.IsOpen Then AddHandler gUnit(i).gSerialPort.DataReceived, AddressOf StartOnDataReceivedDev1
         Catch ex As Exception
             ErrMsg = ex.Message & " " & Me.GetType().Name & "::" & MethodBase.GetCurrentMethod().Name
             Console.WriteLine(ErrMsg)
             Me.ThreadEnd = False
+            If handlerRemoved AndAlso gUnit(i).gSerialPort.IsOpen Then AddHandler gUnit(i).gSerialPort.DataReceived, AddressOf StartOnDataReceivedDev1
         End Try
     End Sub
 
@@ -399,10 +403,12 @@ Public Class MD5230D_AP_Sample_main
             Exit Try
         Catch syserror As UnauthorizedAccessException
             Me.Txt_SLP_PositionX.Enabled = True
+            Me.Txt_SLP_PositionY.Enabled = True
             Console.WriteLine(syserror.Message & " " & Me.GetType().Name & "::" & MethodBase.GetCurrentMethod().Name)
             MessageBox.Show(syserror.Message & vbCrLf & Me.GetType().Name & "::" & MethodBase.GetCurrentMethod().Name, "MD5130D AP Sample A", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Catch ex As Exception
             Me.Txt_SLP_PositionX.Enabled = True
+            Me.Txt_SLP_PositionY.Enabled = True
             Console.WriteLine(ex.Message & " " & Me.GetType().Name & "::" & MethodBase.GetCurrentMethod().Name)
             MessageBox.Show(ex.Message & vbCrLf & Me.GetType().Name & "::" & MethodBase.GetCurrentMethod().Name, "MD5130D AP Sample A", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
