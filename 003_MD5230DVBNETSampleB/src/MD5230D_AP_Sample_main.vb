@@ -542,6 +542,7 @@ Public Class MD5230D_AP_Sample_main
         Dim strMsg As String
         Dim Dev1Com As System.IO.Ports.SerialPort
         Dim NumBytes As Integer
+        Dim handlerRemoved As Boolean = False
 
         Try
             Dev1Com = DirectCast(sender, System.IO.Ports.SerialPort)
@@ -562,9 +563,10 @@ Public Class MD5230D_AP_Sample_main
             Next
 
             ' Detached on the first DataReceived event. From then on this same call keeps reading
-            ' in the loop below, so later events do not start a second reader. The handler is not
-            ' attached again after the loop exits, so no further replies are read.
+            ' in the loop below, so later events do not start a second reader. The handler is
+            ' attached again only after an exception with the port still open.
             RemoveHandler Me.gUnit(UnitTblNo).gSerialPort.DataReceived, AddressOf StartOnDataReceivedDev1
+            handlerRemoved = True
 
             ' Runs on the serial port's event thread until the port is closed, ThreadEnd is set or
             ' an exception occurs. Every exit resets ThreadEnd to False.
@@ -597,11 +599,13 @@ Public Class MD5230D_AP_Sample_main
             Console.WriteLine(ex.Message & " " & Me.GetType.Name & "::" & System.Reflection.MethodBase.GetCurrentMethod.Name)
 
             Me.ThreadEnd = False
+            If handlerRemoved AndAlso Me.gUnit(UnitTblNo).gSerialPort.IsOpen Then AddHandler Me.gUnit(UnitTblNo).gSerialPort.DataReceived, AddressOf StartOnDataReceivedDev1
             Exit Sub
         Catch ex As Exception
             Console.WriteLine(ex.Message & " " & Me.GetType.Name & "::" & System.Reflection.MethodBase.GetCurrentMethod.Name)
 
             Me.ThreadEnd = False
+            If handlerRemoved AndAlso Me.gUnit(UnitTblNo).gSerialPort.IsOpen Then AddHandler Me.gUnit(UnitTblNo).gSerialPort.DataReceived, AddressOf StartOnDataReceivedDev1
             Exit Sub
         End Try
 
@@ -1016,7 +1020,7 @@ Public Class MD5230D_AP_Sample_main
                             Txt_INC_X.Text = ClipFil                                 'Ver.0.30	'文字を整形したClipFilをテキストボックスに表示
                         End If
                     Case System.Windows.Forms.Keys.C                               '押下されているのがCキーなら
-                        If Clipboard.ContainsText Then
+                        If Txt_INC_X.Text <> "" Then
                             Clipboard.SetText(Txt_INC_X.Text)                        'クリップボードにTxt_INC_Xの文字列を格納
                         End If
                     Case Else
@@ -1066,7 +1070,9 @@ Public Class MD5230D_AP_Sample_main
         ' Empty text is left as it is. Commas from earlier formatting are removed before parsing.
         ' A value outside the range stays unformatted.
         If Txt_INC_X.Text = "" Then Exit Sub
-        If CheckMovingPulseValue(Long.Parse(Txt_INC_X.Text.Replace(",", ""))) = False Then
+        Dim outX As Long
+        If Not Long.TryParse(Txt_INC_X.Text.Replace(",", ""), outX) Then Exit Sub
+        If CheckMovingPulseValue(outX) = False Then
             Exit Sub
         End If
         SetTextBoxLostFocus(Txt_INC_X, FormattingConst)
@@ -1125,7 +1131,7 @@ Public Class MD5230D_AP_Sample_main
                             Txt_INC_Y.Text = ClipFil                                 'Ver.0.30	'文字を整形したClipFilをテキストボックスに表示
                         End If
                     Case System.Windows.Forms.Keys.C                               '押下されているのがCキーなら
-                        If Clipboard.ContainsText Then
+                        If Txt_INC_Y.Text <> "" Then
                             Clipboard.SetText(Txt_INC_Y.Text)                        'クリップボードにTxt_INC_Yの文字列を格納
                         End If
                     Case Else
@@ -1170,7 +1176,9 @@ Public Class MD5230D_AP_Sample_main
 
     Private Sub Txt_INC_Y_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Txt_INC_Y.Validated
         If Txt_INC_Y.Text = "" Then Exit Sub
-        If CheckMovingPulseValue(Long.Parse(Txt_INC_Y.Text.Replace(",", ""))) = False Then
+        Dim outY As Long
+        If Not Long.TryParse(Txt_INC_Y.Text.Replace(",", ""), outY) Then Exit Sub
+        If CheckMovingPulseValue(outY) = False Then
             Exit Sub
         End If
         SetTextBoxLostFocus(Txt_INC_Y, FormattingConst)
@@ -1421,14 +1429,14 @@ Public Class MD5230D_AP_Sample_main
     End Sub
 
     Public Sub SetTextBoxGotFocus(ByVal Control As TextBox, ByVal Formatting As String)
-        ' Selects all the text so typing replaces it. The reformat below turns "1,200" into
-        ' "1200".
-        Control.SelectionStart = 0
-        Control.SelectionLength = Control.TextLength
+        ' Selects all the text so typing replaces it. The reformat before the selection turns
+        ' "1,200" into "1200".
         Dim outD As Double = 0
         If Not (Control.Text = "") AndAlso Double.TryParse(Control.Text, outD) Then
             Control.Text = Double.Parse(Control.Text.Replace(",", "")).ToString(Formatting).Replace(",", "")
         End If
+        Control.SelectionStart = 0
+        Control.SelectionLength = Control.TextLength
     End Sub
 
 #End Region
