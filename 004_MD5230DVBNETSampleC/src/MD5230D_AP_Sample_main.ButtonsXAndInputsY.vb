@@ -432,9 +432,9 @@ Partial Public Class MD5230D_AP_Sample_main
                     End If
 
                 ElseIf e.KeyCode = Keys.C Then
-                    ' Current application contains data in clipboard?
-                    If Clipboard.ContainsText Then
-                        ' Retrieve data in text format from clipboard
+                    ' Box contains text to copy?
+                    If Txt_ABS_Y.Text <> "" Then
+                        ' Place the box text on the clipboard
                         Clipboard.SetText(Txt_ABS_Y.Text)
                         Exit Sub
                     Else
@@ -513,7 +513,11 @@ Partial Public Class MD5230D_AP_Sample_main
         Else
             ' Commas from the "#,0" display are removed before parsing. If the check fails,
             ' formatting is skipped and the text stays as entered.
-            ret = CheckMovingPulseValue(Long.Parse(Txt_ABS_Y.Text.Replace(",", "")))
+            Dim pulse As Long
+            If Not Long.TryParse(Txt_ABS_Y.Text.Replace(",", ""), pulse) Then
+                Exit Sub
+            End If
+            ret = CheckMovingPulseValue(pulse)
             If ret = False Then
                 Exit Sub
             End If
@@ -612,9 +616,9 @@ Partial Public Class MD5230D_AP_Sample_main
                     End If
 
                 ElseIf e.KeyCode = Keys.C Then
-                    ' Current application contains data in clipboard?
-                    If Clipboard.ContainsText Then
-                        ' Retrieve data in text format from clipboard
+                    ' Box contains text to copy?
+                    If Txt_INC_Y.Text <> "" Then
+                        ' Place the box text on the clipboard
                         Clipboard.SetText(Txt_INC_Y.Text)
                         Exit Sub
                     Else
@@ -685,7 +689,11 @@ Partial Public Class MD5230D_AP_Sample_main
             Exit Sub
         Else
             ' Commas are removed before parsing because of the "#,0" display format.
-            ret = CheckMovingPulseValue(Long.Parse(Txt_INC_Y.Text.Replace(",", "")))
+            Dim pulse As Long
+            If Not Long.TryParse(Txt_INC_Y.Text.Replace(",", ""), pulse) Then
+                Exit Sub
+            End If
+            ret = CheckMovingPulseValue(pulse)
             If ret = False Then
                 Exit Sub
             End If
