@@ -158,7 +158,7 @@ Partial Public Class MD5230D_AP_Sample_main
                         Txt_ABS_X.Text = strText
                     End If
                 ElseIf e.KeyCode = Keys.C Then
-                    If Clipboard.ContainsText Then
+                    If Txt_ABS_X.Text <> "" Then
                         Clipboard.SetText(Txt_ABS_X.Text)
                     End If
                 End If
@@ -240,7 +240,8 @@ Partial Public Class MD5230D_AP_Sample_main
         ' Commas are removed because the box may still show the "#,0" form; for example,
         ' "1,234,567" parses as 1234567. The display format is applied only after the value passes
         ' CheckMovingPulseValue, so a failing value stays as typed.
-        If CheckMovingPulseValue(Long.Parse(Txt_ABS_X.Text.Replace(",", ""))) = False Then
+        Dim pulseValue As Long
+        If Long.TryParse(Txt_ABS_X.Text.Replace(",", ""), pulseValue) = False OrElse CheckMovingPulseValue(pulseValue) = False Then
             Exit Sub
         End If
         Call SetTextBoxLostFocus(Txt_ABS_X, FormattingConst)
@@ -336,7 +337,7 @@ Partial Public Class MD5230D_AP_Sample_main
 
                     End If
                 ElseIf e.KeyCode = Keys.C Then
-                    If Clipboard.ContainsText Then
+                    If Txt_INC_X.Text <> "" Then
                         Clipboard.SetText(Txt_INC_X.Text)
                     End If
                 End If
@@ -406,7 +407,8 @@ Partial Public Class MD5230D_AP_Sample_main
         End If
         ' Same rule as the ABS box: commas are stripped before parsing, and formatting happens
         ' only after the check passes.
-        If CheckMovingPulseValue(Long.Parse(Txt_INC_X.Text.Replace(",", ""))) = False Then
+        Dim pulseValue As Long
+        If Long.TryParse(Txt_INC_X.Text.Replace(",", ""), pulseValue) = False OrElse CheckMovingPulseValue(pulseValue) = False Then
             Exit Sub
         End If
         Call SetTextBoxLostFocus(Txt_INC_X, FormattingConst)
@@ -503,7 +505,7 @@ Partial Public Class MD5230D_AP_Sample_main
                         Txt_SPD_X.Text = strText
                     End If
                 ElseIf e.KeyCode = Keys.C Then
-                    If Clipboard.ContainsText Then
+                    If Txt_SPD_X.Text <> "" Then
                         Clipboard.SetText(Txt_SPD_X.Text)
                     End If
                 End If
