@@ -35,6 +35,7 @@ Partial Public Class MD5130D_AP_Sample_main
         Dim receivedData As String
         Dim sp As SerialPort
         Dim ibuf As Integer
+        Dim handlerRemoved As Boolean = False
 
         Try
             'データを受信したSerialPortオブジェクトを取得
@@ -59,9 +60,10 @@ Partial Public Class MD5130D_AP_Sample_main
             Next
             ' The handler detaches itself so this loop owns all reading after the first
             ' DataReceived event and no second reader starts. Once the loop exits, nothing here
-            ' attaches it again, so reading stops for good after a close, a stop request or any
-            ' exception.
+            ' attaches it again after a close or a stop request; after an exception with the
+            ' port still open it is attached again.
             RemoveHandler gUnit(i).gSerialPort.DataReceived, AddressOf StartOnDataReceivedDev1
+            handlerRemoved = True
             Do
                 If Not gUnit(i).gSerialPort.IsOpen Then
                     ThreadEnd = False
@@ -91,8 +93,10 @@ Partial Public Class MD5130D_AP_Sample_main
             Loop While True
         Catch ex As UnauthorizedAccessException
             System.Console.WriteLine(ex.Message & " " & Me.GetType().Name & "::" & Reflection.MethodInfo.GetCurrentMethod().Name)
+            If handlerRemoved AndAlso gUnit(i).gSerialPort.IsOpen Then AddHandler gUnit(i).gSerialPort.DataReceived, AddressOf StartOnDataReceivedDev1
         Catch ex As Exception
             System.Console.WriteLine(ex.Message & " " & Me.GetType().Name & "::" & Reflection.MethodInfo.GetCurrentMethod().Name)
+            If handlerRemoved AndAlso gUnit(i).gSerialPort.IsOpen Then AddHandler gUnit(i).gSerialPort.DataReceived, AddressOf StartOnDataReceivedDev1
         End Try
     End Sub
 
