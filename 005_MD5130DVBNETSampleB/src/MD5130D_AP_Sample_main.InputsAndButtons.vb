@@ -91,7 +91,7 @@ chk_ok_copy_data:
                 ElseIf e.KeyCode = Keys.C Then
 
                     'copy
-                    If Clipboard.ContainsText = True Then
+                    If Txt_ABS_Screen_No1.Text <> "" Then
 
                         'Screen No.1
                         Clipboard.SetText(Txt_ABS_Screen_No1.Text)
@@ -170,12 +170,14 @@ chk_ok_copy_data:
     ByVal e As System.EventArgs _
     ) Handles Txt_ABS_Screen_No1.Validated
 
-        ' Empty text is skipped so Long.Parse never gets "".
+        ' Empty text is skipped, and text that is not a whole number is left as it is.
         If Txt_ABS_Screen_No1.Text = "" Then Exit Sub
 
         ' Commas are stripped because the box shows "#,0" format after losing focus. For example,
         ' "1,234,567" parses as 1234567.
-        If CheckMovingPulseValue(Long.Parse(Txt_ABS_Screen_No1.Text.Replace(",", ""))) = False Then Exit Sub
+        Dim PulseValue As Long
+        If Not Long.TryParse(Txt_ABS_Screen_No1.Text.Replace(",", ""), PulseValue) Then Exit Sub
+        If CheckMovingPulseValue(PulseValue) = False Then Exit Sub
 
         'ON LOST FOCUS
         SetTextBoxLostFocus(Txt_ABS_Screen_No1, FormattingConst)
@@ -265,7 +267,7 @@ chk_ok_copy_data:
                 ElseIf e.KeyCode = Keys.C Then
 
                     'copy
-                    If Clipboard.ContainsText = True Then
+                    If Txt_INC_Screen_No1.Text <> "" Then
 
                         'Screen No.1
                         Clipboard.SetText(Txt_INC_Screen_No1.Text)
@@ -344,7 +346,9 @@ chk_ok_copy_data:
 
         If Txt_INC_Screen_No1.Text = "" Then Exit Sub
 
-        If CheckMovingPulseValue(Long.Parse(Txt_INC_Screen_No1.Text.Replace(",", ""))) = False Then Exit Sub
+        Dim PulseValue As Long
+        If Not Long.TryParse(Txt_INC_Screen_No1.Text.Replace(",", ""), PulseValue) Then Exit Sub
+        If CheckMovingPulseValue(PulseValue) = False Then Exit Sub
 
         'ON LOST FOCUS
         SetTextBoxLostFocus(Txt_INC_Screen_No1, FormattingConst)
@@ -432,7 +436,7 @@ chk_ok_copy_data:
                 ElseIf e.KeyCode = Keys.C Then
 
                     'copy
-                    If Clipboard.ContainsText = True Then
+                    If Txt_RSD_Screen_No1.Text <> "" Then
 
                         'Screen No.1
                         Clipboard.SetText(Txt_RSD_Screen_No1.Text)
@@ -517,6 +521,7 @@ chk_ok_copy_data:
     ) Handles Txt_RSD_Screen_No1.Validated
 
         Dim DecUnitNo As Integer = 1
+        Dim SpeedValue As Long
 
         Try
 
@@ -529,10 +534,10 @@ chk_ok_copy_data:
 
             End If
 
-            ' Only an out-of-range speed reaches the lines below, which select the text and pull
-            ' focus back.
-            If Not (Long.Parse(Txt_RSD_Screen_No1.Text) < 1 OrElse _
-               Long.Parse(Txt_RSD_Screen_No1.Text) > 500000) Then
+            ' Only an out-of-range or unparsable speed reaches the lines below, which select the
+            ' text and pull focus back.
+            If Long.TryParse(Txt_RSD_Screen_No1.Text, SpeedValue) AndAlso Not (SpeedValue < 1 OrElse _
+               SpeedValue > 500000) Then
 
                 Exit Sub
 
