@@ -368,7 +368,7 @@ Partial Public Class MD5130D_AP_Sample_main
 
             'Response Table Creation for Parameter Read and Write Commands(PRSandPRS)
             Loop_Counter = 0
-            While (gEEVTbl_Eng(Loop_Counter).RspNo <> "FF")
+            While (gEEVTbl_Jap(Loop_Counter).RspNo <> "FF")
                 gEEVTbl(Loop_Counter).RspNo = gEEVTbl_Jap(Loop_Counter).RspNo
                 gEEVTbl(Loop_Counter).ErrMsg = gEEVTbl_Jap(Loop_Counter).ErrMsg
                 Loop_Counter = Loop_Counter + 1
@@ -435,15 +435,14 @@ Partial Public Class MD5130D_AP_Sample_main
     ' 理解するのにシンプルにするため
     '  全選択
     Public Sub SetTextBoxGotFocus(ByVal Control As TextBox, ByVal Formatting As String)
-        Control.SelectionStart = 0
-        Control.SelectionLength = Control.TextLength
-
         ' Commas are removed before parsing and after formatting, so the box shows plain digits
         ' while being edited. For example, "1,200" with "#,0" becomes "1200".
         Dim iDigit As Double = 0
         If Control.Text <> "" AndAlso Double.TryParse(Control.Text, iDigit) Then
             Control.Text = Double.Parse(Control.Text.Replace(",", "")).ToString(Formatting).Replace(",", "")
         End If
+        Control.SelectionStart = 0
+        Control.SelectionLength = Control.TextLength
 
     End Sub
 
