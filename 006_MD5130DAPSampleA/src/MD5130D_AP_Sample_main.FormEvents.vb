@@ -302,7 +302,7 @@ Partial Public Class MD5130D_AP_Sample_main
                     ' The count is raised before the check, so the overflow line is logged only
                     ' when it equals the buffer length exactly. The message is still stored at the
                     ' write pointer.
-                    gUnit(i).mWtDataCt += 1
+                    Interlocked.Increment(gUnit(i).mWtDataCt)
                     If gUnit(i).mWtDataCt = gUnit(i).mCommandBuffer.Length Then
                         Console.WriteLine("StartOnDataReceivedDev1:Buff Over Error!")
                     End If

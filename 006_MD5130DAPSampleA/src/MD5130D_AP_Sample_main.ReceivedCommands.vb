@@ -64,7 +64,7 @@ Partial Public Class MD5130D_AP_Sample_main
 
                 ' A count of zero means the buffer is empty, and the check above sleeps instead of
                 ' reading.
-                gUnit(nIndex).mWtDataCt -= 1 'Decrement the number of data currently in the buffer. 
+                Interlocked.Decrement(gUnit(nIndex).mWtDataCt) 'Decrement the number of data currently in the buffer. 
                 gUnit(nIndex).mRdBufferDataPt += 1 'Increment the pointer to the buffer where read data is located.
 
                 ' Wraps the read pointer so it stays within 0 to Length - 1. For example, with a
