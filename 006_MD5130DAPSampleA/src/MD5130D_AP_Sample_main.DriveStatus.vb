@@ -549,7 +549,7 @@ Partial Public Class MD5130D_AP_Sample_main
                         Txt_ABS_Screen_No1.Text = str
                     End If
                 ElseIf e.KeyCode = Keys.C Then
-                    If Clipboard.ContainsText() = TRUE_ Then
+                    If Len(Txt_ABS_Screen_No1.Text) > 0 Then
                         Clipboard.SetText(Txt_ABS_Screen_No1.Text)
                     End If
                 End If
