@@ -128,7 +128,7 @@ Partial Public Class MD5130D_AP_Sample_main
                     End If
                 ElseIf e.KeyCode = Keys.C Then
                     ' Ctrl + c
-                    If Clipboard.ContainsText Then
+                    If Len(Txt_INC_Screen_No1.Text) > 0 Then
                         'クリップボードにコピーする
                         Clipboard.SetText(Txt_INC_Screen_No1.Text)
                     End If
@@ -211,7 +211,7 @@ Partial Public Class MD5130D_AP_Sample_main
                     End If
                 ElseIf e.KeyCode = Keys.C Then
                     ' Ctrl + c
-                    If Clipboard.ContainsText Then
+                    If Len(Txt_RSD_Screen_No1.Text) > 0 Then
                         'クリップボードにコピーする
                         Clipboard.SetText(Txt_RSD_Screen_No1.Text)
                     End If
@@ -243,9 +243,12 @@ Partial Public Class MD5130D_AP_Sample_main
 #End Region
 #Region "_Validated"
     Private Sub Txt_ABS_Screen_No1_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Txt_ABS_Screen_No1.Validated
+        Dim WorkValue As Long
         If Txt_ABS_Screen_No1.Text = "" Then
             Exit Sub
-        ElseIf CheckMovingPulseValue(Long.Parse(Txt_ABS_Screen_No1.Text.Replace(",", ""))) = False Then
+        ElseIf Not Long.TryParse(Txt_ABS_Screen_No1.Text.Replace(",", ""), WorkValue) Then
+            Exit Sub
+        ElseIf CheckMovingPulseValue(WorkValue) = False Then
             Exit Sub
         Else
             SetTextBoxLostFocus(Txt_ABS_Screen_No1, FormattingConst)
@@ -253,9 +256,12 @@ Partial Public Class MD5130D_AP_Sample_main
     End Sub
 
     Private Sub Txt_INC_Screen_No1_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Txt_INC_Screen_No1.Validated
+        Dim WorkValue As Long
         If Txt_INC_Screen_No1.Text = "" Then
             Exit Sub
-        ElseIf CheckMovingPulseValue(Long.Parse(Txt_INC_Screen_No1.Text.Replace(",", ""))) = False Then
+        ElseIf Not Long.TryParse(Txt_INC_Screen_No1.Text.Replace(",", ""), WorkValue) Then
+            Exit Sub
+        ElseIf CheckMovingPulseValue(WorkValue) = False Then
             Exit Sub
         Else
             SetTextBoxLostFocus(Txt_INC_Screen_No1, FormattingConst)
@@ -264,13 +270,14 @@ Partial Public Class MD5130D_AP_Sample_main
     Private Sub Txt_RSD_Screen_No1_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Txt_RSD_Screen_No1.Validated
         'Number=1
         Dim Number As Integer = 1
+        Dim WorkValue As Long
         Try
             ' SpeedEditFlag is set when the box is entered and cleared here only for an empty box,
             ' or by Stop. A valid speed leaves the flag True.
             If Txt_RSD_Screen_No1.Text = "" Then
                 gUnit(Number).SpeedEditFlag = False
                 Exit Sub
-            ElseIf Long.Parse(Txt_RSD_Screen_No1.Text) >= 1 AndAlso Long.Parse(Txt_RSD_Screen_No1.Text) <= 500000 Then
+            ElseIf Long.TryParse(Txt_RSD_Screen_No1.Text, WorkValue) AndAlso WorkValue >= 1 AndAlso WorkValue <= 500000 Then
                 Exit Sub
             Else
                 Txt_RSD_Screen_No1.SelectionStart = 0
