@@ -440,7 +440,7 @@ Public Class CalculateSpeedValues
                     Next
                 Case SharedEnum.SpeedMode.SCurve2
                     For i As Integer = 0 To 10000 Step 1
-                        Values = Math.Round(((4.0 * DriveSpeed) - StartSpeed) / ((AccelerationTime / 1000) + (i / 1000)) ^ 2, MidpointRounding.AwayFromZero)
+                        Values = Math.Round((4.0 * (CDbl(DriveSpeed) - StartSpeed)) / ((AccelerationTime / 1000) + (i / 1000)) ^ 2, MidpointRounding.AwayFromZero)
                         If Values <= mAccelerationIncreaseMaxValue Then
                             ValueReturn = i + AccelerationTime
                             Exit For
@@ -493,7 +493,7 @@ Public Class CalculateSpeedValues
                     Next
                 Case SharedEnum.SpeedMode.SCurve2
                     For i As Integer = 0 To 10000 Step 1
-                        Values = Math.Round(((4.0 * DriveSpeed) - StartSpeed) / ((AccelerationTime - i) / 1000) ^ 2, MidpointRounding.AwayFromZero)
+                        Values = Math.Round((4.0 * (CDbl(DriveSpeed) - StartSpeed)) / ((AccelerationTime - i) / 1000) ^ 2, MidpointRounding.AwayFromZero)
                         If Values >= mAccelerationMinValue Then
                             ValueReturn = AccelerationTime - i
                             Exit For
