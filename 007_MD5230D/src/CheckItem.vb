@@ -407,7 +407,7 @@ Public Class CheckItem
         Try
 
             Err = 0
-            Dim Val As String = String.Format("{0:D2}", Value)
+            Dim Val As String = If(Value, "").PadLeft(2, "0"c)
             If Me.Axis = "X" Then
                 If Val.Equals("01") OrElse Val.Equals("02") Then
                 Else
@@ -1180,10 +1180,6 @@ Public Class CheckItem
     '-------------------------------------------------------------------------------
     Public Sub SetTextBoxGotFocus(ByVal Control As System.Windows.Forms.TextBox)
 
-        'テキストボックスに入力するときはテキストボックスのエリア内の文字であれば選択モードにして上書きとする。
-        Control.SelectionStart = 0
-        ' Selecting the whole text makes the first key typed replace it.
-        Control.SelectionLength = Control.TextLength
         Dim Data As Integer = 0
 
         '数字は3桁ずつの区切りのカンマを見せずに編集する。
@@ -1192,6 +1188,10 @@ Public Class CheckItem
             ' back.
             Control.Text = Control.Text.Replace(",", "")
         End If
+        'テキストボックスに入力するときはテキストボックスのエリア内の文字であれば選択モードにして上書きとする。
+        Control.SelectionStart = 0
+        ' Selecting the whole text makes the first key typed replace it.
+        Control.SelectionLength = Control.TextLength
 
     End Sub
 
@@ -1202,9 +1202,6 @@ Public Class CheckItem
     '-------------------------------------------------------------------------------
     Public Sub SetTextBoxGotFocus(ByVal Control As System.Windows.Forms.TextBox, ByVal Formatting As String)
 
-        'テキストボックスに入力するときはテキストボックスのエリア内の文字であれば選択モードにして上書きとする。
-        Control.SelectionStart = 0
-        Control.SelectionLength = Control.TextLength
         Dim Value As Double = 0.0R
 
         '数字は3桁ずつの区切りのカンマを見せずに編集する。
@@ -1215,6 +1212,9 @@ Public Class CheckItem
             ' separator.
             Control.Text = Double.Parse(Control.Text.Replace(",", "")).ToString(Formatting).Replace(",", "")
         End If
+        'テキストボックスに入力するときはテキストボックスのエリア内の文字であれば選択モードにして上書きとする。
+        Control.SelectionStart = 0
+        Control.SelectionLength = Control.TextLength
 
     End Sub
 
