@@ -189,15 +189,14 @@ Public Class CreateCommand
                     If Params.Axis1 = "" And Params.NoParam1 = "" And (Params.Axis2 = "" And Params.NoParam2 = "") Then
                         Exit Function
                     End If
-                    If Params.Axis1 = "" And Not Params.NoParam1 = "" And (Not Params.Axis1 = "" And Params.NoParam1 = "") Then
+                    If Params.Axis1 = "" And Not Params.NoParam1 = "" Or (Not Params.Axis1 = "" And Params.NoParam1 = "") Then
                         Exit Function
                     End If
-                    If Params.Axis2 = "" And Not Params.NoParam2 = "" And (Not Params.Axis2 = "" And Params.NoParam2 = "") Then
+                    If Params.Axis2 = "" And Not Params.NoParam2 = "" Or (Not Params.Axis2 = "" And Params.NoParam2 = "") Then
                         Exit Function
                     End If
                     ' Pairs join as "PRG X 10" for X alone, "PRG X 10,Y 20" for both, and "PRG Y
-                    ' 20" for Y alone. NoParam is appended even when blank, leaving a trailing
-                    ' space.
+                    ' 20" for Y alone. An axis with a blank NoParam is rejected above.
                     commandString = Params.Command
                     If Not Params.Axis1 = "" Then
                         commandString += " " + Params.Axis1 + " " + Params.NoParam1
@@ -402,10 +401,10 @@ Public Class CreateCommand
                     If Params.Axis1 = "" And Params.NoParam1 = "" And (Params.Axis2 = "" And Params.NoParam2 = "") Then
                         Exit Function
                     End If
-                    If Params.Axis1 = "" And Not Params.NoParam1 = "" And (Not Params.Axis1 = "" And Params.NoParam1 = "") Then
+                    If Params.Axis1 = "" And Not Params.NoParam1 = "" Or (Not Params.Axis1 = "" And Params.NoParam1 = "") Then
                         Exit Function
                     End If
-                    If Params.Axis2 = "" And Not Params.NoParam2 = "" And (Not Params.Axis2 = "" And Params.NoParam2 = "") Then
+                    If Params.Axis2 = "" And Not Params.NoParam2 = "" Or (Not Params.Axis2 = "" And Params.NoParam2 = "") Then
                         Exit Function
                     End If
                     commandString = Params.Command
@@ -422,10 +421,10 @@ Public Class CreateCommand
                     If Params.Axis1 = "" And Params.NoParam1 = "" And (Params.Axis2 = "" And Params.NoParam2 = "") Then
                         Exit Function
                     End If
-                    If Params.Axis1 = "" And Not Params.NoParam1 = "" And (Not Params.Axis1 = "" And Params.NoParam1 = "") Then
+                    If Params.Axis1 = "" And Not Params.NoParam1 = "" Or (Not Params.Axis1 = "" And Params.NoParam1 = "") Then
                         Exit Function
                     End If
-                    If Params.Axis2 = "" And Not Params.NoParam2 = "" And (Not Params.Axis2 = "" And Params.NoParam2 = "") Then
+                    If Params.Axis2 = "" And Not Params.NoParam2 = "" Or (Not Params.Axis2 = "" And Params.NoParam2 = "") Then
                         Exit Function
                     End If
                     commandString = Params.Command
@@ -482,10 +481,10 @@ Public Class CreateCommand
                     If Params.Axis1 = "" And Params.NoParam1 = "" And (Params.Axis2 = "" And Params.NoParam2 = "") Then
                         Exit Function
                     End If
-                    If Params.Axis1 = "" And Not Params.NoParam1 = "" And (Not Params.Axis1 = "" And Params.NoParam1 = "") Then
+                    If Params.Axis1 = "" And Not Params.NoParam1 = "" Or (Not Params.Axis1 = "" And Params.NoParam1 = "") Then
                         Exit Function
                     End If
-                    If Params.Axis2 = "" And Not Params.NoParam2 = "" And (Not Params.Axis2 = "" And Params.NoParam2 = "") Then
+                    If Params.Axis2 = "" And Not Params.NoParam2 = "" Or (Not Params.Axis2 = "" And Params.NoParam2 = "") Then
                         Exit Function
                     End If
                     commandString = Params.Command
@@ -670,10 +669,10 @@ Public Class CreateCommand
                     If Params.Axis1 = "" And Params.NoParam1 = "" And (Params.Axis2 = "" And Params.NoParam2 = "") Then
                         Exit Function
                     End If
-                    If Params.Axis1 = "" And Not Params.NoParam1 = "" And (Not Params.Axis1 = "" And Params.NoParam1 = "") Then
+                    If Params.Axis1 = "" And Not Params.NoParam1 = "" Or (Not Params.Axis1 = "" And Params.NoParam1 = "") Then
                         Exit Function
                     End If
-                    If Params.Axis2 = "" And Not Params.NoParam2 = "" And (Not Params.Axis2 = "" And Params.NoParam2 = "") Then
+                    If Params.Axis2 = "" And Not Params.NoParam2 = "" Or (Not Params.Axis2 = "" And Params.NoParam2 = "") Then
                         Exit Function
                     End If
                     commandString = Params.Command
@@ -690,10 +689,10 @@ Public Class CreateCommand
                     If Params.Axis1 = "" And Params.NoParam1 = "" And (Params.Axis2 = "" And Params.NoParam2 = "") Then
                         Exit Function
                     End If
-                    If Params.Axis1 = "" And Not Params.NoParam1 = "" And (Not Params.Axis1 = "" And Params.NoParam1 = "") Then
+                    If Params.Axis1 = "" And Not Params.NoParam1 = "" Or (Not Params.Axis1 = "" And Params.NoParam1 = "") Then
                         Exit Function
                     End If
-                    If Params.Axis2 = "" And Not Params.NoParam2 = "" And (Not Params.Axis2 = "" And Params.NoParam2 = "") Then
+                    If Params.Axis2 = "" And Not Params.NoParam2 = "" Or (Not Params.Axis2 = "" And Params.NoParam2 = "") Then
                         Exit Function
                     End If
                     commandString = Params.Command
