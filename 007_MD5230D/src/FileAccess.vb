@@ -146,14 +146,14 @@ Public Class FileAccess
     End Function
 
     ''' <summary>
-    ''' When several elements match, the last one wins, and with none the result is "". InnerXml
-    ''' returns markup, so text that WriteString stored with &amp;, &lt; or &gt; comes back in
-    ''' escaped form such as "&amp;amp;".
+    ''' When several elements match, the last one wins, and with none the result is "". Value
+    ''' returns the unescaped text, so text that WriteString stored with &amp;, &lt; or &gt; comes
+    ''' back as it was saved.
     ''' </summary>
     Public Function GetInnerXml(ByVal ite As XPathNodeIterator) As String
         GetInnerXml = ""
         While ite.MoveNext()
-            GetInnerXml = ite.Current.InnerXml
+            GetInnerXml = ite.Current.Value
         End While
     End Function
 
@@ -376,6 +376,7 @@ Public Class FileAccess
 
             sw.Close()
         Catch ex As Exception
+            sw.Close()
             Console.WriteLine(ex.Message & " " & Me.GetType.Name() & "::" & System.Reflection.MethodBase.GetCurrentMethod().Name())
             Throw
         End Try
@@ -705,6 +706,7 @@ Public Class FileAccess
             sw.Close()
 
         Catch ex As Exception
+            sw.Close()
             Console.WriteLine(ex.Message & " " & Me.GetType.Name() & "::" & System.Reflection.MethodBase.GetCurrentMethod().Name())
             Throw
         End Try
