@@ -27,7 +27,9 @@ Partial Public Module FrameWork
 			s = "0"
 		End If
 
-		s = "&H" & Hex(s) & "&"
+		nNum = CInt(s)
+		If nNum > 255 Then nNum = 255
+		s = "&H" & Hex(nNum) & "&"
 
 
 		If s.Length <> 4 Then
