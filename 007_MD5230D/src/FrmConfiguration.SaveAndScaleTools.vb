@@ -174,8 +174,7 @@ Partial Public Class FrmConfiguration
             ' When the program screen is open, that screen writes the file itself and no dialog is
             ' shown.
             If mfrmJogStatus.PFrmProgram.Visible Then
-                mfrmJogStatus.PFrmProgram.FileSave(SharedEnum.FileSaveMode.SaveAs)
-                ConfigurationProgramFileSave = True
+                ConfigurationProgramFileSave = mfrmJogStatus.PFrmProgram.FileSave(SharedEnum.FileSaveMode.SaveAs)
                 Exit Function
             End If
 
@@ -283,8 +282,9 @@ Partial Public Class FrmConfiguration
             Next dr
         Catch ex As Exception
             Console.WriteLine(ex.Message & " " & Me.GetType.Name & "::" & System.Reflection.MethodBase.GetCurrentMethod().Name)
-            MessageBox.Show(ex.Message & vbCrLf & Me.GetType.Name & "::" & System.Reflection.MethodBase.GetCurrentMethod().Name, Globals.gApplicationNameShort, MessageBoxButtons.OK, MessageBoxIcon.Error)
-
+            Throw
+        Finally
+            sw.Close()
         End Try
 
     End Sub
@@ -340,8 +340,9 @@ Partial Public Class FrmConfiguration
             Next dr
         Catch ex As Exception
             Console.WriteLine(ex.Message & " " & Me.GetType.Name & "::" & System.Reflection.MethodBase.GetCurrentMethod().Name)
-            MessageBox.Show(ex.Message & vbCrLf & Me.GetType.Name & "::" & System.Reflection.MethodBase.GetCurrentMethod().Name, Globals.gApplicationNameShort, MessageBoxButtons.OK, MessageBoxIcon.Error)
-
+            Throw
+        Finally
+            sw.Close()
         End Try
 
     End Sub
