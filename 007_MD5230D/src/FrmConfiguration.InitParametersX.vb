@@ -19,8 +19,8 @@ Partial Public Class FrmConfiguration
         ' This ComPort is used only to turn stored positions into display values. The Finally
         ' block disposes it, even when the fill stops early.
         Dim ComPort As New ComPort
-        ' Any exception ends the fill at the field that raised it. The Catch is empty, so later
-        ' fields keep their previous contents and no error is shown.
+        ' Any exception ends the fill at the field that raised it. The Catch shows the error;
+        ' later fields keep their previous contents.
         Try
             ''Mechanism Parameters
             Me.LblPrmSoftwareLimitPlusUnit.Text = Me.PositionUnit
@@ -255,8 +255,9 @@ Partial Public Class FrmConfiguration
             End If
 
         Catch ex As Exception
+            System.Windows.Forms.MessageBox.Show(ex.Message)
         Finally
-            ' Runs on success and after a swallowed exception alike, so the ComPort never outlives
+            ' Runs on success and after a caught exception alike, so the ComPort never outlives
             ' this call.
             ComPort.Dispose()
         End Try
@@ -379,6 +380,7 @@ Partial Public Class FrmConfiguration
             Me.TxtSpd4PulseCountX.Text = Spd4PulseCountX.ToString
 
         Catch ex As Exception
+            System.Windows.Forms.MessageBox.Show(ex.Message)
         Finally
             ' Disposes the local ComPort whether the fill finished or stopped at an exception.
             ComPort.Dispose()
