@@ -148,7 +148,10 @@ Partial Public Class FrmConfiguration
                     ret = SharedEnum.InputStatus.ParameterError
             End Select
         Catch ex As Exception
-            'Do Nothing
+            ' A value that could not be checked is reported as not a number.
+            If ret = 0 Then
+                ret = SharedEnum.InputStatus.NumericError
+            End If
         Finally
             ' This runs even after an exception, so a nonzero code set before the failure is still
             ' shown. The message box appears at most once per call.
