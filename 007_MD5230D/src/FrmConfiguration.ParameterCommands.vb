@@ -24,7 +24,7 @@ Partial Public Class FrmConfiguration
             Me.MakeCommandSetDecelerationTime("Y", "1", Dsd1ModeY, Int16.Parse(item.Id), Dsd1DecelerationTimeY, Me.TxtDsd1DecelerationTimeY)
             Me.MakeCommandSetAccelerationRate("Y", "1", Dsd1ModeY, Int16.Parse(item.Id), Dsd1AccelerationRateY, Me.mDsd1AccelerationRateY)
             Me.MakeCommandSetDecelerationRate("Y", "1", Dsd1ModeY, Int16.Parse(item.Id), Dsd1DecelerationRateY, Me.mDsd1DecelerationRateY)
-            Me.MakeCommandSetAccelerationIncrease("Y", "1", Dsd1ModeY, Int16.Parse(item.Id), Dsd1AccelerationRateY, Me.mDsd1AccelerationIncreaseY)
+            Me.MakeCommandSetAccelerationIncrease("Y", "1", Dsd1ModeY, Int16.Parse(item.Id), Dsd1AccelerationIncreaseY, Me.mDsd1AccelerationIncreaseY)
 
             ' Profiles 2 to 4 repeat profile 1, each with its own combo box, fields and text
             ' boxes.
@@ -36,7 +36,7 @@ Partial Public Class FrmConfiguration
             Me.MakeCommandSetDecelerationTime("Y", "2", Dsd2ModeY, Int16.Parse(item.Id), Dsd2DecelerationTimeY, Me.TxtDsd2DecelerationTimeY)
             Me.MakeCommandSetAccelerationRate("Y", "2", Dsd2ModeY, Int16.Parse(item.Id), Dsd2AccelerationRateY, Me.mDsd2AccelerationRateY)
             Me.MakeCommandSetDecelerationRate("Y", "2", Dsd2ModeY, Int16.Parse(item.Id), Dsd2DecelerationRateY, Me.mDsd2DecelerationRateY)
-            Me.MakeCommandSetAccelerationIncrease("Y", "2", Dsd2ModeY, Int16.Parse(item.Id), Dsd2AccelerationRateY, Me.mDsd2AccelerationIncreaseY)
+            Me.MakeCommandSetAccelerationIncrease("Y", "2", Dsd2ModeY, Int16.Parse(item.Id), Dsd2AccelerationIncreaseY, Me.mDsd2AccelerationIncreaseY)
 
             item = CmbDsd3ModeY.SelectedItem
             Me.MakeCommandSetSpeedMode("Y", "3", Dsd3ModeY, Int16.Parse(item.Id), Me.CmbDsd3ModeY)
@@ -46,7 +46,7 @@ Partial Public Class FrmConfiguration
             Me.MakeCommandSetDecelerationTime("Y", "3", Dsd3ModeY, Int16.Parse(item.Id), Dsd3DecelerationTimeY, Me.TxtDsd3DecelerationTimeY)
             Me.MakeCommandSetAccelerationRate("Y", "3", Dsd3ModeY, Int16.Parse(item.Id), Dsd3AccelerationRateY, Me.mDsd3AccelerationRateY)
             Me.MakeCommandSetDecelerationRate("Y", "3", Dsd3ModeY, Int16.Parse(item.Id), Dsd3DecelerationRateY, Me.mDsd3DecelerationRateY)
-            Me.MakeCommandSetAccelerationIncrease("Y", "3", Dsd3ModeY, Int16.Parse(item.Id), Dsd3AccelerationRateY, Me.mDsd3AccelerationIncreaseY)
+            Me.MakeCommandSetAccelerationIncrease("Y", "3", Dsd3ModeY, Int16.Parse(item.Id), Dsd3AccelerationIncreaseY, Me.mDsd3AccelerationIncreaseY)
 
             item = CmbDsd4ModeY.SelectedItem
             Me.MakeCommandSetSpeedMode("Y", "4", Dsd4ModeY, Int16.Parse(item.Id), Me.CmbDsd4ModeY)
@@ -56,7 +56,7 @@ Partial Public Class FrmConfiguration
             Me.MakeCommandSetDecelerationTime("Y", "4", Dsd4ModeY, Int16.Parse(item.Id), Dsd4DecelerationTimeY, Me.TxtDsd4DecelerationTimeY)
             Me.MakeCommandSetAccelerationRate("Y", "4", Dsd4ModeY, Int16.Parse(item.Id), Dsd4AccelerationRateY, Me.mDsd4AccelerationRateY)
             Me.MakeCommandSetDecelerationRate("Y", "4", Dsd4ModeY, Int16.Parse(item.Id), Dsd4DecelerationRateY, Me.mDsd4DecelerationRateY)
-            Me.MakeCommandSetAccelerationIncrease("Y", "4", Dsd4ModeY, Int16.Parse(item.Id), Dsd4AccelerationRateY, Me.mDsd4AccelerationIncreaseY)
+            Me.MakeCommandSetAccelerationIncrease("Y", "4", Dsd4ModeY, Int16.Parse(item.Id), Dsd4AccelerationIncreaseY, Me.mDsd4AccelerationIncreaseY)
 
         Catch ex As Exception
             ' Logs the message with the class and method name. Throw without an argument rethrows
