@@ -24,29 +24,29 @@ Partial Public Class FrmConfiguration
         Try
             Dim refNumber As Integer = 0
 
-            If TxtSpd1SplitLengthX.Text <> "" Then refNumber = Integer.Parse(TxtSpd1SplitLengthX.Text.Replace(",", ""))
+            If TxtSpd1SplitLengthX.Text <> "" Then refNumber = Integer.Parse(TxtSpd1SplitLengthX.Text.Replace(",", "")) Else refNumber = 0
             Globals.Spd1SplitLengthX = refNumber
-            If TxtSpd1PulseWidthX.Text <> "" Then refNumber = Integer.Parse(TxtSpd1PulseWidthX.Text.Replace(",", ""))
+            If TxtSpd1PulseWidthX.Text <> "" Then refNumber = Integer.Parse(TxtSpd1PulseWidthX.Text.Replace(",", "")) Else refNumber = 0
             Globals.Spd1PulseWidthX = refNumber
-            If TxtSpd1PulseCountX.Text <> "" Then refNumber = Integer.Parse(TxtSpd1PulseCountX.Text.Replace(",", ""))
+            If TxtSpd1PulseCountX.Text <> "" Then refNumber = Integer.Parse(TxtSpd1PulseCountX.Text.Replace(",", "")) Else refNumber = 0
             Globals.Spd1PulseCountX = refNumber
-            If TxtSpd2SplitLengthX.Text <> "" Then refNumber = Integer.Parse(TxtSpd2SplitLengthX.Text.Replace(",", ""))
+            If TxtSpd2SplitLengthX.Text <> "" Then refNumber = Integer.Parse(TxtSpd2SplitLengthX.Text.Replace(",", "")) Else refNumber = 0
             Globals.Spd2SplitLengthX = refNumber
-            If TxtSpd2PulseWidthX.Text <> "" Then refNumber = Integer.Parse(TxtSpd2PulseWidthX.Text.Replace(",", ""))
+            If TxtSpd2PulseWidthX.Text <> "" Then refNumber = Integer.Parse(TxtSpd2PulseWidthX.Text.Replace(",", "")) Else refNumber = 0
             Globals.Spd2PulseWidthX = refNumber
-            If TxtSpd2PulseCountX.Text <> "" Then refNumber = Integer.Parse(TxtSpd2PulseCountX.Text.Replace(",", ""))
+            If TxtSpd2PulseCountX.Text <> "" Then refNumber = Integer.Parse(TxtSpd2PulseCountX.Text.Replace(",", "")) Else refNumber = 0
             Globals.Spd2PulseCountX = refNumber
-            If TxtSpd3SplitLengthX.Text <> "" Then refNumber = Integer.Parse(TxtSpd3SplitLengthX.Text.Replace(",", ""))
+            If TxtSpd3SplitLengthX.Text <> "" Then refNumber = Integer.Parse(TxtSpd3SplitLengthX.Text.Replace(",", "")) Else refNumber = 0
             Globals.Spd3SplitLengthX = refNumber
-            If TxtSpd3PulseWidthX.Text <> "" Then refNumber = Integer.Parse(TxtSpd3PulseWidthX.Text.Replace(",", ""))
+            If TxtSpd3PulseWidthX.Text <> "" Then refNumber = Integer.Parse(TxtSpd3PulseWidthX.Text.Replace(",", "")) Else refNumber = 0
             Globals.Spd3PulseWidthX = refNumber
-            If TxtSpd3PulseCountX.Text <> "" Then refNumber = Integer.Parse(TxtSpd3PulseCountX.Text.Replace(",", ""))
+            If TxtSpd3PulseCountX.Text <> "" Then refNumber = Integer.Parse(TxtSpd3PulseCountX.Text.Replace(",", "")) Else refNumber = 0
             Globals.Spd3PulseCountX = refNumber
-            If TxtSpd4SplitLengthX.Text <> "" Then refNumber = Integer.Parse(TxtSpd4SplitLengthX.Text.Replace(",", ""))
+            If TxtSpd4SplitLengthX.Text <> "" Then refNumber = Integer.Parse(TxtSpd4SplitLengthX.Text.Replace(",", "")) Else refNumber = 0
             Globals.Spd4SplitLengthX = refNumber
-            If TxtSpd4PulseWidthX.Text <> "" Then refNumber = Integer.Parse(TxtSpd4PulseWidthX.Text.Replace(",", ""))
+            If TxtSpd4PulseWidthX.Text <> "" Then refNumber = Integer.Parse(TxtSpd4PulseWidthX.Text.Replace(",", "")) Else refNumber = 0
             Globals.Spd4PulseWidthX = refNumber
-            If TxtSpd4PulseCountX.Text <> "" Then refNumber = Integer.Parse(TxtSpd4PulseCountX.Text.Replace(",", ""))
+            If TxtSpd4PulseCountX.Text <> "" Then refNumber = Integer.Parse(TxtSpd4PulseCountX.Text.Replace(",", "")) Else refNumber = 0
             Globals.Spd4PulseCountX = refNumber
         Catch ex As Exception
             ' Logs the message with the method name, then rethrows so the caller still receives
@@ -65,29 +65,29 @@ Partial Public Class FrmConfiguration
         Try
             Dim refNumber As Integer = 0
 
-            If TxtSpd1SplitLengthY.Text <> "" Then refNumber = Integer.Parse(TxtSpd1SplitLengthY.Text.Replace(",", ""))
+            If TxtSpd1SplitLengthY.Text <> "" Then refNumber = Integer.Parse(TxtSpd1SplitLengthY.Text.Replace(",", "")) Else refNumber = 0
             Globals.Spd1SplitLengthY = refNumber
-            If TxtSpd1PulseWidthY.Text <> "" Then refNumber = Integer.Parse(TxtSpd1PulseWidthY.Text.Replace(",", ""))
+            If TxtSpd1PulseWidthY.Text <> "" Then refNumber = Integer.Parse(TxtSpd1PulseWidthY.Text.Replace(",", "")) Else refNumber = 0
             Globals.Spd1PulseWidthY = refNumber
-            If TxtSpd1PulseCountY.Text <> "" Then refNumber = Integer.Parse(TxtSpd1PulseCountY.Text.Replace(",", ""))
+            If TxtSpd1PulseCountY.Text <> "" Then refNumber = Integer.Parse(TxtSpd1PulseCountY.Text.Replace(",", "")) Else refNumber = 0
             Globals.Spd1PulseCountY = refNumber
-            If TxtSpd2SplitLengthY.Text <> "" Then refNumber = Integer.Parse(TxtSpd2SplitLengthY.Text.Replace(",", ""))
+            If TxtSpd2SplitLengthY.Text <> "" Then refNumber = Integer.Parse(TxtSpd2SplitLengthY.Text.Replace(",", "")) Else refNumber = 0
             Globals.Spd2SplitLengthY = refNumber
-            If TxtSpd2PulseWidthY.Text <> "" Then refNumber = Integer.Parse(TxtSpd2PulseWidthY.Text.Replace(",", ""))
+            If TxtSpd2PulseWidthY.Text <> "" Then refNumber = Integer.Parse(TxtSpd2PulseWidthY.Text.Replace(",", "")) Else refNumber = 0
             Globals.Spd2PulseWidthY = refNumber
-            If TxtSpd2PulseCountY.Text <> "" Then refNumber = Integer.Parse(TxtSpd2PulseCountY.Text.Replace(",", ""))
+            If TxtSpd2PulseCountY.Text <> "" Then refNumber = Integer.Parse(TxtSpd2PulseCountY.Text.Replace(",", "")) Else refNumber = 0
             Globals.Spd2PulseCountY = refNumber
-            If TxtSpd3SplitLengthY.Text <> "" Then refNumber = Integer.Parse(TxtSpd3SplitLengthY.Text.Replace(",", ""))
+            If TxtSpd3SplitLengthY.Text <> "" Then refNumber = Integer.Parse(TxtSpd3SplitLengthY.Text.Replace(",", "")) Else refNumber = 0
             Globals.Spd3SplitLengthY = refNumber
-            If TxtSpd3PulseWidthY.Text <> "" Then refNumber = Integer.Parse(TxtSpd3PulseWidthY.Text.Replace(",", ""))
+            If TxtSpd3PulseWidthY.Text <> "" Then refNumber = Integer.Parse(TxtSpd3PulseWidthY.Text.Replace(",", "")) Else refNumber = 0
             Globals.Spd3PulseWidthY = refNumber
-            If TxtSpd3PulseCountY.Text <> "" Then refNumber = Integer.Parse(TxtSpd3PulseCountY.Text.Replace(",", ""))
+            If TxtSpd3PulseCountY.Text <> "" Then refNumber = Integer.Parse(TxtSpd3PulseCountY.Text.Replace(",", "")) Else refNumber = 0
             Globals.Spd3PulseCountY = refNumber
-            If TxtSpd4SplitLengthY.Text <> "" Then refNumber = Integer.Parse(TxtSpd4SplitLengthY.Text.Replace(",", ""))
+            If TxtSpd4SplitLengthY.Text <> "" Then refNumber = Integer.Parse(TxtSpd4SplitLengthY.Text.Replace(",", "")) Else refNumber = 0
             Globals.Spd4SplitLengthY = refNumber
-            If TxtSpd4PulseWidthY.Text <> "" Then refNumber = Integer.Parse(TxtSpd4PulseWidthY.Text.Replace(",", ""))
+            If TxtSpd4PulseWidthY.Text <> "" Then refNumber = Integer.Parse(TxtSpd4PulseWidthY.Text.Replace(",", "")) Else refNumber = 0
             Globals.Spd4PulseWidthY = refNumber
-            If TxtSpd4PulseCountY.Text <> "" Then refNumber = Integer.Parse(TxtSpd4PulseCountY.Text.Replace(",", ""))
+            If TxtSpd4PulseCountY.Text <> "" Then refNumber = Integer.Parse(TxtSpd4PulseCountY.Text.Replace(",", "")) Else refNumber = 0
             Globals.Spd4PulseCountY = refNumber
 
         Catch ex As Exception
