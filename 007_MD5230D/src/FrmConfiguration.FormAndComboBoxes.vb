@@ -249,6 +249,8 @@ Partial Public Class FrmConfiguration
             Catch ex As Exception
                 Console.WriteLine(ex.Message + " " + Me.GetType.Name + "::" + System.Reflection.MethodBase.GetCurrentMethod.Name)
                 MessageBox.Show(ex.Message + vbCrLf + Me.GetType.Name + "::" + System.Reflection.MethodBase.GetCurrentMethod.Name, gApplicationNameShort, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Finally
+                FrmYesNoCancelMsg.Dispose()
             End Try
         End If
 
