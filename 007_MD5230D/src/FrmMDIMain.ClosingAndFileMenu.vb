@@ -180,7 +180,6 @@ Partial Public Class FrmMDIMain
                 End If
             Else
                 If Not Me.mFrmProgram Is Nothing AndAlso Not Me.mFrmProgram.IsDisposed() Then Else Me.mFrmProgram = New FrmProgram(Me.mFrmJogStatus)
-                Me.mFrmProgram = New FrmProgram(Me.mFrmJogStatus)
                 Me.mFrmJogStatus.PFrmProgram = Me.mFrmProgram
                 Me.mFrmProgram.Moveable = True
                 Me.mFrmProgram.Top = Me.Top
@@ -208,6 +207,7 @@ Partial Public Class FrmMDIMain
             End If
         Catch ex As System.Exception
             Console.WriteLine(ex.Message & " " & Me.GetType.Name & "::" & System.Reflection.MethodInfo.GetCurrentMethod().Name)
+            System.Windows.Forms.MessageBox.Show(ex.Message & vbCrLf & Me.GetType.Name & "::" & System.Reflection.MethodInfo.GetCurrentMethod().Name, gApplicationNameShort, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
