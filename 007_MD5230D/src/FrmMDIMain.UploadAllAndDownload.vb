@@ -293,6 +293,7 @@ Partial Public Class FrmMDIMain
             mFrmJogStatus.SetTmrMainInterval(mFrmJogStatus.SendTimerBaseInterval)
             mFrmJogStatus.ReStartCommandRpocTimer()
             gResponseMode = 0
+            MessageBox.Show(ex.Message, gApplicationNameShort, MessageBoxButtons.OK)
         End Try
 
     End Sub
