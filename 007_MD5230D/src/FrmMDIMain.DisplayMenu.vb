@@ -47,9 +47,9 @@ Partial Public Class FrmMDIMain
             Console.WriteLine("Send:" & cmd)
             cmdResult = ComPort.SendCommand(gSerialPort, cmd)
 
-            ' This line runs only when building and sending did not throw. An exception jumps to
-            ' Catch and leaves this flag as it was.
-            gProgramCommandsX_EmptyFlag = True
+            ' This line runs only when building and sending did not throw and the send reported
+            ' success. An exception jumps to Catch and leaves this flag as it was.
+            If cmdResult Then gProgramCommandsX_EmptyFlag = True
 
         Catch ex As Exception
             ' Every handler in this window reports errors the same way. The message, class and
@@ -109,11 +109,12 @@ Partial Public Class FrmMDIMain
     Private Sub TsmiInputOutput_Click(sender As Object, e As EventArgs) Handles TsmiInputOutput.Click
         Try
             If (FrmJogStatus.mFrmIoSignalStatus Is Nothing OrElse FrmJogStatus.mFrmIoSignalStatus.IsDisposed) Then
-                FrmJogStatus.mFrmIoSignalStatus = New FrmIoSignalStatus
+                Dim ioForm As New FrmIoSignalStatus
                 ' gUnitIndex must be a valid index into gUnit. Otherwise the Catch below reports
                 ' the exception and no window is shown. Unit id and name are set before Show.
-                FrmJogStatus.mFrmIoSignalStatus.UnitId = gUnit(gUnitIndex).Id
-                FrmJogStatus.mFrmIoSignalStatus.UnitName = mFrmJogStatus.CmbDestination.Text
+                ioForm.UnitId = gUnit(gUnitIndex).Id
+                ioForm.UnitName = mFrmJogStatus.CmbDestination.Text
+                FrmJogStatus.mFrmIoSignalStatus = ioForm
                 FrmJogStatus.mFrmIoSignalStatus.Show()
             Else
                 FrmJogStatus.mFrmIoSignalStatus.Focus()
@@ -174,6 +175,11 @@ Partial Public Class FrmMDIMain
             ' expect its own format.
             gOperationManagement.PositionUnit = "pulse"
 
+            ' A closed configuration window is disposed, so a new hidden instance is created to
+            ' give the recalculation below a live target.
+            If FrmJogStatus.mFrmConfiguration Is Nothing OrElse FrmJogStatus.mFrmConfiguration.IsDisposed = True Then
+                FrmJogStatus.mFrmConfiguration = New FrmConfiguration(mFrmJogStatus)
+            End If
             ' This is copied from the label just set, so it matches what the jog status window
             ' shows at this point.
             FrmJogStatus.mFrmConfiguration.PositionUnit = mFrmJogStatus.LblAxisScaleDriveStatus.Text
@@ -184,11 +190,6 @@ Partial Public Class FrmMDIMain
                     FrmJogStatus.mFrmConfiguration.SetInitParameters()
                     FrmJogStatus.mFrmConfiguration.SetInitTextBoxFormat()
                 End If
-            End If
-            ' A closed configuration window is disposed, so a new hidden instance is created to
-            ' give the recalculation below a live target.
-            If FrmJogStatus.mFrmConfiguration Is Nothing OrElse FrmJogStatus.mFrmConfiguration.IsDisposed = True Then
-                FrmJogStatus.mFrmConfiguration = New FrmConfiguration(mFrmJogStatus)
             End If
 
             ' This runs on every click, even when the selected unit did not change.
@@ -213,15 +214,15 @@ Partial Public Class FrmMDIMain
             mFrmJogStatus.LblAxisScaleJog.Text = "[mm]"
             gOperationManagement.PositionUnit = "mm"
 
+            If FrmJogStatus.mFrmConfiguration Is Nothing OrElse FrmJogStatus.mFrmConfiguration.IsDisposed = True Then
+                FrmJogStatus.mFrmConfiguration = New FrmConfiguration(mFrmJogStatus)
+            End If
             FrmJogStatus.mFrmConfiguration.PositionUnit = mFrmJogStatus.LblAxisScaleDriveStatus.Text
             If FrmJogStatus.mFrmConfiguration IsNot Nothing AndAlso Not FrmJogStatus.mFrmConfiguration.IsDisposed Then
                 If FrmJogStatus.mFrmConfiguration.Visible = True Then
                     FrmJogStatus.mFrmConfiguration.SetInitParameters()
                     FrmJogStatus.mFrmConfiguration.SetInitTextBoxFormat()
                 End If
-            End If
-            If FrmJogStatus.mFrmConfiguration Is Nothing OrElse FrmJogStatus.mFrmConfiguration.IsDisposed = True Then
-                FrmJogStatus.mFrmConfiguration = New FrmConfiguration(mFrmJogStatus)
             End If
 
             FrmJogStatus.mFrmConfiguration.PulseEncoderScaleCalculation_PulseScale_UnitDisplay()
@@ -245,15 +246,15 @@ Partial Public Class FrmMDIMain
             mFrmJogStatus.LblAxisScaleJog.Text = "[um]"
             gOperationManagement.PositionUnit = "um"
 
+            If FrmJogStatus.mFrmConfiguration Is Nothing OrElse FrmJogStatus.mFrmConfiguration.IsDisposed = True Then
+                FrmJogStatus.mFrmConfiguration = New FrmConfiguration(mFrmJogStatus)
+            End If
             FrmJogStatus.mFrmConfiguration.PositionUnit = mFrmJogStatus.LblAxisScaleDriveStatus.Text
             If FrmJogStatus.mFrmConfiguration IsNot Nothing AndAlso Not FrmJogStatus.mFrmConfiguration.IsDisposed Then
                 If FrmJogStatus.mFrmConfiguration.Visible = True Then
                     FrmJogStatus.mFrmConfiguration.SetInitParameters()
                     FrmJogStatus.mFrmConfiguration.SetInitTextBoxFormat()
                 End If
-            End If
-            If FrmJogStatus.mFrmConfiguration Is Nothing OrElse FrmJogStatus.mFrmConfiguration.IsDisposed = True Then
-                FrmJogStatus.mFrmConfiguration = New FrmConfiguration(mFrmJogStatus)
             End If
 
             FrmJogStatus.mFrmConfiguration.PulseEncoderScaleCalculation_PulseScale_UnitDisplay()
@@ -277,15 +278,15 @@ Partial Public Class FrmMDIMain
             mFrmJogStatus.LblAxisScaleJog.Text = "[inch]"
             gOperationManagement.PositionUnit = "inch"
 
+            If FrmJogStatus.mFrmConfiguration Is Nothing OrElse FrmJogStatus.mFrmConfiguration.IsDisposed = True Then
+                FrmJogStatus.mFrmConfiguration = New FrmConfiguration(mFrmJogStatus)
+            End If
             FrmJogStatus.mFrmConfiguration.PositionUnit = mFrmJogStatus.LblAxisScaleDriveStatus.Text
             If FrmJogStatus.mFrmConfiguration IsNot Nothing AndAlso Not FrmJogStatus.mFrmConfiguration.IsDisposed Then
                 If FrmJogStatus.mFrmConfiguration.Visible = True Then
                     FrmJogStatus.mFrmConfiguration.SetInitParameters()
                     FrmJogStatus.mFrmConfiguration.SetInitTextBoxFormat()
                 End If
-            End If
-            If FrmJogStatus.mFrmConfiguration Is Nothing OrElse FrmJogStatus.mFrmConfiguration.IsDisposed = True Then
-                FrmJogStatus.mFrmConfiguration = New FrmConfiguration(mFrmJogStatus)
             End If
             FrmJogStatus.mFrmConfiguration.PulseEncoderScaleCalculation_PulseScale_UnitDisplay()
 
@@ -308,15 +309,15 @@ Partial Public Class FrmMDIMain
             mFrmJogStatus.LblAxisScaleJog.Text = "[deg]"
             gOperationManagement.PositionUnit = "deg"
 
+            If FrmJogStatus.mFrmConfiguration Is Nothing OrElse FrmJogStatus.mFrmConfiguration.IsDisposed = True Then
+                FrmJogStatus.mFrmConfiguration = New FrmConfiguration(mFrmJogStatus)
+            End If
             FrmJogStatus.mFrmConfiguration.PositionUnit = mFrmJogStatus.LblAxisScaleDriveStatus.Text
             If FrmJogStatus.mFrmConfiguration IsNot Nothing AndAlso Not FrmJogStatus.mFrmConfiguration.IsDisposed Then
                 If FrmJogStatus.mFrmConfiguration.Visible = True Then
                     FrmJogStatus.mFrmConfiguration.SetInitParameters()
                     FrmJogStatus.mFrmConfiguration.SetInitTextBoxFormat()
                 End If
-            End If
-            If FrmJogStatus.mFrmConfiguration Is Nothing OrElse FrmJogStatus.mFrmConfiguration.IsDisposed = True Then
-                FrmJogStatus.mFrmConfiguration = New FrmConfiguration(mFrmJogStatus)
             End If
             FrmJogStatus.mFrmConfiguration.PulseEncoderScaleCalculation_PulseScale_UnitDisplay()
 
@@ -347,15 +348,15 @@ Partial Public Class FrmMDIMain
             ' label text goes to PositionUnitY of the configuration window.
             gOperationManagement.PositionUnitY = "pulse"
 
+            If FrmJogStatus.mFrmConfiguration Is Nothing OrElse FrmJogStatus.mFrmConfiguration.IsDisposed = True Then
+                FrmJogStatus.mFrmConfiguration = New FrmConfiguration(mFrmJogStatus)
+            End If
             FrmJogStatus.mFrmConfiguration.PositionUnitY = mFrmJogStatus.LblAxisScaleDriveStatusY.Text
             If FrmJogStatus.mFrmConfiguration IsNot Nothing AndAlso Not FrmJogStatus.mFrmConfiguration.IsDisposed Then
                 If FrmJogStatus.mFrmConfiguration.Visible = True Then
                     FrmJogStatus.mFrmConfiguration.SetInitParameters()
                     FrmJogStatus.mFrmConfiguration.SetInitTextBoxFormat()
                 End If
-            End If
-            If FrmJogStatus.mFrmConfiguration Is Nothing OrElse FrmJogStatus.mFrmConfiguration.IsDisposed = True Then
-                FrmJogStatus.mFrmConfiguration = New FrmConfiguration(mFrmJogStatus)
             End If
 
             FrmJogStatus.mFrmConfiguration.PulseEncoderScaleCalculation_PulseScale_UnitDisplay()
@@ -380,15 +381,15 @@ Partial Public Class FrmMDIMain
             gOperationManagement.PositionUnitY = "mm"
 
 
+            If FrmJogStatus.mFrmConfiguration Is Nothing OrElse FrmJogStatus.mFrmConfiguration.IsDisposed = True Then
+                FrmJogStatus.mFrmConfiguration = New FrmConfiguration(mFrmJogStatus)
+            End If
             FrmJogStatus.mFrmConfiguration.PositionUnitY = mFrmJogStatus.LblAxisScaleDriveStatusY.Text
             If FrmJogStatus.mFrmConfiguration IsNot Nothing AndAlso Not FrmJogStatus.mFrmConfiguration.IsDisposed Then
                 If FrmJogStatus.mFrmConfiguration.Visible = True Then
                     FrmJogStatus.mFrmConfiguration.SetInitParameters()
                     FrmJogStatus.mFrmConfiguration.SetInitTextBoxFormat()
                 End If
-            End If
-            If FrmJogStatus.mFrmConfiguration Is Nothing OrElse FrmJogStatus.mFrmConfiguration.IsDisposed = True Then
-                FrmJogStatus.mFrmConfiguration = New FrmConfiguration(mFrmJogStatus)
             End If
             FrmJogStatus.mFrmConfiguration.PulseEncoderScaleCalculation_PulseScale_UnitDisplay()
 
@@ -411,15 +412,15 @@ Partial Public Class FrmMDIMain
             mFrmJogStatus.LblAxisScaleJogY.Text = "[um]"
             gOperationManagement.PositionUnitY = "um"
 
+            If FrmJogStatus.mFrmConfiguration Is Nothing OrElse FrmJogStatus.mFrmConfiguration.IsDisposed = True Then
+                FrmJogStatus.mFrmConfiguration = New FrmConfiguration(mFrmJogStatus)
+            End If
             FrmJogStatus.mFrmConfiguration.PositionUnitY = mFrmJogStatus.LblAxisScaleDriveStatusY.Text
             If FrmJogStatus.mFrmConfiguration IsNot Nothing AndAlso Not FrmJogStatus.mFrmConfiguration.IsDisposed Then
                 If FrmJogStatus.mFrmConfiguration.Visible = True Then
                     FrmJogStatus.mFrmConfiguration.SetInitParameters()
                     FrmJogStatus.mFrmConfiguration.SetInitTextBoxFormat()
                 End If
-            End If
-            If FrmJogStatus.mFrmConfiguration Is Nothing OrElse FrmJogStatus.mFrmConfiguration.IsDisposed = True Then
-                FrmJogStatus.mFrmConfiguration = New FrmConfiguration(mFrmJogStatus)
             End If
             FrmJogStatus.mFrmConfiguration.PulseEncoderScaleCalculation_PulseScale_UnitDisplay()
 
@@ -442,15 +443,15 @@ Partial Public Class FrmMDIMain
             mFrmJogStatus.LblAxisScaleJogY.Text = "[inch]"
             gOperationManagement.PositionUnitY = "inch"
 
+            If FrmJogStatus.mFrmConfiguration Is Nothing OrElse FrmJogStatus.mFrmConfiguration.IsDisposed = True Then
+                FrmJogStatus.mFrmConfiguration = New FrmConfiguration(mFrmJogStatus)
+            End If
             FrmJogStatus.mFrmConfiguration.PositionUnitY = mFrmJogStatus.LblAxisScaleDriveStatusY.Text
             If FrmJogStatus.mFrmConfiguration IsNot Nothing AndAlso Not FrmJogStatus.mFrmConfiguration.IsDisposed Then
                 If FrmJogStatus.mFrmConfiguration.Visible = True Then
                     FrmJogStatus.mFrmConfiguration.SetInitParameters()
                     FrmJogStatus.mFrmConfiguration.SetInitTextBoxFormat()
                 End If
-            End If
-            If FrmJogStatus.mFrmConfiguration Is Nothing OrElse FrmJogStatus.mFrmConfiguration.IsDisposed = True Then
-                FrmJogStatus.mFrmConfiguration = New FrmConfiguration(mFrmJogStatus)
             End If
             FrmJogStatus.mFrmConfiguration.PulseEncoderScaleCalculation_PulseScale_UnitDisplay()
 
