@@ -73,7 +73,7 @@ Partial Public Class FrmMDIMain
     ''' Sleep blocks the calling thread, so calling it on the UI thread freezes this window for that
     ''' many milliseconds.
     ''' </summary>
-    Declare Sub Sleep Lib "kernel32" (ByVal dwMilliseconds As Long)
+    Declare Sub Sleep Lib "kernel32" (ByVal dwMilliseconds As Integer)
 
     '使用API取系統資訊
     Public Declare Function GetSystemMetrics Lib "User32" (ByVal nIndex As Integer) As Integer
@@ -85,7 +85,7 @@ Partial Public Class FrmMDIMain
     Public Const SM_CXFULLSCREEN = 16
     Public Const SM_CXSCREEN = 0
     Public Const SM_CYCAPTION = 4
-    Public Const SC_CYCURSOR = 4
+    Public Const SC_CYCURSOR = 14
     Public Const SM_CYICON = 12
     Public Const SM_CYSCREEN = 1
     Public Const SM_MOUSEPRESENT = 19
