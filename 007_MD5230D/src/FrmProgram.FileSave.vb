@@ -77,23 +77,23 @@ Partial Public Class FrmProgram
                 ' and the text of LblPrg_FileName. Any mismatch falls through to FileSaveAs.
                 If LoadFile = False Then                                    ' ケース１(新規プログラムの場合)
                     '-----------------------------------------------------
-                    FileSaveAs()                                            ' 名前をつけて保存
+                    Return FileSaveAs()                                     ' 名前をつけて保存
                     '-----------------------------------------------------
 
                 ElseIf (gOpenFileName <> gUnitProgramName) Then             ' 内部データに変更あり(ユニットのプログラムに変更があった）
                     '-----------------------------------------------------
-                    FileSaveAs()                                            ' 名前をつけて保存
+                    Return FileSaveAs()                                     ' 名前をつけて保存
                     '-----------------------------------------------------
 
                 ElseIf gUnitProgramName = "" Then
                     '内部データに変更あり (Onlineからuploadしたデータの場合）
                     '-----------------------------------------------------
-                    FileSaveAs()                                            ' 名前をつけて保存
+                    Return FileSaveAs()                                     ' 名前をつけて保存
                     '-----------------------------------------------------
 
                 ElseIf (gOpenFileName <> LblPrg_FileName.Text) Then         ' 内部データに変更あり（ファイル名が異なる）
                     '-----------------------------------------------------
-                    FileSaveAs()                                            ' 名前をつけて保存
+                    Return FileSaveAs()                                     ' 名前をつけて保存
                     '-----------------------------------------------------
 
                 Else
@@ -129,13 +129,13 @@ Partial Public Class FrmProgram
                 'メニュー（FileSaveAs）から呼ばれてケース
                 If True Then
                     '-----------------------------------------------------
-                    FileSaveAs()                                            ' 名前をつけて保存
+                    Return FileSaveAs()                                     ' 名前をつけて保存
                     '-----------------------------------------------------
                 End If
             End If
 
-            ' The result of FileSaveAs is not checked. True is therefore also returned after the
-            ' dialog was cancelled or after FileSaveAs reported an error itself.
+            ' Every FileSaveAs path above returns its result, so only the overwrite path reaches
+            ' this line.
             Return (True)
 
         Catch ex As System.Exception
@@ -146,6 +146,9 @@ Partial Public Class FrmProgram
             ' caller instead.
             Throw     ' 例外を再スローする。
 
+        Finally
+            ' 後処理
+            mFileAccess.Dispose()
         End Try
 
     End Function
@@ -486,8 +489,8 @@ Partial Public Class FrmProgram
 
         ' This writes the X-axis settings as XML despite the .csv remark. A ROOT element holds one
         ' Conf element per setting, each with an Id attribute and the ToString text of the field.
-        ' The file is created or replaced. Errors go only to the console and are not rethrown, so
-        ' a caller cannot tell that the save failed, and a partly written file may remain.
+        ' The file is created or replaced. Errors are written to the console and rethrown, and a
+        ' partly written file may remain.
         Try
             Dim mStrB As New StringBuilder
             Dim mWSettings As New XmlWriterSettings
@@ -996,8 +999,9 @@ Partial Public Class FrmProgram
             End Using
 
         Catch ex As System.Exception
-            ' Only the message is logged, and the method returns normally after a failure.
+            ' The message is logged and the exception is rethrown to the caller.
             Console.WriteLine(ex.Message)
+            Throw     ' 例外を再スローする。
         End Try
     End Sub
 End Class
