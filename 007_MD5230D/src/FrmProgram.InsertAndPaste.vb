@@ -310,7 +310,7 @@ Partial Public Class FrmProgram
                         SplitStrAxis = CType(AryList(rowcounter), String())  ' Copy status 1 line cut
 
                         .Rows.Add()
-                        For counter = 0 To SplitStrAxis.Length - 1              ' Mathematics of a element of a string
+                        For counter = 0 To Math.Min(SplitStrAxis.Length, .Columns.Count) - 1              ' Mathematics of a element of a string
                             Me.DgvProgram(counter, rowcounter).Value = SplitStrAxis(counter)           ' Cell Value entry
                         Next
                     Next
@@ -322,17 +322,20 @@ Partial Public Class FrmProgram
 
                     rowindex = row                              'Select Start Cell Get BackUp Row Index
                     For rowClip = 0 To AryList.Count - 1       ' Copy Line Loop
+                        If rowindex > .Rows.Count - 1 Then      ' Lines beyond the last grid row are ignored
+                            Exit For
+                        End If
                         rowcounter = coloum                     'Select Start Cell Get BackUp Column Index
                         SplitStrAxis = CType(AryList(rowClip), String())  'Copy status 1 line cut
 
                         For counter = 0 To SplitStrAxis.Length - 1 ' Copy information Paste loop
+                            ' Column 6 lies between the axes and never takes a value. Example:
+                            ' a line pasted from column 4 fills columns 4, 5, 7, 8 and so on.
+                            If rowcounter = 6 Then           ' Skip the column between the axes
+                                rowcounter = 7
+                            End If
                             ' Values beyond the last grid column are ignored.
                             If rowcounter <= (Me.DgvProgram.Columns.Count - 1) Then     'Error prevention
-                                ' Column 6 lies between the axes and never takes a value. Example:
-                                ' a line pasted from column 4 fills columns 4, 5, 7, 8 and so on.
-                                If rowcounter = 6 Then           ' Skip the column between the axes
-                                    rowcounter = 7
-                                End If
                                 Select Case rowcounter
                                     Case 0, 7      ' Axis position
                                         ' A read-only cell keeps its value but still consumes one
