@@ -141,6 +141,7 @@ Partial Public Class FrmProgram
 
             ProgramGrid = New ProgramGrid
             SelCol = ProgramGrid.GetTargetCol(Axis)
+            ProgramGrid.Dispose()
 
             mFrmProgramSub = New FrmProgramSub(Me)
             ' The dialog opens beside the current cell, e.g. grid X 10 and cell X 100 give Left
@@ -165,6 +166,7 @@ Partial Public Class FrmProgram
 
             ' ColInfo.Row is the row stored on the last cell enter.
             PostProcProgramGridDataCol(Axis, ColInfo.Row, mFrmProgramSub.Value)
+            mFrmProgramSub.Dispose()
 
         Catch ex As Exception
             Console.WriteLine(ex.Message + " " + Me.GetType().Name + "::" + System.Reflection.MethodBase.GetCurrentMethod().Name)
@@ -187,6 +189,7 @@ Partial Public Class FrmProgram
 
             ProgramGrid = New ProgramGrid
             SelCol = ProgramGrid.GetTargetCol(Axis)
+            ProgramGrid.Dispose()
 
             mFrmProgramSSP = New FrmProgramSSP(Me)
             mFrmProgramSSP.Left = 516 + DgvProgram.Location.X + ColInfo.X + 50
@@ -204,6 +207,7 @@ Partial Public Class FrmProgram
             ' back.
             DgvProgram(SelCol.Cmd, Row).Value = mFrmProgramSSP.SSP_Command
             DgvProgram(SelCol.Data, Row).Value = mFrmProgramSSP.SSP_Value
+            mFrmProgramSSP.Dispose()
 
             Me.DgvProgram.EndEdit(DataGridViewDataErrorContexts.Commit)
 
