@@ -180,7 +180,8 @@ Partial Public Class FrmProgram
 
             mLoadFlg = False
             ' Both flags stay in their loading state until the last lines of the Try. If any step
-            ' throws, the Catch only logs, so mLoadFlg stays False and EventCencelFlg stays True.
+            ' throws, the Catch logs and shows the error, and mLoadFlg stays False and EventCencelFlg
+            ' stays True.
             EventCencelFlg = True
 
             mProgramSubFixedFlg = False
@@ -229,6 +230,7 @@ Partial Public Class FrmProgram
 
         Catch exp As Exception
             Console.WriteLine(exp.Message)
+            MessageBox.Show(exp.Message & vbCrLf & Me.GetType().Name & "::" & System.Reflection.MethodBase.GetCurrentMethod().Name, gApplicationNameShort, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         Finally
             ' The grid helper is disposed whether loading succeeded or failed.
