@@ -125,11 +125,12 @@ Partial Public Class FrmProgram
 
                 '//FirmLabel(列)=JumpAddress(行)のgoSubを探し、JSR命令セットがある場合　再起呼び出し
                 datarows = t.Select(labelcolumn & "='" & tmp2 & "'")
-                If datarows.Length > 0 Then
+                Dim bFound As Boolean = datarows.Length > 0
+                If bFound Then
                     SubCnt = SubCnt + 1
                 End If
                 ' SubCnt is ByRef and shared with every enclosing call, so once it passes 3 each
-                ' caller also leaves its loop on a later pass.
+                ' caller also leaves its loop.
                 If SubCnt > 3 Then
                     Exit For
                 End If
@@ -139,6 +140,12 @@ Partial Public Class FrmProgram
                 datarows = t.Select(firmlabelcolumn & "='" & tmp2 & "' And " & cmdcolumn & "='JSR'")
                 If datarows.Length > 0 Then
                     CheckSubLevelProc(Axis, t, datarows, SubCnt)
+                End If
+                If SubCnt > 3 Then
+                    Exit For
+                End If
+                If bFound Then
+                    SubCnt = SubCnt - 1
                 End If
             Next
 
@@ -197,6 +204,14 @@ Partial Public Class FrmProgram
                 ' Rows with an empty command are skipped entirely, including the firm label check
                 ' below. A label change is therefore noticed only on a row that carries a command.
                 If Not rtn Is Nothing AndAlso rtn <> "" Then
+                    ' The reset runs before this row's command is counted, so the new firm
+                    ' label's count starts from zero on its first row. A blank firm label
+                    ' never resets the count.
+                    If Not FirLbl2 Is Nothing AndAlso FirLbl2 <> "" AndAlso FirLbl2 <> FirLbl Then
+                        FirLbl = FirLbl2
+                        cnt = 0
+                    End If
+
                     If rtn = "REP" Then
                         cnt = cnt + 1
                         If cnt > 3 Then
@@ -224,14 +239,6 @@ Partial Public Class FrmProgram
                             err.Col = LabelIndex
                             Exit For
                         End If
-                    End If
-
-                    ' The reset runs after this row's command has been counted, so the new firm
-                    ' label's count starts from zero only on the next row. A blank firm label
-                    ' never resets the count.
-                    If Not FirLbl2 Is Nothing AndAlso FirLbl2 <> "" AndAlso FirLbl2 <> FirLbl Then
-                        FirLbl = FirLbl2
-                        cnt = 0
                     End If
                 End If
             Next
@@ -344,7 +351,7 @@ Partial Public Class FrmProgram
                     '//該当するLABLE行
                     datarows = t.Select(firmlabelcolumn & "='" & tmp2 & "' And " & cmdcolumn & "='REP'")
                     If datarows.Length > 0 Then
-                        RepCnt = RepCnt + dr.Length
+                        RepCnt = RepCnt + datarows.Length
                     End If
 
                     If RepCnt > 3 Then
