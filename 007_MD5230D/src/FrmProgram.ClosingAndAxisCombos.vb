@@ -150,8 +150,10 @@ CONFIRM_SAVE:
                 result = 2
             End If
         Catch ex As Exception   '例外が発生した時の処理
+            MessageBox.Show(ex.Message, Globals.gApplicationNameShort, MessageBoxButtons.OK, MessageBoxIcon.None)
         Finally
             Close_ConfirmProgramSave = result
+            frm.Dispose()
         End Try
     End Function
 
