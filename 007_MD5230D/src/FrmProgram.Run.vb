@@ -151,6 +151,14 @@ Partial Public Class FrmProgram
                     ' With no usable X selection, Y is started alone, the X check box is cleared,
                     ' and the command is sent here.
                     If SelectedText = "" OrElse Microsoft.VisualBasic.Left(SelectedText, 1) = "J" Then
+                        SelectedText = Me.CmbYAxis.Text
+                        If SelectedText = "" OrElse Microsoft.VisualBasic.Left(SelectedText, 1) = "J" Then
+                            Exit Sub
+                        End If
+                        If Microsoft.VisualBasic.Left(SelectedText, 1) = "S" Then
+                            mMessage.ShowMessageBox(SharedEnum.InputStatus.NoSubExecute_521, "", "")
+                            Exit Sub
+                        End If
                         mSendData.Axis1 = "Y"
                         mSendData.Axis2 = ""
                         mSendData.NoParam1 = Me.CmbYAxis.Text
