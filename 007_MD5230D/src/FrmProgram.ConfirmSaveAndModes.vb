@@ -89,6 +89,7 @@ Partial Public Class FrmProgram
             ' A swallowed exception still returns through here, with whatever ReturnValue held at
             ' that moment.
             ConfirmProgramSave = ReturnValue
+            FrmMessage.Dispose()
         End Try
 
     End Function
@@ -140,6 +141,7 @@ Partial Public Class FrmProgram
             '並行動作で動いているキー入力に問題があるため例外は無視
         Finally
             Configuration_ConfirmProgramSave = ReturnValue
+            FrmMessage.Dispose()
         End Try
 
 
