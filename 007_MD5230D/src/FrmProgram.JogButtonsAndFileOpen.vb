@@ -438,7 +438,7 @@ Partial Public Class FrmProgram
             ' The duplicate check only works because the list was sorted first, so equal positions
             ' sit next to each other. Comparing against the previous value keeps one entry per
             ' position.
-            If oldValue <> ss Then
+            If oldValue <> ss.ToUpper Then
                 Ctl.Items.Add(ss.ToUpper)
                 oldValue = ss.ToUpper
             End If
@@ -460,7 +460,7 @@ Partial Public Class FrmProgram
             dialog.Filter = "csv File (*.csv)|*.csv|(*.*)|*.*"
             If dialog.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK Then
                 ' EventCencelFlg stays True while the grid is being filled and is set back to
-                ' False only after a load that succeeds.
+                ' False once the load ends, whether it succeeds or fails.
                 EventCencelFlg = True
                 '選択されたファイル名を表示します
                 Dim retFile As String = dialog.FileName
@@ -521,6 +521,7 @@ Partial Public Class FrmProgram
                 FileOpen = True
             End If
         Catch ex As Exception
+            EventCencelFlg = False
             Console.WriteLine(ex.Message)
             System.Windows.Forms.MessageBox.Show(ex.Message)
         Finally
