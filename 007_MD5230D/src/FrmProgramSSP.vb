@@ -129,6 +129,15 @@ Public Class FrmProgramSSP
 
         ' OK sets no DialogResult, so callers learn the choice from SSP_Value. SSP_Command is left
         ' as the caller set it.
+        If SSP_RadioButton1.Checked Then
+            ssp_select = "1"
+        ElseIf SSP_RadioButton2.Checked Then
+            ssp_select = "2"
+        ElseIf SSP_RadioButton3.Checked Then
+            ssp_select = "3"
+        ElseIf SSP_RadioButton4.Checked Then
+            ssp_select = "4"
+        End If
         SSP_Value = ssp_select
 
         Me.Close()
@@ -146,8 +155,8 @@ Public Class FrmProgramSSP
     End Sub
 
     ''' <summary>
-    ''' ssp_select changes only through these mouse clicks. A keyboard change of the check does not
-    ''' update it.
+    ''' These mouse clicks set ssp_select. OK also reads it from whichever button is checked, so a
+    ''' keyboard change of the check is picked up there.
     ''' </summary>
     Private Sub SSP_RadioButton1_MouseClick(sender As Object, e As MouseEventArgs) Handles SSP_RadioButton1.MouseClick
 
