@@ -393,6 +393,8 @@ Public Class FrmProgramSub
             MessageBox.Show(ex.Message & vbNewLine & Me.GetType.Name & "::" & System.Reflection.MethodBase.GetCurrentMethod.Name, _
                             gApplicationNameShort, _
                             MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            check.Dispose()
         End Try
     End Sub
 
