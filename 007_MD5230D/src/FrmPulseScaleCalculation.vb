@@ -225,6 +225,7 @@ Partial Public Class FrmPulseScaleCalculation
 
         Catch ex As Exception
             Console.WriteLine(ex.Message + " " + Me.GetType().Name + "::" + System.Reflection.MethodBase.GetCurrentMethod().Name)
+            wMessage = SharedEnum.InputStatus.RangeError
         Finally
             ' The Set button is enabled only when no message code was set, so a rejected input
             ' leaves it disabled.
@@ -407,6 +408,7 @@ Partial Public Class FrmPulseScaleCalculation
 
         Catch ex As Exception
             Console.WriteLine(ex.Message + " " + Me.GetType().Name + "::" + System.Reflection.MethodBase.GetCurrentMethod().Name)
+            wMessage = SharedEnum.InputStatus.RangeError
         Finally
             If (Not wMessage = 0) Then
                 mMessage.ShowMessageBox(wMessage, "", "")
