@@ -128,7 +128,7 @@ Partial Class FrmProgram
         Me.TsmiCut.Name = "TsmiCut"
         Me.TsmiCut.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.X), System.Windows.Forms.Keys)
         Me.TsmiCut.Size = New System.Drawing.Size(176, 22)
-        Me.TsmiCut.Text = "Cut(&C)"
+        Me.TsmiCut.Text = "Cut(&X)"
         '
         'TsmiCopy
         '
