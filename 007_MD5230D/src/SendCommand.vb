@@ -119,10 +119,10 @@ Public Class SendCommand
             End SyncLock
         Catch ex As System.TimeoutException
             Console.WriteLine("TimeError SendCommand::" & ex.Message)
-            Throw
+            Return False
         Catch ex As Exception
             Console.WriteLine("Error SendCommand::" & ex.Message)
-            Throw
+            Return False
         End Try
 
         Return ReturnBln
