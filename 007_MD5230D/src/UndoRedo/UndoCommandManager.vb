@@ -27,6 +27,13 @@ Public NotInheritable Class UndoCommandManager
         ' A new edit ends the undone branch, so it can no longer be redone.
         _redoStack.Clear()
         _undoStack.Push(command)
+        ' Drop the oldest entries once the history exceeds the maximum size.
+        If _undoStack.Count > _maxStack Then
+            Dim items As IUndoCommand() = _undoStack.ToArray()
+            Array.Resize(items, Math.Max(_maxStack, 0))
+            Array.Reverse(items)
+            _undoStack = New Stack(Of IUndoCommand)(items)
+        End If
 
         ' Always True.
         Return True
