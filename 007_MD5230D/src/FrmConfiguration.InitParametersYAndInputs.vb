@@ -317,12 +317,13 @@ CloseConnection:
                     Me.LblRangeParameter.Text = (1L).ToString("#,0") + " - " + (2147483647L).ToString("#,0")
                 Case "PRM4", "PRM5"
                     Dim mCom = New ComPort()
+                    Try
                     Dim stDispValueMin As Double = 0
                     Dim stDispValueMax As Double = 0
                     ' Commas are stripped because the scale boxes hold grouped text. Parse throws
                     ' on empty or non-numeric text, the outer Catch ignores it, and the label
                     ' keeps its previous range.
-                    Dim stUnitDisp As String = mCom.GetDispPositionFormat(Double.Parse(Me.TxtPrmPulseScaleNumerationX.Text.Replace(",", "")), Double.Parse(Me.TxtPrmPulseScaleDenominationX.Text.Replace(",", "")))
+                    Dim stUnitDisp As String = If(Axis = "Y", mCom.GetDispPositionFormat(Double.Parse(Me.TxtPrmPulseScaleNumerationY.Text.Replace(",", "")), Double.Parse(Me.TxtPrmPulseScaleDenominationY.Text.Replace(",", ""))), mCom.GetDispPositionFormat(Double.Parse(Me.TxtPrmPulseScaleNumerationX.Text.Replace(",", "")), Double.Parse(Me.TxtPrmPulseScaleDenominationX.Text.Replace(",", ""))))
                     If Axis = "X" Then
                         ' The raw limits of plus and minus 2147483647 are scaled by the axis's
                         ' pulse scale numerator and denominator, so the range appears in display
@@ -338,12 +339,15 @@ CloseConnection:
                         ' With no axis given, the raw limits are only formatted, not scaled.
                         Me.LblRangeParameter.Text = (-2147483647L).ToString(stUnitDisp) + " - " + (2147483647L).ToString(stUnitDisp)
                     End If
+                    Finally
                     mCom.Dispose()
+                    End Try
                 Case "PRM3"
                     Dim mCom = New ComPort()
+                    Try
                     Dim stDispValueMin As Double = 0
                     Dim stDispValueMax As Double = 0
-                    Dim stUnitDisp As String = mCom.GetDispPositionFormat(Double.Parse(Me.TxtPrmPulseScaleNumerationX.Text.Replace(",", "")), Double.Parse(Me.TxtPrmPulseScaleDenominationX.Text.Replace(",", "")))
+                    Dim stUnitDisp As String = If(Axis = "Y", mCom.GetDispPositionFormat(Double.Parse(Me.TxtPrmPulseScaleNumerationY.Text.Replace(",", "")), Double.Parse(Me.TxtPrmPulseScaleDenominationY.Text.Replace(",", ""))), mCom.GetDispPositionFormat(Double.Parse(Me.TxtPrmPulseScaleNumerationX.Text.Replace(",", "")), Double.Parse(Me.TxtPrmPulseScaleDenominationX.Text.Replace(",", ""))))
                     If Axis = "X" Then
                         ' PRM3 uses plus and minus 2147483646, one step inside the PRM4 and PRM5
                         ' limits.
@@ -357,7 +361,9 @@ CloseConnection:
                     Else
                         Me.LblRangeParameter.Text = (-2147483646L).ToString(stUnitDisp) + " - " + (2147483646L).ToString(stUnitDisp)
                     End If
+                    Finally
                     mCom.Dispose()
+                    End Try
                 Case "PRMC"
                     '移動距離リミット
                     Me.LblRangeParameter.Text = (1L).ToString("#,0") + " - " + (500000L).ToString("#,0")
