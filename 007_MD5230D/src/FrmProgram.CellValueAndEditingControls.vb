@@ -365,6 +365,7 @@ Partial Public Class FrmProgram
                 DgvProgram("DataX", ColInfo.Row).Value = mFrmProgramSub.Value
                 ' Dialog values get the same post-processing as a value typed into the DataX cell.
                 PostProcProgramGridDataCol("X", ColInfo.Row, mFrmProgramSub.Value)
+                mFrmProgramSub.Dispose()
 
             ElseIf CMD = "SSP" Then
                 mFrmProgramSSP = New FrmProgramSSP(Me)
@@ -387,6 +388,7 @@ Partial Public Class FrmProgram
 
                 DgvProgram("CmdX", ColInfo.Row).Value = mFrmProgramSSP.SSP_Command
                 DgvProgram("DataX", ColInfo.Row).Value = mFrmProgramSSP.SSP_Value
+                mFrmProgramSSP.Dispose()
             End If
         Catch ex As Exception
             Console.WriteLine(ex.Message & " " & Me.GetType().Name & "::" & System.Reflection.MethodBase.GetCurrentMethod().Name)
@@ -424,6 +426,7 @@ Partial Public Class FrmProgram
                 DgvProgram("CmdY", ColInfo.Row).Value = mFrmProgramSub.Command
                 DgvProgram("DataY", ColInfo.Row).Value = mFrmProgramSub.Value
                 PostProcProgramGridDataCol("Y", ColInfo.Row, mFrmProgramSub.Value)
+                mFrmProgramSub.Dispose()
 
             ElseIf CMD = "SSP" Then
                 mFrmProgramSSP = New FrmProgramSSP(Me)
@@ -445,6 +448,7 @@ Partial Public Class FrmProgram
 
                 DgvProgram("CmdY", ColInfo.Row).Value = mFrmProgramSSP.SSP_Command
                 DgvProgram("DataY", ColInfo.Row).Value = mFrmProgramSSP.SSP_Value
+                mFrmProgramSSP.Dispose()
             End If
         Catch ex As Exception
             Console.WriteLine(ex.Message & " " & Me.GetType().Name & "::" & System.Reflection.MethodBase.GetCurrentMethod().Name)
