@@ -136,13 +136,10 @@ Partial Public Class MD5130D_AP_Sample_main
   End Sub
 
   ''' <summary>
-  ''' Selects all text first so typing replaces it. Commas are removed before parsing and after
-  ''' formatting, so "1,234" with "0.00" becomes "1234.00".
+  ''' Selects all text after reformatting so typing replaces it. Commas are removed before parsing
+  ''' and after formatting, so "1,234" with "0.00" becomes "1234.00".
   ''' </summary>
   Public Sub SetTextBoxGotFocus(ByVal Control As TextBox, ByVal Formatting As String)
-      Control.SelectionStart = 0
-      Control.SelectionLength = Control.TextLength
-
       Dim NumericValue As Double = 0
 
       If Control.Text <> "" Then
@@ -150,6 +147,8 @@ Partial Public Class MD5130D_AP_Sample_main
           Control.Text = Double.Parse(Control.Text.Replace(",", "")).ToString(Formatting).Replace(",", "")
         End If
       End If
+      Control.SelectionStart = 0
+      Control.SelectionLength = Control.TextLength
   End Sub
 
 
