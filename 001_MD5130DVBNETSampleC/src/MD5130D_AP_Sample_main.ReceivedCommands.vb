@@ -15,6 +15,7 @@ Partial Public Class MD5130D_AP_Sample_main
     Private Sub StartOnDataReceivedDev1(ByVal sender As Object, ByVal e As SerialDataReceivedEventArgs)
         Dim Received As String
         Dim unitIndex As Integer = 0
+        Dim handlerRemoved As Boolean = False
 
         Dim sp As SerialPort
         Try
@@ -38,9 +39,10 @@ Partial Public Class MD5130D_AP_Sample_main
             Next
 
             ' The handler unsubscribes itself and then drains the port in the loop below, so
-            ' DataReceived is not raised into it again while it runs. Any exception leaves the
-            ' loop with the handler already removed, so no further replies are read through it.
+            ' DataReceived is not raised into it again while it runs. An exception with the port
+            ' still open attaches it again.
             RemoveHandler gUnit(unitIndex).gSerialPort.DataReceived, AddressOf StartOnDataReceivedDev1
+            handlerRemoved = True
 
             While True      'DataReceivedイベント処理がループされないための処理必要 2022.04.26
                 ' Stops once the port is closed, for example after a wrong-model rejection, before
@@ -73,8 +75,10 @@ Partial Public Class MD5130D_AP_Sample_main
 
         Catch ex As UnauthorizedAccessException
             Console.WriteLine(ex.Message & " " & Me.GetType().Name & "::" & System.Reflection.MethodBase.GetCurrentMethod().Name)
+            If handlerRemoved AndAlso gUnit(unitIndex).gSerialPort.IsOpen Then AddHandler gUnit(unitIndex).gSerialPort.DataReceived, AddressOf StartOnDataReceivedDev1
         Catch ex As Exception
             Console.WriteLine(ex.Message & " " & Me.GetType().Name & "::" & System.Reflection.MethodBase.GetCurrentMethod().Name)
+            If handlerRemoved AndAlso gUnit(unitIndex).gSerialPort.IsOpen Then AddHandler gUnit(unitIndex).gSerialPort.DataReceived, AddressOf StartOnDataReceivedDev1
         End Try
 
     End Sub
