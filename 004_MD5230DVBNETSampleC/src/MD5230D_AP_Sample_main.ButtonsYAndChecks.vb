@@ -184,9 +184,8 @@ Partial Public Class MD5230D_AP_Sample_main
                     End If
 
                 ElseIf e.KeyCode = System.Windows.Forms.Keys.C Then 'CTRL + C
-                    If Clipboard.ContainsText() Then
-                        ' Copies the whole box and not only the selection. It runs only when the
-                        ' clipboard already holds text.
+                    If Txt_SPD_Y.Text <> "" Then
+                        ' Copies the whole box and not only the selection.
                         Clipboard.SetText(Txt_SPD_Y.Text)
                     End If
 
@@ -838,9 +837,6 @@ Partial Public Class MD5230D_AP_Sample_main
     'Outputs          :なし
     '-----------------------------------------------------------------
     Sub SetTextBoxGotFocus(Control As TextBox, Formatting As String)
-        ' The selection is set before the empty check, so an empty box is still fully selected.
-        Control.SelectionStart = 0
-        Control.SelectionLength = Control.TextLength
         Dim Data As Double = 0
         If Control.Text = "" Then
             Exit Sub
@@ -850,6 +846,8 @@ Partial Public Class MD5230D_AP_Sample_main
             ' digits: "1,234,567" becomes "1234567" and "12.6" becomes "13".
             Control.Text = Double.Parse(Control.Text.Replace(",", "")).ToString(Formatting).Replace(",", "")
         End If
+        Control.SelectionStart = 0
+        Control.SelectionLength = Control.TextLength
     End Sub
 #End Region
 
