@@ -162,6 +162,7 @@ Partial Public Class MD5230D_AP_Sample_main
         ' Every reply from the unit ends with a NUL character.
         Const Termination As String = Chr(0)
         Dim ID As Integer
+        Dim handlerRemoved As Boolean = False
 
         Try
 
@@ -185,9 +186,9 @@ Partial Public Class MD5230D_AP_Sample_main
             Next
 
             ' Detaching the handler stops later DataReceived events from starting a second reader
-            ' loop on the same port. After the loop exits, nothing reads the port until a handler
-            ' is attached again.
+            ' loop on the same port. An exception with the port still open attaches it again.
             RemoveHandler gUnit(ID).gSerialPort.DataReceived, AddressOf StartOnDataReceivedDev1
+            handlerRemoved = True
 
             Do
 
@@ -222,11 +223,13 @@ Partial Public Class MD5230D_AP_Sample_main
 
         Catch ex As System.UnauthorizedAccessException
             System.Console.WriteLine(ex.Message & " " & Me.GetType.Name & "::" & System.Reflection.MethodBase.GetCurrentMethod.Name)
+            If handlerRemoved AndAlso gUnit(ID).gSerialPort.IsOpen Then AddHandler gUnit(ID).gSerialPort.DataReceived, AddressOf StartOnDataReceivedDev1
 
             Exit Sub
 
         Catch ex As Exception
             System.Console.WriteLine(ex.Message & " " & Me.GetType.Name & "::" & System.Reflection.MethodBase.GetCurrentMethod.Name)
+            If handlerRemoved AndAlso gUnit(ID).gSerialPort.IsOpen Then AddHandler gUnit(ID).gSerialPort.DataReceived, AddressOf StartOnDataReceivedDev1
 
         End Try
     End Sub
