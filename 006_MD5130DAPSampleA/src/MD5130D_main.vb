@@ -516,10 +516,6 @@ Partial Public Class MD5130D_AP_Sample_main
     ''' <param name="Formatting"></param>
     ''' <remarks></remarks>
     Public Sub SetTextBoxGotFocus(ByVal Control As System.Windows.Forms.TextBox, ByVal Formatting As String)
-        ' Selecting all lets typing replace the value.
-        Control.SelectionStart = 0
-        Control.SelectionLength = Control.TextLength
-
         Dim temp As Double = 0.0
 
         ' Group separators are removed before and after formatting, so "1,234.500" with "0.000"
@@ -529,6 +525,9 @@ Partial Public Class MD5130D_AP_Sample_main
                 Control.Text = Double.Parse(Control.Text.Replace(",", "")).ToString(Formatting).Replace(",", "")
             End If
         End If
+        ' Selecting all after the reformat lets typing replace the value.
+        Control.SelectionStart = 0
+        Control.SelectionLength = Control.TextLength
     End Sub
     'TsmiVersion_Click
     Private Sub SampleA_TsmiVersion_Click(sender As Object, e As EventArgs) Handles SampleA_TsmiVersion.Click
