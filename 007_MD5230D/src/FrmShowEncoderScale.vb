@@ -682,9 +682,7 @@ Public Class FrmShowEncoderScale
                             e.SuppressKeyPress = True
                         End If
                     Case Keys.C 'C
-                        ' The copy happens only when the clipboard already holds text. Otherwise
-                        ' the clipboard is left unchanged.
-                        If Clipboard.ContainsText = True Then Clipboard.SetText(TxtEncoderPositionX.Text)
+                        If TxtEncoderPositionX.Text <> "" Then Clipboard.SetText(TxtEncoderPositionX.Text)
                 End Select
             ElseIf (e.KeyCode = Keys.Decimal) OrElse (e.KeyCode = Keys.OemPeriod) Then
                 ' A second dot is refused. A minus is refused once the text holds one anywhere,
@@ -1030,7 +1028,7 @@ Public Class FrmShowEncoderScale
                             e.SuppressKeyPress = True
                         End If
                     Case Keys.C 'C
-                        If Clipboard.ContainsText = True Then Clipboard.SetText(TxtEncoderPositionY.Text)
+                        If TxtEncoderPositionY.Text <> "" Then Clipboard.SetText(TxtEncoderPositionY.Text)
                 End Select
             ElseIf (e.KeyCode = Keys.Decimal) OrElse (e.KeyCode = Keys.OemPeriod) Then
                 ' As on X, a second dot is refused, and a minus is refused once the text holds one
