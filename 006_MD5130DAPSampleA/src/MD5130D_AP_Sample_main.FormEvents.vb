@@ -254,6 +254,7 @@ Partial Public Class MD5130D_AP_Sample_main
     Private Sub StartOnDataReceivedDev1(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs)
         Dim str1 As String
         Dim i As Integer = 0
+        Dim handlerRemoved As Boolean = False
         Dim mySerialPort As IO.Ports.SerialPort
         Dim cNumCharDataReceived As Integer
 
@@ -275,11 +276,11 @@ Partial Public Class MD5130D_AP_Sample_main
 
             ' 受信イベント解除
             RemoveHandler gUnit(i).gSerialPort.DataReceived, AddressOf StartOnDataReceivedDev1
+            handlerRemoved = True
 
             ' The handler has just detached itself, so this loop becomes the only reader of the
             ' port until ThreadEnd is set, and later DataReceived events do not start a second
-            ' copy. Any exception ends the loop with the handler still removed, so no more data is
-            ' read.
+            ' copy. An exception with the port still open attaches it again.
             While (True)           ' loop
                 If ThreadEnd = True Then
                     ' Pending input is read and discarded before the port is closed.
@@ -318,8 +319,10 @@ Partial Public Class MD5130D_AP_Sample_main
 
         Catch ex1 As System.UnauthorizedAccessException
             Console.WriteLine(ex1.Message & " " & Me.GetType().Name & "::" & System.Reflection.MethodBase.GetCurrentMethod().Name)
+            If handlerRemoved AndAlso gUnit(i).gSerialPort.IsOpen Then AddHandler gUnit(i).gSerialPort.DataReceived, AddressOf StartOnDataReceivedDev1
         Catch ex As Exception
             Console.WriteLine(ex.Message & " " & Me.GetType().Name & "::" & System.Reflection.MethodBase.GetCurrentMethod().Name)
+            If handlerRemoved AndAlso gUnit(i).gSerialPort.IsOpen Then AddHandler gUnit(i).gSerialPort.DataReceived, AddressOf StartOnDataReceivedDev1
         End Try
     End Sub
 
