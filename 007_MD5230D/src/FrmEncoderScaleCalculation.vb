@@ -204,6 +204,7 @@ Public Class FrmEncoderScaleCalculation
         Catch ex As System.Exception
 
             Console.WriteLine(ex.Message + " " + Me.GetType().Name + "::" + System.Reflection.MethodBase.GetCurrentMethod().Name())
+            RetMessage = SharedEnum.InputStatus.RangeError
 
         Finally
 
@@ -374,6 +375,7 @@ Public Class FrmEncoderScaleCalculation
         Catch ex As System.Exception
 
             Console.WriteLine(ex.Message + " " + Me.GetType().Name + "::" + System.Reflection.MethodBase.GetCurrentMethod().Name())
+            RetMessage = SharedEnum.InputStatus.RangeError
 
         Finally
 
