@@ -707,8 +707,7 @@ Partial Public Class FrmMDIMain
             cmd = createCmd.CreateCommandCommunication(cmdStruct)
             Console.WriteLine("Send:" & cmd)
 
-            ' The local program table is marked empty right after the send, whatever SendCommand
-            ' returns.
+            ' The local program table is marked empty only when SendCommand reports the send.
             recvResult = ComPort.SendCommand(gSerialPort, cmd)
 
 
@@ -716,7 +715,7 @@ Partial Public Class FrmMDIMain
             'ローカルデーター変数：配列クリア
             '****************************************************************************************
             '配列サイズ:ゼロ：NG None
-            gProgramCommandsX_EmptyFlag = True
+            If recvResult Then gProgramCommandsX_EmptyFlag = True
 
         Catch e1 As Exception
             Console.WriteLine(e1.Message & " " & Me.GetType().Name & "::" & System.Reflection.MethodBase.GetCurrentMethod.Name)
