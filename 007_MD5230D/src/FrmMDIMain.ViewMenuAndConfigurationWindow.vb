@@ -34,6 +34,11 @@ Partial Public Class FrmMDIMain
             ' The operation setting takes the bare unit "deg", while the labels and the
             ' configuration form take the bracketed "[deg]" text.
             gOperationManagement.PositionUnitY = "deg"
+            If (FrmJogStatus.mFrmConfiguration Is Nothing) OrElse (FrmJogStatus.mFrmConfiguration.IsDisposed = True) Then
+                ' A closed configuration form is recreated here so the unit below and the pulse
+                ' scale unit display always have a form to update.
+                FrmJogStatus.mFrmConfiguration = New FrmConfiguration(mFrmJogStatus)
+            End If
             FrmJogStatus.mFrmConfiguration.PositionUnitY = mFrmJogStatus.LblAxisScaleDriveStatusY.Text
 
             '運転結果のシーケンスパラメータ更新
@@ -47,11 +52,6 @@ Partial Public Class FrmMDIMain
             End If
 
             'コンフィグ再表示時のプレパルス設定を表示
-            If (FrmJogStatus.mFrmConfiguration Is Nothing) OrElse (FrmJogStatus.mFrmConfiguration.IsDisposed = True) Then
-                ' A closed configuration form is recreated here so the pulse scale unit display
-                ' below always has a form to update.
-                FrmJogStatus.mFrmConfiguration = New FrmConfiguration(mFrmJogStatus)
-            End If
             FrmJogStatus.mFrmConfiguration.PulseEncoderScaleCalculation_PulseScale_UnitDisplay()
 
         Catch ex As Exception
