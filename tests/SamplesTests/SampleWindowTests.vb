@@ -70,6 +70,13 @@ Public MustInherit Class SampleWindowTests
             app.Ui(Sub() AppHarness.KeyDown(box, Keys.Enter))
             Assert.True(app.Ui(Function() Item(Of Label)(app.MainForm, statusLabel).Focused))
             Assert.Equal("1,234", app.Ui(Function() box.Text))
+            ' Coming back, the digits are shown without commas and selected, so typing replaces them.
+            app.Ui(Sub() box.Focus())
+            Assert.Equal("1234", app.Ui(Function() box.SelectedText))
+            ' A lone minus left in the box stays as typed when the focus moves on.
+            app.Ui(Sub() box.Text = "-")
+            app.Ui(Sub() Item(Of Label)(app.MainForm, statusLabel).Focus())
+            Assert.Equal("-", app.Ui(Function() box.Text))
         End Using
     End Sub
 
