@@ -25,6 +25,13 @@ Public Class ConfigurationTests
             Assert.Equal("625/10", tool.Ui(Function() pulse.Txt_PulseScaleNumerationX.Text & "/" & pulse.Txt_PulseScaleDenominationX.Text))
             tool.Run(Sub() pulse.Btn_X_PulseScaleSet.PerformClick())
             Assert.Equal("625/10", tool.Ui(Function() c.TxtPrmPulseScaleNumerationX.Text & "/" & c.TxtPrmPulseScaleDenominationX.Text))
+            ' A pitch typed with two points cannot be read: message 503, and Set stays off.
+            tool.Begin(Sub()
+                           pulse.Txt_PulseScale_PitchX.Text = "8..5"
+                           pulse.Btn_X_PulseScaleCalculation.PerformClick()
+                       End Sub)
+            Assert.Equal(PoPUpJpnEngNameTable.GetPopUpMsg(503), tool.App.TakeMessageBox())
+            Assert.False(tool.Ui(Function() pulse.Btn_X_PulseScaleSet.Enabled))
 
             tool.Run(Sub() c.Btn_EncoderScaleCalculation.PerformClick())
             Dim encoder = tool.Window(Of FrmEncoderScaleCalculation)()
@@ -36,6 +43,12 @@ Public Class ConfigurationTests
             Assert.Equal("15625/1000", tool.Ui(Function() encoder.Txt_EncoderScaleNumerationX.Text & "/" & encoder.Txt_EncoderScaleDenominationX.Text))
             tool.Run(Sub() encoder.Btn_X_EncoderScaleSet.PerformClick())
             Assert.Equal("15625/1000", tool.Ui(Function() c.TxtPrmEncoderScaleNumerationX.Text & "/" & c.TxtPrmEncoderScaleDenominationX.Text))
+            tool.Begin(Sub()
+                           encoder.Txt_EncoderScale_CountX.Text = "8..5"
+                           encoder.Btn_X_EncoderScaleCalculation.PerformClick()
+                       End Sub)
+            Assert.Equal(PoPUpJpnEngNameTable.GetPopUpMsg(503), tool.App.TakeMessageBox())
+            Assert.False(tool.Ui(Function() encoder.Btn_X_EncoderScaleSet.Enabled))
         End Using
     End Sub
 
@@ -61,6 +74,8 @@ Public Class ConfigurationTests
             tool.Menu(tool.Main.TsmiSpeed)
             Dim c = tool.Window(Of FrmConfiguration)()
             ' Preset 1: trapezoid, 10,000 in 200 ms. Preset 2: trapezoid, 1 in 2,000 ms (rate 0.5, below the least of 1).
+            ' Preset 3: S-curve 2, 400,000 to 500,000 in 1 ms: the jerk 4 x 100,000 / t^2 stays over the most of
+            ' 1,073,741,823 until t = 20 ms.
             tool.Run(Sub()
                          c.CmbDsd1ModeX.SelectedIndex = 1
                          c.TxtDsd1DriveSpeedX.Text = "10,000"
@@ -68,8 +83,10 @@ Public Class ConfigurationTests
                          c.CmbDsd2ModeX.SelectedIndex = 1
                          c.TxtDsd2DriveSpeedX.Text = "1"
                          c.TxtDsd2AccelerationTimeX.Text = "2,000"
-                         c.CmbDsd3ModeX.SelectedIndex = 0
-                         c.TxtDsd3DriveSpeedX.Text = "1,000"
+                         c.CmbDsd3ModeX.SelectedIndex = 5
+                         c.TxtDsd3StartSpeedX.Text = "400,000"
+                         c.TxtDsd3DriveSpeedX.Text = "500,000"
+                         c.TxtDsd3AccelerationTimeX.Text = "1"
                          c.CmbDsd4ModeX.SelectedIndex = 0
                          c.TxtDsd4DriveSpeedX.Text = "1,000"
                          ' With no controller both axes are shown: Y's presets are constant speeds.
@@ -87,12 +104,14 @@ Public Class ConfigurationTests
             tool.Begin(Sub() c.BtnApply.PerformClick())
             ' Preset 2's rise time is cut to the longest one giving a rate of 1: 1 / 1.000 s.
             Assert.Contains("1000ms", tool.App.TakeMessageBox())
+            Assert.Contains("20ms", tool.App.TakeMessageBox())
             ' Without a controller nothing is sent; the computed values are kept all the same.
             Assert.Equal(PoPUpJpnEngNameTable.GetPopUpMsg(807), tool.App.TakeMessageBox())
             ' Then the configuration is offered for saving to a file: cancelled.
             OperationTool.AnswerSaveDialog(Nothing)
             tool.Run(Sub() Application.DoEvents())
             Assert.Equal("1,000", tool.Ui(Function() c.TxtDsd2AccelerationTimeX.Text))
+            Assert.Equal("20", tool.Ui(Function() c.TxtDsd3AccelerationTimeX.Text))
             ' Preset 1: rate 10,000 / 0.2 s = 50,000; start speed √50,000 = 223.6, rounded to 224.
             Assert.Equal("50000 224", Globals.Dsd1AccelerationRateX & " " & Globals.Dsd1StartSpeedX)
         End Using

@@ -51,6 +51,14 @@ Public Class OperationSettingsTests
             Assert.Equal("[mm]", tool.Ui(Function() tool.Jog.LblAxisScaleJog.Text))
             Assert.Equal("[inch]", tool.Ui(Function() tool.Jog.LblAxisScaleDriveStatusY.Text))
             Assert.True(tool.Ui(Function() tool.Main.TsmiMm.Checked AndAlso Not tool.Main.TsmiPulse.Checked))
+            ' A configuration window that is gone is made anew for the next unit, and gets that unit.
+            tool.Menu(tool.Main.TsmiMode)
+            tool.Run(Sub() tool.Window(Of FrmConfiguration)().Dispose())
+            tool.Menu(tool.Main.TsmiUm)
+            Assert.Equal("[um]", tool.Ui(Function() FrmJogStatus.mFrmConfiguration.PositionUnit))
+            tool.Run(Sub() FrmJogStatus.mFrmConfiguration.Dispose())
+            tool.Menu(tool.Main.TsmiDegY)
+            Assert.Equal("[deg]", tool.Ui(Function() FrmJogStatus.mFrmConfiguration.PositionUnitY))
         End Using
     End Sub
 
@@ -61,12 +69,15 @@ Public Class OperationSettingsTests
             Using tool As New OperationTool(home)
                 Assert.Equal("[pulse]", tool.Ui(Function() tool.Jog.LblAxisScaleDriveStatus.Text))
                 tool.Menu(tool.Main.TsmiUm)
+                ' A folder name with characters that XML escapes comes back as it was saved.
+                tool.Run(Sub() Globals.gOperationManagement.FileOpenFolder = Path.Combine(home, "R&D <1>"))
                 Assert.True(tool.App.Ends(Sub() tool.Main.Close()))
             End Using
             ' Without a unit the file is named after the "no unit" id.
             Assert.Single(Directory.GetFiles(Path.Combine(home, "Sample Devices", "OperationMD52"), "id*.xml"))
             Using tool As New OperationTool(home)
                 Assert.True(AppHarness.WaitFor(Function() tool.Ui(Function() tool.Jog.LblAxisScaleDriveStatus.Text = "[um]" AndAlso tool.Main.TsmiUm.Checked)))
+                Assert.Equal(Path.Combine(home, "R&D <1>"), Globals.gOperationManagement.FileOpenFolder)
             End Using
         Finally
             Directory.Delete(home, True)

@@ -80,6 +80,18 @@ Public Class ProgramEditorTests
             EditAt(tool, p, 0, p.BtnEditCopy)
             EditAt(tool, p, 2, p.BtnEditPaste)
             Assert.Equal("ABS 100 1|END|ABS 100 1|", Rows(tool, p, 4))
+            ' Two lines pasted at the last row: the one that fits is kept.
+            tool.Run(Sub()
+                         p.DgvProgram.ClearSelection()
+                         For Each column In {"CmdX", "DataX", "EndX"}
+                             p.DgvProgram(column, 0).Selected = True
+                             p.DgvProgram(column, 1).Selected = True
+                         Next
+                         p.BtnEditCopy.PerformClick()
+                     End Sub)
+            EditAt(tool, p, 999, p.BtnEditPaste)
+            Assert.Equal("ABS 100 1", tool.Ui(Function() (CStr(p.DgvProgram("CmdX", 999).Value) & " " & CStr(p.DgvProgram("DataX", 999).Value) & " " & CStr(p.DgvProgram("EndX", 999).Value)).Trim()))
+            Assert.False(tool.Ui(Function() p.EventCencelFlg))
         End Using
     End Sub
 
@@ -108,6 +120,14 @@ Public Class ProgramEditorTests
             tool.Begin(Sub() p.BtnListCheck.PerformClick())
             Assert.Equal(PoPUpJpnEngNameTable.GetPopUpMsg(554), tool.App.TakeMessageBox())
             Assert.Equal(0, tool.Ui(Function() p.DgvProgram.CurrentCell.RowIndex))
+            ' REP nested four deep in a subroutine, the first REP on the label's row, is one level too many.
+            Enter(tool, p, "JSR S01", "END", "REP 2", "REP 2", "REP 2", "REP 2", "INC 10", "RED", "RED", "RED", "RED", "RET")
+            tool.Run(Sub()
+                         p.DgvProgram("Label", 0).Value = "P01"
+                         p.DgvProgram("Label", 2).Value = "S01"
+                     End Sub)
+            tool.Begin(Sub() p.BtnListCheck.PerformClick())
+            Assert.Equal(PoPUpJpnEngNameTable.GetPopUpMsg(564), tool.App.TakeMessageBox())
         End Using
     End Sub
 End Class
