@@ -96,6 +96,9 @@ Public Class ConfigurationTests
                          For Each speed In {c.TxtDsd1DriveSpeedY, c.TxtDsd2DriveSpeedY, c.TxtDsd3DriveSpeedY, c.TxtDsd4DriveSpeedY}
                              speed.Text = "1,000"
                          Next
+                         ' Split length 1 is 500; its pulse width is left empty.
+                         c.TxtSpd1SplitLengthX.Text = "500"
+                         c.TxtSpd1PulseWidthX.Text = ""
                          ' Apply also wants the software limits and home offset that a controller would have filled.
                          For Each box In {c.TxtPrmSoftwareLimitPlusX, c.TxtPrmSoftwareLimitMinusX, c.TxtPrmHomeSearchOffsetX, c.TxtPrmSoftwareLimitPlusY, c.TxtPrmSoftwareLimitMinusY, c.TxtPrmHomeSearchOffsetY}
                              box.Text = "0"
@@ -114,6 +117,8 @@ Public Class ConfigurationTests
             Assert.Equal("20", tool.Ui(Function() c.TxtDsd3AccelerationTimeX.Text))
             ' Preset 1: rate 10,000 / 0.2 s = 50,000; start speed √50,000 = 223.6, rounded to 224.
             Assert.Equal("50000 224", Globals.Dsd1AccelerationRateX & " " & Globals.Dsd1StartSpeedX)
+            ' The empty width is stored as 0, as a file without the value reads it, not as the length before it.
+            Assert.Equal("500 0", Globals.Spd1SplitLengthX & " " & Globals.Spd1PulseWidthX)
         End Using
     End Sub
 End Class
