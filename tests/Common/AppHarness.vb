@@ -61,10 +61,17 @@ Public NotInheritable Class AppHarness
 
     ''' <summary>Types keys (SendKeys notation) into a control through the keyboard's path.</summary>
     Public Sub Type(control As Control, keys As String)
-        Dim display = XOpenDisplay(IntPtr.Zero)
-        XSetInputFocus(display, Ui(Function() control.TopLevelControl.Handle), 2, IntPtr.Zero)
-        XCloseDisplay(display)
+        ' Asked again until the window has it: a window that is not shown yet on the display refuses it.
+        WaitFor(Function()
+                    Dim display = XOpenDisplay(IntPtr.Zero)
+                    XSetInputFocus(display, Ui(Function() control.TopLevelControl.Handle), 2, IntPtr.Zero)
+                    XCloseDisplay(display)
+                    Thread.Sleep(50)
+                    Return Ui(Function() Form.ActiveForm Is control.TopLevelControl)
+                End Function)
         Ui(Sub() control.Focus())
+        ' Mono moves the focus a moment after Focus returns.
+        WaitFor(Function() Ui(Function() control.Focused))
         Ui(Sub() SendKeys.SendWait(keys))
     End Sub
 

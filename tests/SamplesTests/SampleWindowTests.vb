@@ -63,19 +63,21 @@ Public MustInherit Class SampleWindowTests
             For Each refused In {"2147483647", ""}
                 app.Ui(Sub() box.Text = refused)
                 app.Ui(Sub() AppHarness.KeyDown(box, Keys.Enter))
-                Assert.True(app.Ui(Function() box.Focused))
+                Assert.True(AppHarness.WaitFor(Function() app.Ui(Function() box.Focused)))
                 Assert.Equal(refused, app.Ui(Function() box.Text))
             Next
             app.Ui(Sub() box.Text = "1234")
             app.Ui(Sub() AppHarness.KeyDown(box, Keys.Enter))
-            Assert.True(app.Ui(Function() Item(Of Label)(app.MainForm, statusLabel).Focused))
+            Assert.True(AppHarness.WaitFor(Function() app.Ui(Function() Item(Of Label)(app.MainForm, statusLabel).Focused)))
             Assert.Equal("1,234", app.Ui(Function() box.Text))
             ' Coming back, the digits are shown without commas and selected, so typing replaces them.
             app.Ui(Sub() box.Focus())
+            AppHarness.WaitFor(Function() app.Ui(Function() box.Focused))
             Assert.Equal("1234", app.Ui(Function() box.SelectedText))
             ' A lone minus left in the box stays as typed when the focus moves on.
             app.Ui(Sub() box.Text = "-")
             app.Ui(Sub() Item(Of Label)(app.MainForm, statusLabel).Focus())
+            AppHarness.WaitFor(Function() app.Ui(Function() Item(Of Label)(app.MainForm, statusLabel).Focused))
             Assert.Equal("-", app.Ui(Function() box.Text))
         End Using
     End Sub
@@ -108,8 +110,8 @@ Public MustInherit Class SampleWindowTests
         Using app = Start()
             Dim box = Item(Of TextBox)(app.MainForm, speedBox)
             app.Ui(Sub() box.Focus())
+            Assert.True(AppHarness.WaitFor(Function() app.Ui(Function() Item(Of Label)(app.MainForm, statusLabel).Focused)))
             Assert.False(app.Ui(Function() box.Focused))
-            Assert.True(app.Ui(Function() Item(Of Label)(app.MainForm, statusLabel).Focused))
         End Using
     End Sub
 End Class
