@@ -182,6 +182,7 @@ Public Class ComPort
             While k <= Unit.Length - 1
                 If UnitId = Unit(k).Id Then
                     Flg = True
+                    Exit While
                 End If
                 k = k + 1
             End While
