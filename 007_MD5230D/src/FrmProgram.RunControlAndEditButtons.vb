@@ -418,8 +418,7 @@ Partial Public Class FrmProgram
         Dim createcomcls As ICreateCommandCommunication
         Dim psecd As CommandValues
         Dim retbl As Boolean
-        ' Errors are only written to the console. Callers get no result and carry on as if the SST
-        ' was sent.
+        ' Errors are written to the console and rethrown, so the Stop button's handler shows them.
         Try
             psecd = New CommandValues
             psecd.Command = "SST"
@@ -442,8 +441,10 @@ Partial Public Class FrmProgram
             Console.WriteLine("Send:" & writecommand)
         Catch ex As UnauthorizedAccessException
             Console.WriteLine(ex.Message & " " & Me.GetType().Name & "::" & Reflection.MethodBase.GetCurrentMethod().Name)
+            Throw
         Catch ex As Exception
             Console.WriteLine(ex.Message & " " & Me.GetType().Name & "::" & Reflection.MethodBase.GetCurrentMethod().Name)
+            Throw
         End Try
     End Sub
 
