@@ -44,7 +44,7 @@ Partial Public Class FrmProgram
                     Dim OnOffLevelValue As String = ""
                     If Not Data = "" Then
                         SepPos = Data.IndexOf(";")
-                        If SepPos = -1 Then Exit Function
+                        If SepPos = -1 Then ErrorNo = SharedEnum.InputStatus.MandatoryStringError : Exit Function
                         ' This strips the space before ';' and the "; " after it, so Data must
                         ' read "signal ; level" with single spaces. In "HGH.L1 ; OFF.L3" the ';'
                         ' is at 7, giving Substring(0, 6) = "HGH.L1" and Substring(9) = "OFF.L3".
@@ -70,7 +70,7 @@ Partial Public Class FrmProgram
                     Dim OutputTime As String = ""
                     If Not Data = "" Then
                         SepPos = Data.IndexOf(";")
-                        If SepPos = -1 Then Exit Function
+                        If SepPos = -1 Then ErrorNo = SharedEnum.InputStatus.MandatoryStringError : Exit Function
                         OutSignalValue = Data.Substring(0, SepPos - 1)
                         OutputTime = Data.Substring(SepPos + 2)
                     End If
@@ -93,10 +93,10 @@ Partial Public Class FrmProgram
                     Dim JumpDestValue As String = ""
                     If Not Data = "" Then
                         SepPos = Data.IndexOf(";")
-                        If SepPos = -1 Then Exit Function
+                        If SepPos = -1 Then ErrorNo = SharedEnum.InputStatus.MandatoryStringError : Exit Function
                         InputSignalValue = Data.Substring(0, SepPos - 1)
                         SepPos2 = Data.IndexOf(";", SepPos + 1)
-                        If SepPos2 = -1 Then Exit Function
+                        If SepPos2 = -1 Then ErrorNo = SharedEnum.InputStatus.MandatoryStringError : Exit Function
                         ' The middle part lies between "; " and " ;". For "A ; B ; C" the
                         ' separators are at 2 and 6, so this is Substring(4, 1) = "B" and the jump
                         ' label is Substring(8) = "C".
@@ -201,7 +201,8 @@ NextCheck:
 
         Finally
             ' The return value is set in Finally, so an Exit Function inside the Try returns
-            ' whatever ErrorNo holds at that moment, such as 502 for PJP.
+            ' whatever ErrorNo holds at that moment, such as 502 for PJP, or 504 for OUT, OTP and
+            ' IJP data that lacks a ';'.
             CheckInputItemData = ErrorNo
             Chk.Dispose()
         End Try

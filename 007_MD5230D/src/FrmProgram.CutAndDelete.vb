@@ -132,7 +132,16 @@ Partial Public Class FrmProgram
                         Next
                     End If
                 Case "X", "Y"
-                    DeleteDgvCell(Mode, SelRowCount, RowIndex)
+                    ' Selected rows with no gap between them go as one block from the lowest; with
+                    ' gaps, each selected row goes on its own from the bottom up, so the rows
+                    ' between stay.
+                    If RangeSelection.EndRow - RangeSelection.StartRow + 1 = SelRowCount Then
+                        DeleteDgvCell(Mode, SelRowCount, RowIndex)
+                    Else
+                        For Each rowX In (From cell As DataGridViewCell In DgvProgram.SelectedCells Select r = cell.RowIndex Distinct Order By r Descending).ToList()
+                            DeleteDgvCell(Mode, 1, rowX)
+                        Next
+                    End If
                     DgvProgram.ClearSelection()
                     ' The bounding rectangle of the earlier selection is selected again, which
                     ' also fills any gaps a non-rectangular selection had.

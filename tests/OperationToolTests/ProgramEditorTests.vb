@@ -91,6 +91,16 @@ Public Class ProgramEditorTests
                      End Sub)
             EditAt(tool, p, 999, p.BtnEditPaste)
             Assert.Equal("ABS 100 1", tool.Ui(Function() (CStr(p.DgvProgram("CmdX", 999).Value) & " " & CStr(p.DgvProgram("DataX", 999).Value) & " " & CStr(p.DgvProgram("EndX", 999).Value)).Trim()))
+            ' The command cells of two rows apart deleted together: those two rows go, the row between moves up.
+            Enter(tool, p, "ABS 100 1", "TIM 10", "INC 50 1", "END")
+            tool.Run(Sub()
+                         p.DgvProgram.ClearSelection()
+                         p.DgvProgram.CurrentCell = p.DgvProgram("CmdX", 0)
+                         p.DgvProgram("CmdX", 0).Selected = True
+                         p.DgvProgram("CmdX", 2).Selected = True
+                         p.BtnEditDelete.PerformClick()
+                     End Sub)
+            Assert.Equal("TIM 10|END|", Rows(tool, p, 3))
             Assert.False(tool.Ui(Function() p.EventCencelFlg))
         End Using
     End Sub
@@ -120,6 +130,12 @@ Public Class ProgramEditorTests
             tool.Begin(Sub() p.BtnListCheck.PerformClick())
             Assert.Equal(PoPUpJpnEngNameTable.GetPopUpMsg(554), tool.App.TakeMessageBox())
             Assert.Equal(0, tool.Ui(Function() p.DgvProgram.CurrentCell.RowIndex))
+            ' OUT data without its ";" separator is reported on its data cell.
+            tool.Run(Sub() p.DgvProgram("Label", 0).Value = "P01")
+            Enter(tool, p, "OUT 01", "END")
+            tool.Begin(Sub() p.BtnListCheck.PerformClick())
+            Assert.Equal(PoPUpJpnEngNameTable.GetPopUpMsg(504), tool.App.TakeMessageBox())
+            Assert.Equal("2 0", tool.Ui(Function() p.DgvProgram.CurrentCell.ColumnIndex & " " & p.DgvProgram.CurrentCell.RowIndex))
             ' REP nested four deep in a subroutine, the first REP on the label's row, is one level too many.
             Enter(tool, p, "JSR S01", "END", "REP 2", "REP 2", "REP 2", "REP 2", "INC 10", "RED", "RED", "RED", "RED", "RET")
             tool.Run(Sub()
