@@ -242,7 +242,7 @@ Public Class TransferTests
         End Using
     End Sub
 
-    ''' <summary>Pause stops after the running line, Start resumes, Stop ends the program.</summary>
+    ''' <summary>Pause stops after the running line, Start resumes, Stop ends the program, and a jog drive when no program runs.</summary>
     <Fact>
     Public Sub PauseResumeAndStop()
         Using ctl As New SimulatedController(Globals.ComName, 1), tool As New OperationTool()
@@ -261,6 +261,23 @@ Public Class TransferTests
             Assert.True(RunState(tool, f, SharedEnum.RunMode.NoRun))
             Assert.False(Globals.gProgramExecFlg)
             Assert.Equal("", tool.Ui(Function() tool.Jog.LblErrorCode.Text))
+            ' With no program running, Stop ends a jog drive (SST); a stop that can't be sent, the converter pulled out, is shown.
+            tool.Run(Sub() OperationTool.Press(tool.Jog.ChkJogContinuous))
+            Dim jogRight = Sub() tool.Run(Sub() GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(tool.Jog.BtnJogRight, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)}))
+            jogRight()
+            Assert.True(AppHarness.WaitFor(Function() Globals.gDriveFlg))
+            tool.Run(Sub() f.BtnRunStop.PerformClick())
+            Assert.True(AppHarness.WaitFor(Function() ctl.Received.Contains("SST X") AndAlso Not Globals.gDriveFlg))
+            jogRight()
+            Assert.True(AppHarness.WaitFor(Function() Globals.gDriveFlg))
+            Diagnostics.Process.Start("pkill", "-f " & ctl.Folder).WaitForExit()
+            AppHarness.WaitFor(Function()
+                                   Dim pgrep = Diagnostics.Process.Start("pgrep", "-f " & ctl.Folder)
+                                   pgrep.WaitForExit()
+                                   Return pgrep.ExitCode <> 0
+                               End Function)
+            tool.Begin(Sub() f.BtnRunStop.PerformClick())
+            Assert.Contains("BtnRunStop_Click", tool.App.TakeMessageBox())
         End Using
     End Sub
 
