@@ -368,11 +368,18 @@ Partial Public Class MD5130D_AP_Sample_main
         ' Return Process when the following conditions are detected.
         '------------------------------------------------
         If gUnit(UnitNo).DriveStatus = True Then Exit Sub
-        ' The absolute target is not range-checked here; the text is sent as it stands, minus
-        ' commas.
+        ' The absolute target is range-checked below before it is sent, minus commas.
         If Txt_ABS_Screen_No1.Text = "" Then Exit Sub
         If gUnit(UnitNo).gSerialPort Is Nothing Then Exit Sub
         If gUnit(UnitNo).gSerialPort.IsOpen = False Then Exit Sub
+
+        Dim PulseValue As Long
+        If Not Long.TryParse(Txt_ABS_Screen_No1.Text.Replace(",", ""), PulseValue) OrElse CheckMovingPulseValue(PulseValue) = False Then
+            Txt_ABS_Screen_No1.Focus()
+            Txt_ABS_Screen_No1.SelectionStart = 0
+            Txt_ABS_Screen_No1.SelectionLength = Txt_ABS_Screen_No1.TextLength
+            Exit Sub
+        End If
 
         Try
             ' The box is disabled before sending so its value cannot change during the move. This
@@ -416,6 +423,14 @@ Partial Public Class MD5130D_AP_Sample_main
         If Txt_INC_Screen_No1.Text = "" Then Exit Sub
         If gUnit(UnitNo).gSerialPort Is Nothing Then Exit Sub
         If gUnit(UnitNo).gSerialPort.IsOpen = False Then Exit Sub
+
+        Dim MovingPulse As Long
+        If Not Long.TryParse(Txt_INC_Screen_No1.Text.Replace(",", ""), MovingPulse) OrElse CheckMovingPulseValue(MovingPulse) = False Then
+            Txt_INC_Screen_No1.Focus()
+            Txt_INC_Screen_No1.SelectionStart = 0
+            Txt_INC_Screen_No1.SelectionLength = Txt_INC_Screen_No1.TextLength
+            Exit Sub
+        End If
 
         Try
             ' The box is disabled before sending, as for the absolute move, and this method does

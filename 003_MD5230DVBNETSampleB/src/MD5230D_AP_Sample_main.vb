@@ -1210,6 +1210,14 @@ Public Class MD5230D_AP_Sample_main
         If Me.gUnit(UnitTblNo).gSerialPort Is Nothing Then Exit Sub
         If Not Me.gUnit(UnitTblNo).gSerialPort.IsOpen Then Exit Sub
 
+        Dim outX As Long
+        If Not Long.TryParse(Txt_INC_X.Text.Replace(",", ""), outX) OrElse CheckMovingPulseValue(outX) = False Then
+            Txt_INC_X.Focus()
+            Txt_INC_X.SelectionStart = 0
+            Txt_INC_X.SelectionLength = Txt_INC_X.TextLength
+            Exit Sub
+        End If
+
         Try
             Txt_INC_X.Enabled = False
 
@@ -1243,6 +1251,14 @@ Public Class MD5230D_AP_Sample_main
 
         If Me.gUnit(UnitTblNo).gSerialPort Is Nothing Then Exit Sub
         If Not Me.gUnit(UnitTblNo).gSerialPort.IsOpen Then Exit Sub
+
+        Dim outY As Long
+        If Not Long.TryParse(Txt_INC_Y.Text.Replace(",", ""), outY) OrElse CheckMovingPulseValue(outY) = False Then
+            Txt_INC_Y.Focus()
+            Txt_INC_Y.SelectionStart = 0
+            Txt_INC_Y.SelectionLength = Txt_INC_Y.TextLength
+            Exit Sub
+        End If
 
         Try
             Txt_INC_Y.Enabled = False

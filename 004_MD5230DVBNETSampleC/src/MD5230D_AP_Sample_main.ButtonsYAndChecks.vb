@@ -331,6 +331,13 @@ Partial Public Class MD5230D_AP_Sample_main
         If gUnit(UnitNo).gSerialPort.IsOpen = False Then
             Exit Sub
         End If
+        Dim pulse As Long
+        If Not Long.TryParse(Txt_ABS_Y.Text.Replace(",", ""), pulse) OrElse CheckMovingPulseValue(pulse) = False Then
+            Txt_ABS_Y.Focus()
+            Txt_ABS_Y.SelectionStart = 0
+            Txt_ABS_Y.SelectionLength = Txt_ABS_Y.TextLength
+            Exit Sub
+        End If
         Try
             ' The entry is locked before sending. This handler never re-enables it, not even when
             ' the send throws.
@@ -381,6 +388,13 @@ Partial Public Class MD5230D_AP_Sample_main
             Exit Sub
         End If
         If gUnit(UnitNo).gSerialPort.IsOpen = False Then
+            Exit Sub
+        End If
+        Dim pulse As Long
+        If Not Long.TryParse(Txt_INC_Y.Text.Replace(",", ""), pulse) OrElse CheckMovingPulseValue(pulse) = False Then
+            Txt_INC_Y.Focus()
+            Txt_INC_Y.SelectionStart = 0
+            Txt_INC_Y.SelectionLength = Txt_INC_Y.TextLength
             Exit Sub
         End If
         Try

@@ -684,6 +684,14 @@ Partial Public Class MD5230D_AP_Sample_main
             Exit Sub
         End If
 
+        Dim pulseValue As Long
+        If Long.TryParse(Txt_ABS_X.Text.Replace(",", ""), pulseValue) = False OrElse CheckMovingPulseValue(pulseValue) = False Then
+            Txt_ABS_X.Focus()
+            Txt_ABS_X.SelectionStart = 0
+            Txt_ABS_X.SelectionLength = Txt_ABS_X.TextLength
+            Exit Sub
+        End If
+
         Try
             ' The box is disabled before sending so the amount cannot change while the move runs.
             ' Nothing in this method enables it again.
@@ -729,6 +737,14 @@ Partial Public Class MD5230D_AP_Sample_main
 
         ''シリアルポートがオープンされていないならそのまま戻す
         If gUnit(drv_No).gSerialPort.IsOpen = False Then
+            Exit Sub
+        End If
+
+        Dim pulseValue As Long
+        If Long.TryParse(Txt_INC_X.Text.Replace(",", ""), pulseValue) = False OrElse CheckMovingPulseValue(pulseValue) = False Then
+            Txt_INC_X.Focus()
+            Txt_INC_X.SelectionStart = 0
+            Txt_INC_X.SelectionLength = Txt_INC_X.TextLength
             Exit Sub
         End If
 

@@ -632,6 +632,14 @@ chk_ok_copy_data:
 
         End If
 
+        Dim PulseValue As Long
+        If Not Long.TryParse(Txt_ABS_Screen_No1.Text.Replace(",", ""), PulseValue) OrElse CheckMovingPulseValue(PulseValue) = False Then
+            Txt_ABS_Screen_No1.Focus()
+            Txt_ABS_Screen_No1.SelectionStart = 0
+            Txt_ABS_Screen_No1.SelectionLength = Txt_ABS_Screen_No1.TextLength
+            Exit Sub
+        End If
+
         Try
 
             ' Disabled before sending, so the target can't change while the command is built and
@@ -694,6 +702,14 @@ chk_ok_copy_data:
 
             Exit Sub
 
+        End If
+
+        Dim PulseValue As Long
+        If Not Long.TryParse(Txt_INC_Screen_No1.Text.Replace(",", ""), PulseValue) OrElse CheckMovingPulseValue(PulseValue) = False Then
+            Txt_INC_Screen_No1.Focus()
+            Txt_INC_Screen_No1.SelectionStart = 0
+            Txt_INC_Screen_No1.SelectionLength = Txt_INC_Screen_No1.TextLength
+            Exit Sub
         End If
 
         Try

@@ -347,6 +347,14 @@ Partial Public Class MD5130D_AP_Sample_main
             Exit Sub
         End If
 
+        Dim WorkValue As Long
+        If Not Long.TryParse(Txt_ABS_Screen_No1.Text.Replace(",", ""), WorkValue) OrElse CheckMovingPulseValue(WorkValue) = False Then
+            Txt_ABS_Screen_No1.Focus()
+            Txt_ABS_Screen_No1.SelectionStart = 0
+            Txt_ABS_Screen_No1.SelectionLength = Txt_ABS_Screen_No1.TextLength
+            Exit Sub
+        End If
+
         Try
             ' The target box is disabled before sending so its value cannot change during the
             ' move.
@@ -384,6 +392,14 @@ Partial Public Class MD5130D_AP_Sample_main
         If gUnit(Number).gSerialPort Is Nothing Then
             Exit Sub
         ElseIf Not gUnit(Number).gSerialPort.IsOpen Then
+            Exit Sub
+        End If
+
+        Dim WorkValue As Long
+        If Not Long.TryParse(Txt_INC_Screen_No1.Text.Replace(",", ""), WorkValue) OrElse CheckMovingPulseValue(WorkValue) = False Then
+            Txt_INC_Screen_No1.Focus()
+            Txt_INC_Screen_No1.SelectionStart = 0
+            Txt_INC_Screen_No1.SelectionLength = Txt_INC_Screen_No1.TextLength
             Exit Sub
         End If
 

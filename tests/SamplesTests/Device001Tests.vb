@@ -52,14 +52,29 @@ Public Module OneAxisJobs
         Assert.True(Lit(app, "Lbl_Screen_No1DriveXRed", "Lbl_Screen_No1DriveXGray", False))
     End Sub
 
-    ''' <summary>INC, ABS and Home move the axis to the positions shown.</summary>
-    Public Sub MovesAndHome(title As String, app As AppHarness)
+    ''' <summary>A start button given an amount outside the move range, or a lone minus, sends nothing: the box stays
+    ''' enabled and takes the focus back.</summary>
+    Public Sub MoveAmountRefused(app As AppHarness, box As String, start As String)
+        For Each amount In {"3000000000", "-"}
+            Type(app, box, amount)
+            Assert.True(app.Ui(Function()
+                                   DirectCast(Ctl(app.MainForm, start), Button).PerformClick()
+                                   Return Ctl(app.MainForm, box).Enabled
+                               End Function))
+            Assert.True(AppHarness.WaitFor(Function() app.Ui(Function() Ctl(app.MainForm, box).Focused)))
+        Next
+    End Sub
+
+    ''' <summary>INC, ABS and Home move the axis to the positions shown; amounts out of range are not sent.</summary>
+    Public Sub MovesAndHome(title As String, app As AppHarness, sim As SimulatedController)
         Assert.True(Shows(app, "Display_screen_No_1", title))
+        MoveAmountRefused(app, "Txt_INC_Screen_No1", "Btn_Start_INC_Screen_No1")
         Type(app, "Txt_INC_Screen_No1", "500")
         Click(app, "Btn_Start_INC_Screen_No1")
         Assert.True(Shows(app, "Lab_RLP_Screen_No1", "500"))
         Assert.True(Shows(app, "Lab_RRP_Screen_No1", "500"))
         Idle(app)
+        MoveAmountRefused(app, "Txt_ABS_Screen_No1", "Btn_Start_ABS_Screen_No1")
         Type(app, "Txt_ABS_Screen_No1", "-1,200")
         Click(app, "Btn_Start_ABS_Screen_No1")
         Assert.True(Shows(app, "Lab_RLP_Screen_No1", "-1,200"))
@@ -67,6 +82,8 @@ Public Module OneAxisJobs
         Click(app, "Btn_Start_HOM_Screen_No1")
         Assert.True(Shows(app, "Lab_RLP_Screen_No1", "0"))
         Assert.True(Shows(app, "Lab_RRP_Screen_No1", "0"))
+        AppHarness.WaitFor(Function() sim.Received.Contains("HOM X"))
+        Assert.Equal({"INC X 500", "ABS X -1200"}, sim.Received.Where(Function(c) c.StartsWith("INC") OrElse c.StartsWith("ABS")))
     End Sub
 
     ''' <summary>Motor free ticks the box (001 shows "Free ON") and the unit refuses moves (0F shown); Reset clears the box and its colour (001: "Free OFF") and moves work again.</summary>
@@ -125,7 +142,9 @@ Public MustInherit Class OneAxisDeviceTests
 
     <Fact>
     Public Sub IncAbsAndHome()
-        WithProgram(program, 1, "--speed 200000", Sub(app) MovesAndHome(title, app))
+        Using sim As New SimulatedController(CStr(program.GetField("ComName").GetValue(Nothing)), 1, "--speed 200000"), app As New AppHarness(program)
+            MovesAndHome(title, app, sim)
+        End Using
     End Sub
 
     <Fact>

@@ -5,9 +5,11 @@ Imports Xunit
 Public Module TwoAxisJobs
     Public Const Title As String = "01:MD5230D (COM5)"
 
-    ''' <summary>INC moves each axis alone; the status poll shows both logical positions.</summary>
-    Public Sub IncEachAxis(frame As String, app As AppHarness)
+    ''' <summary>INC moves each axis alone; the status poll shows both logical positions. Amounts out of range are not sent.</summary>
+    Public Sub IncEachAxis(frame As String, app As AppHarness, sim As SimulatedController)
         Assert.True(Shows(app, frame, Title))
+        MoveAmountRefused(app, "Txt_INC_X", "Btn_Start_INC_X")
+        MoveAmountRefused(app, "Txt_INC_Y", "Btn_Start_INC_Y")
         Type(app, "Txt_INC_X", "1,500")
         Click(app, "Btn_Start_INC_X")
         Assert.True(Shows(app, "Lab_RLP_X", "1,500"))
@@ -15,6 +17,8 @@ Public Module TwoAxisJobs
         Click(app, "Btn_Start_INC_Y")
         Assert.True(Shows(app, "Lab_RLP_Y", "-700"))
         Assert.Equal("1,500", app.Ui(Function() Ctl(app.MainForm, "Lab_RLP_X").Text))
+        AppHarness.WaitFor(Function() sim.Received.Contains("INC Y -700"))
+        Assert.Equal({"INC X 1500", "INC Y -700"}, sim.Received.Where(Function(c) c.StartsWith("INC")))
     End Sub
 
     ''' <summary>Moves on both axes light both drive lamps; the stop buttons end them short of their targets.</summary>
@@ -65,7 +69,9 @@ Public MustInherit Class TwoAxisDeviceTests
 
     <Fact>
     Public Sub IncOnEachAxis()
-        WithProgram(Program, 2, "--speed 200000", Sub(app) IncEachAxis(Frame, app))
+        Using sim As New SimulatedController(CStr(Program.GetField("ComName").GetValue(Nothing)), 2, "--speed 200000"), app As New AppHarness(Program)
+            IncEachAxis(Frame, app, sim)
+        End Using
     End Sub
 
     <Fact>

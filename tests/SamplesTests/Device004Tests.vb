@@ -11,26 +11,29 @@ Public Class Device004Tests
         MyBase.New(GetType(MD5230D_AP_Sample_main), "Display_UnitName", "Btn_Stop_SST_X", "Btn_Stop_SST_Y")
     End Sub
 
-    ''' <summary>Per axis: ABS moves to the position shown, Home returns to 0; the set speed is sent, CNT + drives at it
-    ''' (speed and CNT lamp shown) and the axis's Stop ends it.</summary>
+    ''' <summary>Per axis: ABS moves to the position shown (an amount out of range is not sent), Home returns to 0; the set
+    ''' speed is sent, CNT + drives at it (speed and CNT lamp shown) and the axis's Stop ends it.</summary>
     <Fact>
     Public Sub AbsHomeSpeedAndContinuousOnEachAxis()
-        WithProgram(Program, 2, "--speed 200000", Sub(app)
-                                                      For Each axis In {"X", "Y"}
-                                                          Type(app, "Txt_ABS_" & axis, "-1,200")
-                                                          Click(app, "Btn_Start_ABS_" & axis)
-                                                          Assert.True(Shows(app, "Lab_RRP_" & axis, "-1,200"))
-                                                          Assert.True(Lit(app, "Lbl_Drive" & axis & "Red", "Lbl_Drive" & axis & "Gray", False))
-                                                          Click(app, "Btn_Start_HOM_" & axis)
-                                                          Assert.True(Shows(app, "Lab_RLP_" & axis, "0"))
-                                                          Type(app, "Txt_SPD_" & axis, "20000")
-                                                          Click(app, "Btn_Set_SPD_" & axis, "Btn_Start_CNTp_" & axis)
-                                                          Assert.True(Lit(app, "Lbl_CNT_DriveRed" & axis, "Lbl_CNT_DriveGray" & axis, True))
-                                                          Assert.True(Shows(app, "Lab_SPG_" & axis, "20,000"))
-                                                          Click(app, "Btn_Stop_SST_" & axis)
-                                                          Assert.True(Lit(app, "Lbl_CNT_DriveRed" & axis, "Lbl_CNT_DriveGray" & axis, False))
-                                                      Next
-                                                  End Sub)
+        Using sim As New SimulatedController(MD5230D_AP_Sample_main.ComName, 2, "--speed 200000"), app As New AppHarness(Program)
+            For Each axis In {"X", "Y"}
+                MoveAmountRefused(app, "Txt_ABS_" & axis, "Btn_Start_ABS_" & axis)
+                Type(app, "Txt_ABS_" & axis, "-1,200")
+                Click(app, "Btn_Start_ABS_" & axis)
+                Assert.True(Shows(app, "Lab_RRP_" & axis, "-1,200"))
+                Assert.True(Lit(app, "Lbl_Drive" & axis & "Red", "Lbl_Drive" & axis & "Gray", False))
+                Click(app, "Btn_Start_HOM_" & axis)
+                Assert.True(Shows(app, "Lab_RLP_" & axis, "0"))
+                Type(app, "Txt_SPD_" & axis, "20000")
+                Click(app, "Btn_Set_SPD_" & axis, "Btn_Start_CNTp_" & axis)
+                Assert.True(Lit(app, "Lbl_CNT_DriveRed" & axis, "Lbl_CNT_DriveGray" & axis, True))
+                Assert.True(Shows(app, "Lab_SPG_" & axis, "20,000"))
+                Click(app, "Btn_Stop_SST_" & axis)
+                Assert.True(Lit(app, "Lbl_CNT_DriveRed" & axis, "Lbl_CNT_DriveGray" & axis, False))
+            Next
+            AppHarness.WaitFor(Function() sim.Received.Contains("ABS Y -1200"))
+            Assert.Equal({"ABS X -1200", "ABS Y -1200"}, sim.Received.Where(Function(c) c.StartsWith("ABS")))
+        End Using
     End Sub
 
     ''' <summary>Motor Free on X and Y: moves are refused (0F shown per axis); Reset clears both boxes and their colour, moves work again.</summary>
