@@ -693,15 +693,23 @@ Partial Public Class MD5130D_AP_Sample_main
                 ' A ticked box sends HOF and shows "Free ON"; clearing it sends HON and shows
                 ' "Free OFF". MotorFreeActive is set before the send, so it follows the box even
                 ' if the send fails.
-                If Chk_MotorFree_Screen_No1.Checked = True Then
-                    gUnit(UnitNo).MotorFreeActive = True
-                    Call Temp1.SendCommand_Screen_No_1(gUnit(UnitNo).gSerialPort, CmdMsgHOF)
-                    Chk_MotorFree_Screen_No1.Text = "Free ON"
-                Else
-                    gUnit(UnitNo).MotorFreeActive = False
-                    Call Temp1.SendCommand_Screen_No_1(gUnit(UnitNo).gSerialPort, CmdMsgHON)
-                    Chk_MotorFree_Screen_No1.Text = "Free OFF"
-                End If
+                Try
+                    If Chk_MotorFree_Screen_No1.Checked = True Then
+                        gUnit(UnitNo).MotorFreeActive = True
+                        Call Temp1.SendCommand_Screen_No_1(gUnit(UnitNo).gSerialPort, CmdMsgHOF)
+                        Chk_MotorFree_Screen_No1.Text = "Free ON"
+                    Else
+                        gUnit(UnitNo).MotorFreeActive = False
+                        Call Temp1.SendCommand_Screen_No_1(gUnit(UnitNo).gSerialPort, CmdMsgHON)
+                        Chk_MotorFree_Screen_No1.Text = "Free OFF"
+                    End If
+                Catch ex As UnauthorizedAccessException
+                    Timer_Screen_No_1.Enabled = False
+                    MessageBox.Show(ex.Message & vbCrLf & Me.[GetType]().Name, _
+                                    "MD5130D", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Catch ex As Exception
+                    Console.WriteLine(ex.Message & " " & Me.[GetType]().Name & "::" & System.Reflection.MethodBase.GetCurrentMethod().Name)
+                End Try
             End If
         End If
     End Sub

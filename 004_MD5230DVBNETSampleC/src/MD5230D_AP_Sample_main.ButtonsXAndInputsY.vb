@@ -261,15 +261,23 @@ Partial Public Class MD5230D_AP_Sample_main
         ' MotorFreeActive is set before the send. A nested CheckedChanged then exits early.
         ' Checked sends HOF and marks the box gold; unchecked sends HON and restores the normal
         ' colour.
-        If Chk_MotorFree_X.Checked = True Then
-            gUnit(DriveCh).MotorFreeActive = True
-            gComDev.SendCommand_Screen_No_1(gUnit(DriveCh).gSerialPort, CmdMsgHOF)
-            Chk_MotorFree_X.BackColor = Color.Gold
-        Else
-            gUnit(DriveCh).MotorFreeActive = False
-            gComDev.SendCommand_Screen_No_1(gUnit(DriveCh).gSerialPort, CmdMsgHON)
-            Chk_MotorFree_X.BackColor = SystemColors.Control
-        End If
+        Try
+            If Chk_MotorFree_X.Checked = True Then
+                gUnit(DriveCh).MotorFreeActive = True
+                gComDev.SendCommand_Screen_No_1(gUnit(DriveCh).gSerialPort, CmdMsgHOF)
+                Chk_MotorFree_X.BackColor = Color.Gold
+            Else
+                gUnit(DriveCh).MotorFreeActive = False
+                gComDev.SendCommand_Screen_No_1(gUnit(DriveCh).gSerialPort, CmdMsgHON)
+                Chk_MotorFree_X.BackColor = SystemColors.Control
+            End If
+        Catch ex As UnauthorizedAccessException
+            ' Error Timer Stop
+            Timer_Screen_No_1.Enabled = False
+            MessageBox.Show(ex.Message + vbCrLf + Me.GetType.Name, "MD5230D", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Catch ex As Exception
+            Console.WriteLine(ex.Message + " " + Me.GetType.Name + "::" + System.Reflection.MethodBase.GetCurrentMethod.Name)
+        End Try
     End Sub
 
 

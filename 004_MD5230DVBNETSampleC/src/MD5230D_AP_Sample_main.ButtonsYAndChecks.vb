@@ -661,15 +661,22 @@ Partial Public Class MD5230D_AP_Sample_main
         '-----------------------------------------------------------------
         'コマンド文字列の生成
         '-----------------------------------------------------------------
-        If Chk_MotorFree_Y.Checked = True Then 'Check Off - 解放
-            gUnit(UnitNo).MotorFreeActiveY = True
-            Command.SendCommand_Screen_No_1(gUnit(UnitNo).gSerialPort, CmdMsgHOFY) 'Motor Free Command send
-            Chk_MotorFree_Y.BackColor = Color.Gold
-        Else 'Check ON - 励磁
-            gUnit(UnitNo).MotorFreeActiveY = False
-            Command.SendCommand_Screen_No_1(gUnit(UnitNo).gSerialPort, CmdMsgHONY) 'Motor Excitation Command send
-            Chk_MotorFree_Y.BackColor = SystemColors.Control
-        End If
+        Try
+            If Chk_MotorFree_Y.Checked = True Then 'Check Off - 解放
+                gUnit(UnitNo).MotorFreeActiveY = True
+                Command.SendCommand_Screen_No_1(gUnit(UnitNo).gSerialPort, CmdMsgHOFY) 'Motor Free Command send
+                Chk_MotorFree_Y.BackColor = Color.Gold
+            Else 'Check ON - 励磁
+                gUnit(UnitNo).MotorFreeActiveY = False
+                Command.SendCommand_Screen_No_1(gUnit(UnitNo).gSerialPort, CmdMsgHONY) 'Motor Excitation Command send
+                Chk_MotorFree_Y.BackColor = SystemColors.Control
+            End If
+        Catch ex As UnauthorizedAccessException
+            Timer_Screen_No_1.Enabled = False
+            MessageBox.Show(ex.Message & vbNewLine & Me.GetType.Name, "MD5230D", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Catch ex As Exception
+            Console.WriteLine(ex.Message & " " & Me.GetType.Name & "::" & System.Reflection.MethodInfo.GetCurrentMethod.Name)
+        End Try
     End Sub
 #End Region
 

@@ -281,16 +281,26 @@ Partial Public Class MD5130D_AP_Sample_main
 
         Console.WriteLine("Chk_MotorFree_Screen_No1_CheckedChanged: " & Chk_MotorFree_Screen_No1.Checked.ToString)
 
-        If Chk_MotorFree_Screen_No1.Checked = True Then
-            gUnit(AxisNo).MotorFreeActive = True
-            MD5130DCom.SendCommand_Screen_No_1(gUnit(AxisNo).gSerialPort, CmdMsgHOF)
-            Chk_MotorFree_Screen_No1.BackColor = Color.Gold
-        Else
-            gUnit(AxisNo).MotorFreeActive = False
-            MD5130DCom.SendCommand_Screen_No_1(gUnit(AxisNo).gSerialPort, CmdMsgHON)
-            Chk_MotorFree_Screen_No1.BackColor = SystemColors.Control
+        Try
+            If Chk_MotorFree_Screen_No1.Checked = True Then
+                gUnit(AxisNo).MotorFreeActive = True
+                MD5130DCom.SendCommand_Screen_No_1(gUnit(AxisNo).gSerialPort, CmdMsgHOF)
+                Chk_MotorFree_Screen_No1.BackColor = Color.Gold
+            Else
+                gUnit(AxisNo).MotorFreeActive = False
+                MD5130DCom.SendCommand_Screen_No_1(gUnit(AxisNo).gSerialPort, CmdMsgHON)
+                Chk_MotorFree_Screen_No1.BackColor = SystemColors.Control
 
-        End If
+            End If
+
+        Catch ex As UnauthorizedAccessException
+            Timer_Screen_No_1.Enabled = False
+            MessageBox.Show(ex.Message & vbCrLf & Me.GetType().Name, "MD5130D", MessageBoxButtons.OK, MessageBoxIcon.Error)
+
+        Catch ex As Exception
+            Console.WriteLine(ex.Message + " " + Me.GetType().Name + "::" + System.Reflection.MethodInfo.GetCurrentMethod().Name)
+
+        End Try
 
     End Sub
 

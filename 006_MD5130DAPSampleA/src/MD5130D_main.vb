@@ -288,15 +288,26 @@ Partial Public Class MD5130D_AP_Sample_main
         End If
 
         Console.WriteLine("Chk_MotorFree_Screen_No1_CheckedChanged: " & Chk_MotorFree_Screen_No1.Checked.ToString)
-        If Chk_MotorFree_Screen_No1.Checked = True Then
-            ' MotorFreeActive follows the box so the guard can compare them. Checked sends HOF,
-            ' unchecked sends HON.
-            gUnit(UnitTblNo).MotorFreeActive = True
-            MD5130DCom.SendCommand_Screen_No_1(gUnit(UnitTblNo).gSerialPort, CmdMsgHOF)
-        Else
-            gUnit(UnitTblNo).MotorFreeActive = False
-            MD5130DCom.SendCommand_Screen_No_1(gUnit(UnitTblNo).gSerialPort, CmdMsgHON)
-        End If
+        Try
+            If Chk_MotorFree_Screen_No1.Checked = True Then
+                ' MotorFreeActive follows the box so the guard can compare them. Checked sends HOF,
+                ' unchecked sends HON.
+                gUnit(UnitTblNo).MotorFreeActive = True
+                MD5130DCom.SendCommand_Screen_No_1(gUnit(UnitTblNo).gSerialPort, CmdMsgHOF)
+            Else
+                gUnit(UnitTblNo).MotorFreeActive = False
+                MD5130DCom.SendCommand_Screen_No_1(gUnit(UnitTblNo).gSerialPort, CmdMsgHON)
+            End If
+
+        Catch ex As UnauthorizedAccessException
+            Timer_Screen_No_1.Enabled = False
+            System.Windows.Forms.MessageBox.Show(ex.Message & vbCrLf & Me.GetType.Name, _
+                                                 "MD5130D", _
+                                                 System.Windows.Forms.MessageBoxButtons.OK, _
+                                                 System.Windows.Forms.MessageBoxIcon.Error)
+        Catch ex As Exception
+            Console.WriteLine(ex.Message & " " & Me.GetType.Name & "::" & System.Reflection.MethodBase.GetCurrentMethod().Name)
+        End Try
 
     End Sub
 

@@ -102,6 +102,37 @@ Public Module OneAxisJobs
         Assert.True(Shows(app, "Lab_RLP_Screen_No1", "100"))
     End Sub
 
+    ''' <summary>With the controller gone (its pseudo-terminal closed, as when the converter is unplugged) the send times
+    ''' out: ticking Motor Free leaves the program running with the box ticked.</summary>
+    Public Sub MotorFreeWithoutController(app As AppHarness, ParamArray boxes As String())
+        For Each name In boxes
+            Dim box = DirectCast(Ctl(app.MainForm, name), CheckBox)
+            app.Ui(Sub() box.Checked = True)
+            Assert.True(app.Ui(Function() box.Checked))
+        Next
+    End Sub
+
+    ''' <summary>WithProgram, then the controller ends and the last step runs against the program left without it. The
+    ''' window's close waits, while its port is open, for a reader that no reply wakes any more: the port is closed after.</summary>
+    Public Sub WithProgramThenUnplugged(program As Type, axes As Integer, options As String, job As Action(Of AppHarness), unplugged As Action(Of AppHarness))
+        Dim sim As New SimulatedController(CStr(program.GetField("ComName").GetValue(Nothing)), axes, options)
+        Try
+            Using app As New AppHarness(program)
+                job(app)
+                sim.Dispose()
+                sim = Nothing
+                Try
+                    unplugged(app)
+                Finally
+                    Dim form As Object = app.MainForm
+                    app.Ui(Sub() form.gUnit(1).gSerialPort.Close())
+                End Try
+            End Using
+        Finally
+            If sim IsNot Nothing Then sim.Dispose()
+        End Try
+    End Sub
+
     ''' <summary>A move sent while driving shows the unit's "motor rotating" code; reaching the + limit shows its event and lamp.</summary>
     Public Sub RotatingAndLimit(title As String, app As AppHarness, Optional refused As String = Rotating)
         Assert.True(Shows(app, "Display_screen_No_1", title))
@@ -149,7 +180,8 @@ Public MustInherit Class OneAxisDeviceTests
 
     <Fact>
     Public Sub MotorFreeRefusesMovesUntilReset()
-        WithProgram(program, 1, "--speed 200000", Sub(app) MotorFreeAndReset(title, freeOn, freeOff, app, freeText))
+        WithProgramThenUnplugged(program, 1, "--speed 200000", Sub(app) MotorFreeAndReset(title, freeOn, freeOff, app, freeText),
+                                 Sub(app) MotorFreeWithoutController(app, "Chk_MotorFree_Screen_No1"))
     End Sub
 
     <Fact>

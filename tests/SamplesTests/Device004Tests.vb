@@ -36,10 +36,11 @@ Public Class Device004Tests
         End Using
     End Sub
 
-    ''' <summary>Motor Free on X and Y: moves are refused (0F shown per axis); Reset clears both boxes and their colour, moves work again.</summary>
+    ''' <summary>Motor Free on X and Y: moves are refused (0F shown per axis); Reset clears both boxes and their colour, moves work again.
+    ''' With the controller gone, ticking them keeps the program running.</summary>
     <Fact>
     Public Sub MotorFreeRefusesMovesUntilReset()
-        WithProgram(Program, 2, "--speed 200000", Sub(app)
+        WithProgramThenUnplugged(Program, 2, "--speed 200000", Sub(app)
                                                       Assert.True(Shows(app, Frame, Title))
                                                       Dim boxes = {"X", "Y"}.Select(Function(a) DirectCast(Ctl(app.MainForm, "Chk_MotorFree_" & a), CheckBox)).ToArray()
                                                       app.Ui(Sub() Array.ForEach(boxes, Sub(b) b.Checked = True))
@@ -52,6 +53,6 @@ Public Class Device004Tests
                                                       Assert.All(boxes, Sub(b) Assert.False(app.Ui(Function() b.Checked OrElse b.BackColor <> SystemColors.Control)))
                                                       Click(app, "Btn_Start_INC_Y")
                                                       Assert.True(Shows(app, "Lab_RLP_Y", "100"))
-                                                  End Sub)
+                                                  End Sub, Sub(app) MotorFreeWithoutController(app, "Chk_MotorFree_X", "Chk_MotorFree_Y"))
     End Sub
 End Class
