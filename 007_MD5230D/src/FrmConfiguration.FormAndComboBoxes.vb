@@ -145,8 +145,12 @@ Partial Public Class FrmConfiguration
 
 
                                 ' 既存
-                                mFrmJogStatus.PFrmProgram.FileSave_FixedConfiguration()
-                                ' FileSave_FixedConfiguration always runs before FileSaveAs.
+                                ' FileSaveAs runs only after FileSave_FixedConfiguration applied the
+                                ' values; a refused value keeps the window open, as No does.
+                                If Not mFrmJogStatus.PFrmProgram.FileSave_FixedConfiguration() Then
+                                    e.Cancel = True
+                                    Exit Sub
+                                End If
                                 mFrmJogStatus.PFrmProgram.FileSaveAs()
                                 Exit Do
 
@@ -183,8 +187,12 @@ Partial Public Class FrmConfiguration
                                 Dim RetSaveState As Integer
 
                                 ' FileSave_FixedConfiguration runs before the parameters are sent,
-                                ' whatever SetSaveParameters returns.
-                                mFrmJogStatus.PFrmProgram.FileSave_FixedConfiguration()
+                                ' whatever SetSaveParameters returns. A refused value sends nothing
+                                ' and keeps the window open, as No does.
+                                If Not mFrmJogStatus.PFrmProgram.FileSave_FixedConfiguration() Then
+                                    e.Cancel = True
+                                    Exit Sub
+                                End If
                                 RetSaveState = SetSaveParameters()
                                 ' A return of 1 means the device did not accept the values. Only
                                 ' the edit flags are reset, and the pitch and count values in

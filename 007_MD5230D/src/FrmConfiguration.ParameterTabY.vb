@@ -13,11 +13,11 @@ Partial Public Class FrmConfiguration
         Dim ComPort As New ComPort
 
         Try
-            ' The display format comes from the X-axis pulse scale boxes. Commas are stripped
+            ' The display format comes from the Y-axis pulse scale boxes. Commas are stripped
             ' first because accepted values are shown with digit grouping, e.g. "1,000" parses as
             ' 1000. If a scale box is empty or not numeric, Double.Parse throws and the Catch
             ' runs. The box then keeps its text exactly as typed, with no mode 2 formatting.
-            Dim strDispFmt As String = ComPort.GetDispPositionFormat(Double.Parse(Replace(TxtPrmPulseScaleNumerationX.Text, ",", "")), Double.Parse(Replace(TxtPrmPulseScaleDenominationX.Text, ",", "")))
+            Dim strDispFmt As String = ComPort.GetDispPositionFormat(Double.Parse(Replace(TxtPrmPulseScaleNumerationY.Text, ",", "")), Double.Parse(Replace(TxtPrmPulseScaleDenominationY.Text, ",", "")))
 
             ' Set the text box format
             SetTextBoxFormat(FocusMode.Lostfocus, TxtPrmHomeSearchOffsetY, strDispFmt)
@@ -53,7 +53,7 @@ Partial Public Class FrmConfiguration
             Dim IntCheck As Integer
 
             ' Input data check
-            IntCheck = InputCheck("PRM3", TxtPrmHomeSearchOffsetY.Text, "X")
+            IntCheck = InputCheck("PRM3", TxtPrmHomeSearchOffsetY.Text, "Y")
             ' InputCheck returns 0 for an accepted value. Any other result cancels, and the
             ' operator cannot leave the box until the text passes or focus goes to a control that
             ' skips validation.

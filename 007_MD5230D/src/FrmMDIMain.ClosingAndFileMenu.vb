@@ -219,9 +219,9 @@ Partial Public Class FrmMDIMain
             If Me.mFrmProgram.Visible = True Then
                 If FrmJogStatus.mFrmConfiguration.Visible = True Then
                     ' The fixed configuration is written only while the configuration form is
-                    ' visible, and always before the program file. The form is closed after both
-                    ' saves.
-                    Me.mFrmProgram.FileSave_FixedConfiguration()
+                    ' visible, and before the program file. The form is closed after both saves;
+                    ' a refused value stops the save and leaves the form open.
+                    If Not Me.mFrmProgram.FileSave_FixedConfiguration() Then Exit Sub
                 End If
                 Me.mFrmProgram.FileSave(SharedEnum.FileSaveMode.Save)
             Else
@@ -234,7 +234,7 @@ Partial Public Class FrmMDIMain
                 ' A 100 ms wait follows Show before the configuration check and save.
                 System.Threading.Thread.Sleep(100)
                 If FrmJogStatus.mFrmConfiguration.Visible = True Then
-                    Me.mFrmProgram.FileSave_FixedConfiguration()
+                    If Not Me.mFrmProgram.FileSave_FixedConfiguration() Then Exit Sub
                 End If
                 Me.mFrmProgram.FileSave(SharedEnum.FileSaveMode.Save)
             End If
@@ -254,7 +254,7 @@ Partial Public Class FrmMDIMain
         Try
             If Me.mFrmProgram.Visible = True Then
                 If FrmJogStatus.mFrmConfiguration.Visible = True Then
-                    Me.mFrmProgram.FileSave_FixedConfiguration()
+                    If Not Me.mFrmProgram.FileSave_FixedConfiguration() Then Exit Sub
                 End If
                 ' Same flow as overwrite save, using SharedEnum.FileSaveMode.SaveAs.
                 Me.mFrmProgram.FileSave(SharedEnum.FileSaveMode.SaveAs)
@@ -267,7 +267,7 @@ Partial Public Class FrmMDIMain
                 Me.mFrmProgram.Show()
                 System.Threading.Thread.Sleep(100)
                 If FrmJogStatus.mFrmConfiguration.Visible = True Then
-                    Me.mFrmProgram.FileSave_FixedConfiguration()
+                    If Not Me.mFrmProgram.FileSave_FixedConfiguration() Then Exit Sub
                 End If
                 Me.mFrmProgram.FileSave(SharedEnum.FileSaveMode.SaveAs)
             End If

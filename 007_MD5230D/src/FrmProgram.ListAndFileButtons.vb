@@ -414,7 +414,7 @@ Partial Public Class FrmProgram
 
             '上書き保存の場合、ユーザ定数、コンフィグレーションの値も保存する
             If FrmJogStatus.mFrmConfiguration.Visible = True Then
-                FileSave_FixedConfiguration()
+                If Not FileSave_FixedConfiguration() Then Exit Sub
             End If
 
             'ダイアログ表示
@@ -433,7 +433,8 @@ Partial Public Class FrmProgram
         End Try
     End Sub
 
-    Public Sub FileSave_FixedConfiguration()
+    ' Returns False when a value was refused (its message is already shown), so the caller stops its save.
+    Public Function FileSave_FixedConfiguration() As Boolean
         Dim flg As Boolean
         Try
 
@@ -473,16 +474,16 @@ Partial Public Class FrmProgram
                 If FrmJogStatus.mFrmConfiguration.CheckApplyInputItem() <> 0 Then
                     ' An early exit here or at the next two checks leaves the PulseScale edit
                     ' flags as computed above and the consistency flag unchanged.
-                    Exit Sub
+                    Return False
                 End If
 
                 'ユニット速度計算、表示、ミニ画面への連携
                 If FrmJogStatus.mFrmConfiguration.SetSpeedValues() <> 0 Then
-                    Exit Sub
+                    Return False
                 End If
                 'パルス⇔機械値入力可否チェック
                 If FrmJogStatus.mFrmConfiguration.CheckPulseValue() <> 0 Then
-                    Exit Sub
+                    Return False
                 End If
 
                 'コンフィグ項目の値をテンポラリからパラメータにバックアップ
@@ -506,9 +507,11 @@ Partial Public Class FrmProgram
                                             System.Reflection.MethodBase.GetCurrentMethod.Name)
             MessageBox.Show(ex.Message & vbCrLf & Me.GetType.Name & "::" &
                                             System.Reflection.MethodBase.GetCurrentMethod.Name)
+            Return False
         End Try
+        Return True
 
-    End Sub
+    End Function
 
     '==============================================================================
     '処  理  名: CheckDuplicalteLabel

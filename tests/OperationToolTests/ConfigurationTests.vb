@@ -49,6 +49,26 @@ Public Class ConfigurationTests
                        End Sub)
             Assert.Equal(PoPUpJpnEngNameTable.GetPopUpMsg(503), tool.App.TakeMessageBox())
             Assert.False(tool.Ui(Function() encoder.Btn_X_EncoderScaleSet.Enabled))
+
+            ' The Y home offset takes the Y pulse scale: at X 1/1 and Y 62.5 pulses a unit it keeps its decimals
+            ' when left, and at Y 1/10 it accepts an offset beyond the X range.
+            tool.Run(Sub()
+                         c.TxtPrmPulseScaleNumerationX.Text = "1" : c.TxtPrmPulseScaleDenominationX.Text = "1"
+                         c.TxtPrmPulseScaleNumerationY.Text = "625" : c.TxtPrmPulseScaleDenominationY.Text = "10"
+                         c.TxtPrmHomeSearchOffsetY.Text = ""
+                     End Sub)
+            tool.App.Type(c.TxtPrmHomeSearchOffsetY, "12.5")
+            tool.Run(Sub() c.TxtPrmSoftwareLimitPlusY.Focus())
+            AppHarness.WaitFor(Function() Not tool.Ui(Function() c.TxtPrmHomeSearchOffsetY.Focused))
+            Assert.Equal("12.5", tool.Ui(Function() c.TxtPrmHomeSearchOffsetY.Text))
+            tool.Run(Sub()
+                         c.TxtPrmPulseScaleNumerationY.Text = "1" : c.TxtPrmPulseScaleDenominationY.Text = "10"
+                         c.TxtPrmHomeSearchOffsetY.Text = ""
+                     End Sub)
+            tool.App.Type(c.TxtPrmHomeSearchOffsetY, "3000000000")
+            tool.Run(Sub() c.TxtPrmSoftwareLimitPlusY.Focus())
+            AppHarness.WaitFor(Function() Not tool.Ui(Function() c.TxtPrmHomeSearchOffsetY.Focused))
+            Assert.Equal("3,000,000,000", tool.Ui(Function() c.TxtPrmHomeSearchOffsetY.Text))
         End Using
     End Sub
 
@@ -64,6 +84,23 @@ Public Class ConfigurationTests
                      End Sub)
             tool.Begin(Sub() c.BtnApply.PerformClick())
             Assert.Equal(PoPUpJpnEngNameTable.GetPopUpMsg(523), tool.App.TakeMessageBox())
+            Assert.NotEqual(600000, Globals.Dsd1DriveSpeedX)
+
+            ' Saving with the refused speed still in the open configuration, from the editor's Save and from the main
+            ' File > Save: the same message, no file dialog, and the configuration stays open with the speed typed.
+            tool.Menu(tool.Main.TsmiProgram)
+            Dim p = tool.Main.mFrmProgram
+            tool.Run(Sub() OperationTool.Press(p.ChkModeEdit))
+            Dim refused = Sub()
+                              Assert.Equal(PoPUpJpnEngNameTable.GetPopUpMsg(523), tool.App.TakeMessageBox())
+                              Assert.Throws(Of TimeoutException)(Function() AppHarness.WaitFor(Function() Application.OpenForms.Cast(Of Form)().Any(
+                                  Function(f) f.Visible AndAlso f.GetType().FullName.EndsWith("CommonDialog+DialogForm")), 2))
+                              Assert.Equal("600000", tool.Ui(Function() If(c.Visible, c.TxtDsd1DriveSpeedX.Text.Replace(",", ""), "closed")))
+                          End Sub
+            tool.Begin(Sub() p.BtnFileSave.PerformClick())
+            refused()
+            tool.Begin(Sub() tool.Main.TsmiSave.PerformClick())
+            refused()
             Assert.NotEqual(600000, Globals.Dsd1DriveSpeedX)
         End Using
     End Sub
